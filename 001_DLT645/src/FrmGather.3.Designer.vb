@@ -1,0 +1,4 @@
+Partial Class FrmGather
+    Inherits System.Windows.Forms.Form
+
+End Class

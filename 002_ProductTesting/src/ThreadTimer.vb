@@ -1,0 +1,50 @@
+Public MustInherit Class ThreadTimer
+    Private IsRunOver As Boolean = True
+    Private TimerHandle As Threading.Timer
+    Private IsTimerCanceled As Boolean
+    Public IsTimerRun As Boolean
+
+    Protected MustOverride Sub TickAction()
+
+    Public Sub StartTimer(ByVal PreTime As Int32, ByVal InterVal As Int32)
+        IsTimerCanceled = False
+        Dim ThreadTimerHandler As New Threading.TimerCallback(AddressOf TimerTask)
+        TimerHandle = New Threading.Timer(ThreadTimerHandler, TimerHandle, PreTime, InterVal)
+        IsTimerRun = True
+        Return
+    End Sub
+
+    Public Sub StopTimer()
+        IsTimerRun = False
+        IsTimerCanceled = True
+        IsRunOver = True
+
+        TimerHandle.Dispose()
+        Return
+    End Sub
+
+    Public Sub TimerTask(ByVal State As Object)
+        Try
+            If IsTimerCanceled Then
+                IsRunOver = True
+                TimerHandle.Dispose()
+                TimerHandle = Nothing
+            ElseIf IsRunOver Then
+                IsRunOver = False
+                Call TickAction()
+                IsRunOver = True
+            Else
+                State = Nothing
+                Return
+
+            End If
+            State = Nothing
+            Return
+
+        Catch ex As Exception
+            IsRunOver = True
+        Finally
+
+        End Try
+    End Sub
+End Class
