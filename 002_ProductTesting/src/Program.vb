@@ -3,7 +3,7 @@ Public Class Program
     ''' 应用程序的主入口点。
     ''' </summary>
     <STAThread()> _
-    Private Shared Sub Main()
+    Friend Shared Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
         Application.Run(New FrmLogin())
