@@ -31,3 +31,5 @@ Public Class FrmSearch : Inherits Form : End Class
 Public Class FrmImprovePlan : Inherits Form : End Class
 Public Class FrmFindPwd : Inherits Form : End Class
 Public Class FrmHis : Inherits Form : End Class
+Public Class frmSetPort : Inherits Form : End Class
+Public Class FrmSetPortDDSD114 : Inherits Form : End Class
