@@ -32,7 +32,7 @@ Partial Public Class Frm84
                             ' Start address as four hex digits: Hex(380) is "17C", padded to
                             ' "017C". Right keeps only the last four digits, so an address must
                             ' stay at or below 65535.
-                            PAddr = Right("0000" & Hex(380), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(380), 4)
                             ' Each length equals the gap to the next block: 380+84=464,
                             ' 464+84=548, and so on up to 716. Energy blocks take twice that
                             ' (850+168=1018), totals take 56 (1200+56=1256), and the total power
@@ -40,51 +40,51 @@ Partial Public Class Frm84
                             CommandLen = 84
                         Case 1
                             LocalData.CommandName = "读出线有功"
-                            PAddr = Right("0000" & Hex(464), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(464), 4)
                             CommandLen = 84
                         Case 2
                             LocalData.CommandName = "读出线无功"
-                            PAddr = Right("0000" & Hex(548), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(548), 4)
                             CommandLen = 84
                         Case 3
                             LocalData.CommandName = "读出线视在"
-                            PAddr = Right("0000" & Hex(632), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(632), 4)
                             CommandLen = 84
                         Case 4
                             LocalData.CommandName = "读出线功率因数"
-                            PAddr = Right("0000" & Hex(716), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(716), 4)
                             CommandLen = 84
                         Case 5
                             LocalData.CommandName = "读出线有功电能"
-                            PAddr = Right("0000" & Hex(850), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(850), 4)
                             CommandLen = 168
                         Case 6
                             LocalData.CommandName = "读出线无功电能"
-                            PAddr = Right("0000" & Hex(1018), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1018), 4)
                             CommandLen = 168
                         Case 7
                             LocalData.CommandName = "读出线总有功"
-                            PAddr = Right("0000" & Hex(1200), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1200), 4)
                             CommandLen = 56
                         Case 8
                             LocalData.CommandName = "读出线总无功"
-                            PAddr = Right("0000" & Hex(1256), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1256), 4)
                             CommandLen = 56
                         Case 9
                             LocalData.CommandName = "读出线总视在"
-                            PAddr = Right("0000" & Hex(1312), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1312), 4)
                             CommandLen = 56
                         Case 10
                             LocalData.CommandName = "读出线总功率因数"
-                            PAddr = Right("0000" & Hex(1368), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1368), 4)
                             CommandLen = 28
                         Case 11
                             LocalData.CommandName = "读出线总有功电能"
-                            PAddr = Right("0000" & Hex(1400), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1400), 4)
                             CommandLen = 56
                         Case 12
                             LocalData.CommandName = "读出线总无功电能"
-                            PAddr = Right("0000" & Hex(1456), 4)
+                            PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1456), 4)
                             CommandLen = 56
                     End Select
 
@@ -118,55 +118,55 @@ Partial Public Class Frm84
                         Select Case Me.CmbParaType.SelectedIndex
                             Case 0
                                 LocalData.CommandName = "读出线电流"
-                                PAddr = Right("0000" & Hex(380), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(380), 4)
                                 CommandLen = 60
                             Case 1
                                 LocalData.CommandName = "读出线有功"
-                                PAddr = Right("0000" & Hex(464), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(464), 4)
                                 CommandLen = 60
                             Case 2
                                 LocalData.CommandName = "读出线无功"
-                                PAddr = Right("0000" & Hex(548), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(548), 4)
                                 CommandLen = 60
                             Case 3
                                 LocalData.CommandName = "读出线视在"
-                                PAddr = Right("0000" & Hex(632), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(632), 4)
                                 CommandLen = 60
                             Case 4
                                 LocalData.CommandName = "读出线功率因数"
-                                PAddr = Right("0000" & Hex(716), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(716), 4)
                                 CommandLen = 60
                             Case 5
                                 LocalData.CommandName = "读出线有功电能"
-                                PAddr = Right("0000" & Hex(850), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(850), 4)
                                 CommandLen = 120
                             Case 6
                                 LocalData.CommandName = "读出线无功电能"
-                                PAddr = Right("0000" & Hex(1018), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1018), 4)
                                 CommandLen = 120
                             Case 7
                                 LocalData.CommandName = "读出线总有功"
-                                PAddr = Right("0000" & Hex(1200), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1200), 4)
                                 CommandLen = 40
                             Case 8
                                 LocalData.CommandName = "读出线总无功"
-                                PAddr = Right("0000" & Hex(1256), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1256), 4)
                                 CommandLen = 40
                             Case 9
                                 LocalData.CommandName = "读出线总视在"
-                                PAddr = Right("0000" & Hex(1312), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1312), 4)
                                 CommandLen = 40
                             Case 10
                                 LocalData.CommandName = "读出线总功率因数"
-                                PAddr = Right("0000" & Hex(1368), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1368), 4)
                                 CommandLen = 20
                             Case 11
                                 LocalData.CommandName = "读出线总有功电能"
-                                PAddr = Right("0000" & Hex(1400), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1400), 4)
                                 CommandLen = 40
                             Case 12
                                 LocalData.CommandName = "读出线总无功电能"
-                                PAddr = Right("0000" & Hex(1456), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1456), 4)
                                 CommandLen = 40
                         End Select
                     Else '如果是30表
@@ -176,59 +176,59 @@ Partial Public Class Frm84
                         Select Case Me.CmbParaType.SelectedIndex
                             Case 0
                                 LocalData.CommandName = "读出线电压"
-                                PAddr = Right("0000" & Hex(1900), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1900), 4)
                                 CommandLen = 60
                             Case 1
                                 LocalData.CommandName = "读出线电流"
-                                PAddr = Right("0000" & Hex(380), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(380), 4)
                                 CommandLen = 60
                             Case 2
                                 LocalData.CommandName = "读出线有功"
-                                PAddr = Right("0000" & Hex(464), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(464), 4)
                                 CommandLen = 60
                             Case 3
                                 LocalData.CommandName = "读出线无功"
-                                PAddr = Right("0000" & Hex(548), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(548), 4)
                                 CommandLen = 60
                             Case 4
                                 LocalData.CommandName = "读出线视在"
-                                PAddr = Right("0000" & Hex(632), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(632), 4)
                                 CommandLen = 60
                             Case 5
                                 LocalData.CommandName = "读出线功率因数"
-                                PAddr = Right("0000" & Hex(716), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(716), 4)
                                 CommandLen = 60
                             Case 6
                                 LocalData.CommandName = "读出线有功电能"
-                                PAddr = Right("0000" & Hex(850), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(850), 4)
                                 CommandLen = 120
                             Case 7
                                 LocalData.CommandName = "读出线无功电能"
-                                PAddr = Right("0000" & Hex(1018), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1018), 4)
                                 CommandLen = 120
                             Case 8
                                 LocalData.CommandName = "读出线总有功"
-                                PAddr = Right("0000" & Hex(1200), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1200), 4)
                                 CommandLen = 40
                             Case 9
                                 LocalData.CommandName = "读出线总无功"
-                                PAddr = Right("0000" & Hex(1256), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1256), 4)
                                 CommandLen = 40
                             Case 10
                                 LocalData.CommandName = "读出线总视在"
-                                PAddr = Right("0000" & Hex(1312), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1312), 4)
                                 CommandLen = 40
                             Case 11
                                 LocalData.CommandName = "读出线总功率因数"
-                                PAddr = Right("0000" & Hex(1368), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1368), 4)
                                 CommandLen = 20
                             Case 12
                                 LocalData.CommandName = "读出线总有功电能"
-                                PAddr = Right("0000" & Hex(1400), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1400), 4)
                                 CommandLen = 40
                             Case 13
                                 LocalData.CommandName = "读出线总无功电能"
-                                PAddr = Right("0000" & Hex(1456), 4)
+                                PAddr = Microsoft.VisualBasic.Right("0000" & Hex(1456), 4)
                                 CommandLen = 40
                         End Select
                     End If

@@ -2,7 +2,6 @@
 ' Each line goes when its form's own files come into the build.
 Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
-Public Class Frm84 : Inherits Form : End Class
 Public Class Frm48 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmZhzj : Inherits Form : End Class
