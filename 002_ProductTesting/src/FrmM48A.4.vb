@@ -299,57 +299,57 @@ Partial Public Class FrmM48A
                             ' The start register is written as four hex digits. Hex(&H12C) is
                             ' "12C", padded to "000012C", and the right four characters give
                             ' "012C".
-                            ParaAddr = Right("0000" + Hex(&H12C), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H12C), 4)
                             ' NumPara is the count sent with the start register; each case pairs
                             ' its own start with its own count.
                             NumPara = 48
                         Case 1
                             LocalData.CommandName = "读出线功率"
-                            ParaAddr = Right("0000" + Hex(&H15C), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H15C), 4)
                             NumPara = 48
                         Case 2
                             LocalData.CommandName = "读出线电能"
-                            ParaAddr = Right("0000" + Hex(&H190), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H190), 4)
                             NumPara = 96
                         Case 3
                             LocalData.CommandName = "读出线视在"
-                            ParaAddr = Right("0000" + Hex(&H278), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H278), 4)
                             NumPara = 84
                         Case 4
                             LocalData.CommandName = "读出线功率因数"
-                            ParaAddr = Right("0000" + Hex(&H2CC), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H2CC), 4)
                             NumPara = 84
                         Case 5
                             LocalData.CommandName = "读出线有功电能"
-                            ParaAddr = Right("0000" + Hex(&H352), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H352), 4)
                             NumPara = 168
                         Case 6
                             LocalData.CommandName = "读出线无功电能"
-                            ParaAddr = Right("0000" + Hex(&H3FA), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H3FA), 4)
                             NumPara = 168
                         Case 7
                             LocalData.CommandName = "读出线总有功"
-                            ParaAddr = Right("0000" + Hex(&H4B0), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H4B0), 4)
                             NumPara = 56
                         Case 8
                             LocalData.CommandName = "读出线总无功"
-                            ParaAddr = Right("0000" + Hex(&H4E8), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H4E8), 4)
                             NumPara = 56
                         Case 9
                             LocalData.CommandName = "读出线总视在"
-                            ParaAddr = Right("0000" + Hex(&H520), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H520), 4)
                             NumPara = 56
                         Case 10
                             LocalData.CommandName = "读出线总功率因数"
-                            ParaAddr = Right("0000" + Hex(&H558), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H558), 4)
                             NumPara = 28
                         Case 11
                             LocalData.CommandName = "读出线总有功电能"
-                            ParaAddr = Right("0000" + Hex(&H578), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H578), 4)
                             NumPara = 56
                         Case 12
                             LocalData.CommandName = "读出线总无功电能"
-                            ParaAddr = Right("0000" + Hex(&H5B0), 4)
+                            ParaAddr = Microsoft.VisualBasic.Right("0000" + Hex(&H5B0), 4)
                             NumPara = 56
                     End Select
                     ' The address comes from LoopModNum, the index last set by a manual or timed

@@ -12,7 +12,7 @@ Partial Public Class FrmZhzj
 
 #Region " 定义日志对象,数据库操作对象 "
     Dim Logic As New WorkLogicTest
-    Dim LogicLL As New BLL.WorkLogic
+    Dim LogicLL As New WorkLogic
 #End Region
 
 #Region " 定义成员 "

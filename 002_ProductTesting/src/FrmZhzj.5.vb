@@ -1,10 +1,10 @@
-Imports System.IO.Ports
+﻿Imports System.IO.Ports
 Imports System.Net.Sockets
 
 Partial Public Class FrmZhzj
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnReadTime208_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadTime208_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnReadTime208.Click
         Try
             Dim arr() As Byte
             LocalData.CommandName = "读时钟"
@@ -69,7 +69,7 @@ Partial Public Class FrmZhzj
         End Try
     End Sub
 
-    Private Sub BtnSetTime208_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetTime208_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSetTime208.Click
         Try
             ' All six fields are checked as numeric before any range test, so the Val calls below
             ' only ever read numeric text.
@@ -220,7 +220,7 @@ Partial Public Class FrmZhzj
         End Try
     End Sub
 
-    Private Sub BtnReadKG_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadKG_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnManual.Click
         Try
             Dim arr() As Byte
             Select Case LocalData.EquipData.ModName.Trim
@@ -275,11 +275,11 @@ Partial Public Class FrmZhzj
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取冻结数据 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
-    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
         ' Starts Timer2; nothing here stops it when the radio button is cleared.
         Timer2.Enabled = True
     End Sub
-    Private Sub BtnReadNet_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadNet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnReadNet.Click
         Try
             LocalData.CommandName = "读取网络配置参数"
             Dim arr As Byte()

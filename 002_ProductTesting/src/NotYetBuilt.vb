@@ -4,8 +4,6 @@ Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
 Public Class Frm48 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
-Public Class FrmZhzj : Inherits Form : End Class
-Public Class FrmM48A : Inherits Form : End Class
 Public Class FrmEDAZL : Inherits Form : End Class
 Public Class Frm9011D : Inherits Form : End Class
 Public Class Frm9015 : Inherits Form : End Class
@@ -18,7 +16,6 @@ Public Class FrmEX8015 : Inherits Form : End Class
 Public Class FrmEX8017 : Inherits Form : End Class
 Public Class FrmEX833 : Inherits Form : End Class
 Public Class FrmEX833I4G : Inherits Form : End Class
-Public Class FrmJMPD : Inherits Form : End Class
 Public Class FrmTest : Inherits Form : End Class
 Public Class FrmDTSD2063000 : Inherits Form : End Class
 Public Class FrmLCDGDTSDZIGBEE : Inherits Form : End Class
