@@ -234,7 +234,7 @@ Partial Public Class Frm84
                                     LocalData.SerialPort1.Parity = Ports.Parity.Odd
                             End Select
                             LocalData.SerialPort1.DataBits = CInt(Mid(LocalData.ComSettings, 3, 1))
-                            Select Case Mid(LocalData.ComSettings, 5, 1)
+                            Select Case Mid(LocalData.ComSettings, 5)
                                 Case 1
                                     LocalData.SerialPort1.StopBits = Ports.StopBits.One
                                 Case 2

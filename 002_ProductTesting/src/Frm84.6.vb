@@ -373,13 +373,15 @@ Partial Public Class Frm84
                         MessageBox.Show("请从下拉列表中选择校验方式和数据位")
                         Exit Sub
                     End If
-                    ' Only ports 0 and 1 are copied for MODBUS60 and MODBUS30, although all four
-                    ' port selections are required above.
                     ModuleValue.Addr = TxtSetAddr.Text
                     ModuleValue.BtlIndex(0) = Me.CmbSetBTL0.SelectedIndex
                     ModuleValue.VerfyIndex(0) = Me.CmbSetVerfy0.SelectedIndex
                     ModuleValue.BtlIndex(1) = Me.CmbSetBTL1.SelectedIndex
                     ModuleValue.VerfyIndex(1) = Me.CmbSetVerfy1.SelectedIndex
+                    ModuleValue.BtlIndex(2) = Me.CmbSetBTL2.SelectedIndex
+                    ModuleValue.VerfyIndex(2) = Me.CmbSetVerfy2.SelectedIndex
+                    ModuleValue.BtlIndex(3) = Me.CmbSetBTL3.SelectedIndex
+                    ModuleValue.VerfyIndex(3) = Me.CmbSetVerfy3.SelectedIndex
                     Buffer = Modbus60.SetPara(Val(CmbDtAddr.Text), ModuleValue)
 
             End Select

@@ -131,6 +131,8 @@ Partial Public Class Frm84
                     LocalData.P_BTL = CmbSetBTL0.Text
                     LocalData.SerialPort1.BaudRate = LocalData.P_BTL
                     TL2.Text = "基本参数设置成功"
+                ElseIf ModV.DataType = Modbus84.CommandType.SetMC Then
+                    TL2.Text = "设置脉冲参数成功"
                 ElseIf ModV.DataType = Modbus84.CommandType.SetInU0 Then
                     TL2.Text = "设置进线电压量程电流量程成功"
                 ElseIf ModV.DataType = Modbus84.CommandType.SetInUbb Then
@@ -226,7 +228,7 @@ Partial Public Class Frm84
                     Me.DataGridView3.Columns(2).Visible = False
                     Me.DataGridView3.Columns(4).Visible = False
                     Me.DataGridView3.Columns(0).ReadOnly = True
-                    If OutIHsh IsNot Nothing Then OutIHsh.Clear()
+                    If OutUhsh IsNot Nothing Then OutUhsh.Clear()
                     TL2.Text = "读取电流对应的电压成功"
 
                 ElseIf ModV.DataType = Modbus84.CommandType.SetOutU Then

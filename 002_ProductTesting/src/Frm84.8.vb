@@ -128,6 +128,8 @@ Partial Public Class Frm84
                     LocalData.P_BTL = CmbSetBTL0.Text
                     LocalData.SerialPort1.BaudRate = LocalData.P_BTL
                     Me.TL2.Text = "基本参数设置成功"
+                ElseIf value.DataType = Modbus60.CommandType.SetMC Then
+                    Me.TL2.Text = "设置脉冲参数成功"
                 ElseIf value.DataType = Modbus60.CommandType.SetInU0 Then
 
                     Me.TL2.Text = "设置进线电压量程电流量程成功"
@@ -268,8 +270,8 @@ Partial Public Class Frm84
                     DataGridView3.Columns(2).Visible = False
                     DataGridView3.Columns(4).Visible = False
                     DataGridView3.Columns(0).ReadOnly = True
-                    If Not OutIHsh Is Nothing Then
-                        OutIHsh.Clear()
+                    If Not OutUhsh Is Nothing Then
+                        OutUhsh.Clear()
                     End If
                     Me.TL2.Text = "读取电流对应的电压成功"
                 ElseIf value.DataType = Modbus60.CommandType.SetOutU Then

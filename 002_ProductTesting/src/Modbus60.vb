@@ -1429,8 +1429,8 @@ Public Class Modbus60
                 Return Mv
             ElseIf Data(1) = &H10 Then
                 ' A function &H10 reply echoes the start register in bytes 2 to 3, padded to four
-                ' hex digits, e.g. &H00 &H63 gives "0063". SetMC also writes register &H0063, so
-                ' its echo is reported as SetPara.
+                ' hex digits, e.g. &H00 &H63 gives "0063". SetMC writes register &H0063 and SetPara
+                ' writes from &H0064.
                 CRC = Right("0" & Hex(Data(2)), 2) & Right("0" & Hex(Data(3)), 2)
                 Select Case CRC
                     Case "0002"
@@ -1439,7 +1439,9 @@ Public Class Modbus60
                         Mv.DataType = CommandType.SetOutBB
                     Case "00D2"
                         Mv.DataType = CommandType.SetOutU
-                    Case "0063", "0064"
+                    Case "0063"
+                        Mv.DataType = CommandType.SetMC
+                    Case "0064"
                         Mv.DataType = CommandType.SetPara
                     Case "00C3"
                         Mv.DataType = CommandType.SetCBB
@@ -1598,5 +1600,6 @@ Public Class Modbus60
         ReadIZero
         SetIZero
         ReadOutDataU
+        SetMC
     End Enum
 End Class

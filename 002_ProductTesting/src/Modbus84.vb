@@ -86,6 +86,7 @@ Public Class Modbus84
         ReadSwitchState = 38
         ReadMC = 39
         ReadState_ZT = 40
+        SetMC = 41
     End Enum
     '''  <summary>
     ''' 设置开出电流
@@ -1656,8 +1657,10 @@ Public Class Modbus84
                     Case "00D2" '写出线电压量程
                         CL.DataType = Modbus84.CommandType.SetOutU
 
-                    ' &H0063 is the register SetMC writes.
+                    ' &H0063 is the register SetMC writes; SetPara writes from &H0064.
                     Case "0063" '写计量参数
+                        CL.DataType = Modbus84.CommandType.SetMC
+                    Case "0064" '写基本参数
                         CL.DataType = Modbus84.CommandType.SetPara
                     Case "00C3" '写电流变比
                         CL.DataType = Modbus84.CommandType.SetCBB
