@@ -340,7 +340,7 @@ Partial Public Class FrmM48A
 
                     DataGridView3.Columns(0).ReadOnly = True        '将第一列设为不可设
 
-                    If OutIHsh Is Nothing = False Then OutIHsh.Clear()
+                    If OutUhsh Is Nothing = False Then OutUhsh.Clear()
                     TL2.Text = "读取电流对应的电压成功"
                 ElseIf v.DataType = Modbus48.CommandType.SetOutU Then    '表明为设置电流对应的电压成功
 

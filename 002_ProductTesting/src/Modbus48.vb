@@ -1323,10 +1323,10 @@ Public Class Modbus48
                         Case "0046"
                             Mv.DataType = CommandType.SetInUbb
                     End Select
-                    ' Any start register from 130 to 170 counts as a calibration write and
-                    ' overrides the choice above. SetDataAllPB starts at 130, and SetDataPB may
-                    ' start anywhere in that range.
-                    If Data(2) * 256 + Data(3) >= 130 And Data(2) * 256 + Data(3) <= 170 Then
+                    ' Any start register from 130 to 178 (the 49 masking registers) counts as a
+                    ' calibration write and overrides the choice above. SetDataAllPB starts at 130,
+                    ' and SetDataPB may start anywhere in that range.
+                    If Data(2) * 256 + Data(3) >= 130 And Data(2) * 256 + Data(3) <= 178 Then
                         Mv.DataType = CommandType.SetPB
                     End If
                     Return Mv
