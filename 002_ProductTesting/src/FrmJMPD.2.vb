@@ -285,7 +285,7 @@ Partial Public Class FrmJMPD
         Dim LoopData As Double
 
         Try
-            AddArr(data, True)
+            AddArr(data, False)
 
             LoopData = 1
             Select Case LocalData.EquipData.ModName.Trim

@@ -637,11 +637,16 @@ Public Class JMPD
                 End Select
             ElseIf Data(1) = &H10 Then
                 ' The two bytes after the function code become four hex digits, for example 00 01
-                ' gives "0001". Values other than the two cases leave DataType at 0.
+                ' gives "0001". Values other than the two cases leave DataType at 0. SetAddr and
+                ' SetPara both write from register 0; the echoed count (1 or 5) tells them apart.
                 Dim fn As String = Right("0" & Hex(Data(2)), 2) + Right("0" & Hex(Data(3)), 2)
                 Select Case fn
                     Case "0000"
-                        Mv.DataType = CommandType.SetAddr
+                        If Data(5) = 5 Then
+                            Mv.DataType = CommandType.SetPara
+                        Else
+                            Mv.DataType = CommandType.SetAddr
+                        End If
                     Case "0001"
                         Mv.DataType = CommandType.SetPara
                 End Select

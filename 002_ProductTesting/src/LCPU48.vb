@@ -757,11 +757,16 @@ Public Class LCPU48
             ElseIf Data(1) = &H10 Then
                 Dim ll As String
                 ' Write replies are told apart only by the echoed start register in Data(2..3).
-                ' Any other value returns mv with DataType 0.
+                ' Any other value returns mv with DataType 0. SetAddr and SetPara both write from
+                ' register 0; the echoed count (1 or 5) tells them apart.
                 ll = Right("0" & Hex(Data(2)), 2) & Right("0" & Hex(Data(3)), 2)
                 Select Case ll
                     Case "0000"
-                        mv.DataType = CommandType.SetAddr
+                        If Data(5) = 5 Then
+                            mv.DataType = CommandType.SetPara
+                        Else
+                            mv.DataType = CommandType.SetAddr
+                        End If
                     Case "0001"
                         mv.DataType = CommandType.SetPara
                 End Select
