@@ -15,7 +15,7 @@ class KGL(ModbusDevice):
 
     def __init__(self, address=1, baud=9600, parity="n"):
         super().__init__(address, baud, parity)
-        self.set_regs(0x0000, [address, 4, 0x0010, 4, 0x0010, 102])
+        self.set_regs(0x0000, [address, 5, 0x0010, 5, 0x0010, 102])
         self.set_regs(0x0006, [0xA5C3, 0x0F0F, 0x8040])   # a mix of inputs on and off
         self.set_regs(0x0009, [1])                         # relay on
 

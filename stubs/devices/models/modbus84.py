@@ -38,7 +38,7 @@ class Meter84(ModbusDevice):
         if self.model_code:
             h(0x005A, [self.model_code])
         h(0x0063, [0, address])                      # pulse type, address
-        h(0x0065, [4, 0x0810] * 4)                   # four ports: 9600, n,8,1
+        h(0x0065, [5, 0x0810] * 4)                   # four ports: 9600 (code 5), n,8,1
         h(0x006D, [1, 20])                           # Ubb, Ibb
         h(0x006F, [20] * 84)                         # out-line CT ratios
         h(0x00C3, [0b0101])

@@ -34,7 +34,7 @@ class Zhzj(ModbusDevice):
         super().__init__(address, baud, parity)
         h = self.set_regs
         h(0x0000, words(b"ZHZJ") + [123] + words(bytes.fromhex("000000123456")) + [address])
-        h(0x0007, [6, 3, 5, ord("B") << 8])        # 19200 n, downstream 3 and 5, model 2 "B"
+        h(0x0007, [8, 3, 5, ord("B") << 8])        # 19200 (code 8) n, downstream 3 and 5, model 2 "B"
         h(0x0010, [1])
         net = bytes([192, 168, 1, 1, 255, 255, 255, 0, 0x00, 0x1A, 0x2B, 0x3C, 0x4D, 0x5E,
                      127, 0, 0, 1]) + bytes(15)
