@@ -171,7 +171,6 @@ Partial Public Class Frm84
     Private Sub BntReadZero_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BntReadZero.Click
         Try
             If Not IZeroHsh Is Nothing Then IZeroHsh.Clear()
-            DataGridView4.DataSource = Nothing
             SendData(New Modbus60().ReadZero(Val(CmbDtAddr.Text)), "通讯状态: 正在读取电流零点屏蔽值...")
         Catch ex As Exception
             SendError("读取电流零点屏蔽值", ex)
@@ -200,11 +199,6 @@ Partial Public Class Frm84
             For i As Integer = 0 To dt.Rows.Count - 1
                 mv.IZero(i + 1) = Val(dt.Rows(i).Item("屏蔽值").ToString) / Val(dt.Rows(i).Item("电流量程").ToString) * 10000
             Next
-            DataGridView4.DataSource = dt
-            DataGridView4.Columns(1).Visible = False
-            DataGridView4.Columns(2).Visible = False
-            DataGridView4.Columns(3).Visible = False
-            DataGridView4.Columns(0).ReadOnly = True
             SendData(New Modbus60().SetIZero(Val(CmbDtAddr.Text), mv), "通讯状态: 正在设置电流零点屏蔽值...")
         Catch ex As Exception
             SendError("设置电流零点屏蔽值", ex)

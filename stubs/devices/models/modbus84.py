@@ -42,7 +42,7 @@ class Meter84(ModbusDevice):
         h(0x006D, [1, 20])                           # Ubb, Ibb
         h(0x006F, [20] * 84)                         # out-line CT ratios
         h(0x00C3, [0b0101])
-        h(0x00D2, [220] * 14)                        # out-line voltages
+        h(0x00D2, [0x1515] * 14)                     # out-line voltage codes, three 2-bit codes a byte (all 1)
         h(0x012B, [0])                               # both switch-module links OK
         self.put32(0x0120, [231, 232, 230])          # voltage THD x100 (60/30 layout)
         self.put32(0x0126, [3100, 2900, 3000])       # current THD x1000
@@ -101,8 +101,8 @@ class Meter84(ModbusDevice):
                 body += (100000 + 1000 * i if i < self.lines else 0).to_bytes(4, "big")
             return bytes([a, fc, len(body) >> 8, len(body) & 0xFF]) + body
         if fc == 0x75:
-            for r in range(0x012C + 30, 0x012C + 34):             # Ep, Eq totals
-                self.holding[r] = 0
+            for r in list(range(28, 32)) + list(range(53, 65)):    # Ep, Eq totals and phases
+                self.holding[0x012C + r] = 0
             return bytes([a]) + frame[1:6]
         if fc == 5 and len(frame) >= 6 and (frame[2] << 8 | frame[3]) == 0:
             self.holding[0x016E] = 1 if frame[4] == 0xFF else 0
