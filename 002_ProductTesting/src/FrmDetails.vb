@@ -104,9 +104,8 @@ Public Class FrmDetails
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
                     ' The updater is started before Application.Exit, whose FormClosing handler
-                    ' ends the process with End; the path is quoted so a startup folder with
-                    ' spaces still works.
-                    System.Diagnostics.Process.Start("""" & Application.StartupPath & "\AutoUpdater.exe" & """")
+                    ' ends the process with End.
+                    System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
                     Application.Exit()
                 End If
             Else
@@ -312,8 +311,8 @@ Public Class FrmDetails
                 Dim result As DialogResult
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
+                    System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
                     Application.Exit()
-                    System.Diagnostics.Process.Start("""" & Application.StartupPath & "\AutoUpdater.exe" & """")
 
                 End If
             Else
@@ -448,8 +447,8 @@ Public Class FrmDetails
                 Dim result As DialogResult
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
+                    System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
                     Application.Exit()
-                    System.Diagnostics.Process.Start("""" & Application.StartupPath & "\AutoUpdater.exe" & """")
                 End If
             Else
                 MessageBox.Show("已更新至最高版本！")

@@ -198,10 +198,10 @@ Public Class FrmSetPort208
 #End Region
 #Region "更新校验参数"
     ''' <summary>
-    ''' Stores parity alone, replacing the full "parity,data,stop" string that Button1 writes.
+    ''' Stores "parity,data,stop" as Button1 does, so cancelling keeps a string the forms can split.
     ''' </summary>
-    Private Sub CmbVerfy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbParity.SelectedIndexChanged
-        LocalData.ComSettings = CmbParity.Text.Trim
+    Private Sub CmbVerfy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbParity.SelectedIndexChanged, CmbDataBits.SelectedIndexChanged, CmbStopBits.SelectedIndexChanged
+        LocalData.ComSettings = CmbParity.Text.Trim & "," & CmbDataBits.Text.Trim & "," & CmbStopBits.Text.Trim
     End Sub
 
 #End Region

@@ -24,12 +24,5 @@ Public Class FrmTest : Inherits Form : End Class
 Public Class FrmDTSD2063000 : Inherits Form : End Class
 Public Class FrmLCDGDTSDZIGBEE : Inherits Form : End Class
 Public Class FrmLCDGDTSD209 : Inherits Form : End Class
-Public Class FrmLogin : Inherits Form : End Class
-Public Class FrmPush : Inherits Form : End Class
-Public Class FrmAbout : Inherits Form : End Class
-Public Class FrmSearch : Inherits Form : End Class
-Public Class FrmImprovePlan : Inherits Form : End Class
-Public Class FrmFindPwd : Inherits Form : End Class
-Public Class FrmHis : Inherits Form : End Class
 Public Class frmSetPort : Inherits Form : End Class
 Public Class FrmSetPortDDSD114 : Inherits Form : End Class

@@ -1,0 +1,3 @@
+Public Class FrmAbout
+
+End Class

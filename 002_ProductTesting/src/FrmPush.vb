@@ -1,0 +1,3 @@
+Public Class FrmPush
+
+End Class

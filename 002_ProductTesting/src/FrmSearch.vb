@@ -1,0 +1,3 @@
+Public Class FrmSearch
+
+End Class
