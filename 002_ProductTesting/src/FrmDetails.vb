@@ -565,9 +565,9 @@ Public Class FrmDetails
             Label1.Text = ""
             Try
                 If IsDBNull(ModTable.Rows(0)("图片")) = False Then
-                    PictureBox1.Image = Image.FromFile(Application.StartupPath.Trim() & "\" & ModTable.Rows(0)("图片").ToString.Trim())
+                    PictureBox1.Image = Image.FromFile(Application.StartupPath.Trim() & "/" & ModTable.Rows(0)("图片").ToString.Trim())
                 Else
-                    PictureBox1.Image = Image.FromFile(Application.StartupPath.Trim() & "\syravio.jpg")
+                    PictureBox1.Image = Image.FromFile(Application.StartupPath.Trim() & "/syravio.jpg")
                 End If
                 If IsDBNull(ModTable.Rows(0)("说明书")) = False Then
                     ProInS = ModTable.Rows(0)("说明书").ToString.Trim
