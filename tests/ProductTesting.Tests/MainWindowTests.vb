@@ -15,7 +15,7 @@ Public Class AccountService
         Me.New("1.0.0.0")
     End Sub
 
-    Public Sub New(version As String)
+    Friend Sub New(version As String)
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start() : Dim port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
         IO.Directory.CreateDirectory(Dir)
@@ -60,7 +60,23 @@ Public Class MainWindowTests
 #Region "helpers"
     Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
 
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Private Shared Function mono_runtime_set_main_args(argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> argv() As String) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Mono takes Application.StartupPath from the process's first argument, which under the test
+    ''' host is the host's folder. The program reads data.mdb, Test.mdb, UpdateList.xml and its art
+    ''' from its startup folder, so the program's exe beside the tests is made that argument, and
+    ''' LocalData's connection made again if it was made before.
+    ''' </summary>
     Shared Sub New()
+        mono_runtime_set_main_args(1, {New Uri(GetType(FrmDetails).Assembly.CodeBase).LocalPath})
+        Dim constr = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;Data Source=" & Application.StartupPath.Trim & "\Test.mdb"
+        If LocalData.ConstrTest <> constr Then
+            LocalData.ConstrTest = constr
+            LocalData.con = Activator.CreateInstance(LocalData.con.GetType(), constr)
+        End If
         Dim th As New Threading.Thread(Sub()
                                            For Each a In Work.GetConsumingEnumerable()
                                                a()
@@ -277,11 +293,11 @@ Public Class MainWindowTests
                Dialogs(Sub() h.BtnExcel.PerformClick(), Sub(f) DirectCast(f.AcceptButton, Button).PerformClick())
                Using fs = IO.File.OpenRead(xls)
                    Dim wb As New NPOI.HSSF.UserModel.HSSFWorkbook(fs)
-                   Assert.Equal(2, wb.NumberOfSheets)
-                   Assert.Equal("地址1", wb.GetSheetAt(0).SheetName)
+                   ' One sheet per address, in the order the newest-first query meets them.
+                   Assert.Equal({"地址2", "地址1"}, {wb.GetSheetAt(0).SheetName, wb.GetSheetAt(1).SheetName})
                    Assert.Equal("地址", wb.GetSheetAt(0).GetRow(0).GetCell(3).StringCellValue)
-                   Assert.Equal(1, wb.GetSheetAt(0).LastRowNum)
-                   Assert.Equal(2, wb.GetSheetAt(1).LastRowNum)
+                   Assert.Equal(today & " 00:30:00", wb.GetSheetAt(0).GetRow(1).GetCell(4).StringCellValue)
+                   Assert.Equal({2, 1}, {wb.GetSheetAt(0).LastRowNum, wb.GetSheetAt(1).LastRowNum})
                End Using
 
                h.CheckBox2.Checked = True
