@@ -31,7 +31,7 @@ Public Class DataLayerTests
     ''' <summary>Opens LocalData.con as FrmDetails_Load does before a test form creates its tables.</summary>
     Private Shared Sub OpenTestDb(ParamArray tables() As String)
         LocalData.ConstrTest = Jet & Dir & "\Test.mdb"
-        LocalData.con = Activator.CreateInstance(LocalData.con.GetType(), LocalData.ConstrTest)
+        LocalData.con = Activator.CreateInstance(GetType(WorkLogic).Assembly.GetType("System.Data.OleDb.OleDbConnection"), LocalData.ConstrTest)
         LocalData.con.Open()
         For Each t In tables
             Call New WorkLogicTest().CmdExecute("drop table if exists " & t)
