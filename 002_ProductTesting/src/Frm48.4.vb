@@ -204,7 +204,7 @@ Partial Public Class Frm48
     ''' </summary>
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         Try
-            AddArr(data, True)
+            AddArr(data, False)
             Dim LatestCode As Double = 1
             Select Case EquipData.ModName.Trim
                 ' Only the MODBUS48 module name is decoded; frames for other names are only passed

@@ -41,7 +41,7 @@ Partial Public Class Frm48
     ''' search command and stops when IsFindMod becomes True or the stop button sets
     ''' IsStopSingleSearch.
     ''' </summary>
-    Private Sub BtnZNJC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnZNJC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnZNJC.Click
         Try
             IsStopSingleSearch = False
             BtnStopZNJC.Enabled = True
@@ -171,7 +171,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         ' Both radio handlers do the same thing, so either change event gives the same panels. If
         ' neither button is checked, nothing changes.
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
@@ -183,7 +183,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub LVAddr_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub LVAddr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LVAddr.SelectedIndexChanged
         Dim TempInt As Integer = -1
         TempInt = LVAddr.SelectedItems.Count
         Try
@@ -204,7 +204,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub BtnPort_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub BtnPort_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked
         If LocalData.EquipData.ModName.Trim = "LCDGDTSD208" Then
             FrmSetPort208.ShowDialog()
         Else
@@ -212,7 +212,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub ButnStartServe_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButnStartServe_Click(sender As System.Object, e As System.EventArgs) Handles ButnStartServe.Click
         Try
             Me.ButnStop.Enabled = True
             Me.ButnStartServe.Enabled = False
@@ -327,7 +327,7 @@ Partial Public Class Frm48
     End Sub
 
 
-    Private Sub ButnStop_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButnStop_Click(sender As System.Object, e As System.EventArgs) Handles ButnStop.Click
         ServerStarted = False
         Select Case CmbCommModel.Text
             Case "串口"
@@ -352,7 +352,7 @@ Partial Public Class Frm48
     End Sub
 
 
-    Private Sub ChkSave_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChkSave_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkSave.CheckedChanged
         If ChkSave.Checked = True Then '需要保存历史数据
             GSave.Visible = True
             Try
@@ -381,7 +381,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
             GSingle.Visible = True
             GMax.Visible = False
@@ -391,7 +391,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub TimerSave_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimerSave_Tick(sender As System.Object, e As System.EventArgs) Handles TimerSave.Tick
         Try
             Dim state As Boolean = False
             If ChkSave.Checked = True Then
@@ -420,7 +420,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         TL3.Text = "当前时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss")
     End Sub
 
@@ -428,7 +428,7 @@ Partial Public Class Frm48
     ''' <summary>
     ''' Sends one search command per tick, to SearchAddr, stepping up to StopAddr inclusive.
     ''' </summary>
-    Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
             LblSearchAddr.Text = SearchAddr
             Select Case LocalData.EquipData.ModName.Trim
@@ -478,7 +478,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub BtnStartSearch_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnStartSearch_Click(sender As System.Object, e As System.EventArgs) Handles BtnStartSearch.Click
         If LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()
         End If
@@ -506,7 +506,7 @@ Partial Public Class Frm48
         RadioButton2.Enabled = False
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
 
             ' The check accepts 0 to 247. Out of range sends the user back to the first tab.
@@ -564,7 +564,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub BtnStopZNJC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnStopZNJC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStopZNJC.Click
         BtnZNJC.Enabled = True
         BtnStopZNJC.Enabled = False
         RadioButton1.Enabled = True
@@ -575,7 +575,7 @@ Partial Public Class Frm48
         Lblinf.Text = "已停止搜索"
     End Sub
 
-    Private Sub BtnStopSearch_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnStopSearch_Click(sender As System.Object, e As System.EventArgs) Handles BtnStopSearch.Click
         TxtStartAddr.Enabled = True
         TxtStopAddr.Enabled = True
         BtnStartSearch.Enabled = True

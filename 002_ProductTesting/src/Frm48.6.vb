@@ -3,7 +3,7 @@ Partial Public Class Frm48
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub BtnManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnManual.Click
         Try
             ' A SelectedIndex of -1 makes the ModAddr lookup fail and lands in the Catch.
             LoopModNum = CmbDtAddr.SelectedIndex
@@ -156,7 +156,7 @@ Partial Public Class Frm48
 
         End Try
     End Sub
-    Private Sub TimReadData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimReadData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimReadData.Tick
         Try
             ' A tick already queued when Stop is clicked exits here without sending.
             If IsStopGather = True Then
@@ -191,6 +191,7 @@ Partial Public Class Frm48
                                 TCP.Send(SelectedID, Buf)
                         End Select
                         Delay(mWaitValue + 1000)
+                        LoopModNum += 1
                 End Select
             Else
 
@@ -223,7 +224,7 @@ Partial Public Class Frm48
 
         End Try
     End Sub
-    Private Sub BtnStartGather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnStartGather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartGather.Click
         BtnManual.Enabled = False
         BtnStartGather.Enabled = False
         BtnStopGather.Enabled = True
@@ -242,7 +243,7 @@ Partial Public Class Frm48
     ''' Mirrors BtnStartGather_Click and also sets IsStopGather, so a tick that is already pending
     ''' exits early.
     ''' </summary>
-    Private Sub BtnStopGather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnStopGather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStopGather.Click
         BtnManual.Enabled = True
         BtnStartGather.Enabled = True
         BtnStopGather.Enabled = False
@@ -254,11 +255,11 @@ Partial Public Class Frm48
         GSave.Enabled = True
     End Sub
 
-    Private Sub BtnQuery_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub BtnQuery_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnQuery.LinkClicked
         FrmHis.ShowDialog()
     End Sub
 
-    Private Sub BtnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet.Click
         Dim strSQL As String = "select * from 存储设置 "
         Dim myDT As DataTable = Logic.GetDataTable(strSQL)
 
@@ -284,7 +285,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub TxtSaveSpan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtSaveSpan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtSaveSpan.TextChanged
         ' Val reads only a leading number, so empty or non-numeric text and values like 0.5 reset
         ' to 1, while "12abc" passes as 12. Writing "1" raises this event again but stops, since
         ' Val("1") is 1.
@@ -293,7 +294,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub BtnReadDCSSJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadDCSSJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDCSSJ.Click
         Try
             ' The list is cleared before the request is sent, so rows from an earlier parameter
             ' type do not mix with the new ones.
@@ -387,7 +388,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadPara.Click
         Try
             LocalData.CommandName = "读参数配置"
             Select Case LocalData.EquipData.ModName.Trim

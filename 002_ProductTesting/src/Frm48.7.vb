@@ -12,7 +12,7 @@ Partial Public Class Frm48
   ''' sends it over the chosen transport. The success text is set later, when DataDeal48 decodes a
   ''' SetPara reply.
   ''' </summary>
-  Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPara.Click
     Try
       Dim data() As Byte
       If LocalData.EquipData.ModName.Trim = "MODBUS48" Then
@@ -375,7 +375,7 @@ Partial Public Class Frm48
           DataGridView3.Columns(1).Visible = False
           DataGridView3.Columns(2).Visible = False
           DataGridView3.Columns(0).ReadOnly = True
-          If Not OutIHsh Is Nothing Then OutIHsh.Clear()
+          If Not OutUhsh Is Nothing Then OutUhsh.Clear()
           TL2.Text = "读取电流对应的电压成功"
 
 

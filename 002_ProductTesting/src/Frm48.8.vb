@@ -7,7 +7,7 @@ Partial Public Class Frm48
 
 #Region "出线电流量程"
 
-    Private Sub BtnReadI_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReadI_Click(sender As Object, e As EventArgs) Handles BtnReadI.Click
 
         ' Pending edits and the grid are cleared before reading so that edits made against older
         ' values are not kept.
@@ -70,7 +70,7 @@ Partial Public Class Frm48
     End Sub
 
 
-    Private Sub BtnSetI_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSetI_Click(sender As Object, e As EventArgs) Handles BtnSetI.Click
         If ChkAllI.Checked Then
 
             ' An empty value stops here, before the table is changed.
@@ -226,7 +226,7 @@ Partial Public Class Frm48
 #Region "出线改变量程关联操作"
 
     '出线电流全部使用修改
-    Private Sub ChkAllI_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkAllI_CheckedChanged(sender As Object, e As EventArgs) Handles ChkAllI.CheckedChanged
         ' The range box is used only in all-channels mode, so it is enabled only then.
         If Me.ChkAllI.Checked Then
             Me.TxtOutI.Enabled = True
@@ -236,7 +236,7 @@ Partial Public Class Frm48
     End Sub
 
     '出线变比全部使用修改
-    Private Sub ChkAllBB_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkAllBB_CheckedChanged(sender As Object, e As EventArgs) Handles ChkAllBB.CheckedChanged
         If Me.ChkAllBB.Checked Then
             Me.TxtOutBB.Enabled = True
         Else
@@ -244,7 +244,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub ChkAllU_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkAllU_CheckedChanged(sender As Object, e As EventArgs) Handles ChkAllU.CheckedChanged
         If Me.ChkAllU.Checked Then
             Me.TxtOutU.Enabled = True
         Else
@@ -252,13 +252,13 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' TopMost is set before Show so the message form opens above this one.
         My.Forms.FrmMsg.TopMost = True
         My.Forms.FrmMsg.Show()
     End Sub
 
-    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim a As Integer = e.RowIndex '行数
         ' Column 0 holds the channel key and column 1 the editable range.
         Dim Key As String = CStr(DataGridView1.Rows(a).Cells(0).Value) '参数名称
@@ -296,7 +296,7 @@ Partial Public Class Frm48
 
 
     '变比
-    Private Sub DataGridView2_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellEndEdit
         Dim a As Integer = e.RowIndex '行数
         Dim Key As String = CStr(DataGridView2.Rows(a).Cells(0).Value) '参数名称
 
@@ -333,7 +333,7 @@ Partial Public Class Frm48
 #End Region
 
 #Region "读乘变比参数"
-    Private Sub BtnReadCBB_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReadCBB_Click(sender As Object, e As EventArgs) Handles BtnReadCBB.Click
 
         Try
 
@@ -380,7 +380,7 @@ Partial Public Class Frm48
 #End Region
 
 #Region "设置乘变比参数"
-    Private Sub BtnSetCBB_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSetCBB_Click(sender As Object, e As EventArgs) Handles BtnSetCBB.Click
         Try
             Dim CmdArr() As Byte
             Select Case LocalData.EquipData.ModName.Trim
@@ -438,7 +438,7 @@ Partial Public Class Frm48
 #End Region
 
 #Region "读电能"
-    Private Sub BtnReadDND_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReadDND_Click(sender As Object, e As EventArgs) Handles BtnReadDND.Click
 
 
         Try
@@ -483,7 +483,7 @@ Partial Public Class Frm48
 #End Region
 
 #Region "电能清零"
-    Private Sub BtnSetDN_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSetDN_Click(sender As Object, e As EventArgs) Handles BtnSetDN.Click
         Try
 
             Select Case LocalData.EquipData.ModName.Trim
@@ -529,7 +529,7 @@ Partial Public Class Frm48
     ''' <summary>
     ''' Reads the outgoing current ratios into DataGridView2.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         If OutBBhsh IsNot Nothing Then OutBBhsh.Clear()
 

@@ -2,7 +2,7 @@ Partial Public Class Frm48
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim TempArr() As Byte
         ' Unsent voltage edits are dropped and the grid is emptied before the read, so stale rows
         ' are not shown beside the new reading.
@@ -45,7 +45,7 @@ Partial Public Class Frm48
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim TempArr() As Byte
         ' With the all box ticked, the one typed ratio goes to every row and per-row edits are
         ' dropped. Otherwise only the collected edits are written, and an empty set needs a
@@ -112,7 +112,7 @@ Partial Public Class Frm48
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim TempArr() As Byte
         ' This follows the same rules as the ratio setting, applied to the voltage column.
         If ChkAllU.Checked Then
@@ -179,7 +179,7 @@ Partial Public Class Frm48
     ''' The serial buffers are emptied before each write so a late reply to an earlier command is
     ''' not taken as the answer to this one.
     ''' </summary>
-    Private Sub BtnJDQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnJDQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnJDQ.Click
         Dim TempArr() As Byte
         Try
             CommandName = "读继电器状态"
@@ -213,7 +213,7 @@ Partial Public Class Frm48
     ''' <summary>
     ''' The prompt assumes the switch is closed and does not read it. Yes sends False to open it.
     ''' </summary>
-    Private Sub POutOn0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub POutOn0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles POutOn0.Click
         Dim TempArr() As Byte
         Try
             Dim msOP
@@ -250,7 +250,7 @@ Partial Public Class Frm48
     ''' <summary>
     ''' This mirrors the handler above: the switch is assumed open, and Yes sends True to close it.
     ''' </summary>
-    Private Sub POutOff0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub POutOff0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles POutOff0.Click
         Dim TempArr() As Byte
         Try
             Dim msOP
@@ -284,7 +284,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPWD.Click
         ' Only the typed text is upper-cased, so entry is case-insensitive. A wrong entry disables
         ' the panel again.
         If UCase(TxtPWD.Text) = "<PASSWORD>" Then
@@ -294,7 +294,7 @@ Partial Public Class Frm48
         End If
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim TempArr() As Byte
         Try
             Dim strip As Object
@@ -331,7 +331,7 @@ Partial Public Class Frm48
         End Try
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' The year shows two digits, so 2024 gives "24".
         TxtYear.Text = Microsoft.VisualBasic.Right(Now.Year.ToString.Trim, 2)
         ' Prefixing "00" and keeping the last two characters pads to two digits: 7 becomes "007",
@@ -346,14 +346,14 @@ Partial Public Class Frm48
     ''' <summary>
     ''' Any change of the checked state, checking or unchecking, stops the clock display.
     ''' </summary>
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
         Timer2.Enabled = False
     End Sub
 
     ''' <summary>
     ''' This is the only request here that waits after sending.
     ''' </summary>
-    Private Sub BtnReadTime208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadTime208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadTime208.Click
         Dim TempArr() As Byte
         Try
             CommandName = "读时钟"

@@ -13,7 +13,7 @@ Partial Public Class Frm48
     Private Delegate Sub ShowXLData(ByVal mv As Modbus48.ModuleValue)
 
     '设置屏蔽值
-    Private Sub CmdSetAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdSetAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSetAll.Click
         Try
             If Not IsNumeric(Me.TxtSetAddr.Text) Then
                 MessageBox.Show("地址设定值必须为数字")
@@ -63,7 +63,7 @@ Partial Public Class Frm48
 
 
     '采集需量数据
-    Private Sub CmdReadXL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmdReadXL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdReadXL.Click
         Try
             ' The list is cleared before sending so it shows only results from this request.
             Me.LVXL.Items.Clear()

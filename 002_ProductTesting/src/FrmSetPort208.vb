@@ -197,11 +197,8 @@ Public Class FrmSetPort208
     End Sub
 #End Region
 #Region "更新校验参数"
-    ''' <summary>
-    ''' Stores parity alone, replacing the full "parity,data,stop" string that Button1 writes.
-    ''' </summary>
-    Private Sub CmbVerfy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbParity.SelectedIndexChanged
-        LocalData.ComSettings = CmbParity.Text.Trim
+    Private Sub CmbVerfy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbParity.SelectedIndexChanged, CmbDataBits.SelectedIndexChanged, CmbStopBits.SelectedIndexChanged
+        LocalData.ComSettings = CmbParity.Text.Trim & "," & CmbDataBits.Text.Trim & "," & CmbStopBits.Text.Trim
     End Sub
 
 #End Region

@@ -98,7 +98,7 @@ Public Class MIVOTIX_DTSD106Driver
         MyCmd(6) = &H8
         MyCmd(7) = Mv.Addr
         '校验，规约，波特率，端子接法
-        CRCA = Right(LocalData.Bin(Mv.VerfyIndex), 2) & "00"
+        CRCA = Right(LocalData.Bin(Mv.VerfyIndex, ""), 2) & "00"
         CRCA = LocalData.BCDToHex(CRCA)
         ' BtlIndex is expected in 0..4, so the added digit stays 3..7, the codes DealData maps
         ' back to 0..4. Trim drops the leading space that Str puts before a positive number.
@@ -421,7 +421,7 @@ Public Class MIVOTIX_DTSD106Driver
                     Case 13   '读参数
                         Ms.DataType = CommandType.ReadPara
                         Ms.Addr = Data(3)
-                        Va = Right(LocalData.Bin(Data(4)), 8)
+                        Va = Right(LocalData.Bin(Data(4), ""), 8)
 
                         ' A bit pattern that is not listed leaves the index at its default of 0.
                         Select Case Left(Va, 2)

@@ -50,6 +50,12 @@ Public Class Modbus48
         ReadPB ':校表
         SetPB ':写全部校表数据
         ReadXL ':读取相量
+        ReadOutDataZP1 ':读取出线三相总有功
+        ReadOutDataZQ1 ':读取出线三相总无功
+        ReadOutDataZPF1 ':读取出线三相总功率因数
+        ReadOutDataZS1 ':读取出线三相总视在
+        ReadOutDataZWG1 ':读取出线三相总无功电能
+        ReadOutDataZYG1 ':读取出线三相总有功电能
     End Enum
     '搜索单元
     Public Function SearchSingleCmd(ByVal Addr As Integer) As Byte()

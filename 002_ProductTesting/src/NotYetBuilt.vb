@@ -3,7 +3,6 @@
 Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
 Public Class Frm84 : Inherits Form : End Class
-Public Class Frm48 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmZhzj : Inherits Form : End Class
 Public Class FrmM48A : Inherits Form : End Class
@@ -31,5 +30,3 @@ Public Class FrmSearch : Inherits Form : End Class
 Public Class FrmImprovePlan : Inherits Form : End Class
 Public Class FrmFindPwd : Inherits Form : End Class
 Public Class FrmHis : Inherits Form : End Class
-Public Class frmSetPort : Inherits Form : End Class
-Public Class FrmSetPortDDSD114 : Inherits Form : End Class

@@ -16,7 +16,7 @@ import datetime
 
 from devbase import ModbusDevice, crc16
 
-BAUDS = [1200, 2400, 4800, 9600, 19200]
+BAUDS = [600, 1200, 2400, 4800, 9600]   # the MODBUS48 baud list (data.sql), code = index + 2
 PARITY_CODE = {"n": 0x10, "o": 0x20, "e": 0x40}
 
 
