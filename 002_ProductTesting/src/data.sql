@@ -39,6 +39,7 @@ INSERT INTO 产品系列二级 SELECT 系列ID || '01', 系列名称, 系列ID, 
 -- 产品列表: one row for every short name (产品名称简称) that FrmDetails.InitEquip opens a test form
 -- for. Baud lists are split on ",", parity sets ("parity,data bits,stop bits") on ";", link types
 -- on ","; the three 默认值 columns are indexes into those lists.
+-- P001 also has a web address, picture and manual, so FrmDetails shows its detail links.
 CREATE TABLE 产品列表 (
   产品ID VARCHAR(20) NOT NULL PRIMARY KEY,
   产品名称 VARCHAR(100),
@@ -59,7 +60,7 @@ CREATE TABLE 产品列表 (
   说明书 VARCHAR(200),
   简要说明 VARCHAR(500)
 );
-INSERT INTO 产品列表 VALUES ('P001', '9033A 三相多功能电力仪表', 'IXTETOR9033A', 'A0101', '是', '是', '1200,2400,4800,9600,19200', '9600,1200,2400,4800,19200', 3, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '采用交流采样，测量三相电压、电流、功率、功率因数、频率及电能，RS485通讯。');
+INSERT INTO 产品列表 VALUES ('P001', '9033A 三相多功能电力仪表', 'IXTETOR9033A', 'A0101', '是', '是', '1200,2400,4800,9600,19200', '9600,1200,2400,4800,19200', 3, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, 'http://www.vendor.example/9033A', 'syravio.jpg', 'http://www.vendor.example/9033A.pdf', '采用交流采样，测量三相电压、电流、功率、功率因数、频率及电能，RS485通讯。');
 INSERT INTO 产品列表 VALUES ('P002', '9033D 三相多功能电力仪表(带开关量)', 'IXTETOR9033D', 'A0101', '是', '是', '1200,2400,4800,9600,19200', '9600,1200,2400,4800,19200', 3, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '三相电参量测量，带开关量输入输出，RS485通讯。');
 INSERT INTO 产品列表 VALUES ('P003', '9033F 三相多功能电力仪表(带复费率)', 'IXTETOR9033F', 'A0101', '是', '是', '300,1200,2400,4800,9600', '9600,300,1200,2400,4800', 4, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '三相电参量测量与复费率电能计量，RS485及网络通讯。');
 INSERT INTO 产品列表 VALUES ('P004', '9133A 三相智能电力仪表', 'IXTETOR9133A', 'A0101', '是', '是', '1200,2400,4800,9600,19200', '9600,1200,2400,4800,19200', 3, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '三相电参量测量，大屏液晶显示，RS485通讯。');
