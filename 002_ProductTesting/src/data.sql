@@ -125,12 +125,13 @@ CREATE TABLE 量程变比 (
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 84)
 INSERT INTO 量程变比 SELECT i, 5, 1, 220, 0 FROM n;
 
--- 量程变比48: the same for the 48 channels of the DC hosts (Frm48, FrmM48A).
+-- 量程变比48: the same for the 48 channels of the DC hosts (Frm48, FrmM48A); text columns, as
+-- Frm48 blanks them ("") when it opens and fills them with the values the device reports.
 CREATE TABLE 量程变比48 (
   路数 INTEGER NOT NULL PRIMARY KEY,
-  电流量程 REAL,
-  电流变比 REAL,
-  电压 REAL
+  电流量程 VARCHAR(30),
+  电流变比 VARCHAR(30),
+  电压 VARCHAR(30)
 );
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 48)
 INSERT INTO 量程变比48 SELECT i, 50, 1, 48 FROM n;

@@ -18,7 +18,8 @@ Usage:
            LINE    answer only on the serial port of that name (e.g. /dev/ttyS0 or COM2);
                    without it the device is on every port the program opens
            ID      its 11-digit module ID on TCP (default 13800000000 + its place, 1, 2...);
-                   on UDP the last 10 digits
+                   on UDP the last 10 digits. Devices given the same ID sit behind one
+                   module (a DTU in front of one bus): each gets every frame sent to it
   --serial-port N  listen for the serial stand-in on 127.0.0.1:N (default 7000; 0 = none). The
                    programs find it through the appSettings key SerialDeviceHost (app.config),
                    or the environment variable SerialDeviceHost, e.g. 127.0.0.1:7000.
@@ -195,8 +196,18 @@ def registration(tcp_id):
     return b"\xAA" + digits + bytes([sum(digits) & 0xFF]) + b"\x0D"
 
 
-def tcp_module(sim, host, port, gap):
+def group_answer(sims, request):
+    out = b""
+    for sim in sims:
+        reply = sim.handle(request)
+        if reply:
+            out += reply
+    return out
+
+
+def tcp_module(sims, host, port, gap):
     """A DTU that connects to the program's TCP server, registers and answers its frames."""
+    sim = sims[0]
     while True:
         try:
             sock = socket.create_connection((host, port), timeout=2)
@@ -221,7 +232,7 @@ def tcp_module(sim, host, port, gap):
                 except socket.timeout:
                     pass
                 request, pending = pending, b""
-                reply = sim.handle(request)
+                reply = group_answer(sims, request)
                 log("tcp %s TX %s\n%s RX %s" % (sim.tcp_id, hexs(request), " " * len(sim.tcp_id),
                                                hexs(reply) if reply else "-"))
                 if reply:
@@ -235,8 +246,9 @@ def tcp_module(sim, host, port, gap):
 
 
 # ---------------------------------------------------------------- UDP module ---------------
-def udp_module(sim, host, port):
+def udp_module(sims, host, port):
     """A DTU that talks to the program's UDP server in its wrapper: ID,1,IP,PORT,payload."""
+    sim = sims[0]
     uid = sim.tcp_id[-10:].rjust(10, "0")
     sock = socket.socket(socket.AF_INET, socket.SOCK_DGRAM)
     sock.bind(("127.0.0.1", 0))
@@ -261,7 +273,7 @@ def udp_module(sim, host, port):
             continue
         if data == b"\x00\x00\x00":
             continue
-        reply = sim.handle(data)
+        reply = group_answer(sims, data)
         log("udp %s TX %s\n%s RX %s" % (uid, hexs(data), " " * len(uid),
                                        hexs(reply) if reply else "-"))
         if reply:
@@ -295,14 +307,17 @@ def main(argv=None):
         log("device %s@%d %d,%s line %s id %s" % (d.name, d.address, d.baud, d.parity,
                                                    s.line or "*", s.tcp_id))
     gap = args.gap / 1000.0
+    groups = {}
+    for s in sims:
+        groups.setdefault(s.tcp_id, []).append(s)
     for target in args.tcp:
         h, p = hostport(target)
-        for s in sims:
-            threading.Thread(target=tcp_module, args=(s, h, p, gap), daemon=True).start()
+        for g in groups.values():
+            threading.Thread(target=tcp_module, args=(g, h, p, gap), daemon=True).start()
     for target in args.udp:
         h, p = hostport(target)
-        for s in sims:
-            threading.Thread(target=udp_module, args=(s, h, p), daemon=True).start()
+        for g in groups.values():
+            threading.Thread(target=udp_module, args=(g, h, p), daemon=True).start()
     if args.serial_port:
         server = SerialServer(args.serial_port, sims, gap)
         log("serial stand-in on 127.0.0.1:%d" % args.serial_port)
