@@ -197,6 +197,9 @@ Public Class FrmSetPort208
     End Sub
 #End Region
 #Region "更新校验参数"
+    ''' <summary>
+    ''' Stores "parity,data,stop" as Button1 does, so cancelling keeps a string the forms can split.
+    ''' </summary>
     Private Sub CmbVerfy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbParity.SelectedIndexChanged, CmbDataBits.SelectedIndexChanged, CmbStopBits.SelectedIndexChanged
         LocalData.ComSettings = CmbParity.Text.Trim & "," & CmbDataBits.Text.Trim & "," & CmbStopBits.Text.Trim
     End Sub
