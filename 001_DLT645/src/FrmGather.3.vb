@@ -296,7 +296,7 @@ ErrorHand:
         On Error GoTo ErrorHand
         Dim Buffer() As Byte
         Dim n As Integer
-        If e.EventType = SerialData.Chars Then
+        If e.EventType = IO.Ports.SerialData.Chars Then
             ' The wait lets the rest of the frame arrive, so one read takes the whole reply. Only
             ' Chars events are handled.
             Delay(800)
