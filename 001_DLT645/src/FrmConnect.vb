@@ -387,12 +387,10 @@ Public Class FrmConnect
             Return
         End If
         Dim WatchAddr As String = Microsoft.VisualBasic.Right("000000000000" & TxtAddr.Text.Trim, 12)
-        ' The lookup uses the text as typed, not the padded form, so it matches only an address
-        ' stored the same way.
-        Dim SQL As String = "select * from ModInfo where 模块地址='" & TxtAddr.Text.Trim & "'"
+        Dim SQL As String = "select * from ModInfo where 模块地址='" & WatchAddr & "'"
         Dim ExistsData As DataTable = Logic.GetDataTable(SQL)
         If ExistsData.Rows.Count > 0 Then
-            ExistsData.Rows(0)("模块地址") = TxtAddr.Text
+            ExistsData.Rows(0)("模块地址") = WatchAddr
             ExistsData.Rows(0)("协议") = "DLT 645-2007"
             ExistsData.Rows(0)("FE个数") = CmbCount.Text
             ExistsData.Rows(0)("是否通讯") = RadioButton1.Checked

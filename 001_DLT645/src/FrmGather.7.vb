@@ -446,8 +446,10 @@ Partial Public Class FrmGather
 
     '停止设置参数
     Private Sub CmdStopData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdStopData.Click
-        ' Only the two buttons are restored here. The table and any open group are left as they
-        ' are.
+        ' The timers stop and the two buttons are restored. The table and any open group are left
+        ' as they are.
+        Timer1.Enabled = False
+        Timer2.Enabled = False
         Me.BtnReadData.Enabled = True
         Me.BtnSetData.Enabled = True
     End Sub

@@ -112,7 +112,7 @@ Public Class FrmGatherS
             NodeRoot.ImageIndex = 0
             NodeRoot.Tag = "0"
             TreeView1.Nodes.Add(NodeRoot)
-            Dim Sql As String = "select * from BasicOrder where 深度<>null and left(命令序号,1)<>'4'  order by 深度 "
+            Dim Sql As String = "select * from BasicOrder where 深度 is not null and left(命令序号,1)<>'4'  order by 深度 "
             BasicOrderTable = Logic_BasicOrder.DataQuery(Sql)
             RealOrderTable = Logic_RealOrder.DataQuery("select * from RealOrder  order by 深度")
             RealDataTable = Logic_RealData.DataQuery("select * from RealData  order by 命令序号")
@@ -510,7 +510,7 @@ Public Class FrmGatherS
     Private Sub ChkGB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkGB.CheckedChanged
         If ChkGB.Checked Then
             ''广播
-            TXAddr = "AAAAAAAAAA"
+            TXAddr = "AAAAAAAAAAAA"
         Else
             TXAddr = CmbAddr.Text.Trim
             If CmbAddr.Text.Trim <> "" Then
@@ -804,13 +804,14 @@ Public Class FrmGatherS
                     End If
                 End If
             Else
-
+                IsReadNext = True
             End If
 
-            ' Any error text closes the current command without setting IsReadNext. The RealData
+            ' Any error text closes the current command and lets the next one go. The RealData
             ' lookup needs a 无 row with this 标识编码; if none exists, TmpRows(0) throws and Analyze
             ' returns False.
             If Not Data0.ErrorInfo = "" Then
+                IsReadNext = True
                 If Not Data0.DI = "" Then
                     TMPStr = Data0.DI
                 End If
@@ -1003,7 +1004,7 @@ Public Class FrmGatherS
                             ''DI0,DI1,DI2,DI3
                             Depth0 = "" : Depth1 = "" : Depth2 = "" : Depth3 = ""
                             Dim TmpRow2 As System.Data.DataRow = RealOrderTable.NewRow
-                            TmpRow2.Item("时间") = Format(Now, "yyyy-MM-dd hh:mm:ss")
+                            TmpRow2.Item("时间") = Format(Now, "yyyy-MM-dd HH:mm:ss")
                             TmpRow2.Item("命令序号") = TmpRows1(0).Item("命令序号")
                             TmpRow2.Item("数据项名称") = TmpRows1(0).Item("数据项名称")
                             TmpRow2.Item("DI3") = TmpRows1(0).Item("DI3")

@@ -367,11 +367,14 @@ Public Class WatchDriver
                 Next
             End If
 
-            DIAdd = 0
-            ' Password and user code are read right to left like the DI, so "12345678" goes out as
-            ' 78 56 34 12 before the offset. Any length other than 8 gives four zeros.
+            DIAdd = 1
+            ' The password keeps its level byte PA in front and sends the other three reversed, as
+            ' the clear and password frames do: "02123456" goes out as 02 56 34 12 before the
+            ' offset. The user code is read right to left like the DI, so "12345678" goes out as
+            ' 78 56 34 12. Any length other than 8 gives four zeros.
             If PassWord.Length = 8 Then
-                For i = 7 To 1 Step -2
+                TmpPW(0) = Val("&h" & Mid(PassWord, 1, 2))
+                For i = 7 To 3 Step -2
                     TmpPW(DIAdd) = Val("&h" & Mid(PassWord, i, 2))
                     DIAdd = DIAdd + 1
                 Next
@@ -1140,7 +1143,7 @@ Public Class WatchDriver
                             Select Case BuF(8 + iStart)
                                 ' For read replies, the DI is bytes 10 to 13 turned back into
                                 ' text, and the payload follows at byte 14.
-                                Case &H91, &H92, &H93, &H18, &H98 '--------如果是读数据,
+                                Case &H91, &H92, &H93, &H18 '--------如果是读数据,
                                     DataOut.IsHx = False
 
                                     Tmp = ""

@@ -127,7 +127,7 @@ Partial Public Class FrmGather
             RootNode.Tag = "0" '代表深度为第0层
             TreeView1.Nodes.Add(RootNode) '将根目录加载到treeview1里面
             '查找深度不为空的，命令序号以4开头的菜单
-            Sqlstr = "select * from BasicOrder where 深度<>null and left(命令序号,1)=4  order by 深度 "
+            Sqlstr = "select * from BasicOrder where 深度 is not null and left(命令序号,1)=4  order by 深度 "
             BasicOrderTable = Logic_BasicOrder.DataQuery(Sqlstr)
 
             '同时将常用命令和实时命令加载到内存中
