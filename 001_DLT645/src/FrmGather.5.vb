@@ -403,7 +403,29 @@ Partial Public Class FrmGather
         End Try
     End Sub
     Private Sub BtnOdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOdata.Click
-
+        Try
+            Dim dt As DataTable = CType(DataGridView1.DataSource, DataTable)
+            If dt Is Nothing Then MsgBox("没有查询到数据，不能导出") : Exit Sub
+            Dim tdt As DataTable = dt.Copy()
+            ' The columns the grid hides are left out, as in FrmGatherS.
+            For Each ColName As String In New String() {"深度", "命令序号", "备注", "编号", "数据块标识编码"}
+                tdt.Columns.Remove(ColName)
+            Next
+            Dim xlApp As New Microsoft.Office.Interop.Excel.Application
+            Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add(System.Reflection.Missing.Value)
+            Dim xlSheet As Microsoft.Office.Interop.Excel.Worksheet = xlBook.Worksheets(1)
+            xlSheet.Name = "参数数据"
+            For i As Integer = 1 To tdt.Columns.Count
+                xlSheet.Cells(1, i) = tdt.Columns(i - 1).Caption
+            Next
+            For j As Integer = 1 To tdt.Rows.Count
+                For k As Integer = 1 To tdt.Columns.Count
+                    xlSheet.Cells(j + 1, k) = tdt.Rows(j - 1)(k - 1).ToString()
+                Next
+            Next
+            xlApp.Visible = True
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -1,11 +1,5 @@
 ' Transitional placeholders so FrmMain and FrmGather compile until each missing form is written.
 ' Each line goes when that form's real files come into the build.
-Public Class FrmPutKey : Inherits Form : End Class
-Public Class FrmDataIn
-    Inherits Form
-    Public Sub SetLab(命令序号 As String, values As String)
-    End Sub
-End Class
 Public Class FrmTime : Inherits Form : End Class
 Public Class FrmFM : Inherits Form : End Class
 Public Class FrmLoadData : Inherits Form : End Class
