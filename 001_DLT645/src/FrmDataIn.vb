@@ -15,13 +15,20 @@ Public Class FrmDataIn
             LabData(i).Text = "第" & (i + 1).ToString & "项"
         Next
         Try
-            Dim Order As DataTable = Logic.DataQuery("select * from BasicOrder where 命令序号='" & 命令序号.Replace("'", "''") & "'")
-            If Order.Rows.Count = 0 Then Exit Sub
-            Dim Row As DataRow = Order.Rows(0)
+            ' The table's row names it; its 14 sub-items (same DI, 是否下挂 off) name the entries.
+            Dim Order As DataTable = Logic.DataQuery("select * from BasicOrder order by 命令序号")
+            Dim Row As DataRow = Nothing
+            For Each R As DataRow In Order.Rows
+                If R("命令序号").ToString.Trim = 命令序号.Trim Then Row = R
+            Next
+            If Row Is Nothing Then Exit Sub
             Me.Text = Row("数据项名称").ToString.Trim
-            Dim Items As DataTable = Logic.DataQuery("select * from BasicOrder where DI3='" & Row("DI3") & "' and DI2='" & Row("DI2") & "' and DI1='" & Row("DI1") & "' and DI0='" & Row("DI0") & "' and 是否下挂=0 order by 命令序号")
-            For i As Integer = 0 To Math.Min(13, Items.Rows.Count - 1)
-                LabData(i).Text = Items.Rows(i)("数据项名称").ToString.Trim
+            Dim i As Integer = 0
+            For Each R As DataRow In Order.Rows
+                If i < 14 And R("是否下挂") = False And R("DI3") = Row("DI3") And R("DI2") = Row("DI2") And R("DI1") = Row("DI1") And R("DI0") = Row("DI0") Then
+                    LabData(i).Text = R("数据项名称").ToString.Trim
+                    i += 1
+                End If
             Next
         Catch ex As Exception
         End Try
