@@ -265,6 +265,8 @@ class DLT645Meter(Device):
         if c == 0x15 and n == 6:
             self.write((0x04, 0x00, 0x04, 0x01), d)
             return self.frame(fe, 0x95)
+        if c == 0x11 and n == 10 and d[3] == 0x06:
+            return self.load_records(fe, tuple(d[3::-1]), d[4], d[5:10])
         if c == 0x11 and n >= 4:
             return self.read_reply(fe, tuple(d[3::-1]))
         if c == 0x12 and n == 5:
@@ -320,6 +322,44 @@ class DLT645Meter(Device):
             return self.frame(fe, 0x91, head + data)
         self.pending[di] = data[MAX_DATA:]
         return self.frame(fe, 0xB1, head + data[:MAX_DATA])
+
+    def load_records(self, fe, di, count, when):
+        """06 0n 00 01: up to NN records from the given time (mm hh DD MM YY) on, one each
+        负荷记录间隔 (04000A0(n+1), minutes), none later than the meter clock. A record is
+        YYMMDDhhmm and the class's items: 1 U(3x2) I(3x3) f(2); 2 P(4x3) Q(4x3); 3 PF(4x2);
+        4 正向/反向有功, 组合无功1/2 总电能 (4x4)."""
+        kind = di[1]
+        if di[2:] != (0x00, 0x01) or not 1 <= kind <= 4:
+            return self.error(fe, 0x11, ERR_NODATA)
+        try:
+            t = datetime.datetime(2000 + b2(when[4]), b2(when[3]), b2(when[2]), b2(when[1]), b2(when[0]))
+        except ValueError:
+            return self.error(fe, 0x11, ERR_OTHER)
+        step = int("%02X%02X" % tuple(self.mem.get((0x04, 0x00, 0x0A, kind + 1), b"\x15\x00")[::-1]))
+        t += datetime.timedelta(minutes=(-(t.hour * 60 + t.minute)) % max(step, 1))
+        out = b""
+        for k in range(count):
+            if t > self.now():
+                break
+            w = (t.hour * 60 + t.minute) / 1440.0       # the day's load shape, 0..1
+            load = 0.6 + 0.4 * abs(1 - 2 * w)
+            if kind == 1:
+                rec = b"".join(bcd(v + 0.5 * load, 2, 1) for v in (219.6, 219.3, 220.0)) + \
+                      b"".join(bcd(v * load, 3, 3, True) for v in (5.012, 4.987, 5.103)) + bcd(50.00, 2, 2)
+            elif kind == 2:
+                rec = b"".join(bcd(v * load, 3, 4, True) for v in (3.3012, 1.1004, 1.0961, 1.1047,
+                                                                   0.5712, 0.1904, 0.1893, 0.1915))
+            elif kind == 3:
+                rec = b"".join(bcd(v, 2, 3, True) for v in (0.985, 0.986, 0.984, 0.985))
+            else:
+                hours = (self.now() - t).total_seconds() / 3600.0
+                rec = b"".join(bcd(max(v - 3.3 * hours * r, 0), 4, 2) for v, r in
+                               ((1234.56, 1), (12.34, 0), (456.78, 0.17), (23.45, 0)))
+            out += t5(t) + rec
+            t += datetime.timedelta(minutes=step)
+        if not out:
+            return self.error(fe, 0x11, ERR_NODATA)
+        return self.frame(fe, 0x91, bytes(di[::-1]) + out)
 
     def follow_up(self, fe, di, seq):
         rest = self.pending.get(di)
