@@ -91,9 +91,9 @@ class DLT645Meter(Device):
             for t in range(5):
                 p((0x00, di2, t, 0x00), bcd(base if t == 0 else round(base / 4, 2), 4, 2))
         when = t5(datetime.datetime(2026, 12, 1, 9, 30))
-        for di2 in (0x01, 0x02):                       # 最大需量及发生时间: 总, 费率1-4
+        for di2 in (0x01, 0x02, 0x03, 0x04):           # 最大需量及发生时间: 总, 费率1-4
             for t in range(5):
-                p((0x01, di2, t, 0x00), bcd(3.2016 if di2 == 1 else 0.1200, 3, 4) + when)
+                p((0x01, di2, t, 0x00), bcd((3.2016, 0.1200, 0.6100, 0.0500)[di2 - 1], 3, 4) + when)
         for i, v in enumerate((220.1, 219.8, 220.5), 1):
             p((0x02, 0x01, i, 0x00), bcd(v, 2, 1))        # 电压 XXX.X V
         for i, v in enumerate((5.012, 4.987, 5.103), 1):
@@ -117,6 +117,8 @@ class DLT645Meter(Device):
         p((0x02, 0x80, 0x00, 0x08), bcd(3.62, 2, 2))          # 时钟电池电压
         p((0x02, 0x80, 0x00, 0x09), bcd(6.01, 2, 2))          # 停电抄表电池电压
         p((0x02, 0x80, 0x00, 0x0A), bcd(1024, 4))             # 内部电池工作时间 (分)
+        for i in range(6):                             # 编程/电表清零/需量清零/事件清零/校时/时段表编程总次数
+            p((0x03, 0x30, i, 0x00), bcd(0, 3))
         # 参数 04xxxxxx
         p((0x04, 0x00, 0x01, 0x03), bcd(15, 1))        # 最大需量周期
         p((0x04, 0x00, 0x01, 0x04), bcd(1, 1))         # 滑差时间
@@ -183,8 +185,8 @@ class DLT645Meter(Device):
         for di1, src in ((0x09, 0x01), (0x0A, 0x02)):  # 正向/反向有功最大需量及发生时间
             self.put((0x05, di2, di1, 0x01),
                      b"".join(self.mem.get((0x01, src, t, 0x00), bytes(8)) for t in range(5)))
-        self.put((0x05, di2, 0x10, 0x01),              # 变量数据: 有功功率 总/A/B/C
-                 b"".join(self.mem.get((0x02, 0x03, i, 0x00), bytes(3)) for i in range(4)))
+        self.put((0x05, di2, 0x10, 0x01),              # 变量数据: 有功/无功功率 总/A/B/C
+                 b"".join(self.mem.get((0x02, di, i, 0x00), bytes(3)) for di in (0x03, 0x04) for i in range(4)))
 
     def read(self, di):
         """DI tuple -> data bytes, or None where the meter has no such item."""
@@ -223,6 +225,11 @@ class DLT645Meter(Device):
             self.addr = "".join("%02X" % b for b in data[::-1])
         return True
 
+    def count(self, i):
+        """Adds one to event counter 0330 0i 00 (编程, 电表清零, 需量清零, 事件清零, 校时)."""
+        k = (0x03, 0x30, i, 0x00)
+        self.mem[k] = bcd(int("%02X%02X%02X" % tuple(self.mem[k][::-1])) + 1, 3)
+
     def password_ok(self, pw):
         """pw: PA P0 P1 P2 as on the wire."""
         level = pw[0]
@@ -254,6 +261,7 @@ class DLT645Meter(Device):
             if c == 0x08 and n == 6:                   # 广播校时 ss mm hh DD MM YY
                 t = datetime.datetime(2000 + b2(d[5]), b2(d[4]), b2(d[3]), b2(d[2]), b2(d[1]), b2(d[0]))
                 self.clock_offset = t - datetime.datetime.now()
+                self.count(4)
             elif c == 0x16 and n == 4:
                 self.freeze_cmd(d)
             return None
@@ -277,6 +285,7 @@ class DLT645Meter(Device):
                 return self.error(fe, c, ERR_PASSWORD)
             if not self.write(di, d[12:]):
                 return self.error(fe, c, ERR_NODATA)
+            self.count(0)
             return self.frame(fe, 0x94)
         if c == 0x16 and n == 4:
             self.freeze_cmd(d)
@@ -302,6 +311,7 @@ class DLT645Meter(Device):
                 for k in list(self.mem):
                     if k[0] == 0x01 or (c == 0x1A and k[0] == 0x00):
                         self.mem[k] = bytes(len(self.mem[k]))
+            self.count({0x19: 2, 0x1A: 1, 0x1B: 3}[c])
             return self.frame(fe, c | 0x80)
         return self.error(fe, c, ERR_OTHER)
 
