@@ -1,0 +1,60 @@
+Imports DLT645规约电能表抄表模拟软件
+
+''' <summary>连接表 (FrmConnect): the meter list, 搜索 and 连接测试 against the meter stand-in.</summary>
+<Collection("Meter line")>
+Public Class ConnectTests
+    Private Shared Function Rows(ByVal f As FrmConnect) As IEnumerable(Of DataRow)
+        Return CType(f.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow).ToList()
+    End Function
+
+    ''' <summary>添加 pads to 12 digits and refuses a non-numeric address; 修改 finds the padded row; 删除 removes it.</summary>
+    <Fact>
+    Public Sub MeterListAddEditDelete()
+        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
+        f.Show()
+        f.TxtAddr.Text = "12a"
+        Dim Said = Answering(Sub() f.BtnAdd.PerformClick())
+        Assert.Equal({"地址不为数值，请重新输入!"}, Said)
+        f.TxtAddr.Text = "123"
+        f.BtnAdd.PerformClick()
+        Assert.Equal(1, Rows(f).Count(Function(r) r("模块地址") = "000000000123" And r("是否通讯") = True))
+        f.TxtAddr.Text = "123"
+        f.RadioButton2.Checked = True
+        f.BtnEdit.PerformClick()
+        Assert.Equal(1, Rows(f).Count(Function(r) r("模块地址") = "000000000123" And r("是否通讯") = False))
+        f.TxtAddr.Text = "123"
+        f.BtnDelete.PerformClick()
+        Assert.Equal(0, Rows(f).Count(Function(r) r("模块地址") = "000000000123"))
+        Assert.Equal(1, Rows(f).Count(Function(r) r("模块地址") = MeterLine.Meter))
+        f.Close()
+    End Sub
+
+    ''' <summary>搜索 sweeps baud and parity until the one meter answers its address (2400 e,8,1).</summary>
+    <Fact>
+    Public Sub SearchReadsTheMetersAddress()
+        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
+        f.Show()
+        f.CmdReadAddr.PerformClick()
+        Assert.Equal("读地址成功", f.LabGb.Text)
+        Assert.Equal(MeterLine.Meter, f.TxtAddr.Text)
+        Assert.Equal("2400", f.CmbBtl.Text)
+        Assert.StartsWith("e,8,1", f.CmbGS.Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>连接测试 marks the meter on the line reachable and an address nobody answers not.</summary>
+    <Fact>
+    Public Sub ConnectionTestMarksEachMeter()
+        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
+        f.Show()
+        f.TxtAddr.Text = "999"
+        f.BtnAdd.PerformClick()
+        f.BtnOK.PerformClick()
+        Dim Table = Rows(f)
+        Assert.True(Table.Single(Function(r) r("模块地址") = MeterLine.Meter)("通讯是否成功"))
+        Assert.False(Table.Single(Function(r) r("模块地址") = "000000000999")("通讯是否成功"))
+        f.TxtAddr.Text = "999"
+        f.BtnDelete.PerformClick()
+        f.Close()
+    End Sub
+End Class
