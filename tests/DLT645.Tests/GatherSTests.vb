@@ -1,0 +1,69 @@
+Imports DLT645规约电能表抄表模拟软件
+
+''' <summary>数据读取 (FrmGatherS): the reading plan and 抄读数据 against the meter stand-in.</summary>
+<Collection("Meter line")>
+Public Class GatherSTests
+    Private Shared Function Grid(ByVal f As FrmGatherS) As IEnumerable(Of DataRow)
+        Return CType(f.DataGridView1.DataSource, DataView).Table.Rows.Cast(Of DataRow).ToList()
+    End Function
+
+    Private Shared Sub Pick(ByVal f As FrmGatherS, ByVal name As String)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Find(name, True)(0)
+        f.BtnAdd.PerformClick()
+    End Sub
+
+    Private Shared Function ReadAll(ByVal f As FrmGatherS) As List(Of String)
+        Return Answering(Sub()
+                             f.BtnReadData.PerformClick()
+                             Pump(Function() f.BtnReadData.Enabled, 30)
+                         End Sub)
+    End Function
+
+    ''' <summary>正向有功 and 电压 added from the tree, read: each item shows value, 成功 and the time read.</summary>
+    <Fact>
+    Public Sub ReadsEnergyAndVoltage()
+        Connect()
+        Dim f As FrmGatherS = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS
+        f.Show()
+        Pick(f, "00010")    ' (当前)正向有功总电能
+        Pick(f, "20006")    ' 电压数据块
+        Assert.Equal({"检测完成"}, ReadAll(f))
+        Dim Rows = Grid(f)
+        Dim Energy = Rows.First(Function(r) r("标识编码") = "00010000")
+        Assert.Equal("1235.56", Energy("数据值"))
+        Assert.Equal("成功", Energy("操作结果"))
+        Assert.Equal(Now.Hour, Date.Parse(Energy("时间")).Hour)
+        Assert.Equal("220.1", Rows.First(Function(r) r("数据项名称") = "A相电压" And r("数据块标识编码") <> "无")("数据值"))
+        Assert.Equal("220.5", Rows.First(Function(r) r("数据项名称") = "C相电压" And r("数据块标识编码") <> "无")("数据值"))
+        f.Close()
+    End Sub
+
+    ''' <summary>An item the meter lacks gets its error reply shown, and the pass goes on to the end.</summary>
+    <Fact>
+    Public Sub ErrorReplyEndsTheItemNotThePass()
+        Dim Logic As New WorkLogic
+        Dim Order As DataTable = Logic.GetDataTable("select * from BasicOrder where 命令序号='29999'")
+        Dim Row As DataRow = Order.NewRow
+        For Each c In {"命令序号=29999", "数据项名称=未知数据项", "DI3=2", "DI2=80", "DI1=0", "DI0=FE", "数据格式=XX.XX", "数据长度=2", "小数位数=2", "深度=3.1.9"}
+            Row(c.Split("="c)(0)) = c.Split("="c)(1)
+        Next
+        Row("读") = True : Row("写") = False : Row("符号位") = False : Row("是否下挂") = False
+        Order.Rows.Add(Row)
+        Logic.Add(Order)
+        Try
+            Connect()
+            Dim f As FrmGatherS = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS
+            f.Show()
+            Pick(f, "29999")
+            Pick(f, "20003")    ' A相电压
+            Assert.Equal({"检测完成"}, ReadAll(f))
+            Assert.Equal("无请求数据", Grid(f).First(Function(r) r("标识编码") = "028000FE")("操作结果").ToString.Trim)
+            Assert.Equal("220.1", Grid(f).First(Function(r) r("标识编码") = "02010100")("数据值"))
+            f.Close()
+        Finally
+            Order = Logic.GetDataTable("select * from BasicOrder where 命令序号='29999'")
+            Order.Rows(0).Delete()
+            Logic.Delete(Order)
+        End Try
+    End Sub
+End Class
