@@ -1,0 +1,51 @@
+Imports DLT645规约电能表抄表模拟软件
+
+''' <summary>参数设置 (FrmGather): a parameter entered, written after FrmPutKey, then read back.</summary>
+<Collection("Meter line")>
+Public Class GatherTests
+    Private Shared Function Row(ByVal f As FrmGather, ByVal code As String) As DataRow
+        Return CType(f.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow).First(Function(r) r("标识编码") = code)
+    End Function
+
+    ''' <summary>Double-clicks the 设置数据 cell of the row, as the user opens the input panel.</summary>
+    Private Shared Sub EditCell(ByVal f As FrmGather, ByVal code As String)
+        Dim RowIndex As Integer = CType(f.DataGridView1.DataSource, DataTable).Rows.IndexOf(Row(f, code))
+        Dim Col As Integer = f.DataGridView1.Columns("设置数据").Index
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowIndex).Cells(Col)
+        GetType(FrmGather).GetMethod("DataGridView1_CellMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.DataGridView1, New DataGridViewCellMouseEventArgs(Col, RowIndex, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
+    End Sub
+
+    Private Shared Function Run(ByVal f As FrmGather, ByVal start As Action) As List(Of String)
+        Return Answering(Sub()
+                             start()
+                             Pump(Function() f.BtnReadData.Enabled And f.BtnSetData.Enabled, 30)
+                         End Sub)
+    End Function
+
+    ''' <summary>最大需量周期 set to 30 with the level-2 password: 设置成功!, and a read gives 30 back.</summary>
+    <Fact>
+    Public Sub ParameterWrittenThenReadBack()
+        Connect()
+        Dim f As FrmGather = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGather
+        f.Show()
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Find("40005", True)(0)    ' 最大需量周期
+        f.BtnAdd.PerformClick()
+        EditCell(f, "04000103")
+        Assert.True(f.GrpType1.Visible)
+        f.TxtDataIn1.Text = "30"
+        f.CmdSet.PerformClick()
+        Assert.Equal("30", Row(f, "04000103")("设置数据"))
+        Dim Said = Run(f, Sub()
+                              f.BtnSetData.PerformClick()
+                              Dim Key As FrmPutKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmPutKey
+                              Key.TxtPassWord.Text = "02000000"
+                              Key.TxtUserCode.Text = "00000000"
+                              Key.BtnOK.PerformClick()
+                          End Sub)
+        Assert.Equal({"设置完成"}, Said)
+        Assert.Equal("设置成功!", Row(f, "04000103")("操作结果"))
+        Assert.Equal({"检测完成"}, Run(f, Sub() f.BtnReadData.PerformClick()))
+        Assert.Equal("30", Row(f, "04000103")("数据值"))
+        f.Close()
+    End Sub
+End Class
