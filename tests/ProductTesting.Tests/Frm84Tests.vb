@@ -4,60 +4,15 @@ Imports ProductTesting
 Imports ProductTesting.Tests.TestFormDevices
 
 ''' <summary>
-''' The device stand-in (stubs/devices/devsim.py) running the given devices on a free port, and the
-''' serial stand-in pointed at it; a test form is opened as FrmDetails.InitEquip opens it, on one UI
-''' thread shared by the test-form tests.
+''' Helpers of the test-form tests (Frm84, FrmM48A, FrmJMPD, FrmZhzj): the form runs on one UI
+''' thread of its own; replies, invokes and timers run while a test waits; the device stand-in is
+''' DeviceFixture.
 ''' </summary>
 Public Class TestFormDevices
-    Implements IDisposable
-    Public ReadOnly Port As Integer
-    Private ReadOnly Proc As Process
+    Inherits DeviceFixture
 
     Public Sub New(ParamArray devices() As String)
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start() : Port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
-        Dim script = AppDomain.CurrentDomain.BaseDirectory
-        Do Until IO.File.Exists(IO.Path.Combine(script, "stubs", "devices", "devsim.py"))
-            script = IO.Path.GetDirectoryName(script.TrimEnd("/"c))
-        Loop
-        script = IO.Path.Combine(script, "stubs", "devices", "devsim.py")
-        Proc = Process.Start(New ProcessStartInfo("python3", $"""{script}"" {String.Join(" ", devices)} --serial-port {Port} --quiet") With {.UseShellExecute = False})
-        For i = 1 To 100
-            Try
-                Using c As New Net.Sockets.TcpClient("127.0.0.1", Port)
-                End Using
-                Exit For
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(50)
-            End Try
-        Next
-        Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & Port)
-        UseProgramFolder()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Proc.Kill()
-        Proc.WaitForExit()
-    End Sub
-
-    ''' <summary>
-    ''' The forms open data.mdb and Test.mdb beside Application.StartupPath; under the test host that
-    ''' is the host's folder, so the .sql the databases are made from are put there too.
-    ''' </summary>
-    Private Shared Sub UseProgramFolder()
-        Dim dir = IO.Path.GetDirectoryName(New Uri(GetType(WorkLogic).Assembly.CodeBase).LocalPath)
-        For Each f In {"data.sql", "Test.sql"}
-            Dim target = IO.Path.Combine(Application.StartupPath, f)
-            Dim source = IO.Path.Combine(dir, f)
-            If Not IO.File.Exists(target) OrElse IO.File.ReadAllText(target) <> IO.File.ReadAllText(source) Then
-                IO.File.Copy(source, target, True)
-                IO.File.SetLastWriteTime(target, Date.Now)
-            End If
-        Next
-        Try
-            LocalData.con.Open() ' FrmDetails_Load opens it for the test forms' tables
-        Catch ex As Exception
-        End Try
+        MyBase.New(devices)
     End Sub
 
 #Region "UI thread"
@@ -90,7 +45,7 @@ Public Class TestFormDevices
     End Sub
 
     ''' <summary>Lets the form run (replies, invokes, timers) until cond holds or 10 s pass.</summary>
-    Public Shared Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 10000) As Boolean
+    Public Shared Shadows Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 10000) As Boolean
         Dim sw = Stopwatch.StartNew()
         Do Until cond()
             If sw.ElapsedMilliseconds > ms Then Return False
@@ -127,25 +82,9 @@ Public Class TestFormDevices
     End Function
 #End Region
 
-    ''' <summary>
-    ''' Fills LocalData.EquipData from the catalogue row of the short name as FrmDetails.InitEquip
-    ''' does, then shows a new form of the type InitEquip shows for it (its Load opens the port).
-    ''' </summary>
+    ''' <summary>Opens the product's form as FrmDetails.InitEquip does (its Load opens the port).</summary>
     Public Shared Function Open(Of T As {Form, New})(shortName As String) As T
-        Dim r = New WorkLogic().DataQuery("select * from 产品列表 where 产品名称简称='" & shortName & "'").Rows(0)
-        With LocalData.EquipData
-            .ModID = r("产品ID").ToString.Trim
-            .ModName = r("产品名称简称").ToString.Trim
-            .ModRealName = r("产品名称").ToString.Trim
-            .ModBtlstr = r("波特率组合").ToString.Trim
-            .ModBtlStrSearch = r("搜索波特率").ToString.Trim
-            .ModbtlIndex = r("波特率默认值")
-            .ModVerfyStr = r("校验位组合").ToString.Trim
-            .ModVerfyStrSearch = r("搜索校验").ToString.Trim
-            .ModVerfyIndex = r("校验位默认值")
-            .ModProtrolstr = r("通讯方式组合").ToString.Trim
-            .ModProtrolIndex = r("通讯方式默认值")
-        End With
+        DeviceFixture.OpenProduct(shortName)
         Dim f As New T
         f.Show()
         Return f
