@@ -309,6 +309,8 @@ Partial Public Class Frm84
         ' interleave.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
 
             StrGPRSOnLineList = "ID:" & ID.ToString.Trim & "IP:" & IP.Trim & "Port:" & Port.ToString.Trim
         End SyncLock

@@ -122,6 +122,8 @@ Partial Public Class FrmJMPD
     Private Sub GPRSOnLineEvent(ByVal ID As Long, ByVal IP As String, ByVal Port As Integer)
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
         End SyncLock
     End Sub
 
@@ -299,6 +301,7 @@ Partial Public Class FrmJMPD
         Try
             LblSearchAddr.Text = SearchAddr
             SendData(SearchCmd(SearchAddr), "通讯状态: 正在搜索设备...")
+            Delay(mWaitValue + 600)
             If SearchAddr < StopAddr Then
                 SearchAddr = SearchAddr + 1
             Else

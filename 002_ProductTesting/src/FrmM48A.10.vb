@@ -763,6 +763,8 @@ Partial Public Class FrmM48A
         ' Locks the list itself so that concurrent online events cannot interleave their adds.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
             Dim TempStr As String = "ID:" & ID.ToString.Trim & "IP:" & IP.Trim & "Port:" & Port.ToString.Trim
         End SyncLock
     End Sub

@@ -53,8 +53,8 @@ Partial Public Class FrmM48A
         End If
         '------------------------------------------设置波特率、校验(4个端口)
         For k As Integer = 0 To 3
-            Dim CmbBtl As ComboBox = Gpara.Controls.Item("CmbSetBTL" & k.ToString.Trim)
-            Dim CmbVerfy As ComboBox = Gpara.Controls.Item("CmbSetVerfy" & k.ToString.Trim)
+            Dim CmbBtl As ComboBox = Me.Controls.Find("CmbSetBTL" & k.ToString.Trim, True)(0)
+            Dim CmbVerfy As ComboBox = Me.Controls.Find("CmbSetVerfy" & k.ToString.Trim, True)(0)
             If EquipData.ModBtlstr.Trim <> "" Then
                 CmbBtl.Items.Clear()
                 For Each s As String In EquipData.ModBtlstr.Trim.Split(",")

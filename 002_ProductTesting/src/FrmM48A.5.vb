@@ -202,11 +202,12 @@ Partial Public Class FrmM48A
 
                     TxtSetAddr.Text = v.Addr
                     For i As Integer = 0 To 3
-                        ' Combos are found by name in Gpara. An index the device returns outside a
-                        ' combo's item range throws, which leaves the remaining combos unchanged.
-                        Dim value As ComboBox = Gpara.Controls("CmbSetBTL" & i.ToString.Trim)
+                        ' Combos are found by name on the form (ports 0-1 sit in Gpara, 2-3 beside it).
+                        ' An index the device returns outside a combo's item range throws, which
+                        ' leaves the remaining combos unchanged.
+                        Dim value As ComboBox = Me.Controls.Find("CmbSetBTL" & i.ToString.Trim, True)(0)
                         value.SelectedIndex = v.BtlIndex(i)
-                        Dim verfy As ComboBox = Gpara.Controls("CmbSetVerfy" & i.ToString.Trim)
+                        Dim verfy As ComboBox = Me.Controls.Find("CmbSetVerfy" & i.ToString.Trim, True)(0)
                         verfy.SelectedIndex = v.VerfyIndex(i)
                     Next
 

@@ -410,6 +410,7 @@ Partial Public Class FrmZhzj
         Try
             LblSearchAddr.Text = SearchAddr
             SendData(New Modzhzj().SearchSingleCmd(SearchAddr), "通讯状态: 正在搜索设备...")
+            LocalData.Delay(mWaitValue + 600)
             If SearchAddr < StopAddr Then
                 SearchAddr = SearchAddr + 1
             Else

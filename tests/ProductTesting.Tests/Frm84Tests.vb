@@ -169,9 +169,10 @@ Public Class Frm84Tests
         Return f
     End Function
 
-    Private Shared Function Reply(f As Form, text As String) As Boolean
-        Return WaitFor(Function() Status(f, "TL2") = text)
-    End Function
+    Private Shared Sub Expect(f As Form, text As String)
+        WaitFor(Function() Status(f, "TL2") = text)
+        Assert.Equal(text, Status(f, "TL2"))
+    End Sub
 
     <Fact>
     Public Sub LinkClosesAndReopensThePort()
@@ -221,7 +222,7 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS84", 1)
                Try
                    Click(f, "BtnManual")
-                   Assert.True(Reply(f, "读电参数成功"))
+                   Expect(f, "读电参数成功")
                    Dim row = C(Of ListView)(f, "LVDCS").Items(0)
                    Assert.Equal({"A相电压", "231.00", "V"}, {row.SubItems(1).Text, row.SubItems(2).Text, row.SubItems(3).Text})
                    Dim live = New WorkLogicTest().DataQuery("select * from MODBUS84Real where 地址='1'")
@@ -266,7 +267,7 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS84", 1)
                Try
                    Click(f, "BtnManual")
-                   Assert.True(Reply(f, "读电参数成功"))
+                   Expect(f, "读电参数成功")
                    C(Of CheckBox)(f, "ChkSave").Checked = True
                    C(Of RadioButton)(f, "RbtnMinute").Checked = True
                    C(Of TextBox)(f, "TxtSaveSpan").Text = "0"
@@ -291,7 +292,7 @@ Public Class Frm84Tests
                Try
                    C(Of ComboBox)(f, "CmbParaType").SelectedIndex = 1
                    Click(f, "BtnReadDCSSJ")
-                   Assert.True(Reply(f, "读出线参数成功"))
+                   Expect(f, "读出线参数成功")
                    Dim lv = C(Of ListView)(f, "LV")
                    Assert.Equal(30, lv.Items.Count)
                    Assert.Equal({"出线第1路电流", "5.000", "A"}, {lv.Items(0).SubItems(1).Text, lv.Items(0).SubItems(2).Text, lv.Items(0).SubItems(3).Text})
@@ -307,10 +308,10 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS60", 2)
                Try
                    Click(f, "CmdReadXL_In")
-                   Assert.True(Reply(f, "读取进线电流功率需量成功"))
+                   Expect(f, "读取进线电流功率需量成功")
                    Assert.Equal("5.000", C(Of ListView)(f, "LVXL").Items(0).SubItems(2).Text)
                    Click(f, "CmdReadXL_Out")
-                   Assert.True(Reply(f, "读取出线电流功率需量成功"))
+                   Expect(f, "读取出线电流功率需量成功")
                    Assert.Equal(120, C(Of ListView)(f, "LVXL").Items.Count)
                Finally
                    f.Close()
@@ -324,15 +325,15 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS60", 2)
                Try
                    Click(f, "BtnReadPara")
-                   Assert.True(Reply(f, "读基本参数配置成功"))
+                   Expect(f, "读基本参数配置成功")
                    Assert.Equal("2", C(Of TextBox)(f, "TxtSetAddr").Text)
                    Assert.Equal("9600", C(Of ComboBox)(f, "CmbSetBTL3").Text)
                    C(Of ComboBox)(f, "CmbSetVerfy3").SelectedIndex = 1
                    Click(f, "BtnSetPara")
-                   Assert.True(Reply(f, "基本参数设置成功"))
+                   Expect(f, "基本参数设置成功")
                    C(Of ComboBox)(f, "CmbSetVerfy3").SelectedIndex = 0
                    Click(f, "BtnReadPara")
-                   Assert.True(Reply(f, "读基本参数配置成功"))
+                   Expect(f, "读基本参数配置成功")
                    Assert.Equal("e,8,1", C(Of ComboBox)(f, "CmbSetVerfy3").Text)
                    Assert.Equal(9600, LocalData.SerialPort1.BaudRate)
                Finally
@@ -351,26 +352,26 @@ Public Class Frm84Tests
                    C(Of TextBox)(f, "TxtU0_Set").Text = "400"
                    C(Of TextBox)(f, "TxtI0_Set").Text = "6"
                    Click(f, "CmdSetU0_Set")
-                   Assert.True(Reply(f, "设置进线电压量程电流量程成功"))
+                   Expect(f, "设置进线电压量程电流量程成功")
                    Click(f, "CmdReadU0_Set")
-                   Assert.True(Reply(f, "读进线电压量程电流量程成功"))
+                   Expect(f, "读进线电压量程电流量程成功")
                    Assert.Equal("400", C(Of TextBox)(f, "TxtU0_Set").Text)
                    C(Of TextBox)(f, "TxtUbb_Set").Text = "2"
                    C(Of TextBox)(f, "TxtIbb_Set").Text = "40"
                    Click(f, "CmdSetUbb_Set")
-                   Assert.True(Reply(f, "设置进线电压量程电流变比成功"))
+                   Expect(f, "设置进线电压量程电流变比成功")
                    Click(f, "CmdReadUbb_Set")
-                   Assert.True(Reply(f, "读进线电压变比电流变比成功"))
+                   Expect(f, "读进线电压变比电流变比成功")
                    Assert.Equal("40", C(Of TextBox)(f, "TxtIbb_Set").Text)
                    C(Of ComboBox)(f, "CmbMC").SelectedIndex = 1
                    Click(f, "CmdSetMC")
-                   Assert.True(Reply(f, "设置脉冲参数成功"))
+                   Expect(f, "设置脉冲参数成功")
                    C(Of ComboBox)(f, "CmbMC").SelectedIndex = 0
                    Click(f, "CmdReadMC")
-                   Assert.True(Reply(f, "读脉冲参数配置成功"))
+                   Expect(f, "读脉冲参数配置成功")
                    Assert.Equal(1, C(Of ComboBox)(f, "CmbMC").SelectedIndex)
                    Click(f, "CmdReadZT")
-                   Assert.True(Reply(f, "读开关量模块通讯状态"))
+                   Expect(f, "读开关量模块通讯状态")
                    Assert.True(C(Of RadioButton)(f, "RadTX_1").Checked And C(Of RadioButton)(f, "RadTX_2").Checked)
                Finally
                    f.Close()
@@ -386,7 +387,7 @@ Public Class Frm84Tests
                    C(Of CheckBox)(f, "ChkAllI").Checked = True
                    C(Of TextBox)(f, "TxtOutI").Text = "7.5"
                    Click(f, "BtnSetI")
-                   Assert.True(Reply(f, "设置出线电流量程成功"))
+                   Expect(f, "设置出线电流量程成功")
                    Dim wl As New WorkLogic
                    Dim t = wl.GetDataTable("select * from 量程变比")
                    For Each r As DataRow In t.Rows
@@ -394,12 +395,12 @@ Public Class Frm84Tests
                    Next
                    wl.Edit(t)
                    Click(f, "BtnReadI")
-                   Assert.True(Reply(f, "读出线电流量程成功"))
+                   Expect(f, "读出线电流量程成功")
                    Assert.Equal("7.5", New WorkLogic().DataQuery("select * from 量程变比 where 路数=84").Rows(0)("电流量程").ToString)
                    Click(f, "Button2")
-                   Assert.True(Reply(f, "读出线电流变比成功"))
+                   Expect(f, "读出线电流变比成功")
                    Click(f, "Button4")
-                   Assert.True(Reply(f, "读取电流对应的电压成功"))
+                   Expect(f, "读取电流对应的电压成功")
                    Assert.Equal("1", New WorkLogic().DataQuery("select * from 量程变比 where 路数=84").Rows(0)("电压").ToString)
                Finally
                    f.Close()
@@ -413,12 +414,12 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS60", 2)
                Try
                    Click(f, "BntReadZero")
-                   Assert.True(Reply(f, "读电流零点屏蔽值成功"))
+                   Expect(f, "读电流零点屏蔽值成功")
                    C(Of CheckBox)(f, "ChkAllZero").Checked = True
                    C(Of TextBox)(f, "txtZero").Text = "0.05"
                    C(Of TextBox)(f, "txtZZero").Text = "0.1"
                    Click(f, "BntWriteZero")
-                   Assert.True(Reply(f, "设置电流零点屏蔽值成功"))
+                   Expect(f, "设置电流零点屏蔽值成功")
                    Assert.Equal("0.05", New WorkLogic().DataQuery("select * from 量程变比 where 路数=30").Rows(0)("屏蔽值").ToString)
                    C(Of TextBox)(f, "txtZZero").Text = ""
                    Click(f, "BntReadZero")
@@ -443,9 +444,9 @@ Public Class Frm84Tests
                    Dialogs(Sub() Click(f, "Button5"), answer("123"))
                    Assert.NotEqual("通讯状态: 正在进行电能清零...", Status(f, "TL2"))
                    Dialogs(Sub() Click(f, "Button5"), answer("password_placeholder"))
-                   Assert.True(Reply(f, "电能清零成功"))
+                   Expect(f, "电能清零成功")
                    Click(f, "BtnManual")
-                   Assert.True(Reply(f, "读电参数成功"))
+                   Expect(f, "读电参数成功")
                    Assert.Equal("0.0000", C(Of ListView)(f, "LvDN").Items(0).SubItems(2).Text)
                Finally
                    f.Close()
@@ -463,10 +464,10 @@ Public Class Frm84Tests
                    C(Of RadioButton)(f, "RadioButton4").Checked = True
                    C(Of TextBox)(f, "TxtHour").Text = "08"
                    Click(f, "BtnSetTime208")
-                   Assert.True(Reply(f, "设置时钟成功"))
+                   Expect(f, "设置时钟成功")
                    C(Of TextBox)(f, "TxtHour").Text = ""
                    Click(f, "BtnReadTime208")
-                   Assert.True(Reply(f, "读时钟数据成功"))
+                   Expect(f, "读时钟数据成功")
                    Assert.Equal("08", C(Of TextBox)(f, "TxtHour").Text)
                Finally
                    f.Close()
@@ -481,14 +482,14 @@ Public Class Frm84Tests
                Try
                    C(Of TextBox)(f, "TxtCount").Text = "2"
                    Click(f, "BtnReadCold1")
-                   Assert.True(Reply(f, "读冻结数据成功"))
+                   Expect(f, "读冻结数据成功")
                    Assert.Equal(86, C(Of ListView)(f, "ListView1").Items.Count)
                    C(Of ComboBox)(f, "CmbYear").Text = "25"
                    C(Of ComboBox)(f, "CmbMonth").Text = "6"
                    C(Of ComboBox)(f, "CmbDay").Text = "1"
                    C(Of ComboBox)(f, "CmbHour").Text = "12"
                    Click(f, "BtnReadCold2")
-                   Assert.True(Reply(f, "读冻结数据成功"))
+                   Expect(f, "读冻结数据成功")
                    Assert.StartsWith("25年06月01日12时", C(Of ListView)(f, "ListView1").Items(0).SubItems(2).Text)
                Finally
                    f.Close()
@@ -502,17 +503,17 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS84", 1)
                Try
                    Click(f, "BtnReadKG")
-                   Assert.True(Reply(f, "读状态值成功"))
+                   Expect(f, "读状态值成功")
                    Assert.True(C(Of CheckedListBox)(f, "CBDL").GetItemChecked(0))
                    Click(f, "BtnJDQ")
-                   Assert.True(Reply(f, "读继电器状态成功"))
+                   Expect(f, "读继电器状态成功")
                    Dim onPic = C(Of PictureBox)(f, "POutOn0")
                    Assert.True(onPic.Visible)
                    Dialogs(Sub() onPic.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(onPic, {EventArgs.Empty}),
                            Sub(m) DirectCast(m, Form).DialogResult = DialogResult.Yes)
-                   Assert.True(Reply(f, "设置继电器输出状态成功"))
+                   Expect(f, "设置继电器输出状态成功")
                    Click(f, "BtnJDQ")
-                   Assert.True(Reply(f, "读继电器状态成功"))
+                   Expect(f, "读继电器状态成功")
                    Assert.True(C(Of PictureBox)(f, "POutOff0").Visible)
                Finally
                    f.Close()
@@ -526,7 +527,7 @@ Public Class Frm84Tests
                Dim f = Form("MODBUS84", 1)
                Try
                    Click(f, "BtnReadKG")
-                   Assert.True(Reply(f, "读状态值成功"))
+                   Expect(f, "读状态值成功")
                    Dim link = C(Of LinkLabel)(f, "LinkLabel1")
                    link.GetType().GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
                    Dim log = ProductTesting.My.MyProject.Forms.FrmMsg
@@ -540,3 +541,4 @@ Public Class Frm84Tests
            End Sub)
     End Sub
 End Class
+
