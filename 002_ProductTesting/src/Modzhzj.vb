@@ -986,7 +986,7 @@ Public Class Modzhzj
                     Case "0090"
                         TmpValue.DataType = CommandType.SetSave
                     Case "0093"
-                        TmpValue.DataType = CommandType.SetSave
+                        TmpValue.DataType = CommandType.SetTime
                     Case "00A0"
                         TmpValue.DataType = CommandType.SetAlarm
                 End Select
