@@ -35,9 +35,9 @@ Public Class FrmCode
         dt.Rows.Add(dr)
 
         Logic.Add(dt)
+        Dim s1 As String = "添加厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
         bindGrid()
         MsgBox("添加厂家代码成功!", vbInformation, "提示")
-        Dim s1 As String = "添加厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
         LocalData.WriteLog("", s1, "")
     End Sub
     Private Sub bindGrid()
@@ -79,9 +79,9 @@ Public Class FrmCode
             dt.Rows(0)("厂家名称") = TxtName.Text.Trim
             dt.Rows(0)("厂家代码") = TxtCode.Text.Trim
             Logic.Edit(dt)
+            Dim s1 As String = "修改厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
             bindGrid()
             MsgBox("修改成功", vbInformation, "提示")
-            Dim s1 As String = "修改厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
             LocalData.WriteLog("", s1, "")
         End If
     End Sub
@@ -108,9 +108,9 @@ Public Class FrmCode
             ' receives the pending deletion.
             dt.Rows(0).Delete()
             Logic.Delete(dt)
+            Dim s1 As String = "删除厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
             bindGrid()
             MsgBox("删除成功", vbInformation, "提示")
-            Dim s1 As String = "删除厂商代码,厂家：" & TxtName.Text.Trim & "代码：" & TxtCode.Text.Trim & "'"
             LocalData.WriteLog("", s1, "")
         End If
     End Sub

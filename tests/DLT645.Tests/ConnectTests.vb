@@ -10,8 +10,7 @@ Public Class ConnectTests
     ''' <summary>添加 pads to 12 digits and refuses a non-numeric address; 修改 finds the padded row; 删除 removes it.</summary>
     <Fact>
     Public Sub MeterListAddEditDelete()
-        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
-        f.Show()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
         f.TxtAddr.Text = "12a"
         Dim Said = Answering(Sub() f.BtnAdd.PerformClick())
         Assert.Equal({"地址不为数值，请重新输入!"}, Said)
@@ -32,8 +31,7 @@ Public Class ConnectTests
     ''' <summary>搜索 sweeps baud and parity until the one meter answers its address (2400 e,8,1).</summary>
     <Fact>
     Public Sub SearchReadsTheMetersAddress()
-        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
-        f.Show()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
         f.CmdReadAddr.PerformClick()
         Assert.Equal("读地址成功", f.LabGb.Text)
         Assert.Equal(MeterLine.Meter, f.TxtAddr.Text)
@@ -45,8 +43,7 @@ Public Class ConnectTests
     ''' <summary>连接测试 marks the meter on the line reachable and an address nobody answers not.</summary>
     <Fact>
     Public Sub ConnectionTestMarksEachMeter()
-        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
-        f.Show()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
         f.TxtAddr.Text = "999"
         f.BtnAdd.PerformClick()
         f.BtnOK.PerformClick()

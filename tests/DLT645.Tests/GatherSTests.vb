@@ -23,8 +23,7 @@ Public Class GatherSTests
     <Fact>
     Public Sub ReadsEnergyAndVoltage()
         Connect()
-        Dim f As FrmGatherS = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS
-        f.Show()
+        Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
         Pick(f, "00010")    ' (当前)正向有功总电能
         Pick(f, "20006")    ' 电压数据块
         Assert.Equal({"检测完成"}, ReadAll(f))
@@ -52,8 +51,7 @@ Public Class GatherSTests
         Logic.Add(Order)
         Try
             Connect()
-            Dim f As FrmGatherS = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS
-            f.Show()
+            Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
             Pick(f, "29999")
             Pick(f, "20003")    ' A相电压
             Assert.Equal({"检测完成"}, ReadAll(f))

@@ -26,8 +26,7 @@ Public Class GatherTests
     <Fact>
     Public Sub ParameterWrittenThenReadBack()
         Connect()
-        Dim f As FrmGather = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGather
-        f.Show()
+        Dim f As FrmGather = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGather)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Find("40005", True)(0)    ' 最大需量周期
         f.BtnAdd.PerformClick()
         EditCell(f, "04000103")

@@ -55,6 +55,14 @@ End Class
 ''' <summary>Running the program's forms as a user would.</summary>
 Friend Module UI
     ''' <summary>Lets the forms' timers and replies run until done() holds (or the time is up).</summary>
+    ''' <summary>Shows the form and lets it settle before a test clicks on it.</summary>
+    Function Shown(Of T As Form)(ByVal f As T) As T
+        f.Show()
+        Pump(Function() f.Visible And f.IsHandleCreated, 5)
+        Pump(Function() False, 0.2)
+        Return f
+    End Function
+
     Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
         Dim Deadline As DateTime = Now.AddSeconds(seconds)
         Do Until done()
@@ -98,9 +106,7 @@ Friend Module UI
 
     ''' <summary>FrmMain as My.Application starts it, then 2007 in FrmDLTSelect, 确认 in FrmConnect.</summary>
     Sub Connect()
-        Dim f As FrmConnect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect
-        f.Show()
-        Pump(Function() f.Visible, 5)
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
         f.CmbBtl.Text = "2400"
         f.CmbGS.SelectedIndex = 2
         f.BtnCancel.PerformClick()

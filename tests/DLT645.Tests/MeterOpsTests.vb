@@ -23,8 +23,7 @@ Public Class MeterOpsTests
     <Fact>
     Public Sub BroadcastTimeSetsTheMetersClock()
         Connect()
-        Dim f As FrmTime = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmTime
-        f.Show()
+        Dim f As FrmTime = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmTime)
         f.ChkPC.Checked = False
         f.DtpDate.Value = New Date(2030, 1, 2)
         f.DtpTime.Value = New Date(2030, 1, 2, 3, 4, 5)
@@ -42,8 +41,7 @@ Public Class MeterOpsTests
     <Fact>
     Public Sub FreezeAndDemandClearAreAcknowledged()
         Connect()
-        Dim f As FrmFM = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmFM
-        f.Show()
+        Dim f As FrmFM = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmFM)
         f.ChkNow.Checked = True
         f.BtnDJ.PerformClick()
         Assert.Equal("冻结成功", f.LblInf.Text)
@@ -62,8 +60,7 @@ Public Class MeterOpsTests
     <Fact>
     Public Sub LoadRecordsAreReadAndListed()
         Connect()
-        Dim f As FrmLoadData = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmLoadData
-        f.Show()
+        Dim f As FrmLoadData = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmLoadData)
         f.CmbType.SelectedIndex = 0
         f.DtpStart.Value = Now.Date.AddDays(-1)
         f.NudCount.Value = 3

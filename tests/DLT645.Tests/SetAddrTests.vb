@@ -5,8 +5,7 @@ Imports DLT645规约电能表抄表模拟软件
 Public Class SetAddrTests
     Private Shared Function Open() As FrmSetAddr
         Connect()
-        Dim f As FrmSetAddr = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmSetAddr
-        f.Show()
+        Dim f As FrmSetAddr = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmSetAddr)
         Return f
     End Function
 

@@ -15,8 +15,7 @@ Public Class SetKeyTests
     <Fact>
     Public Sub PasswordSetOnlyWithTheOldOne()
         Connect()
-        Dim f As FrmSetKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmSetKey
-        f.Show()
+        Dim f As FrmSetKey = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmSetKey)
         Assert.Equal("等级2设置失败", SetLevel2(f, "111111", "123456"))
         Assert.Equal("等级2设置成功", SetLevel2(f, "000000", "123456"))
         Assert.Equal("等级2设置成功", SetLevel2(f, "123456", "000000"))

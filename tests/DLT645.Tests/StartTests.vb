@@ -5,8 +5,7 @@ Public Class StartTests
     ''' <summary>FrmMain opens the protocol choice; 2007 then opens FrmConnect with the database's meters.</summary>
     <Fact>
     Public Sub MainOpensProtocolChoiceThenTheMeterList()
-        Dim Main As FrmMain = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmMain
-        Main.Show()
+        Dim Main As FrmMain = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmMain)
         Dim Choice As FrmDLTSelect = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmDLTSelect
         Assert.True(Pump(Function() Choice.Visible, 5))
         Assert.Equal("DL/T 645-2007", Choice.CmbXYSelect.Text)
