@@ -289,10 +289,12 @@ Partial Public Class FrmGather
                         For Each dr As DataRow In DTFromXML.Rows
                             Dim drnew As DataRow = RealOrderTable.NewRow
                             ' Columns are copied by position, so the XML must have RealOrder's
-                            ' column order. Columns 0 and 1 keep the new row's defaults.
+                            ' column order. Columns 0 and 1 keep the new row's defaults; 地址 and 检测次数
+                            ' are the selected meter's and 0, as 增加>> sets them.
                             For colindex = 2 To 21
                                 drnew(colindex) = dr(colindex)
                             Next
+                            drnew("地址") = CmbAddr.Text : drnew("检测次数") = 0
                             '设置选中行背景色
                             Call ChangNodeBlackColor(dr("深度"), True)
                             RealOrderTable.Rows.Add(drnew)

@@ -1428,6 +1428,7 @@ Public Class FrmGatherS
                             For j As Integer = 2 To 21
                                 TmpRow1(j) = TmpRow(j)
                             Next
+                            TmpRow1("地址") = CmbAddr.Text : TmpRow1("检测次数") = 0
                             ChangNodeBlackColor(TmpRow("深度"), True)
                             RealOrderTable.Rows.Add(TmpRow1)
                             OrderID(AAA) = TmpRow("命令序号")

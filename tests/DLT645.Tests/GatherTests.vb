@@ -45,6 +45,11 @@ Public Class GatherTests
         Assert.Equal("设置成功!", Row(f, "04000103")("操作结果"))
         Assert.Equal({"检测完成"}, Run(f, Sub() f.BtnReadData.PerformClick()))
         Assert.Equal("30", Row(f, "04000103")("数据值"))
+        Microsoft.Office.Interop.Excel.Application.LastSavedFile = Nothing
+        f.BtnOdata.PerformClick()
+        Dim Sheet = MiniExcelLibs.MiniExcel.Query(Microsoft.Office.Interop.Excel.Application.LastSavedFile).Cast(Of IDictionary(Of String, Object)).ToList()
+        Assert.Equal("数据项名称", Sheet(0)("B"))
+        Assert.Equal({"最大需量周期", "30"}, {Sheet(1)("B"), Sheet(1)("D")})
         f.Close()
     End Sub
 End Class
