@@ -2,10 +2,7 @@
 ' Each line goes when its form's own files come into the build.
 Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
-Public Class Frm84 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
-Public Class FrmZhzj : Inherits Form : End Class
-Public Class FrmM48A : Inherits Form : End Class
 Public Class FrmEDAZL : Inherits Form : End Class
 Public Class Frm9011D : Inherits Form : End Class
 Public Class Frm9015 : Inherits Form : End Class
@@ -18,7 +15,6 @@ Public Class FrmEX8015 : Inherits Form : End Class
 Public Class FrmEX8017 : Inherits Form : End Class
 Public Class FrmEX833 : Inherits Form : End Class
 Public Class FrmEX833I4G : Inherits Form : End Class
-Public Class FrmJMPD : Inherits Form : End Class
 Public Class FrmTest : Inherits Form : End Class
 Public Class FrmDTSD2063000 : Inherits Form : End Class
 Public Class FrmLCDGDTSDZIGBEE : Inherits Form : End Class
