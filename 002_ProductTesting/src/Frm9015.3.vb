@@ -63,6 +63,11 @@ Partial Public Class Frm9015
         End If
     End Function
 
+    '刷新列表(mChangeText)
+    Private Sub CloseOpenCom(ByVal lv As ListView, ByVal Hsh As Dictionary(Of String, String))
+        AddDCS(lv, Hsh)
+    End Sub
+
     ''' <summary>
     ''' Rebuilds LV from scratch: one row per comma-separated name in ColStr, trimmed into the
     ''' second column, followed by one blank row. BeginUpdate holds off redrawing until all rows are

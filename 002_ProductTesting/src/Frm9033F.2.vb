@@ -76,7 +76,7 @@ Partial Public Class Frm9033F
         Strsql = "select * from 存储设置 "
         ' Only the first row of the storage settings is read. A null type means minute storage and
         ' a null interval means 5. Any other type text leaves both radio buttons as they were.
-        tmptab = DataQuery(Strsql)
+        tmptab = Logic.DataQuery(Strsql)
         If tmptab.Rows.Count > 0 Then
             If IsDBNull(tmptab.Rows(0).Item("存储类型")) = True Then
                 RbtnHour.Checked = False
