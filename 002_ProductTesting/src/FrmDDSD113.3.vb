@@ -2,7 +2,7 @@ Imports System.Threading
 Partial Public Class FrmDDSD113
     Inherits Form
 
-    Private Sub ButnStop_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButnStop_Click(sender As System.Object, e As System.EventArgs) Handles ButnStop.Click
         ServerStarted = False
         Select Case CmbCommModel.Text
             Case "串口"
@@ -33,13 +33,13 @@ Partial Public Class FrmDDSD113
             GSave.Visible = True
             Try
                 Dim StrSql As String
-                ' Other models get only the four common columns. DDSD11380 gets 17: the four
-                ' common ones, seven electrical values and six energy totals.
+                ' Other models get only the four common columns. DDSD11380 gets 12: the four
+                ' common ones, five electrical values and three energy totals, named as the driver names them.
                 StrSql = "通讯类型,通讯方式,地址,采集时间,"
                 Select Case LocalData.EquipData.ModName.Trim
                     Case "DDSD11380"
-                        StrSql = "通讯类型,通讯方式,地址,采集时间,电压,电流,有功功率,无功功率,视在功率,功率因数,频率,"
-                        StrSql = StrSql & "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,总有功电能,总无功电能"
+                        StrSql = "通讯类型,通讯方式,地址,采集时间,相电压,相电流,有功功率,功率因数,频率,"
+                        StrSql = StrSql & "组合有功电能,正向有功电能,反向有功电能"
 
                 End Select
                 LocalData.CreateTestSaveTable(StrSql)
@@ -66,7 +66,7 @@ Partial Public Class FrmDDSD113
         End If
     End Sub
 
-    Private Sub TimerSave_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimerSave_Tick(sender As System.Object, e As System.EventArgs) Handles TimerSave.Tick
         Try
             Dim IsSave As Boolean = False
             If ChkSave.Checked Then
@@ -94,11 +94,11 @@ Partial Public Class FrmDDSD113
         End Try
     End Sub
 
-    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         TL3.Text = "当前时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss")
     End Sub
 
-    Private Sub TimSearchData_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimSearchData_Tick(sender As System.Object, e As System.EventArgs) Handles TimSearchData.Tick
         Dim SendBuf As Byte() = Nothing
         Try
             LblSearchAddr.Text = SearchAddr
@@ -214,13 +214,13 @@ Partial Public Class FrmDDSD113
                     ReDim LocalData.ModIbb(icount - 1)
                     CmbDtAddr.Items.Clear()
                     For i As Integer = 0 To icount - 1
-                        ' Sub-item 1 holds the address and 3 to 6 hold U0, I0, Ubb and Ibb;
-                        ' sub-item 2 is not read.
+                        ' Sub-item 1 holds the address (2 and 3 model and version); the meter has
+                        ' no U0/I0/Ubb/Ibb columns, so they come from the boxes as in single mode.
                         LocalData.ModAddr(i) = LVAddr.Items(i).SubItems(1).Text.Trim
-                        LocalData.ModU0(i) = LVAddr.Items(i).SubItems(3).Text.Trim
-                        LocalData.ModI0(i) = LVAddr.Items(i).SubItems(4).Text.Trim
-                        LocalData.Modubb(i) = LVAddr.Items(i).SubItems(5).Text.Trim
-                        LocalData.ModIbb(i) = LVAddr.Items(i).SubItems(6).Text.Trim
+                        LocalData.ModU0(i) = TxtU0.Text
+                        LocalData.ModI0(i) = TxtI0.Text
+                        LocalData.Modubb(i) = TxtUbb.Text
+                        LocalData.ModIbb(i) = TxtIbb.Text
                         CmbDtAddr.Items.Add(LVAddr.Items(i).SubItems(1).Text.Trim)
                     Next
                     If CmbDtAddr.Items.Count > 0 Then
@@ -299,7 +299,7 @@ Partial Public Class FrmDDSD113
         End Try
     End Sub
 
-    Private Sub TimReadData_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimReadData_Tick(sender As System.Object, e As System.EventArgs) Handles TimReadData.Tick
         Dim SendBuf As Byte()
         ' Every failure in a tick is swallowed by the empty Catch, and the timer retries on its
         ' next tick.
@@ -356,6 +356,8 @@ Partial Public Class FrmDDSD113
                     End Select
                     LocalData.Delay(mWaitValue + 1000)
             End Select
+            '轮询下一台
+            If CheckXunHuan.Checked Then LoopModNum = LoopModNum + 1
         Catch ex As Exception
         End Try
     End Sub
@@ -482,7 +484,7 @@ Partial Public Class FrmDDSD113
         End Select
 
     End Sub
-    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Timer2.Tick
         ' Keeps the last two digits of the year.
         TxtYear.Text = Strings.Right(Now.Year.ToString.Trim, 2)
         ' Pads to two digits: "00" & "7" is "007", and the right two characters are "07".
@@ -491,7 +493,7 @@ Partial Public Class FrmDDSD113
         TxtHour.Text = Strings.Right("00" & Now.Hour.ToString.Trim, 2)
         TxtMinute.Text = Strings.Right("00" & Now.Minute.ToString.Trim, 2)
         TxtSecond.Text = Strings.Right("00" & Now.Second.ToString.Trim, 2)
-        TxtWeek.Text = Strings.Right("00" & Now.DayOfWeek.ToString.Trim, 2)
+        TxtWeek.Text = Strings.Right("00" & CInt(Now.DayOfWeek).ToString.Trim, 2)
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Partial Public Class FrmDDSD113
     ''' Reads the address and then the baud rate, one frame each, waiting after each frame so the
     ''' two replies do not overlap.
     ''' </summary>
-    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadPara.Click
         Try
             ' Only the DDSD11380 model is handled. Any other ModName falls through and sends
             ' nothing, with no message.
@@ -88,6 +88,7 @@ Partial Public Class FrmDDSD113
             Select Case LocalData.EquipData.ModName.Trim
                 Case "DDSD11380"
                     Dim device As New DDSD11380
+                    LocalData.CommandName = "读时钟"
                     Dim Arr() As Byte = device.ReadTime(Val(CmbDtAddr.Text))
                     LocalData.AddArr(Arr, True)
                     Select Case CmbCommModel.Text
@@ -232,7 +233,7 @@ Partial Public Class FrmDDSD113
     ''' Writes a new device address. The frame goes to the current address taken from CmbDtAddr, not
     ''' to the new one.
     ''' </summary>
-    Private Sub BtnSet0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet0.Click
         Try
             ' Empty or non-numeric text gives Val 0, so the lower bound rejects it along with real
             ' zeros.
@@ -279,7 +280,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Writes a new baud rate. After it is accepted, replies may come at the new rate.
     ''' </summary>
-    Private Sub BtnSet1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet1.Click
         Try
             Select Case LocalData.EquipData.ModName.Trim
                 Case "DDSD11380"
@@ -322,7 +323,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Sets only the year, through SetTime06 with selector 8.
     ''' </summary>
-    Private Sub BtnSet8_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSet8_Click(sender As Object, e As EventArgs) Handles BtnSet8.Click
         Try
             ' Here the range test runs first, but non-numeric text gives Val 0 and passes it, so
             ' IsNumeric below still catches that text.
@@ -374,7 +375,7 @@ Partial Public Class FrmDDSD113
     ''' Uses the same SetTime06 call with selector 7, after checking that the month is numeric and
     ''' within 1-12.
     ''' </summary>
-    Private Sub BtnSet7_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSet7_Click(sender As Object, e As EventArgs) Handles BtnSet7.Click
         Try
             If Not IsNumeric(TxtMonth.Text) Then
                 MsgBox("月份设定值必须为数字", MsgBoxStyle.OkOnly, "警告")

@@ -15,7 +15,7 @@ Partial Public Class FrmDDSD113
     ''' Sets the day of the meter clock after checking the day against the month's length. Any
     ''' failed check exits before anything is sent.
     ''' </summary>
-    Private Sub BtnSet6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet6.Click
         Try
             '判断日期设定值是否正确 
             Dim prder As Boolean
@@ -108,7 +108,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Sets the weekday of the meter clock, using the same send-and-wait steps as the day setter.
     ''' </summary>
-    Private Sub BtnSet5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet5.Click
         Try
             ' The IsNumeric test must come first, because Val reads text such as "abc" as 0, which
             ' would pass the range check.
@@ -150,7 +150,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Sets the hour of the meter clock.
     ''' </summary>
-    Private Sub BtnSet4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet4.Click
         Try
             If Not IsNumeric(TxtHour.Text) Then MsgBox("小时设定值必须为数字", vbOKOnly, "警告") : Exit Sub
             ' Hours run from 0 to 23. Non-numeric text has already been rejected above.
@@ -190,7 +190,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Sets the minute of the meter clock.
     ''' </summary>
-    Private Sub BtnSet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet3.Click
         Try
             If Not IsNumeric(TxtMinute.Text) Then MsgBox("分钟设定值必须为数字", vbOKOnly, "警告") : Exit Sub
             ' Minutes run from 0 to 59. Non-numeric text has already been rejected above.
@@ -230,7 +230,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Sets the second of the meter clock.
     ''' </summary>
-    Private Sub BtnSet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet2.Click
         Try
             If Not IsNumeric(TxtSecond.Text) Then MsgBox("秒设定值必须为数字", vbOKOnly, "警告") : Exit Sub
             ' Seconds run from 0 to 59. Non-numeric text has already been rejected above.
@@ -306,7 +306,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Clears stored energy with the frame built by ClearElec06.
     ''' </summary>
-    Private Sub BtnClear06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnClear06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClear06.Click
         Try
             Select Case EquipData.ModName.Trim
                 Case "DDSD11380"
@@ -341,7 +341,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Clears stored energy with the frame built by ClearElec.
     ''' </summary>
-    Private Sub BtnClear10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnClear10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClear10.Click
         Try
             Select Case EquipData.ModName.Trim
                 Case "DDSD11380"
@@ -376,7 +376,7 @@ Partial Public Class FrmDDSD113
     ''' <summary>
     ''' Unlocks or locks the settings panel.
     ''' </summary>
-    Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPWD.Click
         ' The entry is trimmed and upper-cased before the comparison, so case does not matter. Any
         ' other entry disables Panel1 again.
         If UCase(TxtPWD.Text.Trim) = "SDLC9033" Then Panel1.Enabled = True Else Panel1.Enabled = False

@@ -128,7 +128,7 @@ Partial Public Class FrmDDSD113
         Call ButnStartServe_Click(sender, e)
 
         mShowMsgStr = New ShowMsgStr(AddressOf ShowMsg)
-        mChangeText = New ChangeText(AddressOf ChangeText)
+        mChangeText = New ChangeText(AddressOf ChangeControlValue)
 
         RealDataQueue = New Queue
         ManualReset = New Threading.ManualResetEvent(False)
@@ -195,20 +195,20 @@ Partial Public Class FrmDDSD113
         Call InitListViewDCS(LVDCS)
         Call InitListViewDCS(LvDN)
         Dim DcsStr As String
-        DcsStr = "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,总有功电能,总无功电能"
+        DcsStr = "组合有功电能,正向有功电能,反向有功电能"
         Call AddDCS(LvDN, DcsStr)
         Select Case LocalData.EquipData.ModName.Trim
             Case "DDSD11380"
                 Dim FieldStr As String = ""
 
                 FieldStr = ""
-                FieldStr = "通讯类型,通讯方式,地址,采集时间,电压,电流,有功功率,无功功率,视在功率,功率因数,频率,"
-                FieldStr = FieldStr + "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,总有功电能,总无功电能"
+                FieldStr = "通讯类型,通讯方式,地址,采集时间,相电压,相电流,有功功率,功率因数,频率,"
+                FieldStr = FieldStr + "组合有功电能,正向有功电能,反向有功电能"
 
                 Call LocalData.CreateTestRealTable(FieldStr)
 
                 Call InitSearchListView(False)
-                DcsStr = "电压,电流,有功功率,无功功率,视在功率,功率因数,频率"
+                DcsStr = "相电压,相电流,有功功率,功率因数,频率"
                 Call AddDCS(LVDCS, DcsStr)
 
         End Select
@@ -274,6 +274,7 @@ Partial Public Class FrmDDSD113
                     Dim I As New DDSD11380
                     Dim mValue As New DDSD11380.ModuleValue
 
+                    LocalData.CommandName = Choose(LoopI + 1, "读秒", "读分", "读时", "读周", "读日", "读月", "读年")
                     Data = I.ReadTimeSingle(Val(CmbDtAddr.Text), LoopI)
             End Select
             LocalData.AddArr(Data, True)
@@ -350,7 +351,7 @@ Partial Public Class FrmDDSD113
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         ' Decode errors are swallowed so that one bad frame cannot end the worker loop.
         Try
-            Call LocalData.AddArr(data, True)
+            Call LocalData.AddArr(data, False)
             Dim ChNum As Double = 1
             Select Case LocalData.EquipData.ModName.Trim
                 Case "DDSD11380"
