@@ -389,7 +389,7 @@ Partial Public Class Frm9011D
                 Me.TxtIbb.Text = ""
                 ED2913AT1 = New IXTETOR9133AT1
                 myData = ED2913AT1.SingleSearch(0)
-            Case "IXTETOR9133ADP"
+            Case "IXTETOR9133DP"
                 ED2913ADP = New IXTETOR9133ADP
                 myData = ED2913ADP.SingleSearch(0)
         End Select
@@ -523,8 +523,6 @@ Partial Public Class Frm9011D
         Dim SelectedCount As Integer = -1
         SelectedCount = Me.LVAddr.SelectedItems.Count
         Try
-            ' A row with fewer than 8 columns throws partway through, leaving the fields partly
-            ' updated.
             For i As Integer = 0 To SelectedCount - 1
                 Dim Item As ListViewItem = Me.LVAddr.SelectedItems(i)
                 Me.TxtAddr.Text = Item.SubItems(1).Text.Trim
@@ -532,8 +530,8 @@ Partial Public Class Frm9011D
                 Me.TxtI0.Text = Item.SubItems(4).Text.Trim
                 Me.TxtUbb.Text = Item.SubItems(5).Text.Trim
                 Me.TxtIbb.Text = Item.SubItems(6).Text.Trim
-                Me.LabelBBH.Text = Item.SubItems(2).Text.Trim
-                Me.LabelModeName.Text = Item.SubItems(7).Text.Trim
+                Me.LabelModeName.Text = Item.SubItems(2).Text.Trim
+                If Item.SubItems.Count > 7 Then Me.LabelBBH.Text = Item.SubItems(7).Text.Trim
             Next
         Catch ex As Exception
 

@@ -103,7 +103,7 @@ Partial Public Class Frm9011D
     ''' Sends the parameter values for 4 mA (AMin) and 20 mA (AMax). Only IXTETOR9033D gets range and
     ''' order checks before the command is built.
     ''' </summary>
-    Private Sub BtnSetMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetMode.Click
 
         Try
             Dim cmd() As Byte
@@ -225,7 +225,7 @@ Partial Public Class Frm9011D
     ''' Reads back the 4 mA / 20 mA parameter values. Both boxes are cleared first, so a failed read
     ''' leaves them empty.
     ''' </summary>
-    Private Sub BtnReadMODE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadMODE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadMODE.Click
         Try
             '清空输出框
             TxtAMAX.Text = ""
@@ -298,7 +298,7 @@ Partial Public Class Frm9011D
     ''' Reads the alarm upper and lower limits. The command is always built with IXTETOR9033D, whatever
     ''' module name is selected.
     ''' </summary>
-    Private Sub BtnReadSX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadSX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadSX1.Click
         Try
             Dim IXTETOR9033D As New IXTETOR9033D
             Dim cmd As Byte()

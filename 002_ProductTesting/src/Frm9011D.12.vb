@@ -16,7 +16,7 @@ Partial Public Class Frm9011D
     ''' Only IXTETOR9133A and IXTETOR9133AT1 are handled here; any other model sends nothing. Val returns 0
     ''' for non-numeric address text.
     ''' </summary>
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Try
             Dim ModName As String = LocalData.EquipData.ModName.Trim
             Dim CMD() As Byte
@@ -48,7 +48,7 @@ Partial Public Class Frm9011D
         End Try
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         ' Halts any running address search before each listed address is polled in turn.
         BtnStopSearch_Click(sender, e)
         For i = 0 To LVAddr.Items.Count - 1
@@ -57,7 +57,7 @@ Partial Public Class Frm9011D
                 Dim ModName As String = LocalData.EquipData.ModName.Trim
                 Dim CMD() As Byte
                 Select Case ModName
-                    Case "IXTETOR9133ADP"
+                    Case "IXTETOR9133DP"
                         Dim mIxtetor = New IXTETOR9133ADP
                         ' Column 1 of each list row holds the device address.
                         CMD = mIxtetor.ReadBB(Val(SelLItem.SubItems(1).Text))
@@ -94,10 +94,10 @@ Partial Public Class Frm9011D
             End Try
         Next
     End Sub
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ReadBB()
     End Sub
-    Private Sub ChkFW_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkFW_CheckedChanged(sender As Object, e As EventArgs) Handles ChkFW.CheckedChanged
         If Me.ChkFW.Checked Then
             ' When checked, the field is forced to 0 and locked.
             Me.TxtFWYS.Text = 0
@@ -107,7 +107,7 @@ Partial Public Class Frm9011D
         End If
     End Sub
 
-    Private Sub CmbJDQ_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbJDQ_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbJDQ.SelectedIndexChanged
     End Sub
     Private Sub CmbAOO_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbAOO.SelectedIndexChanged
         Dim ModName As String = LocalData.EquipData.ModName.Trim

@@ -451,7 +451,7 @@ Partial Public Class Frm9011D
             ' This model adds no CmbAOO items, so the list keeps only the clear from the top. It
             ' also adds no relay outputs, no alarm items here, and no harmonic or phase-angle
             ' lists. Its table has no K值 or 谐波分量 columns.
-            Case "IXTETOR9133ADP"
+            Case "IXTETOR9133DP"
                 Me.Button5.Visible = True  '电能走字读
                 Me.Button6.Visible = True '暂停刷新
                 ' Only TabPage5 and TabPage10 stay on TabControl3 for this model. All its other

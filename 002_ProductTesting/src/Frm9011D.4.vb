@@ -63,7 +63,7 @@ Partial Public Class Frm9011D
             ElseIf LocalData.EquipData.ModName.Trim = "IXTETOR9133AT1" Then
                 Dim mIXTETOR9133AT1 As New IXTETOR9133AT1()
                 sendbytes = mIXTETOR9133AT1.ClearElec(Val(CmbDtAddr.Text), TmpID)
-            ElseIf LocalData.EquipData.ModName.Trim = "IXTETOR9133ADP" Then
+            ElseIf LocalData.EquipData.ModName.Trim = "IXTETOR9133DP" Then
                 Dim mIXTETOR9133ADP As New IXTETOR9133ADP()
                 sendbytes = mIXTETOR9133ADP.ClearElec(Val(CmbDtAddr.Text), TmpID)
             End If
@@ -110,7 +110,7 @@ Partial Public Class Frm9011D
         LVAddr.Columns.Add("电压变比", 100, HorizontalAlignment.Center)
         LVAddr.Columns.Add("电流变比", 100, HorizontalAlignment.Center)
         If IsBBH Then LVAddr.Columns.Add("版本号", 100, HorizontalAlignment.Center)
-        If LocalData.EquipData.ModName.Trim = "IXTETOR9133ADP" Then LVAddr.Columns.Add("设备名称", 150, HorizontalAlignment.Center)
+        If LocalData.EquipData.ModName.Trim = "IXTETOR9133DP" Then LVAddr.Columns.Add("设备名称", 150, HorizontalAlignment.Center)
     End Sub
 
     ''初始化报警列表
@@ -151,7 +151,7 @@ Partial Public Class Frm9011D
 
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
-            LocalData.AddArr(data, True) '显示数据
+            LocalData.AddArr(data, False) '显示数据
             Dim modIBBit As Double = 1
             ' A frame from an unlisted model is shown but not parsed.
             Select Case LocalData.EquipData.ModName.Trim
@@ -163,7 +163,7 @@ Partial Public Class Frm9011D
                     DataDeal9133A(data)
                 Case "IXTETOR9133AT1"
                     DataDeal9133AT1(data)
-                Case "IXTETOR9133ADP"
+                Case "IXTETOR9133DP"
                     DataDeal9133ADP(data)
             End Select
         Catch ex As Exception

@@ -50,15 +50,15 @@ Partial Public Class Frm9011D
                     LVAddr.BeginUpdate()
                     Dim lvi As ListViewItem
                     ' The first column is left blank. The sub items must follow the LVAddr column
-                    ' order: address, model, U0, Ubb, I0, Ibb.
+                    ' order: address, model, U0, I0, Ubb, Ibb.
                     lvi = New ListViewItem("")
                     LVAddr.Items.Add(lvi)
                     lvi.SubItems.Add(mModuleValue.Addr)
 
                     lvi.SubItems.Add("IXTETOR9011D")
                     lvi.SubItems.Add(mModuleValue.U0)       '额定电压
-                    lvi.SubItems.Add(mModuleValue.Ubb)      '额定电压
                     lvi.SubItems.Add(mModuleValue.I0)       '额定电流
+                    lvi.SubItems.Add(mModuleValue.Ubb)      '额定电压
                     lvi.SubItems.Add(mModuleValue.Ibb)      '额定电流
                     LVAddr.EndUpdate()
                 End If
@@ -109,10 +109,8 @@ Partial Public Class Frm9011D
                 TL2.Text = "清除报警记录成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.ReadYaoXinIN Then
                 For i = 0 To 1
-                    ' The off panels are looked up in GKGIN and the on panels in GKGOut. A name
-                    ' that is not found gives Nothing, and setting Visible then throws.
-                    Dim T3 As Panel = GKGIN.Controls.Item("PINOff" & i.ToString.Trim())
-                    Dim T4 As Panel = GKGOut.Controls.Item("PINOn" & i.ToString.Trim())
+                    Dim T3 As PictureBox = GKGIN.Controls.Item("PINOff" & i.ToString.Trim())
+                    Dim T4 As PictureBox = GKGIN.Controls.Item("PINOn" & i.ToString.Trim())
                     ' A state below 1 shows the off panel and a state above 0 shows the on panel.
                     ' The first test wins.
                     If mModuleValue.ArrSwitchState(i) < 1 Then
@@ -126,8 +124,8 @@ Partial Public Class Frm9011D
                 TL2.Text = "读开关量输入成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.ReadYaoXinout Then
                 For i = 0 To 1
-                    Dim T3 As Panel = GKGIN.Controls.Item("POutOff" & i.ToString.Trim())
-                    Dim T4 As Panel = GKGOut.Controls.Item("POutOn" & i.ToString.Trim())
+                    Dim T3 As PictureBox = GKGOut.Controls.Item("POutOff" & i.ToString.Trim())
+                    Dim T4 As PictureBox = GKGOut.Controls.Item("POutOn" & i.ToString.Trim())
                     ' The outputs follow the same rule as the inputs, using the POutOff and POutOn
                     ' panels.
                     If mModuleValue.ArrSwitchState(i) < 1 Then
@@ -156,8 +154,8 @@ Partial Public Class Frm9011D
                     LblDCSdw.Visible = False
                     SetYT()
                 Else
-                    Pdcs.Visible = False
-                    PYT.Visible = True
+                    Pdcs.Visible = True
+                    PYT.Visible = False
                     Label23.Visible = True
                     LblDCSMAX.Visible = True
                     LblDCSdw.Visible = True
@@ -177,14 +175,13 @@ Partial Public Class Frm9011D
                             LblDWMin.Text = "A"
                         Case 3, 4, 5, 8, 9, 10  '三相有功
                             ' Power modes multiply all four ratings. For example, U0 100, Ubb 10,
-                            ' I0 5 and Ibb 20 give 100000. Mode 3 shows kW, modes 4 and 8 show
-                            ' kvar, mode 5 shows kVA, and modes 9 and 10 keep whatever unit text
-                            ' is already shown.
+                            ' I0 5 and Ibb 20 give 100000. Modes 3, 8 and 9 (active) show kW, modes
+                            ' 4 and 10 (reactive) show kvar, and mode 5 shows kVA.
                             DcsMaxV = ModU0(tInt) * Modubb(tInt) * ModI0(tInt) * ModIbb(tInt)
-                            If TmpValue = 3 Or TmpValue = 6 Or TmpValue = 7 Then
+                            If TmpValue = 3 Or TmpValue = 8 Or TmpValue = 9 Then
                                 LblDWMAX.Text = "kW"
                                 LblDWMin.Text = "kW"
-                            ElseIf TmpValue = 4 Or TmpValue = 8 Then
+                            ElseIf TmpValue = 4 Or TmpValue = 10 Then
                                 LblDWMAX.Text = "kvar"
                                 LblDWMin.Text = "kvar"
                             ElseIf TmpValue = 5 Then
@@ -215,10 +212,10 @@ Partial Public Class Frm9011D
                 TL2.Text = "读取AOO模式输出成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.SetAOOMode Then
                 TL2.Text = "设置AOO模式输出成功"
-            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.YaoTiaoInitValue Then
+            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.HdYaoTiaoInitValue Then
                 TxtYTOutInit.Text = mModuleValue.YaoTiaoInitValue
                 TL2.Text = "读取遥调初始值成功"
-            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.YaoTiaoValue Then
+            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.HdYaoTiaoValue Then
                 TxtYTOut.Text = mModuleValue.YaoTiaoValue
                 TL2.Text = "读取遥调输出值成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.YaoTiaoInitValue Then
@@ -231,7 +228,7 @@ Partial Public Class Frm9011D
                 TL2.Text = "读遥调设定值成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.SetAOOValue Then
                 TL2.Text = "设置遥调设定值成功"
-            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.ReadSwitchState0 Or mModuleValue.DataType = IXTETOR9011D.CommandType.ReadSwitchState0 Then
+            ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.ReadSwitchState0 Or mModuleValue.DataType = IXTETOR9011D.CommandType.ReadSwitchState1 Then
                 Me.ChkDP.Checked = mModuleValue.DpType
                 Me.ChkFX.Checked = mModuleValue.Kglscfxms
                 Me.ChkYX.Checked = mModuleValue.Yxkzsn

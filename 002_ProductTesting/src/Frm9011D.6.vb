@@ -58,8 +58,8 @@ Partial Public Class Frm9011D
                         ss.SubItems.Add(ModuleValuel.Addr)
                         ss.SubItems.Add("IXTETOR9033D")
                         ss.SubItems.Add(ModuleValuel.U0)
-                        ss.SubItems.Add(ModuleValuel.Ubb)
                         ss.SubItems.Add(ModuleValuel.I0)
+                        ss.SubItems.Add(ModuleValuel.Ubb)
                         ss.SubItems.Add(ModuleValuel.Ibb)
                         ss.SubItems.Add(ModuleValuel.BBH)
                         LVAddr.EndUpdate()
@@ -225,8 +225,8 @@ Partial Public Class Frm9011D
                         LblDCSdw.Visible = False
                         SetYT()
                     Else
-                        Pdcs.Visible = False
-                        PYT.Visible = True
+                        Pdcs.Visible = True
+                        PYT.Visible = False
                         Label23.Visible = True
                         LblDCSMAX.Visible = True
                         LblDCSdw.Visible = True
@@ -251,15 +251,18 @@ Partial Public Class Frm9011D
                                 LblDWMin.Text = "A"
                             Case 7, 15, 16, 17, 12, 27, 28, 29, 13, 30, 31, 32
                                 ' Active power modes share one full-scale formula. Only the unit
-                                ' label differs from the reactive groups below.
+                                ' label differs from the reactive and apparent groups below.
                                 LocalData.DcsMaxV = (LocalData.ModU0(m) * LocalData.Modubb(m) * LocalData.ModI0(m) * LocalData.ModIbb(m)) / 1000
+                                LblDWMAX.Text = "kW"
                                 LblDWMin.Text = "kW"
                             Case 8, 18, 19, 20, 14, 33, 34, 35
                                 LocalData.DcsMaxV = (LocalData.ModU0(m) * LocalData.Modubb(m) * LocalData.ModI0(m) * LocalData.ModIbb(m)) / 1000
-                                LblDWMin.Text = "kwarar"
+                                LblDWMAX.Text = "kvar"
+                                LblDWMin.Text = "kvar"
                             Case 9, 21, 22, 23
                                 LocalData.DcsMaxV = (LocalData.ModU0(m) * LocalData.Modubb(m) * LocalData.ModI0(m) * LocalData.ModIbb(m)) / 1000
-                                LblDWMin.Text = "kvar"
+                                LblDWMAX.Text = "kVA"
+                                LblDWMin.Text = "kVA"
                             Case 10, 24, 25, 26
                                 ' Modes 10 and 24 to 26 have no unit and a full scale of 1.
                                 LocalData.DcsMaxV = 1

@@ -58,7 +58,7 @@ Partial Public Class Frm9011D
                         Litems = New ListViewItem("")
                         LVAddr.Items.Add(Litems)
                         Litems.SubItems.Add(CStr(myModValue.Addr))
-                        Litems.SubItems.Add("IXTETOR9133ADP")
+                        Litems.SubItems.Add("IXTETOR9133DP")
                         Litems.SubItems.Add(CStr(myModValue.U0))
                         Litems.SubItems.Add(CStr(myModValue.I0))
                         ' These two blank columns are the ones the calibration branch later writes

@@ -369,7 +369,7 @@ Partial Public Class Frm9015
                 Case "IXTETOR9018"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
-                    mModuleValue.WarnData = TxtWarnUP.Text
+                    mModuleValue.WarnData = TxtWarnDown.Text
                     mModuleValue.WarnTypeIndex = 1
                     mModuleValue.WarnUpOrDown = "L"
 

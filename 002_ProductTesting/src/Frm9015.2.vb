@@ -226,8 +226,8 @@ Partial Public Class Frm9015
         CurModName = EquipData.ModName.Trim
         Select Case CurModName
 
-            ' IXTETOR9015 and IXTETOR9017 use twelve channels plus a 协议类型 column; IXTETOR9018 uses six
-            ' channels without it.
+            ' IXTETOR9015 and IXTETOR9017 use twelve channels and IXTETOR9018 six, each with a 协议类型 column
+            ' (UpdateRealP writes it).
             Case "IXTETOR9015", "IXTETOR9017"
                 '设置数据协议
                 CmbProtocol.Items.Add("ASCII码")
@@ -265,7 +265,7 @@ Partial Public Class Frm9015
                 CmbProtocol.SelectedIndex = 0
                 InitListViewDCS(LVDCS)
                 SqlCreateTable = ""
-                SqlCreateTable = "通讯类型,通讯方式,地址,采集时间,通道0,通道1,通道2,通道3,通道4,通道5" '建表语句
+                SqlCreateTable = "通讯类型,通讯方式,地址,采集时间,协议类型,通道0,通道1,通道2,通道3,通道4,通道5" '建表语句
                 '调用建表语句创建表
                 CreateTestRealTable(SqlCreateTable)
                 FieldsList = "通道0,通道1,通道2,通道3,通道4,通道5"
@@ -332,14 +332,16 @@ Partial Public Class Frm9015
 #End Region
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         Try
-            ' Every reading is logged, but only IXTETOR9015 and IXTETOR9017 readings are parsed.
-            AddArr(data, True)
+            ' Every reading is logged and parsed by its model's DataDeal.
+            AddArr(data, False)
             Dim Num As Double = 1
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9015"
                     DataDeal9015(data)
                 Case "IXTETOR9017"
                     DataDeal9017(data)
+                Case "IXTETOR9018"
+                    DataDeal9018(data)
             End Select
         Catch ex As Exception
         End Try
@@ -351,13 +353,15 @@ Partial Public Class Frm9015
             If data = "" Then
                 Exit Sub
             End If
-            AddArr(data, True)
+            AddArr(data, False)
             Dim Num As Double = 1
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9015"
                     DataDeal9015(data)
                 Case "IXTETOR9017"
                     DataDeal9017(data)
+                Case "IXTETOR9018"
+                    DataDeal9018(data)
             End Select
         Catch ex As Exception
         End Try

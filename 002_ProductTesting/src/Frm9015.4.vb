@@ -39,12 +39,12 @@ Partial Public Class Frm9015
             Try '初始化测试数据保存到数据库
                 Dim FieldStr As String = ""
                 ' Field list depends on module: IXTETOR9015 and IXTETOR9017 add a protocol column and 12
-                ' channels, IXTETOR9018 has 6 channels. Any other name passes an empty list.
+                ' channels, IXTETOR9018 a protocol column and 6 channels. Any other name passes an empty list.
                 Select Case LocalData.EquipData.ModName.Trim
                     Case "IXTETOR9015", "IXTETOR9017"
                         FieldStr = "通讯类型,通讯方式,地址,采集时间,协议类型,通道0,通道1,通道2,通道3,通道4,通道5,通道6,通道7,通道8,通道9,通道10,通道11"
                     Case "IXTETOR9018"
-                        FieldStr = "通讯类型,通讯方式,地址,采集时间,通道0,通道1,通道2,通道3,通道4,通道5"
+                        FieldStr = "通讯类型,通讯方式,地址,采集时间,协议类型,通道0,通道1,通道2,通道3,通道4,通道5"
                 End Select
                 LocalData.CreateTestSaveTable(FieldStr)
                 ' Unchecking never disables TimerSave. TimerSave_Tick checks ChkSave itself, so

@@ -79,27 +79,7 @@ Partial Public Class Frm9015
                             '延时
                             LocalData.Delay(mWaitValue + 1000)
                             SendStr = MODE_LIB.ReadDataAsc2(Val(CmbDtAddr.Text))
-                            LocalData.AddArr(SendStr, True) '加入发送记录
-                            '选择了串口
-                            Select Case CmbCommModel.Text
-                                Case "串口"
-                                    mSendLength = SendStr.Length
-                                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                                    '清空缓冲区
-                                    LocalData.SerialPort1.DiscardInBuffer()
-                                    LocalData.SerialPort1.DiscardOutBuffer()
-                                    '通过串口发送数据
-                                    LocalData.SerialPort1.Write(SendStr, 0, SendStr.Length)
-                                    Lblinf.Text = "通讯状态: 正在读取数据..."
-                                Case "UDP"
-                                    '选择了UDP
-                                    UDP.Send(Val(SelectedID), SendStr)
-                                Case "TCP"
-                                    '选择了TCP
-                                    TCP.Send(SelectedID, SendStr)
-                            End Select
-                            '延时
-                            LocalData.Delay(mWaitValue + 1000)
+                            ' ReadDataAsc2 is sent once by the shared block below, as for the single-address branch.
                         ElseIf LocalData.EquipData.ProtocolType = 1 Then '返回数 HEX格式
                             '根据设置的设备地址获取数据帧
                             SendByte = MODE_LIB.ReadDataHex(Val(CmbDtAddr.Text))
@@ -295,6 +275,8 @@ Partial Public Class Frm9015
                         '延时
                         LocalData.Delay(mWaitValue + 1000)
                 End Select
+                '轮询下一台
+                LoopModNum = LoopModNum + 1
             Else
                 ' Without cycling, the address follows the combo selection. With nothing selected,
                 ' SelectedIndex is -1, ModAddr(-1) throws, and the round ends in the Catch without

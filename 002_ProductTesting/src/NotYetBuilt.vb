@@ -7,7 +7,6 @@ Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmZhzj : Inherits Form : End Class
 Public Class FrmM48A : Inherits Form : End Class
 Public Class FrmEDAZL : Inherits Form : End Class
-Public Class Frm9011D : Inherits Form : End Class
 Public Class FrmDMSD : Inherits Form : End Class
 Public Class FrmEX2 : Inherits Form : End Class
 Public Class FrmEX8 : Inherits Form : End Class
