@@ -328,14 +328,14 @@ Public Class IXTETOR9133A
                         mv.Dnmcsckzw0 = R(9) \ 256
                         mv.Dnmcsckzw1 = R(9) Mod 256
                     Case CommandType.ReadPara
-                        '电压0.01V、电流0.001A、功率1W、因数0.001、频率0.01Hz、百分比0.01%，乘变比
+                        '电压0.1V、电流0.001A、功率1W、因数0.001、频率0.01Hz、百分比0.01%，乘变比
                         Dim Names() As String = ParaNames.Split(",")
                         For i As Integer = 0 To Math.Min(N, Names.Length) - 1
                             Dim u As String = Unit(Names(i))
                             Dim raw As Double = IIf(R(i) > 32767, R(i) - 65536, R(i))
                             Dim v As Double
                             Select Case u
-                                Case "V" : v = raw / 100 * Ubb
+                                Case "V" : v = raw / 10 * Ubb
                                 Case "A" : v = raw / 1000 * Ibb
                                 Case "W", "var", "VA" : v = raw * Ubb * Ibb
                                 Case "Hz", "%" : v = raw / 100

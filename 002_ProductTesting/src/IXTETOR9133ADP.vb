@@ -143,7 +143,7 @@ Public Class IXTETOR9133ADP
                     If Names(i).Contains("不平衡度") Then
                         u = "%" : v = raw / 100
                     ElseIf Names(i).Contains("电压") Then
-                        u = "V" : v = raw / 100 * Ubb
+                        u = "V" : v = raw / 10 * Ubb
                     ElseIf Names(i).Contains("电流") Then
                         u = "A" : v = raw / 1000 * Ibb
                     ElseIf Names(i).Contains("有功功率") Then
