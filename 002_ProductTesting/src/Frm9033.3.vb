@@ -158,13 +158,17 @@ Partial Public Class Frm9033
                 IsFirstSelectTab = False
                 If RadioButton1.Checked = True Then
                     ' Single mode sizes all five arrays to one element, which holds the typed
-                    ' address.
+                    ' address and the range and ratios from the boxes.
                     ReDim LocalData.ModAddr(0)
                     ReDim LocalData.ModU0(0)
                     ReDim LocalData.ModI0(0)
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
                     LocalData.ModAddr(0) = TxtAddr.Text
+                    LocalData.ModU0(0) = Val(TxtU0.Text)
+                    LocalData.ModI0(0) = Val(TxtI0.Text)
+                    LocalData.Modubb(0) = Val(TxtUbb.Text)
+                    LocalData.ModIbb(0) = Val(TxtIbb.Text)
                     CmbDtAddr.Items.Clear()
                     CmbDtAddr.Items.Add(LocalData.ModAddr(0))
                     CmbDtAddr.SelectedIndex = 0
@@ -183,6 +187,10 @@ Partial Public Class Frm9033
                         ' Column 1 holds the address. ModAddr and CmbDtAddr are filled in the same
                         ' order, so index i matches in both.
                         LocalData.ModAddr(i) = LVAddr.Items(i).SubItems(1).text.Trim
+                        LocalData.ModU0(i) = Val(LVAddr.Items(i).SubItems(3).Text)
+                        LocalData.ModI0(i) = Val(LVAddr.Items(i).SubItems(4).Text)
+                        LocalData.Modubb(i) = Val(LVAddr.Items(i).SubItems(5).Text)
+                        LocalData.ModIbb(i) = Val(LVAddr.Items(i).SubItems(6).Text)
                         CmbDtAddr.Items.Add(LVAddr.Items(i).SubItems(1).text.Trim)
                     Next
                     If CmbDtAddr.Items.Count > 0 Then CmbDtAddr.SelectedIndex = 0

@@ -152,8 +152,8 @@ Partial Public Class Frm9033F
                 ' Only IXTETOR9033F has a field list; any other model passes an empty string.
                 Select Case EquipData.ModName.Trim
                     Case "IXTETOR9033F"
-                        P_Field = "通讯类型,通讯方式,地址,采集时间,协议类型,A相电压,B相电压,C相电压,A相电流,B相电流,C相电流,有功功率,无功功率,视在功率,功率因数,"
-                        P_Field &= "A相有功功率,B相有功功率,C相有功功率,"
+                        P_Field = "通讯类型,通讯方式,地址,采集时间,协议类型,A相电压,B相电压,C相电压,A相电流,B相电流,C相电流,有功功率,无功功率,视在功率,功率因数,频率,"
+                        P_Field &= "A相有功功率,B相有功功率,C相有功功率,A相无功功率,B相无功功率,C相无功功率,"
                         P_Field &= "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能"
                 End Select
                 LocalData.CreateTestSaveTable(P_Field)

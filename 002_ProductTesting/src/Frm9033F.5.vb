@@ -286,8 +286,10 @@ Partial Public Class Frm9033F
                             buf = cls.ReadUIasc(Val(SelLItem.SubItems(1).Text))
                         ElseIf LocalData.EquipData.ProtocolType = Protocol.Hex Then
                             bufHex = cls.ReadUIHex(Val(SelLItem.SubItems(1).Text))
-                        Else
+                        ElseIf LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
                             buf = cls.ReadUIModAsc(Val(SelLItem.SubItems(1).Text))
+                        Else
+                            bufHex = cls.SearchCmdModBus(Val(SelLItem.SubItems(1).Text))
                         End If
                         If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
                             LocalData.AddArr(buf, True)
