@@ -520,7 +520,7 @@ Partial Public Class Frm9033
                             If EquipData.ProtocolType = 0 Then
                                 AddArr(Result, True)
                                 mSendLength = Result.Length
-                                SerialPort1.Write(Result)
+                                SerialPort1.Write(Result.ToCharArray(), 0, Result.Length)
                             Else
                                 AddArr(Result2, True)
                                 mSendLength = UBound(Result2) + 1

@@ -7,6 +7,8 @@ Modbus RTU slave (the form's default framing).  Measurements are fractions of fu
   0x0012 x12 four 48-bit energies (raw = kWh * 9.6e6 at 250 V / 5 A)
   0x001E     apparent power   0x001F x3 switch inputs + alarm item, upper, lower limit
   0x0022     reactive-power algorithm
+Broadcast (any address): F9 CA A5 4C 57 FF 01 00 0D reads and F9 CA A5 4C 57 FF 02 addr baud flags
+sum 0D sets address, baud code and protocol; both answer 6C 63 addr baud flags sum 0D.
 Writes: FC06 0x0000 address/baud, 0x0001 ratios, 0x0002 relay, 0x0003 algorithm (the long FC06
 frames carry a count and a byte count like FC10); FC10 0x0000 x12 sets the energies,
 FC10 0x000C x3 sets the alarm item and limits.
@@ -21,9 +23,10 @@ class IXTETOR9033F(ModbusDevice):
 
     def __init__(self, address=1, baud=9600, parity="n"):
         super().__init__(address, baud, parity)
+        self.baud_code, self.flags = 7, 0x03   # 9600 (list index 4, sent as index + 3); Modbus-RTU
         self.set_regs(0x0000, [125 << 8 | 5, address << 8 | 1])
         self.set_regs(0x0002, [8800, 5000, 8808, 5010, 8792, 4990, 4180, 1373, 9500])
-        self.set_regs(0x000B, [1393, 1395, 1392, 458, 457, 458, 5000])
+        self.set_regs(0x000B, [4180, 4185, 4175, 1373, 1372, 1374, 5000])
         self.set_energies([123.45, 1.20, 45.60, 0.30])
         self.set_regs(0x001E, [4400, 0x8001, 9000, 1000, 0])
 
@@ -33,6 +36,14 @@ class IXTETOR9033F(ModbusDevice):
             raw = int(round(e * FULL))
             regs += [raw >> 32 & 0xFFFF, raw >> 16 & 0xFFFF, raw & 0xFFFF]
         self.set_regs(0x0012, regs)
+
+    def handle(self, data):
+        if data[:6] == bytes([0xF9, 0xCA, 0xA5, 0x4C, 0x57, 0xFF]) and len(data) >= 8:
+            if data[6] == 0x02 and len(data) >= 12:
+                self.address, self.baud_code, self.flags = data[7], data[8], data[9]
+            body = bytes([self.address, self.baud_code, self.flags])
+            return bytes([0x6C, 0x63]) + body + bytes([sum(body) % 256, 0x0D])
+        return super().handle(data)
 
     def function(self, fc, frame):
         a = self.address
