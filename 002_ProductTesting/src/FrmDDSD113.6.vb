@@ -186,7 +186,7 @@ Partial Public Class FrmDDSD113
                 End If
                 TL2.Text = "读电能成功"
             Case DDSD11380.CommandType.ReadTime
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtYear.Text = mv.Years
                 TxtMonth.Text = mv.Months
                 TxtDay.Text = mv.Days
@@ -196,31 +196,31 @@ Partial Public Class FrmDDSD113
                 TxtSecond.Text = mv.Seconds
                 TL2.Text = "读时钟成功"
             Case DDSD11380.CommandType.ReadYear
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtYear.Text = mv.Years
                 TL2.Text = "读年成功"
             Case DDSD11380.CommandType.ReadMonth
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtMonth.Text = mv.Months
                 TL2.Text = "读月成功"
             Case DDSD11380.CommandType.ReadDay
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtDay.Text = mv.Days
                 TL2.Text = "读日成功"
             Case DDSD11380.CommandType.ReadWeek
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtWeek.Text = mv.Weeks
                 TL2.Text = "读周成功"
             Case DDSD11380.CommandType.ReadHour
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtHour.Text = mv.Hours
                 TL2.Text = "读时成功"
             Case DDSD11380.CommandType.ReadMinute
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtMinute.Text = mv.Minutes
                 TL2.Text = "读分成功"
             Case DDSD11380.CommandType.ReadSecond
-                Timer2.Enabled = False
+                RadioButton4.Checked = True
                 TxtSecond.Text = mv.Seconds
                 TL2.Text = "读秒成功"
             Case DDSD11380.CommandType.ReadAddr
@@ -315,6 +315,15 @@ Partial Public Class FrmDDSD113
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    '自定义时间: 停止 Timer2, 时钟框保留输入或读到的值
+    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
+        If RadioButton4.Checked = True Then
+            Timer2.Enabled = False
+        Else
+            Timer2.Enabled = True
+        End If
     End Sub
 
     Private Sub BtnPort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked
