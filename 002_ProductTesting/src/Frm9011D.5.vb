@@ -81,7 +81,7 @@ Partial Public Class Frm9011D
                     Dim Tx As TextBox = Panel1.Controls.Item("TxtSetDND" & i.ToString.Trim)
                     Tx.Text = mModuleValue.DNArr(i)
                 Next
-                Me.Invoke(mChangeText, LVDCS, mModuleValue.ValueHsh)
+                Me.Invoke(mChangeText, LvDN, mModuleValue.ValueHsh)
                 If UserName.Trim = "CheckTest" Then
                     UpdateReal(ModAddr(LoopModNum), EquipData.ModName.Trim, mModuleValue.ValueHsh, CmbCommModel.Text.Trim, True)
                 Else
