@@ -2,7 +2,6 @@
 ' Each line goes when its form's own files come into the build.
 Public Class FrmHBDMSD60 : Inherits Form : End Class
 Public Class Frm84 : Inherits Form : End Class
-Public Class Frm48 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmZhzj : Inherits Form : End Class
 Public Class FrmM48A : Inherits Form : End Class
@@ -19,12 +18,3 @@ Public Class FrmTest : Inherits Form : End Class
 Public Class FrmDTSD2063000 : Inherits Form : End Class
 Public Class FrmLCDGDTSDZIGBEE : Inherits Form : End Class
 Public Class FrmLCDGDTSD209 : Inherits Form : End Class
-Public Class FrmLogin : Inherits Form : End Class
-Public Class FrmPush : Inherits Form : End Class
-Public Class FrmAbout : Inherits Form : End Class
-Public Class FrmSearch : Inherits Form : End Class
-Public Class FrmImprovePlan : Inherits Form : End Class
-Public Class FrmFindPwd : Inherits Form : End Class
-Public Class FrmHis : Inherits Form : End Class
-Public Class frmSetPort : Inherits Form : End Class
-Public Class FrmSetPortDDSD114 : Inherits Form : End Class
