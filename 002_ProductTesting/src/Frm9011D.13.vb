@@ -213,6 +213,8 @@ Partial Public Class Frm9011D
     Private Sub GPRSOnLineEvent(ByVal ID As String, ByVal IP As String, ByVal Port As Integer)
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
         End SyncLock
     End Sub
 

@@ -310,6 +310,11 @@ Partial Public Class Frm9015
 #Region "串口接收"
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text.
+            If EquipData.ProtocolType = 0 Then
+                DataReceiveEventASC(ID, System.Text.Encoding.ASCII.GetString(Data))
+                Exit Sub
+            End If
             ' Called from the receiving side; enqueue under the same lock the analysis loop drains
             ' with, then wake it.
             SyncLock (RealDataQueue.SyncRoot)

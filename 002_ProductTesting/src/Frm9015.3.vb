@@ -507,6 +507,8 @@ Partial Public Class Frm9015
         ' threads. The list must exist before the first event, since SyncLock on Nothing throws.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
             Dim mErrorMessage As String = _
             "ID:" & ID.ToString.Trim & _
             "IP:" & IP.Trim & _

@@ -236,6 +236,11 @@ Partial Public Class Frm9033
 
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text.
+            If LocalData.EquipData.ProtocolType = 0 Then
+                DataReceiveEventASC(ID, System.Text.Encoding.ASCII.GetString(Data))
+                Exit Sub
+            End If
             SyncLock (RealDataQueue.SyncRoot)
                 RealDataQueue.Enqueue(Data)
             End SyncLock
@@ -430,6 +435,8 @@ Partial Public Class Frm9033
     Private Sub GPRSOnLineEvent(ByVal ID As String, ByVal IP As String, ByVal Port As Integer)
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
         End SyncLock
     End Sub
 

@@ -109,6 +109,8 @@ Partial Public Class Frm9033F
         ' ArrayList is not thread-safe, so adds are serialized on the list itself.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
             Str1 = "ID:" & ID.ToString.Trim & "IP:" & IP.Trim & "Port:" & Port.ToString.Trim
         End SyncLock
     End Sub

@@ -107,6 +107,11 @@ Partial Public Class Frm9033F
 
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text.
+            If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
+                DataReceiveEventASC(ID, System.Text.Encoding.ASCII.GetString(Data))
+                Exit Sub
+            End If
             SyncLock (RealDataQueue.SyncRoot)
                 RealDataQueue.Enqueue(Data)
             End SyncLock
