@@ -389,7 +389,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim device As New DDSD11380
                     Dim mduleval As New DDSD11380.ModuleValue
-                    mduleval.Years = TxtYear.Text.Trim
+                    mduleval.Months = TxtMonth.Text.Trim
                     Dim Arr() As Byte = device.SetTime06(Val(CmbDtAddr.Text), mduleval, 7)
                     LocalData.AddArr(Arr, True)
                     Select Case CmbCommModel.Text

@@ -66,7 +66,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim Tml As New DDSD11380
                     Dim TmlV As New DDSD11380.ModuleValue
-                    TmlV.Years = TxtYear.Text.Trim
+                    TmlV.Days = TxtDay.Text.Trim
                     V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 6)
                     AddArr(V1, True)
                     Select Case CmbCommModel.Text
@@ -121,8 +121,8 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim Tml As New DDSD11380
                     Dim TmlV As New DDSD11380.ModuleValue
-                    TmlV.Years = TxtYear.Text.Trim
-                    V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 6)
+                    TmlV.Weeks = TxtWeek.Text.Trim
+                    V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 5)
                     AddArr(V1, True)
                     Select Case CmbCommModel.Text
                         Case "串口"
@@ -161,7 +161,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim Tml As New DDSD11380
                     Dim TmlV As New DDSD11380.ModuleValue
-                    TmlV.Years = TxtYear.Text.Trim
+                    TmlV.Hours = TxtHour.Text.Trim
                     V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 4)
                     AddArr(V1, True)
                     Select Case CmbCommModel.Text
@@ -201,7 +201,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim Tml As New DDSD11380
                     Dim TmlV As New DDSD11380.ModuleValue
-                    TmlV.Years = TxtYear.Text.Trim
+                    TmlV.Minutes = TxtMinute.Text.Trim
                     V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 3)
                     AddArr(V1, True)
                     Select Case CmbCommModel.Text
@@ -241,7 +241,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim Tml As New DDSD11380
                     Dim TmlV As New DDSD11380.ModuleValue
-                    TmlV.Years = TxtYear.Text.Trim
+                    TmlV.Seconds = TxtSecond.Text.Trim
                     V1 = Tml.SetTime06(Val(CmbDtAddr.Text), TmlV, 2)
                     AddArr(V1, True)
                     Select Case CmbCommModel.Text
