@@ -97,7 +97,7 @@ Partial Public Class Frm9011D
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ReadBB()
     End Sub
-    Private Sub ChkFW_CheckedChanged(sender As Object, e As EventArgs) Handles ChkFW.CheckedChanged
+    Private Sub ChkFW_CheckedChanged(sender As Object, e As EventArgs)
         If Me.ChkFW.Checked Then
             ' When checked, the field is forced to 0 and locked.
             Me.TxtFWYS.Text = 0
