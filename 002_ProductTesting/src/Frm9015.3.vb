@@ -63,6 +63,11 @@ Partial Public Class Frm9015
         End If
     End Function
 
+    '刷新列表(mChangeText)
+    Private Sub CloseOpenCom(ByVal lv As ListView, ByVal Hsh As Dictionary(Of String, String))
+        AddDCS(lv, Hsh)
+    End Sub
+
     ''' <summary>
     ''' Rebuilds LV from scratch: one row per comma-separated name in ColStr, trimmed into the
     ''' second column, followed by one blank row. BeginUpdate holds off redrawing until all rows are
@@ -398,6 +403,20 @@ Partial Public Class Frm9015
         End Try
     End Sub
 
+    '串口用端口设置；TCP、UDP 显示服务器地址和端口
+    Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
+        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
+        Label51.Visible = IsNet
+        Label51.Enabled = IsNet
+        Label52.Visible = IsNet
+        Label52.Enabled = IsNet
+        TxtServerIP.Visible = IsNet
+        TxtServerIP.Enabled = IsNet
+        TxtPort.Visible = IsNet
+        TxtPort.Enabled = IsNet
+        BtnPort.Visible = Not IsNet
+    End Sub
+
     Private Sub BtnPort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked
         frmSetPort.ShowDialog()
     End Sub
@@ -502,6 +521,8 @@ Partial Public Class Frm9015
         ' threads. The list must exist before the first event, since SyncLock on Nothing throws.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to.
+            If Val(ID) <> 0 Then SelectedID = ID
             Dim mErrorMessage As String = _
             "ID:" & ID.ToString.Trim & _
             "IP:" & IP.Trim & _

@@ -1,13 +1,8 @@
 ' Transitional: the test forms that are not in the build yet, so FrmDetails compiles meanwhile.
 ' Each line goes when its form's own files come into the build.
-Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
 Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmEDAZL : Inherits Form : End Class
-Public Class Frm9011D : Inherits Form : End Class
-Public Class Frm9015 : Inherits Form : End Class
-Public Class Frm9033 : Inherits Form : End Class
-Public Class FrmDDSD113 : Inherits Form : End Class
 Public Class FrmDMSD : Inherits Form : End Class
 Public Class FrmEX2 : Inherits Form : End Class
 Public Class FrmEX8 : Inherits Form : End Class
