@@ -1042,7 +1042,7 @@ Module LocalData
     Public Function IniVerfy() As String
     End Function
 
-    Public Function Bin(ByVal VL As Long, ByVal FG As String) As String
+    Public Function Bin(ByVal VL As Long, Optional ByVal FG As String = "") As String
         Dim BI As Integer = 0
         Do While BI <= 30
             ' Builds bits 0 to 30 from least significant up. FG is placed to the right of every
