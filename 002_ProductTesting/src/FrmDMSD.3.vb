@@ -92,12 +92,12 @@ Partial Public Class FrmDMSD
                     CmbDtAddr.Items.Clear()
                     For j = 0 To m - 1
 
-                        ' Each row must have at least seven columns: 1 address, 3 U0, 4 I0, 5 Ubb,
+                        ' Each row must have at least seven columns: 1 address, 3 U0, 4 Ubb, 5 I0,
                         ' 6 Ibb. Column 2 is not copied.
                         LocalData.ModAddr(j) = LVAddr.Items(j).SubItems.Item(1).Text.Trim()
                         LocalData.ModU0(j) = LVAddr.Items(j).SubItems.Item(3).Text.Trim()
-                        LocalData.ModI0(j) = LVAddr.Items(j).SubItems.Item(4).Text.Trim()
-                        LocalData.Modubb(j) = LVAddr.Items(j).SubItems.Item(5).Text.Trim()
+                        LocalData.ModI0(j) = LVAddr.Items(j).SubItems.Item(5).Text.Trim()
+                        LocalData.Modubb(j) = LVAddr.Items(j).SubItems.Item(4).Text.Trim()
                         LocalData.ModIbb(j) = LVAddr.Items(j).SubItems.Item(6).Text.Trim()
                         ' Added in the same order as ModAddr, which keeps the combo index and the
                         ' array index equal.
@@ -255,6 +255,7 @@ Partial Public Class FrmDMSD
                 ' in TxtPause this is 2000 + 1000 = 3000 ms. mWaitValue is set only on the serial
                 ' path, so UDP and TCP reuse the last serial pause, or 0 if none was set.
                 Call LocalData.Delay(mWaitValue + 1000)
+                Me.LoopModNum = Me.LoopModNum + 1
 
             Else
 
@@ -377,7 +378,7 @@ Partial Public Class FrmDMSD
         End If
     End Sub
 
-    Private Sub BtnReadAddr208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadAddr208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadAddr208.Click
 
         Dim mSendInfo() As Byte '要发送的信息
 
@@ -427,7 +428,7 @@ Partial Public Class FrmDMSD
 
     End Sub
 
-    Private Sub BtnSetAddr208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetAddr208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetAddr208.Click
         Dim mSendInfo() As Byte '要发送的信息
         Dim mModuleValue As MIVOTIX_DMSD60Driver.ModuleValue
         Dim mMIVOTIX_DMSD60Driver As MIVOTIX_DMSD60Driver

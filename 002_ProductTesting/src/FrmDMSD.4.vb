@@ -222,9 +222,9 @@ Partial Public Class FrmDMSD
                 Case MIVOTIX_4ADriver.CommandType.ReadSetElec
                     Dim i As Integer
                     Dim m As TextBox
-                    For i = 0 To 5
+                    For i = 0 To 4
                         m = GroupBox5.Controls.Item("TxtSetDN" & i.ToString.Trim)
-                        ' A non-empty DNArr must hold at least six values, because indexes 0 to 5
+                        ' A non-empty DNArr must hold at least five values, because indexes 0 to 4
                         ' are read.
                         If MV.DNArr.Count > 0 Then
                             m.Text = MV.DNArr(i)
@@ -246,7 +246,7 @@ Partial Public Class FrmDMSD
     ''' Builds the baud-rate and line-settings frame for the selected model and sends it over the
     ''' active link. The reply is handled in the data handler.
     ''' </summary>
-    Private Sub BtnSetBtl208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetBtl208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetBtl208.Click
         Dim Insend() As Byte
         Try
             Select Case EquipData.ModName.Trim
@@ -318,7 +318,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub BtnReadUI208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadUI208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadUI208.Click
         Dim Insend() As Byte
         Try
             ' The fields are emptied first, so a missing reply leaves them blank instead of

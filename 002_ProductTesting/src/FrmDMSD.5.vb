@@ -5,7 +5,7 @@ Partial Public Class FrmDMSD
     ''' Builds the range-setting frame for the current model from the voltage and current boxes,
     ''' then sends it over the chosen transport.
     ''' </summary>
-    Private Sub BtnSetUI208_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSetUI208_Click(sender As System.Object, e As System.EventArgs) Handles BtnSetUI208.Click
         Try
             Dim txFrame As Byte()
 
@@ -76,7 +76,7 @@ Partial Public Class FrmDMSD
     ''' Clears the time boxes so that only values from this read are shown, then sends the
     ''' read-clock frame.
     ''' </summary>
-    Private Sub BtnReadTime208_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnReadTime208_Click(sender As System.Object, e As System.EventArgs) Handles BtnReadTime208.Click
         Try
             TxtYear.Text = ""
             TxtMonth.Text = ""
@@ -127,7 +127,7 @@ Partial Public Class FrmDMSD
     ''' Checks every time field before building a frame, and stops with a warning at the first field
     ''' that fails.
     ''' </summary>
-    Private Sub BtnSetTime208_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSetTime208_Click(sender As System.Object, e As System.EventArgs) Handles BtnSetTime208.Click
         Try
             Dim txFrame As Byte()
             ' These are declared without a type so that both driver types go through the same
@@ -263,7 +263,7 @@ Partial Public Class FrmDMSD
     ''' <summary>
     ''' Sends the read-display frame to the device at the address in CmbDtAddr.
     ''' </summary>
-    Private Sub BtnRead208_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnRead208_Click(sender As System.Object, e As System.EventArgs) Handles BtnRead208.Click
         Try
             CommandName = "读直显"
             Dim txFrame As Byte()
@@ -321,7 +321,7 @@ Partial Public Class FrmDMSD
     ''' <summary>
     ''' RadioButton4 selects typed time by stopping Timer2, so the boxes keep what the user entered.
     ''' </summary>
-    Private Sub RadioButton4_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub RadioButton4_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton4.CheckedChanged
         If RadioButton4.Checked = True Then
             Timer2.Enabled = False
         Else
@@ -333,7 +333,7 @@ Partial Public Class FrmDMSD
     ''' RadioButton3 selects live time. This handler and the one for RadioButton4 drive Timer2 the
     ''' same way, so either event leaves it in the same state.
     ''' </summary>
-    Private Sub RadioButton3_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub RadioButton3_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton3.CheckedChanged
         If RadioButton3.Checked = True Then
             Timer2.Enabled = True
         Else
@@ -389,7 +389,7 @@ Partial Public Class FrmDMSD
     ''' <summary>
     ''' Sends the monthly frozen data request for the month chosen in CmbMonth.
     ''' </summary>
-    Private Sub BtnReadColdMonth_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnReadColdMonth_Click(sender As System.Object, e As System.EventArgs) Handles BtnReadColdMonth.Click
         Try
             CommandName = "月冻结数据"
             Dim txFrame As Byte()

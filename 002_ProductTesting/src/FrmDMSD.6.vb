@@ -57,7 +57,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub BtnReadElecDX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)  '多功能表读取各路分相电能
+    Private Sub BtnReadElecDX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadElecDX.Click  '多功能表读取各路分相电能
         Dim strSend() As Byte
         Dim obj As Object
 
@@ -95,7 +95,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub BtnSetBTL06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetBTL06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetBTL06.Click
         Dim strSend() As Byte
         Dim obj As Object
         Dim objModule As Object
@@ -142,7 +142,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)  '读取变比
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click  '读取变比
         Dim strSend() As Byte
         ' Typed per driver here, so each branch's call is checked at compile time, unlike the
         ' handlers that use Object.
@@ -190,7 +190,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)  '设置变比
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click  '设置变比
         Dim strSend() As Byte
         Dim objModule_DMSD As MIVOTIX_DMSD60Driver.ModuleValue
         Dim objDMSD As MIVOTIX_DMSD60Driver
@@ -252,7 +252,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub BtnSet208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)  '设置直显等参数()
+    Private Sub BtnSet208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSet208.Click  '设置直显等参数()
         Dim strSend() As Byte
         Dim obj As Object
         Dim objModule As Object
@@ -308,7 +308,7 @@ Partial Public Class FrmDMSD
         End Try
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)  '读取电量
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click  '读取电量
         Dim strSend() As Byte
 
         Dim objDMSD As MIVOTIX_DMSD60Driver

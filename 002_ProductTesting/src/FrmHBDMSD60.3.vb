@@ -73,13 +73,13 @@ Partial Public Class FrmHBDMSD60
                     ReDim LocalData.ModIbb(TotalNum - 1)
                     CmbDtAddr.Items.Clear()
                     For k = 0 To TotalNum - 1
-                        ' List columns used are 1 = address and 3 to 6 = U0, I0, ubb, Ibb. Column
-                        ' 2 is not read.
+                        ' List columns used are 1 = address, 2 = U0, 3 = first I0, 9 = Ubb and
+                        ' 10 = first Ibb.
                         LocalData.ModAddr(k) = LVAddr.Items(k).SubItems(1).Text.Trim
-                        LocalData.ModU0(k) = LVAddr.Items(k).SubItems(3).Text.Trim
-                        LocalData.ModI0(k) = LVAddr.Items(k).SubItems(4).Text.Trim
-                        LocalData.Modubb(k) = LVAddr.Items(k).SubItems(5).Text.Trim
-                        LocalData.ModIbb(k) = LVAddr.Items(k).SubItems(6).Text.Trim
+                        LocalData.ModU0(k) = Val(LVAddr.Items(k).SubItems(2).Text.Trim)
+                        LocalData.ModI0(k) = Val(LVAddr.Items(k).SubItems(3).Text.Trim)
+                        LocalData.Modubb(k) = LVAddr.Items(k).SubItems(9).Text.Trim
+                        LocalData.ModIbb(k) = LVAddr.Items(k).SubItems(10).Text.Trim
                         CmbDtAddr.Items.Add(LVAddr.Items(k).SubItems(1).Text.Trim)
                     Next
                     ' The combo is empty when the search found no meters, and setting index 0
