@@ -47,13 +47,14 @@ Partial Public Class FrmEDAZL
                     Dim lvi1 As New ListViewItem("")  '创建第一项  
                     Me.LVAddr.Items.Add(lvi1)  '添加第一项  
                     ' Column 0 stays blank. The row carries address, type, U0, I0, Ubb and Ibb in
-                    ' columns 1 to 6, with no version column.
+                    ' columns 1 to 6, and the version in column 7.
                     lvi1.SubItems.Add(ModuleV.Addr)
                     lvi1.SubItems.Add(ModuleV.Sblx)
                     lvi1.SubItems.Add(ModuleV.U0)
                     lvi1.SubItems.Add(ModuleV.I0)
                     lvi1.SubItems.Add(ModuleV.Ubb)
                     lvi1.SubItems.Add(ModuleV.Ibb)
+                    lvi1.SubItems.Add(ModuleV.Version)
                     Me.LVAddr.EndUpdate() '结束数据处理，UI界面一次性绘制。 
                 End If
             ElseIf (ModuleV.DataType = MIVOTIX_DDSD113Driver.CommandType.ReadBBH) Then

@@ -15,7 +15,7 @@ Partial Public Class FrmEDAZL
     ''' UBound and ends in the Catch. CInt and CDbl throw on non-numeric text, which also ends in
     ''' the Catch before anything is sent.
     ''' </summary>
-    Private Sub BtnSetParaD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetParaD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetParaD.Click
         Try
             Dim cmd() As Byte
             Select Case EquipData.ModName.Trim
@@ -321,7 +321,7 @@ Partial Public Class FrmEDAZL
     ''' LCDGDDSD114 only. Four combo indexes are passed through, and SelectedIndex is -1 when
     ''' nothing is selected.
     ''' </summary>
-    Private Sub BtnSetBTL_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BtnSetBTL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnSetBTL.Click
 
         Try
             Dim cmd() As Byte
@@ -372,7 +372,7 @@ Partial Public Class FrmEDAZL
     ''' TxtSaveTimeD feeds BgLightTime here but UpdateDataTime in the DDSD113 handler. The same box
     ''' means a different setting depending on the model.
     ''' </summary>
-    Private Sub BtnSetPara114_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BtnSetPara114_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnSetPara114.Click
 
         Try
             Dim cmd() As Byte

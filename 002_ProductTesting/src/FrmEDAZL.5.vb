@@ -58,7 +58,7 @@ Partial Public Class FrmEDAZL
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取脉冲输出 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' The comparison ignores case and surrounding spaces. Any other text locks the panel
         ' again.
         If UCase(TextBox5.Text.Trim) = "PELBEVAN9033" Then
@@ -68,7 +68,7 @@ Partial Public Class FrmEDAZL
         End If
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         Try
             Dim CMDBytes() As Byte = Nothing
             Select Case LocalData.EquipData.ModName.Trim
@@ -100,7 +100,7 @@ Partial Public Class FrmEDAZL
         End Try
     End Sub
 
-    Private Sub LClearElec10_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-
+    Private Sub LClearElec10_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LClearElec10.LinkClicked
+        SetDN(sender, e)
     End Sub
 End Class

@@ -1,0 +1,85 @@
+"""Device stand-in: the LCDGDMSD60 (six current channels) and MIVOTIX4A (four) multi-circuit
+meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one register map).
+
+  0000      address (low byte)          0001 x3  clock, BCD bytes yy mm dd hh mi ss
+  0004 x2   baud code, data bits, parity<<4 | stop bits
+  0006 x7   voltage ratio, current ratios 1..6     000D  energy clear (channel+1, 1 = all)
+  0010 x7   voltage range, current ranges 1..6     0098  display flags (low byte)
+  0000 x23 (x21 on the 4A) the search: all of the above at once
+  1000 x37  state, time, frequency, voltages and channel 1; 1008+29n x29 channel n+1
+            (currents, S, P, Q, five energies at +15 (32 bit, 1/100), power factors)
+  1100 x50 / 1106+44n x44 extended data; 120E+10n x10 extended energies
+  2000+61n / 3000+61n x61 day / month frozen records (yy mm, then 30 energies)
+  4000 x2   power-loss count, alarm bits;   5000+30n x30 per-phase energies;
+  6000+16n x16 single-phase data (4A)
+Writes: FC06/FC10 store and echo; FC 0x0A (SetBTL06, one register at 0004) stores and echoes.
+"""
+import sys, os
+sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
+from devbase import ModbusDevice
+
+
+def u32(v):
+    return [v >> 16 & 0xFFFF, v & 0xFFFF]
+
+
+def bcd(n):
+    return (n // 10) << 4 | n % 10
+
+
+class DMSD(ModbusDevice):
+    name = "DMSD"
+    channels = 6
+
+    def __init__(self, address=1, baud=9600, parity="n"):
+        super().__init__(address, baud, parity)
+        self.set_regs(0x0000, [address, bcd(26) << 8 | bcd(12), bcd(15) << 8 | bcd(8),
+                               bcd(30) << 8 | 0, 5, 8 << 8 | 0x11,
+                               1, 10, 20, 30, 40, 50, 60, 0, 0, 0,
+                               220, 5, 5, 10, 10, 20, 20])
+        self.holding[0x0098] = 0x2B
+        self.set_regs(0x1000, [0, 0, 0, 0, 5000, 2201, 2203, 2199])
+        for n in range(6):
+            base = 0x1008 + 29 * n
+            k = n + 1
+            self.set_regs(base, [500 + k, 501 + k, 499 + k, 3300, 1100, 1101, 1099,
+                                 3200, 1066, 1067, 1065, 800, 266, 267, 265]
+                          + sum((u32(v) for v in (1234500 * k, 1200000 * k, 34500 * k, 98700 * k, 1200 * k)), [])
+                          + [97, 97, 96, 98])
+        self.set_regs(0x1100, sum((u32(v) for v in [220100, 220300, 219900] + [5010, 5020, 4990] + [1100 + i for i in range(19)]), []))
+        for n in range(6):
+            self.set_regs(0x120E + 10 * n, sum((u32(v) for v in (1234500, 1200000, 34500, 98700, 1200)), []))
+        for base in (0x2000, 0x3000):
+            for r in range(31):
+                self.set_regs(base + 61 * r, [bcd(26) << 8 | bcd(11)] + sum((u32(100000 + 1000 * i + r) for i in range(30)), []))
+        self.set_regs(0x4000, [3, 0x0105])
+        for n in range(6):
+            self.set_regs(0x5000 + 30 * n, sum((u32(410000 + 1000 * i + n) for i in range(15)), []))
+            self.set_regs(0x6000 + 16 * n, [2201, 500 + n, 1100, 1066, 266, 97] + [0] * 10)
+
+    def function(self, fc, frame):
+        reply = super().function(fc, frame)
+        reg = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        if fc == 6 and reg == 0x000D:
+            which = self.holding[0x000D]
+            for n in range(6):
+                if which == 1 or which == n + 2:
+                    self.set_regs(0x1008 + 29 * n + 15, [0] * 10)
+        if fc in (6, 0x10) and reg == 0:
+            self.address = self.holding[0] & 0xFF or self.address
+        return reply
+
+    def custom(self, fc, frame):
+        if fc == 0x0A and len(frame) >= 9:
+            self.holding[frame[2] << 8 | frame[3]] = frame[7] << 8 | frame[8]
+            return bytes([self.address]) + frame[1:6]
+        return super().custom(fc, frame)
+
+
+class DMSD4A(DMSD):
+    name = "MIVOTIX4A"
+    channels = 4
+
+
+DEVICES = {"LCDGDMSD60": lambda address: DMSD(address),
+           "MIVOTIX4A": lambda address: DMSD4A(address)}
