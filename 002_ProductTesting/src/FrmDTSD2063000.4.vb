@@ -328,27 +328,27 @@ Partial Public Class FrmDTSD2063000
                 ' hidden. Indexes 0 to 4 are the total and four tariff registers.
                 For i = 0 To 5
                     Dim Txttmp As TextBox = CType(Panel4.Controls("TxtDN" + i.ToString.Trim), TextBox)
-                    LblDN = CType(Panel4.Controls("LblDN" + i.ToString.Trim), Label)
+                    Dim LblDNi As Label = CType(Panel4.Controls("LblDN" + i.ToString.Trim), Label)
                     Dim Lblt As Label = CType(Panel4.Controls("LblDNDW" + i.ToString.Trim), Label)
                     If i = 5 Then
                         Txttmp.Visible = False
-                        LblDN.Visible = False
+                        LblDNi.Visible = False
                         Lblt.Visible = False
                     Else
                         Txttmp.Visible = True
-                        LblDN.Visible = True
+                        LblDNi.Visible = True
                         Lblt.Visible = True
                         Lblt.Text = "kWh"
                         If i = 0 Then
-                            LblDN.Text = "组合有功总电能:"
+                            LblDNi.Text = "组合有功总电能:"
                         ElseIf i = 1 Then
-                            LblDN.Text = "组合有功费率1电能:"
+                            LblDNi.Text = "组合有功费率1电能:"
                         ElseIf i = 2 Then
-                            LblDN.Text = "组合有功费率2电能:"
+                            LblDNi.Text = "组合有功费率2电能:"
                         ElseIf i = 3 Then
-                            LblDN.Text = "组合有功费率3电能:"
+                            LblDNi.Text = "组合有功费率3电能:"
                         ElseIf i = 4 Then
-                            LblDN.Text = "组合有功费率4电能:"
+                            LblDNi.Text = "组合有功费率4电能:"
                         End If
                     End If
                 Next

@@ -675,6 +675,60 @@ Partial Public Class FrmDTSD2063000
         ReadCmd("设置" & CmbDNType.Text.Trim, Function(d, a) d.SetDN(a, mv, Index))
     End Sub
 
+#Region "费率时段"
+    ''' <summary>
+    ''' The row a ReadTimeRate reply belongs to (the periods are read one after another).
+    ''' </summary>
+    Private FLIndex As Integer
+
+    ''' <summary>
+    ''' 确定: one grid row per tariff period (1-14); 99 marks a period not configured.
+    ''' </summary>
+    Private Sub CmdFLSD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdFLSD.Click
+        If Val(TxtFLNum.Text) < 1 Or Val(TxtFLNum.Text) > 14 Then
+            MessageBox.Show("费率时段数应为1-14")
+            Exit Sub
+        End If
+        DataGridView1.Rows.Clear()
+        For i As Integer = 1 To Val(TxtFLNum.Text)
+            DataGridView1.Rows.Add("第" & i & "时段", "99", "99", "99")
+        Next
+    End Sub
+
+    Private Sub CmdReadFL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdReadFL.Click
+        For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(i).IsNewRow Then Exit For
+            FLIndex = i
+            LocalData.CommandName = "读费率时段"
+            Dim Index As Integer = i
+            ReadCmd("读取费率时段", Function(d, a) d.ReadTimeRate(a, Index))
+            Delay(mWaitValue + 500)
+        Next
+    End Sub
+
+    Private Sub CmdSetFL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSetFL.Click
+        For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(i).IsNewRow Then Exit For
+            Dim R As DataGridViewRow = DataGridView1.Rows(i)
+            If Val(R.Cells(1).Value) < 1 Or Val(R.Cells(1).Value) > 4 Or Val(R.Cells(2).Value) > 23 Or Val(R.Cells(3).Value) > 59 Then
+                MessageBox.Show("费率:1-4  时:0-23  分:0-59")
+                Exit Sub
+            End If
+        Next
+        For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(i).IsNewRow Then Exit For
+            Dim R As DataGridViewRow = DataGridView1.Rows(i)
+            Dim mv As New MIVOTIX_DTSD206_3000Driver.ModuleValue
+            mv.TimeRateNum = Val(R.Cells(1).Value) - 1
+            mv.TimeRateHour = Val(R.Cells(2).Value)
+            mv.TimeRateMinute = Val(R.Cells(3).Value)
+            Dim Index As Integer = i
+            ReadCmd("设置费率时段", Function(d, a) d.SetTimeRate(a, mv, Index))
+            Delay(mWaitValue + 500)
+        Next
+    End Sub
+#End Region
+
     Private Sub CmbDNType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbDNType.SelectedIndexChanged
         Dim Names() As String
         Dim Unit As String = "kWh"
@@ -782,6 +836,15 @@ Partial Public Class FrmDTSD2063000
             Case MIVOTIX_DTSD206_3000Driver.CommandType.ReadHis_SJ
                 Me.Invoke(Me.mChangeText, New Object() {Me.LvHis_SJ, Dr.ValueHsh})
                 Me.TL2.Text = "读事件记录成功"
+            Case MIVOTIX_DTSD206_3000Driver.CommandType.ReadTimeRate
+                If FLIndex < DataGridView1.Rows.Count Then
+                    DataGridView1.Rows(FLIndex).Cells(1).Value = Dr.TimeRateNum + 1
+                    DataGridView1.Rows(FLIndex).Cells(2).Value = Dr.TimeRateHour
+                    DataGridView1.Rows(FLIndex).Cells(3).Value = Dr.TimeRateMinute
+                End If
+                Me.TL2.Text = "读费率时段成功"
+            Case MIVOTIX_DTSD206_3000Driver.CommandType.SetTimeRate
+                Me.TL2.Text = "设置费率时段成功"
             Case MIVOTIX_DTSD206_3000Driver.CommandType.ReadLostNum
                 Me.TxtElecLost.Text = Dr.LostNum
                 Me.TL2.Text = "读掉电次数成功"

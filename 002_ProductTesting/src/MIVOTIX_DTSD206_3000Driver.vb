@@ -55,6 +55,9 @@ Public Class MIVOTIX_DTSD206_3000Driver
         ''' </summary>
         Public DNArr As New ArrayList   ' 定值ARRAY
         Public LostNum As Integer   '掉电次数
+        Public TimeRateHour As Integer
+        Public TimeRateMinute As Integer
+        Public TimeRateNum As Integer
         ''' <summary>
         ''' Declared without a type, so it is Object; the 73-byte decode stores nested arrays here.
         ''' </summary>
@@ -105,6 +108,8 @@ Public Class MIVOTIX_DTSD206_3000Driver
         ReadZHWG = 37      '读组合无功
 
         SetZHWG = 38
+        ReadTimeRate = 39   '读费率时段
+        SetTimeRate = 40
 
     End Enum
     '搜索单个设备
@@ -742,6 +747,89 @@ Public Class MIVOTIX_DTSD206_3000Driver
         Return SearchCmd
     End Function
     '电能量设置
+    ''' <summary>
+    ''' Tariff period Index (0 to 13): two registers from 928 + 2 * Index (hour, minute, 0, tariff + 1),
+    ''' as the DTSD209 driver reads and writes them.
+    ''' </summary>
+    Public Function ReadTimeRate(ByVal Addr As Integer, ByVal Index As Integer) As Byte()
+
+        Dim ReturnData() As Byte
+
+        ReDim ReturnData(5)
+
+        ReturnData(0) = Addr
+        ReturnData(1) = &H3
+        ' The register is 928 + 2 * Index. Index 3 gives 934, which is "03A6", so the bytes are
+        ' &H03 and &HA6.
+        ReturnData(2) = "&H" & Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right("000" & Hex(928 + Index * 2), 4), 2)
+        ReturnData(3) = "&H" & Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Right("000" & Hex(928 + Index * 2), 4), 2)
+        ReturnData(4) = &H0
+        ReturnData(5) = &H2
+
+        Dim crc_value As Long
+
+        crc_value = LocalData.CRC(ReturnData)
+
+        Dim scrc As String
+        scrc = Microsoft.VisualBasic.Right("0000" & Hex(crc_value), 4)
+
+        Dim CL As Byte, CH As Byte
+
+        CL = Val("&H" & scrc.Substring(0, 2))
+
+        CH = Val("&H" & scrc.Substring(2, 2))
+
+        ReDim Preserve ReturnData(7)
+        ReturnData(6) = CH
+        ReturnData(7) = CL
+
+        Return ReturnData
+
+    End Function
+
+    Public Function SetTimeRate(ByVal Addr As Integer, ByVal Mv As ModuleValue, ByVal Index As Integer)
+
+        Dim ReturnData() As Byte
+
+        ReDim ReturnData(10)
+
+        ReturnData(0) = Addr
+        ReturnData(1) = &H10
+        ReturnData(2) = "&H" & Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right("000" & Hex(928 + Index * 2), 4), 2)
+        ReturnData(3) = "&H" & Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Right("000" & Hex(928 + Index * 2), 4), 2)
+        ReturnData(4) = &H0
+        ReturnData(5) = &H2
+
+        ' This byte count matches the 4 data bytes at indices 7-10.
+        ReturnData(6) = &H4
+
+        ReturnData(7) = Mv.TimeRateHour
+        ReturnData(8) = Mv.TimeRateMinute
+        ReturnData(9) = &H0
+        ' The device receives the tariff number plus one.
+        ReturnData(10) = Mv.TimeRateNum + 1
+
+        Dim crc_value As Long
+
+        crc_value = LocalData.CRC(ReturnData)
+
+        Dim scrc As String
+        scrc = Microsoft.VisualBasic.Right("0000" & Hex(crc_value), 4)
+
+        Dim CL As Byte, CH As Byte
+
+        CL = Val("&H" & scrc.Substring(0, 2))
+
+        CH = Val("&H" & scrc.Substring(2, 2))
+
+        ReDim Preserve ReturnData(12)
+        ReturnData(11) = CH
+        ReturnData(12) = CL
+
+        Return ReturnData
+
+    End Function
+
     Public Function SetDN(ByVal Addr As Integer, ByVal Mv As ModuleValue, ByVal Index As Integer)
         ' Writes energy values back with function 16 (byte 4). Unlike the other builders, the
         ' frame begins with three fixed bytes, so the address sits at byte 3 and every field is
@@ -889,6 +977,15 @@ Public Class MIVOTIX_DTSD206_3000Driver
                                 tmpMv.DataType = CommandType.ReadLostNum
                                 tmpMv.LostNum = Data(3) * 256 + Data(4)
                             End If
+                        ' One tariff period (ReadTimeRate): hour, minute, 0, tariff number + 1.
+                        Case 9
+                            If LocalData.CommandName = "读费率时段" Then
+                                tmpMv.DataType = CommandType.ReadTimeRate
+                                tmpMv.TimeRateHour = Data(3)
+                                tmpMv.TimeRateMinute = Data(4)
+                                tmpMv.TimeRateNum = Data(6) - 1
+                            End If
+                            Return tmpMv
                         ' Two replies are 17 bytes long: the six-register ReadPara layout when
                         ' LocalData.CommandName is "读参数配置", otherwise the SearchSingleCmd reply.
                         Case 17
@@ -2970,6 +3067,8 @@ Public Class MIVOTIX_DTSD206_3000Driver
                             tmpMv.DataType = CommandType.SetPara
                         Case "0200"
                             tmpMv.DataType = CommandType.SetSJ
+                        Case "03A0", "03A2", "03A4", "03A6", "03A8", "03AA", "03AC", "03AE", "03B0", "03B2", "03B4", "03B6", "03B8", "03BA"
+                            tmpMv.DataType = CommandType.SetTimeRate
                     End Select
                     Return tmpMv
 
