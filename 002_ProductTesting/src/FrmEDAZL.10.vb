@@ -467,6 +467,8 @@ Partial Public Class FrmEDAZL
     ''' The model's search frame for an address (0 asks whoever is on the line).
     ''' </summary>
     Private Function SearchCmd(ByVal Addr As Integer) As Byte()
+        ' The DDSD113 and DDSY115 drivers decode a search reply only under this name.
+        LocalData.CommandName = "单台搜索"
         Select Case LocalData.EquipData.ModName.Trim
             Case "EDAZL2B"
                 Return New EDAZL2BDriver().SearchSingleCmd(Addr)

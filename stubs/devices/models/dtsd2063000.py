@@ -1,0 +1,64 @@
+"""Device stand-in: the DTSD206-3000 three-phase rail meter (MIVOTIX_DTSD206_3000Driver).
+
+Modbus RTU register map as the driver reads it (raw values scaled by the driver):
+  0000 x6   model code 0166, U0, I0*10, address<<8 | parity/baud bits, Ubb, Ibb (the search)
+  0002 x7   I0*10, address<<8 | bits, Ubb, Ibb, current directions, display flags, pulse const
+  0009      power-loss count;   000C x14 energies;  0040 x25 live data (ratio of the ranges)
+  006C x38, 00A0 x86 raw values;  00A0+10n, 00D2, 00DA, 00DE, 00EA energy base values
+  0100 x100 / 0163 x103 harmonics;  0200 x34 events;  03A0+2i x2 tariff period i
+  1000+n-1 x54 load records;  1500+n-1 x126 harmonic load records
+  2000/2100/2200/2300/2400 + n-1 x101 the five freeze kinds; 2600+n-1 x7 event records
+  (the freeze and event blocks are named nowhere in the code: the form reads them there)
+Writes: FC10 stores and echoes; energy base values come framed "DLS" addr 10 reg count bytes
+data CRC and are acknowledged "dls" addr 10 reg count CRC. Registers not set hold a plausible
+filler (1000 + register mod 100).
+"""
+import sys, os
+sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
+from devbase import ModbusDevice, crc16
+
+
+def bcd(n):
+    return (n // 10) << 4 | n % 10
+
+
+class DTSD2063000(ModbusDevice):
+    name = "LCDGDTSD206_3000"
+
+    def __init__(self, address=1, baud=9600, parity="n"):
+        super().__init__(address, baud, parity)
+        self.set_regs(0x0000, [0x0166, 250, 50, address << 8 | 0x06, 1, 1, 0x3200, 0x002B, 3200, 12])
+        self.set_regs(0x000C, [0, 12345, 0, 678, 0, 2345, 0, 456, 0, 13023, 0, 2801, 0, 1111])
+        self.set_regs(0x0040, [8800, 8810, 8790, 6000, 6010, 5990, 7900, 1200, 8000, 9870, 5000,
+                               2630, 2640, 2630, 400, 400, 400, 2660, 2670, 2660, 987, 988, 986, 12, 25])
+        for i in range(14):
+            self.set_regs(0x03A0 + 2 * i, [(6 + i) % 24 << 8 | 0, 1 + i % 4])
+        for kind in range(7):
+            self.set_regs(0x2000 + kind * 0x100, [bcd(20) << 8 | bcd(26), bcd(12) << 8 | bcd(15), bcd(8) << 8 | 0])
+
+    def accepts(self, addr):
+        return addr == self.address or addr == 0
+
+    def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6:
+            start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            for r in range(start, start + count):
+                self.holding.setdefault(r, 1000 + r % 100)
+        reply = super().function(fc, frame)
+        if fc == 0x10 and (frame[2] << 8 | frame[3]) == 2:
+            self.address = self.holding[3] >> 8 or self.address
+        return reply
+
+    def handle(self, data):
+        if data[:3] == b"DLS" and len(data) >= 12 and crc16(data[:-2]) == data[-2:]:
+            if data[3] not in (self.address, 0):
+                return None
+            start, count = data[5] << 8 | data[6], data[7] << 8 | data[8]
+            for i in range(count):
+                self.holding[start + i] = data[10 + 2 * i] << 8 | data[11 + 2 * i]
+            body = b"dls" + bytes([self.address]) + data[4:9]
+            return body + crc16(body)
+        return super().handle(data)
+
+
+DEVICES = {"LCDGDTSD206_3000": lambda address: DTSD2063000(address)}

@@ -1,0 +1,79 @@
+"""Device stand-in: the EDAZL-2B/4B/5B/6B energy data collectors (EDAZL2BDriver,
+EDAZL4BDriver), and the DDSD113, DDSD114 and DDSY115 single-phase rail meters
+(MIVOTIX_DDSD113Driver, MIVOTIX_DDSD114Driver, MIVOTIX_DDSY115Driver) that share FrmEDAZL.
+
+EDAZL (Modbus RTU):
+  0000 x12  two model letters, route count<<8 | version, address<<8 | parity/baud bits,
+            645 address (3 regs), store time, display time, ..., U0 (0008), I0, Ubb, Ibb
+  0001      route count and its step (SetLS writes it with FC 0xF4)
+  000C      pulse output (high byte)    000E x3 clock (BCD)   000E+8(g-1) x8 error clock g
+  0011 x32 / 0031 x16 live data of routes 1-4 / 5-6; 0011 x47 energies
+  Writes: FC10 stores and echoes; FC 0xF4 (routes) and FC 0x57 (one energy) are echoed.
+DDSD113/114, DDSY115: FC03/FC10 over a register memory; each model's identity registers as its
+driver's search decodes them. Registers not set hold a plausible filler (0100 + register mod 50).
+"""
+import sys, os
+sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
+from devbase import ModbusDevice
+
+
+def bcd(n):
+    return (n // 10) << 4 | n % 10
+
+
+class Filled(ModbusDevice):
+    def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6:
+            start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            for r in range(start, start + count):
+                self.holding.setdefault(r, 0x0100 + r % 50)
+        return super().function(fc, frame)
+
+
+class EDAZL(Filled):
+    def __init__(self, address=1, letters=b"4B", routes=4):
+        super().__init__(address, 9600, "n")
+        self.set_regs(0x0000, [letters[0] << 8 | letters[1], routes << 8 | 0x12, address << 8 | 0x05,
+                               0x0000, 0x0000, 0x0001, 15, 5, 250, 100, 1, 1])
+        self.holding[0x000C] = 0x0100
+        self.set_regs(0x000E, [bcd(26) << 8 | bcd(12), bcd(15) << 8 | bcd(8), bcd(30) << 8 | 0])
+        self.set_regs(0x0011, [2200, 500, 1100, 0, 1234, 0, 56] * 6 + [0] * 5)
+
+    def function(self, fc, frame):
+        if fc == 0x10 and (frame[2] << 8 | frame[3]) == 2:
+            reply = super().function(fc, frame)
+            self.address = self.holding[2] >> 8 or self.address
+            return reply
+        return super().function(fc, frame)
+
+    def custom(self, fc, frame):
+        if fc in (0xF4, 0x57):
+            if fc == 0xF4 and len(frame) >= 9:
+                self.holding[1] = frame[7] << 8 | frame[8]
+            return bytes([self.address]) + frame[1:6]
+        return super().custom(fc, frame)
+
+
+class DDSD(Filled):
+    """Search (0000): DDSD113 x7 = code (2 regs), U0, I0*10, address<<8, Ubb, Ibb;
+    DDSD114/DDSY115 x8 = "DG", model (14 / 0x0F)<<8 | version*100, U0, I0*10, address<<8, -,
+    Ubb, Ibb."""
+
+    def __init__(self, address=1, model=113):
+        super().__init__(address, 9600, "n")
+        if model == 113:
+            self.set_regs(0x0000, [0x0113, 0x2011, 220, 50, address << 8, 1, 1])
+        else:
+            self.set_regs(0x0000, [0x4447, (14 if model == 114 else 0x0F) << 8 | 120, 220, 50,
+                                   address << 8, 0, 1, 1])
+
+
+DEVICES = {
+    "EDAZL4B": lambda a: EDAZL(a, b"4B", 4),
+    "EDAZL5B": lambda a: EDAZL(a, b"5B", 6),
+    "EDAZL6B": lambda a: EDAZL(a, b"6B", 6),
+    "EDAZL2B": lambda a: EDAZL(a, b"2B", 2),
+    "DDSD113": lambda a: DDSD(a, 113),
+    "LCDGDDSD114": lambda a: DDSD(a, 114),
+    "DDSY115": lambda a: DDSD(a, 115),
+}
