@@ -7,7 +7,8 @@ Modbus RTU register map as the driver reads and writes it:
   1000 x30  channel 1 data; 3008/5008/7008/9008/B008 x21 channels 2..6 (from the currents on)
   2000+2000*(n-1) x17 forward energies, 2100+2000*(n-1) x16 reverse energies (32 bit, 1/10000)
 Writes: FC10 at 0000 (normal parameters), custom FC 0x56 (one register, like FC10) at 0100
-(parity, U0, I0), 0108 (control word) and 0109 (clear energy of channel n, or all).
+(parity, U0, I0), 0108 (control word) and 0109 (clear energy: 1 all, n + 1 channel n).
+A new baud code (0000 + 1) takes effect on the line after the write is acknowledged.
 """
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
@@ -25,30 +26,32 @@ class HBDMSD60(ModbusDevice):
         super().__init__(address, baud, parity)
         self.set_regs(0x0000, [address, 3] + u32(1) + sum((u32(r) for r in (1, 2, 5, 10, 20, 40)), []))
         self.set_regs(0x0100, [0x10, 250, 5, 5, 10, 20, 50, 100, 0x2C])
-        # channel 1: voltages (0.1 V), then the values the channels 2..6 share
-        common = [5012, 4988, 5003, 5001, 0, 1500, 1500, 1500, 1500, 0,
-                  3300, 3290, 3310, 9900, 500, 510, 490, 1500,
-                  3310, 3300, 3320, 9930, 990, 985, 992, 985, 5000]
-        self.set_regs(0x1000, [2201, 2203, 2199, 2201, 3811, 3809, 3812, 3811] + common[:22])
+        # channel 1: voltages (0.1 V), then what every channel has: currents (0.01 A), P, Q, S
+        # (0.01), power factors (0.001); channel 1 ends with the frequency (0.01 Hz)
+        common = [500, 501, 499, 500, 2, 110, 111, 109, 330, 30, 31, 29, 90, 115, 116, 114, 345,
+                  957, 958, 956, 957]
+        self.set_regs(0x1000, [2201, 2203, 2199, 2201, 3811, 3809, 3812, 3811] + common + [5000])
         for n in range(2, 7):
             base = 0x1000 + 0x2000 * (n - 1) + 8
-            self.set_regs(base, [c + n for c in common[:21]])
+            self.set_regs(base, [c + n for c in common])
         for n in range(1, 7):
             z, f = 0x2000 + 0x2000 * (n - 1), 0x2100 + 0x2000 * (n - 1)
             self.set_regs(z, sum((u32(123456 * n + k * 1000) for k in range(8)), []) + [0])
             self.set_regs(f, sum((u32(2345 * n + k * 100) for k in range(8)), []))
 
+    BAUDS = {0: 1200, 1: 2400, 2: 4800, 3: 9600, 5: 19200}
+
     def custom(self, fc, frame):
         if fc == 0x56 and len(frame) >= 9:
-            reg = frame[2] << 8 | frame[3]
-            value = frame[7] << 8 | frame[8]
+            reg, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            for i in range(count):
+                self.holding[reg + i] = frame[7 + 2 * i] << 8 | frame[8 + 2 * i]
             if reg == 0x0109:
+                which = self.holding[0x0109]  # 1 = every channel, n + 1 = channel n
                 for n in range(1, 7):
-                    if value in (0, n):
+                    if which in (1, n + 1):
                         for base in (0x2000, 0x2100):
                             self.set_regs(base + 0x2000 * (n - 1), [0] * 16)
-            else:
-                self.holding[reg] = value
             return bytes([self.address]) + frame[1:6]
         return super().custom(fc, frame)
 
@@ -56,6 +59,7 @@ class HBDMSD60(ModbusDevice):
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0:
             self.address = self.holding[0] or self.address
+            self.baud = self.BAUDS.get(self.holding[1], self.baud)
         return reply
 
 

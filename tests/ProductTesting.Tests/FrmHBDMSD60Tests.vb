@@ -1,0 +1,162 @@
+Imports ProductTesting
+
+''' <summary>
+''' FrmHBDMSD60 (HBDMSD60) through its own handlers, against the HBDMSD60 device stand-in on the
+''' serial stand-in: one test per job.
+''' </summary>
+<Collection("LocalData")>
+Public Class FrmHBDMSD60Tests
+    Inherits MeterFormTestBase
+
+    Private Shared Sub Run(body As Action(Of FrmHBDMSD60), ParamArray devs() As String)
+        Using New Devices(devs)
+            Ui(Sub()
+                   Dim f = Open(Of FrmHBDMSD60)("HBDMSD60")
+                   Try
+                       body(f)
+                   Finally
+                       f.Close()
+                   End Try
+               End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LinkOpensAtLoadAndCloses()
+        Run(Sub(f)
+                Assert.Contains("已经打开,9600,n,8,1", f.TL1.Text)
+                f.ButnStop.PerformClick()
+                Assert.Contains("已经关闭", f.TL1.Text)
+                Assert.True(f.ButnStartServe.Enabled)
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub AutoSearchSweepsBaudAndParityToTheDevice()
+        Run(Sub(f)
+                f.BtnZNJC.PerformClick()
+                Assert.Equal("设备搜索成功", f.Lblinf.Text)
+                Assert.Equal("7", f.TxtAddr.Text)
+                Assert.Equal("40", f.TxtIbb6.Text)
+                Assert.Equal(2400, LocalData.P_BTL)
+                Assert.Equal("o,8,1", LocalData.ComSettings)
+            End Sub, "HBDMSD60@7:2400:o")
+    End Sub
+
+    <Fact>
+    Public Sub RangeSearchListsTheDevicesAndAPickedRowFillsTheBoxes()
+        Run(Sub(f)
+                f.RadioButton2.Checked = True
+                f.TxtStartAddr.Text = "1"
+                f.TxtStopAddr.Text = "3"
+                f.BtnStartSearch.PerformClick()
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                Assert.Equal({"1", "3"}, f.LVAddr.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                f.LVAddr.Items(1).Selected = True
+                f.Button3.PerformClick() ' the ranges of every row
+                Assert.True(WaitFor(Function() f.LVAddr.Items(1).SubItems(2).Text = "250"))
+                Assert.Equal("3", f.TxtAddr.Text)
+                f.TabControl1.SelectedIndex = 1 ' the rows become the meters
+                Assert.Equal({3, 5}, {LocalData.ModAddr(1), LocalData.ModI0(1)})
+            End Sub, "HBDMSD60@1", "HBDMSD60@3")
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsAndStoresTheChannel()
+        Run(Sub(f)
+                f.TabControl1.SelectedIndex = 1
+                f.CmbReadDatals.SelectedIndex = 1
+                f.BtnManual.PerformClick()
+                Assert.True(WaitFor(Function() Value(f.LvDN, "反向总无功电能") IsNot Nothing))
+                Assert.Equal("5.02", Value(f.LVDCS, "A相电流"))
+                Dim t = Rows("select * from HBDMSD60Real where 地址='1' and 路数='2'")
+                Assert.Equal("5.02", t.Rows(0)("A相电流").ToString)
+                Assert.Equal("24.6912", t.Rows(0)("A相正向有功电能").ToString)
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub GatheringInRotationReadsEachMeter()
+        Run(Sub(f)
+                f.RadioButton2.Checked = True
+                f.TxtStartAddr.Text = "1"
+                f.TxtStopAddr.Text = "2"
+                f.BtnStartSearch.PerformClick()
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                f.TabControl1.SelectedIndex = 1
+                f.CheckXunHuan.Checked = True
+                f.TimReadData.Interval = 100
+                f.BtnStartGather.PerformClick()
+                Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
+                f.BtnStopGather.PerformClick()
+            End Sub, "HBDMSD60@1", "HBDMSD60@2")
+    End Sub
+
+    <Fact>
+    Public Sub StorageCopiesTheReadingsIntoHistory()
+        Run(Sub(f)
+                f.TabControl1.SelectedIndex = 1
+                f.BtnManual.PerformClick()
+                f.ChkSave.Checked = True
+                Assert.True(f.TimerSave.Enabled)
+                f.RbtnMinute.Checked = True
+                f.TxtSaveSpan.Text = "1"
+                Dim before = Rows("select * from HBDMSD60").Rows.Count
+                Invoke(f, "TimerSave_Tick")
+                Assert.Equal(before + 1, Rows("select * from HBDMSD60").Rows.Count)
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub NormalParametersReadAndWrittenReopenAtTheNewBaud()
+        Run(Sub(f)
+                f.TabControl1.SelectedIndex = 2
+                f.BtnReadBTL208.PerformClick()
+                Assert.True(WaitFor(Function() f.TxtSetIbb5.Text = "40"))
+                Assert.Equal("9600", f.CmbSetBTL.Text)
+                f.TxtSetUbb.Text = "10"
+                f.CmbSetBTL.Text = "4800"
+                f.BtnSetBtl208.PerformClick()
+                Assert.True(WaitFor(Function() f.TL2.Text = "设置常规参数成功"))
+                Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
+                Assert.Equal(10, LocalData.Modubb(0))
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub BasicParametersAndControlWord()
+        Run(Sub(f)
+                f.TabControl1.SelectedIndex = 2
+                f.BtnReadUI208.PerformClick()
+                Assert.True(WaitFor(Function() f.TxtSetI05.Text = "100"))
+                Assert.Equal("250", f.TxtSetU0.Text)
+                f.TxtSetU0.Text = "400"
+                f.BtnSetUI208.PerformClick()
+                Assert.True(WaitFor(Function() f.TL2.Text = "设置基本参数成功"))
+                Assert.Equal(400, LocalData.ModU0(0))
+                f.BtnRead208.PerformClick()
+                Assert.True(WaitFor(Function() f.TL2.Text = "读取控制字成功"))
+                Assert.Equal({True, False, True, True}, {f.ChkZX0.Checked, f.ChkZX1.Checked, f.ChkZX2.Checked, f.ChkZX3.Checked})
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub EnergyBehindThePasswordReadsAndClears()
+        Run(Sub(f)
+                f.TabControl1.SelectedIndex = 2
+                f.TabControl3.SelectedTab = f.TabPage6
+                f.TxtPWD.Text = "sdlc"
+                f.BtnSetPWD.PerformClick()
+                Assert.False(f.Panel1.Enabled)
+                f.TxtPWD.Text = "sdlc9033"
+                f.BtnSetPWD.PerformClick()
+                Assert.True(f.Panel1.Enabled)
+                f.Button4.PerformClick() ' clear all
+                Assert.True(WaitFor(Function() f.TL2.Text = "电量清零成功"))
+                f.Button2.PerformClick()
+                Assert.True(WaitFor(Function() Value(f.LVElec, "反向总无功电能") IsNot Nothing))
+                Assert.Equal("0.0000", Value(f.LVElec, "正向总有功电能"))
+                Assert.Contains("RX:01 56 01 09", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+            End Sub, "HBDMSD60@1")
+    End Sub
+End Class
