@@ -25,7 +25,7 @@ Public Class FrmHBDMSD60Tests
     Public Sub LinkOpensAtLoadAndCloses()
         Run(Sub(f)
                 Assert.Contains("已经打开,9600,n,8,1", f.TL1.Text)
-                f.ButnStop.PerformClick()
+                Press(f.ButnStop)
                 Assert.Contains("已经关闭", f.TL1.Text)
                 Assert.True(f.ButnStartServe.Enabled)
             End Sub, "HBDMSD60@1")
@@ -34,7 +34,7 @@ Public Class FrmHBDMSD60Tests
     <Fact>
     Public Sub AutoSearchSweepsBaudAndParityToTheDevice()
         Run(Sub(f)
-                f.BtnZNJC.PerformClick()
+                Press(f.BtnZNJC)
                 Assert.Equal("设备搜索成功", f.Lblinf.Text)
                 Assert.Equal("7", f.TxtAddr.Text)
                 Assert.Equal("40", f.TxtIbb6.Text)
@@ -49,11 +49,11 @@ Public Class FrmHBDMSD60Tests
                 f.RadioButton2.Checked = True
                 f.TxtStartAddr.Text = "1"
                 f.TxtStopAddr.Text = "3"
-                f.BtnStartSearch.PerformClick()
+                Press(f.BtnStartSearch)
                 Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
                 Assert.Equal({"1", "3"}, f.LVAddr.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                 f.LVAddr.Items(1).Selected = True
-                f.Button3.PerformClick() ' the ranges of every row
+                Press(f.Button3) ' the ranges of every row
                 Assert.True(WaitFor(Function() f.LVAddr.Items(1).SubItems(2).Text = "250"))
                 Assert.Equal("3", f.TxtAddr.Text)
                 f.TabControl1.SelectedIndex = 1 ' the rows become the meters
@@ -66,7 +66,7 @@ Public Class FrmHBDMSD60Tests
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 1
                 f.CmbReadDatals.SelectedIndex = 1
-                f.BtnManual.PerformClick()
+                Press(f.BtnManual)
                 Assert.True(WaitFor(Function() Value(f.LvDN, "反向总无功电能") IsNot Nothing))
                 Assert.Equal("5.02", Value(f.LVDCS, "A相电流"))
                 Dim t = Rows("select * from HBDMSD60Real where 地址='1' and 路数='2'")
@@ -81,14 +81,14 @@ Public Class FrmHBDMSD60Tests
                 f.RadioButton2.Checked = True
                 f.TxtStartAddr.Text = "1"
                 f.TxtStopAddr.Text = "2"
-                f.BtnStartSearch.PerformClick()
+                Press(f.BtnStartSearch)
                 Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
                 f.TabControl1.SelectedIndex = 1
                 f.CheckXunHuan.Checked = True
                 f.TimReadData.Interval = 100
-                f.BtnStartGather.PerformClick()
+                Press(f.BtnStartGather)
                 Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
-                f.BtnStopGather.PerformClick()
+                Press(f.BtnStopGather)
             End Sub, "HBDMSD60@1", "HBDMSD60@2")
     End Sub
 
@@ -96,7 +96,7 @@ Public Class FrmHBDMSD60Tests
     Public Sub StorageCopiesTheReadingsIntoHistory()
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 1
-                f.BtnManual.PerformClick()
+                Press(f.BtnManual)
                 f.ChkSave.Checked = True
                 Assert.True(f.TimerSave.Enabled)
                 f.RbtnMinute.Checked = True
@@ -111,12 +111,12 @@ Public Class FrmHBDMSD60Tests
     Public Sub NormalParametersReadAndWrittenReopenAtTheNewBaud()
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 2
-                f.BtnReadBTL208.PerformClick()
+                Press(f.BtnReadBTL208)
                 Assert.True(WaitFor(Function() f.TxtSetIbb5.Text = "40"))
                 Assert.Equal("9600", f.CmbSetBTL.Text)
                 f.TxtSetUbb.Text = "10"
                 f.CmbSetBTL.Text = "4800"
-                f.BtnSetBtl208.PerformClick()
+                Press(f.BtnSetBtl208)
                 Assert.True(WaitFor(Function() f.TL2.Text = "设置常规参数成功"))
                 Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
                 Assert.Equal(10, LocalData.Modubb(0))
@@ -127,14 +127,14 @@ Public Class FrmHBDMSD60Tests
     Public Sub BasicParametersAndControlWord()
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 2
-                f.BtnReadUI208.PerformClick()
+                Press(f.BtnReadUI208)
                 Assert.True(WaitFor(Function() f.TxtSetI05.Text = "100"))
                 Assert.Equal("250", f.TxtSetU0.Text)
                 f.TxtSetU0.Text = "400"
-                f.BtnSetUI208.PerformClick()
+                Press(f.BtnSetUI208)
                 Assert.True(WaitFor(Function() f.TL2.Text = "设置基本参数成功"))
                 Assert.Equal(400, LocalData.ModU0(0))
-                f.BtnRead208.PerformClick()
+                Press(f.BtnRead208)
                 Assert.True(WaitFor(Function() f.TL2.Text = "读取控制字成功"))
                 Assert.Equal({True, False, True, True}, {f.ChkZX0.Checked, f.ChkZX1.Checked, f.ChkZX2.Checked, f.ChkZX3.Checked})
             End Sub, "HBDMSD60@1")
@@ -146,14 +146,14 @@ Public Class FrmHBDMSD60Tests
                 f.TabControl1.SelectedIndex = 2
                 f.TabControl3.SelectedTab = f.TabPage6
                 f.TxtPWD.Text = "sdlc"
-                f.BtnSetPWD.PerformClick()
+                Press(f.BtnSetPWD)
                 Assert.False(f.Panel1.Enabled)
                 f.TxtPWD.Text = "sdlc9033"
-                f.BtnSetPWD.PerformClick()
+                Press(f.BtnSetPWD)
                 Assert.True(f.Panel1.Enabled)
-                f.Button4.PerformClick() ' clear all
+                Press(f.Button4) ' clear all
                 Assert.True(WaitFor(Function() f.TL2.Text = "电量清零成功"))
-                f.Button2.PerformClick()
+                Press(f.Button2)
                 Assert.True(WaitFor(Function() Value(f.LVElec, "反向总无功电能") IsNot Nothing))
                 Assert.Equal("0.0000", Value(f.LVElec, "正向总有功电能"))
                 Assert.Contains("RX:01 56 01 09", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)

@@ -144,6 +144,19 @@ Public MustInherit Class MeterFormTestBase
         Return CType(f.Controls.Find(name, True)(0), C)
     End Function
 
+    ''' <summary>
+    ''' Brings the button's tab pages to the front, as a user would, and clicks it (a button on a
+    ''' page not shown can't be clicked).
+    ''' </summary>
+    Protected Shared Sub Press(b As Button)
+        Dim c As Control = b
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        b.PerformClick()
+    End Sub
+
     Protected Shared Sub Click(f As Form, name As String)
         Dim c = f.Controls.Find(name, True)(0)
         If TypeOf c Is Button Then
