@@ -561,10 +561,17 @@ Partial Public Class FrmDTSD2063000
     End Sub
 
     ''' <summary>
-    ''' A new history kind starts an empty list, so its own names fill the rows.
+    ''' A new history kind starts an empty list, so its own names fill the rows, and offers the
+    ''' record numbers 1 to 100, as CmbHisNum_SJ has them.
     ''' </summary>
     Private Sub CmbHisType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbHisType.SelectedIndexChanged
         LVHis.Items.Clear()
+        If CmbHisNum.Items.Count = 0 Then
+            For i As Integer = 1 To 100
+                CmbHisNum.Items.Add(i)
+            Next
+        End If
+        CmbHisNum.SelectedIndex = 0
     End Sub
 
     ''' <summary>
