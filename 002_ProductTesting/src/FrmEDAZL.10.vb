@@ -203,9 +203,14 @@ Partial Public Class FrmEDAZL
                 Button3.Visible = False
                 Dim Ls As Integer = IIf(ModName = "EDAZL2B", 2, IIf(ModName = "EDAZL4B", 4, 6))
                 Dim Pre As String = IIf(ModName = "EDAZL2B", "", "第")
+                Dim DcsStr As String = "", DnStr As String = ""
                 For n As Integer = 1 To Ls
                     FieldStr &= Pre & n & "路电压," & Pre & n & "路电流," & Pre & n & "路有功功率," & Pre & n & "路正向有功电能," & Pre & n & "路反向有功电能,"
+                    DcsStr &= Pre & n & "路电压," & Pre & n & "路电流," & Pre & n & "路有功功率,"
+                    DnStr &= Pre & n & "路正向有功电能," & Pre & n & "路反向有功电能,"
                 Next
+                AddDCS(LVDCS, DcsStr.TrimEnd(","))
+                AddDCS(LvDN, DnStr.TrimEnd(","))
                 For n As Integer = 1 To 6
                     CmbLS.Items.Add(CStr(n))
                 Next
@@ -218,8 +223,6 @@ Partial Public Class FrmEDAZL
                     CmbMCData.Items.Add(CStr(n))
                 Next
                 CmbMCData.SelectedIndex = 0
-                Panel1.Enabled = False
-                Panel5.Enabled = False
             Case "DDSD113", "LCDGDDSD114"
                 TabControl3.TabPages.Add(TabPage7)
                 LVAddr.Columns.Add("版本号", 100, HorizontalAlignment.Center)
@@ -227,12 +230,14 @@ Partial Public Class FrmEDAZL
                 Panel3.Visible = (ModName = "LCDGDDSD114")
                 Panel4.Visible = (ModName = "LCDGDDSD114")
                 FieldStr &= "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率,正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能,"
-                Panel2.Enabled = False
+                AddDCS(LVDCS, "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率")
+                AddDCS(LvDN, "正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能")
             Case "DDSY115"
                 TabControl3.TabPages.Add(TabPage8)
                 LVAddr.Columns.Add("版本号", 100, HorizontalAlignment.Center)
                 FieldStr &= "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率,电流2,正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能,预付费剩余电量,"
-                Panel6.Enabled = False
+                AddDCS(LVDCS, "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率,电流2")
+                AddDCS(LvDN, "正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能,预付费剩余电量")
         End Select
         RealFields = FieldStr.TrimEnd(",")
         LocalData.CreateTestRealTable(RealFields)
@@ -367,8 +372,8 @@ Partial Public Class FrmEDAZL
                 If CInt(MV.DataType) = EDAZL4BDriver.CommandType.ReadElec Then
                     ' The same values on the password-protected energy panels.
                     For i As Integer = 0 To MV.Dnarr.Count - 1
-                        If i < 4 Then GclearDN.Controls("TxtDN" & i.ToString).Text = MV.Dnarr(i)
-                        If i < 12 Then GroupBox24.Controls("TxtSetDN" & i.ToString).Text = MV.Dnarr(i)
+                        If i < 4 Then Panel1.Controls.Find("TxtDN" & i.ToString, True)(0).Text = MV.Dnarr(i)
+                        If i < 12 Then TabPage9.Controls.Find("TxtSetDN" & i.ToString, True)(0).Text = MV.Dnarr(i)
                     Next
                     TL2.Text = "读电能成功"
                 Else
@@ -510,14 +515,17 @@ Partial Public Class FrmEDAZL
         LblDN.Text = "电能信息：" & CStr(Addr).Trim & "号地址"
         Select Case LocalData.EquipData.ModName.Trim
             Case "DDSD113"
+                LocalData.CommandName = "读取基本电参数"
                 SendCmd(New MIVOTIX_DDSD113Driver().ReadPara(Addr), "采集电参数")
                 Delay(mWaitValue + 1000)
                 SendCmd(New MIVOTIX_DDSD113Driver().ReadElec(Addr), "采集电能")
             Case "LCDGDDSD114"
+                LocalData.CommandName = "读取基本电参数"
                 SendCmd(New MIVOTIX_DDSD114Driver().ReadPara(Addr), "采集电参数")
                 Delay(mWaitValue + 1000)
                 SendCmd(New MIVOTIX_DDSD114Driver().ReadElec(Addr), "采集电能")
             Case "DDSY115"
+                LocalData.CommandName = "读取基本参数"
                 SendCmd(New MIVOTIX_DDSY115Driver().ReadBasicPara(Addr), "采集电参数")
                 Delay(mWaitValue + 1000)
                 SendCmd(New MIVOTIX_DDSY115Driver().ReadELec(Addr), "采集电能")
@@ -1238,9 +1246,9 @@ Partial Public Class FrmEDAZL
         Dim Value As Double = 0
         If Not TypeOf sender Is LinkLabel Then
             If Name.StartsWith("BtnSetDN") Then
-                Value = Val(GclearDN.Controls("TxtDN" & Index).Text)
+                Value = Val(Panel1.Controls.Find("TxtDN" & Index, True)(0).Text)
             Else
-                Value = Val(GroupBox24.Controls("TxtSetDN" & Index).Text)
+                Value = Val(TabPage9.Controls.Find("TxtSetDN" & Index, True)(0).Text)
             End If
         End If
         LoopModNum = CmbDtAddr.SelectedIndex
@@ -1256,9 +1264,12 @@ Partial Public Class FrmEDAZL
 
 #Region "DDSD113/114"
     Private Sub BtnReadParaD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadParaD.Click
+        ' The drivers tell the replies of equal length apart by these names.
         If LocalData.EquipData.ModName.Trim = "DDSD113" Then
+            LocalData.CommandName = "读取基本参数设置"
             SendCmd(New MIVOTIX_DDSD113Driver().ReadBasicPara(Val(CmbDtAddr.Text)), "读取所有参数")
         Else
+            LocalData.CommandName = "读取所有参数"
             SendCmd(New MIVOTIX_DDSD114Driver().ReadAllPara(Val(CmbDtAddr.Text)), "读取所有参数")
         End If
     End Sub

@@ -74,7 +74,13 @@ Public MustInherit Class MeterFormTestBase
             Do Until IO.File.Exists(IO.Path.Combine(root, "stubs", "devices", "devsim.py"))
                 root = IO.Path.GetDirectoryName(root.TrimEnd("/"c))
             Loop
-            Proc = Process.Start(New ProcessStartInfo("python3", $"""{IO.Path.Combine(root, "stubs", "devices", "devsim.py")}"" {String.Join(" ", devs)} --serial-port {port} --quiet") With {.UseShellExecute = False})
+            Dim cmd = $"""{IO.Path.Combine(root, "stubs", "devices", "devsim.py")}"" {String.Join(" ", devs)} --serial-port {port}"
+            Dim log = Environment.GetEnvironmentVariable("FDM_DEVLOG") ' a folder for the stand-in's frame log
+            If log Is Nothing Then
+                Proc = Process.Start(New ProcessStartInfo("python3", cmd & " --quiet") With {.UseShellExecute = False})
+            Else
+                Proc = Process.Start(New ProcessStartInfo("sh", $"-c ""exec python3 {cmd.Replace("""", "")} > {log}/devsim{port}.log 2>&1""") With {.UseShellExecute = False})
+            End If
             Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & port)
             Dim ok = False
             For i = 1 To 100

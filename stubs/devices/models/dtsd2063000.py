@@ -39,7 +39,12 @@ class DTSD2063000(ModbusDevice):
     def accepts(self, addr):
         return addr == self.address or addr == 0
 
+    CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
+    PARITY = {"n": 0, "e": 1, "o": 2}
+
     def function(self, fc, frame):
+        # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings
+        self.holding[3] = self.holding[3] & 0xFF00 | self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
         if fc == 3 and len(frame) >= 6:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
             for r in range(start, start + count):
@@ -47,6 +52,8 @@ class DTSD2063000(ModbusDevice):
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 2:
             self.address = self.holding[3] >> 8 or self.address
+            self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[3] & 0x0F, self.baud)
+            self.parity = {v: k for k, v in self.PARITY.items()}.get(self.holding[3] >> 6 & 3, self.parity)
         return reply
 
     def handle(self, data):

@@ -3,7 +3,8 @@ EDAZL4BDriver), and the DDSD113, DDSD114 and DDSY115 single-phase rail meters
 (MIVOTIX_DDSD113Driver, MIVOTIX_DDSD114Driver, MIVOTIX_DDSY115Driver) that share FrmEDAZL.
 
 EDAZL (Modbus RTU):
-  0000 x12  two model letters, route count<<8 | version, address<<8 | parity/baud bits,
+  0000 x12  two model letters, route count<<8 | version, address<<8 | parity<<6 | baud code
+            (the stand-in's own line settings),
             645 address (3 regs), store time, display time, ..., U0 (0008), I0, Ubb, Ibb
   0001      route count and its step (SetLS writes it with FC 0xF4)
   000C      pulse output (high byte)    000E x3 clock (BCD)   000E+8(g-1) x8 error clock g
@@ -33,18 +34,27 @@ class Filled(ModbusDevice):
 class EDAZL(Filled):
     def __init__(self, address=1, letters=b"4B", routes=4):
         super().__init__(address, 9600, "n")
-        self.set_regs(0x0000, [letters[0] << 8 | letters[1], routes << 8 | 0x12, address << 8 | 0x05,
+        self.set_regs(0x0000, [letters[0] << 8 | letters[1], routes << 8 | 0x12, address << 8 | 0x06,
                                0x0000, 0x0000, 0x0001, 15, 5, 250, 100, 1, 1])
         self.holding[0x000C] = 0x0100
         self.set_regs(0x000E, [bcd(26) << 8 | bcd(12), bcd(15) << 8 | bcd(8), bcd(30) << 8 | 0])
         self.set_regs(0x0011, [2200, 500, 1100, 0, 1234, 0, 56] * 6 + [0] * 5)
 
+    # the line settings as the search and parameter replies code them (register 0002, low byte)
+    CODES = {300: 1, 600: 2, 1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7, 38400: 8}
+    PARITY = {"n": 0, "e": 1, "o": 2}
+
     def function(self, fc, frame):
+        line = self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
+        self.holding[2] = self.holding.get(2, 0) & 0xFF00 | line
+        reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 2:
-            reply = super().function(fc, frame)
+            # a new address and line settings take effect once acknowledged
             self.address = self.holding[2] >> 8 or self.address
-            return reply
-        return super().function(fc, frame)
+            code, par = self.holding[2] & 0x0F, self.holding[2] >> 6 & 3
+            self.baud = {v: k for k, v in self.CODES.items()}.get(code, self.baud)
+            self.parity = {v: k for k, v in self.PARITY.items()}.get(par, self.parity)
+        return reply
 
     def custom(self, fc, frame):
         if fc in (0xF4, 0x57):
