@@ -71,7 +71,7 @@ Partial Public Class FrmEX8
         SQLSTR = "select * from 存储设置 "
         ' Only the first row of 存储设置 is used. A null type selects minutes and a null interval
         ' gives 5. Text other than "小时" or "分钟" leaves both radio buttons as they were.
-        DT = DataQuery(SQLSTR)
+        DT = Logic.DataQuery(SQLSTR)
         If DT.Rows.Count > 0 Then
             If IsDBNull(DT.Rows(0).Item("存储类型")) Then
                 RbtnHour.Checked = False

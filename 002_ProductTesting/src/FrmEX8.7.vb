@@ -16,7 +16,7 @@ Partial Public Class FrmEX8
     ''' Refills Lv with 17 rows in a fixed order: U1, U2, U3, U12, U23, U31, I1, I2, I3, P, Q, S,
     ''' PF, F, then the P, Q and S demands. Clearing first means each call replaces the table.
     ''' </summary>
-    Private Function AddMaxOrMin(ByVal Lv As ListView, ByVal MV As ModuleValue)
+    Private Function AddMaxOrMin(ByVal Lv As ListView, ByVal MV As EX8SwitchOut2Driver.ModuleValue)
         Lv.Items.Clear()
         Lv.BeginUpdate()
         ' Column 0 stays blank and element i goes to column i+1, so row width follows Count. An

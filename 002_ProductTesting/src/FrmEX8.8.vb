@@ -10,7 +10,7 @@ Partial Public Class FrmEX8
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadPara.Click
         Dim msg() As Byte
         Try
             '获取检验命令
@@ -67,7 +67,7 @@ Partial Public Class FrmEX8
     End Sub
 
     '设置基本参数按钮
-    Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPara.Click
 
         Dim msg() As Byte
         Try

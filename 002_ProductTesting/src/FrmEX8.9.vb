@@ -155,7 +155,7 @@ Partial Public Class FrmEX8
 
     End Sub
 
-    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDND.Click
         Try
             Dim S As Byte(), Drive As EX8SwitchOut2Driver
             Dim Drive2 As EX8SwitchIn4Driver
