@@ -78,7 +78,7 @@ Public Class EX8015
         btBZ(6) = &HA
         btBZ(7) = Int(mv.Addr)
         strBtlIndex = "&h" & mv.ParityIndex.ToString().Trim() + mv.BtlIndex.ToString().Trim()
-        btBZ(8) = Val("&h" & strBtlIndex)
+        btBZ(8) = Val(strBtlIndex)
         ' Right(..., 4) keeps only the low 16 bits, so Ubb 100 gives "0064", sent as 0x00, 0x64.
         ' CMD and strCRCL serve here as scratch strings.
         CMD = Right("0000" & Hex(mv.Ubb).Trim(), 4)
@@ -208,6 +208,7 @@ Public Class EX8015
                         ' CommandName tells them apart.
                         If (CommandName.Trim() = "读配置参数") Then
                             mv.DataType = CommandType.ReadPara
+                            CommandName = ""
                         Else
                             mv.DataType = CommandType.SearchData
                         End If
@@ -267,34 +268,35 @@ Public Class EX8015
                         ' ratios 1, a count of 5760 gives 5760 * 1250 / 7200000 = "1.0000". Each
                         ' entry is "value,unit,time".
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
-                        dct.Add("正向有功电能", str)
+                        dct.Add("正向有功总电能", str)
                         Darr.Add(str)
                         res = ycss * Data(7) * 256 * 256 * 256 + ycss * Data(8) * 256 * 256 _
                         + ycss * Data(9) * 256 + Data(10)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
-                        dct.Add("反向有功电能", str)
+                        dct.Add("反向有功总电能", str)
+                        Darr.Add(str)
+                        res = ycss * Data(11) * 256 * 256 * 256 + ycss * Data(12) * 256 * 256 _
+                        + ycss * Data(13) * 256 + Data(14)
+                        str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
+                        dct.Add("正向无功总电能", str)
                         Darr.Add(str)
                         res = ycss * Data(15) * 256 * 256 * 256 + ycss * Data(16) * 256 * 256 _
                         + ycss * Data(17) * 256 + Data(18)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
-                        dct.Add("正向无功电能", str)
+                        dct.Add("反向无功总电能", str)
                         Darr.Add(str)
                         res = ycss * Data(19) * 256 * 256 * 256 + ycss * Data(20) * 256 * 256 _
                         + ycss * Data(21) * 256 + Data(22)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
-                        dct.Add("反向无功电能", str)
+                        dct.Add("总有功电能", str)
                         Darr.Add(str)
                         res = ycss * Data(23) * 256 * 256 * 256 + ycss * Data(24) * 256 * 256 _
                         + ycss * Data(25) * 256 + Data(26)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
-                        dct.Add("总有功电能", str)
-                        Darr.Add(str)
-                        res = ycss * Data(27) * 256 * 256 * 256 + ycss * Data(28) * 256 * 256 _
-                        + ycss * Data(29) * 256 + Data(30)
-                        str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("总无功电能", str)
                         Darr.Add(str)
                         mv.DNArr = Darr
+                        mv.ValueHsh = dct
                     Case 85
                         mv.DataType = CommandType.ReadDcs
                         mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
@@ -432,8 +434,8 @@ Public Class EX8015
                         Darr.Add(str)
 
                         mv.DNArr = Darr
-                        ' Only the 85-byte reply fills ValueHsh. For other replies it stays an
-                        ' empty dictionary.
+                        ' The 85-byte reply fills ValueHsh with the measurements, the 29-byte one
+                        ' with the energies.
                         mv.ValueHsh = dct2
                 End Select
                 Return mv

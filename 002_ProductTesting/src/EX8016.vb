@@ -281,6 +281,7 @@ Public Class EX8016
                         ' reply is parsed.
                         If CommandName.Trim() = "读配置参数" Then
                             mv.DataType = CommandType.ReadPara
+                            CommandName = ""
                         Else
                             mv.DataType = CommandType.SearchData
                         End If
@@ -340,7 +341,7 @@ Public Class EX8016
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(33) * 256 + Data(34)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("正向有功电能", str)
+                        DL.Add("正向有功总电能", str)
                         ' DNArr gets the six totals in this order: forward active, reverse active,
                         ' forward reactive, reverse reactive, total active, total reactive. The
                         ' 97-byte reply uses a different order, so the same index means a
@@ -351,21 +352,21 @@ Public Class EX8016
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(35) * 256 + Data(36)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("反向有功电能", str)
+                        DL.Add("反向有功总电能", str)
                         aa.Add(str)
 
                         tmpDN = PW * Data(15) * &H1000000 + PW * Data(16) * &H10000 + PW * Data(17) * &H100 + Data(18)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(39) * 256 + Data(40)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("正向无功电能", str)
+                        DL.Add("正向无功总电能", str)
                         aa.Add(str)
 
                         tmpDN = PW * Data(19) * &H1000000 + PW * Data(20) * &H10000 + PW * Data(21) * &H100 + Data(22)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(41) * 256 + Data(42)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("反向无功电能", str)
+                        DL.Add("反向无功总电能", str)
                         aa.Add(str)
 
                         tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
@@ -382,6 +383,7 @@ Public Class EX8016
                         DL.Add("总无功电能", str)
                         aa.Add(str)
                         mv.DNArr = aa
+                        mv.ValueHsh = DL
                     Case 97
                         mv.DataType = CommandType.ReadDcs
                         mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")

@@ -256,15 +256,15 @@ Partial Public Class FrmEX2
                     TL1.Text = "串口" & LocalData.PortName.Trim() & "打开，" & LocalData.P_BTL & "," & LocalData.ComSettings.Trim()
                 ElseIf (RadioButton2.Checked = True) Then
                     ' Every reply is appended, so a module that answers twice appears twice.
-                    ' Columns are Addr, type, U0, Ubb, I0, Ibb.
+                    ' Columns are Addr, type, U0, I0, Ubb, Ibb.
                     LVAddr.BeginUpdate()
                     lNode = New ListViewItem("")
                     LVAddr.Items.Add(lNode)
                     lNode.SubItems.Add(ModItem.Addr)
                     lNode.SubItems.Add(ModItem.ModType)
                     lNode.SubItems.Add(ModItem.U0)
-                    lNode.SubItems.Add(ModItem.Ubb)
                     lNode.SubItems.Add(ModItem.I0)
+                    lNode.SubItems.Add(ModItem.Ubb)
                     lNode.SubItems.Add(ModItem.Ibb)
                     LVAddr.EndUpdate()
                 End If

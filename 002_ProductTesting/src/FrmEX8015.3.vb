@@ -94,8 +94,8 @@ Partial Public Class FrmEX8015
         ' SetElec takes the counter index from the last character of the control name, so these
         ' names must end in a single digit.
         For i% = 0 To 3
-            Dim SetElecBtn As LinkLabel = Panel1.Controls("BtnSetElec" & i%.ToString.Trim)
-            AddHandler SetElecBtn.LinkClicked, AddressOf SetElec
+            Dim SetElecBtn As Button = Panel1.Controls("BtnSetElec" & i%.ToString.Trim)
+            AddHandler SetElecBtn.Click, AddressOf SetElec
         Next
         InitControl()
         ' Every pass assigns the first port name. With no ports, PortName keeps its earlier value.
@@ -398,8 +398,8 @@ Partial Public Class FrmEX8015
                     newItem.SubItems.Add(Ex8015MoudleValue.Addr)
                     newItem.SubItems.Add(Ex8015MoudleValue.ModType)
                     newItem.SubItems.Add(Ex8015MoudleValue.U0)
-                    newItem.SubItems.Add(Ex8015MoudleValue.Ubb)
                     newItem.SubItems.Add(Ex8015MoudleValue.I0)
+                    newItem.SubItems.Add(Ex8015MoudleValue.Ubb)
                     newItem.SubItems.Add(Ex8015MoudleValue.Ibb)
                     LVAddr.EndUpdate()
                 End If

@@ -36,7 +36,7 @@ Partial Public Class FrmEX8015
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged
         ' The panels change only when exactly one option is checked. Otherwise the current panels
         ' stay as they are.
         If (RadioButton1.Checked And (Not RadioButton2.Checked)) Then
