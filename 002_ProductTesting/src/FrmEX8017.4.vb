@@ -162,12 +162,13 @@ Partial Public Class FrmEX8017
                 ReDim ModIbb(0 To n - 1)
                 CmbDtAddr.Items.Clear()
                 For i = 0 To n - 1
-                    ' Column 1 holds the address and columns 3 to 6 the ratings. The combo is
-                    ' filled in the same order, so its indexes match ModAddr.
+                    ' Column 1 holds the address, columns 3 and 4 the voltage range and ratio, 5 and
+                    ' 6 route 1's current range and ratio. The combo is filled in the same order, so
+                    ' its indexes match ModAddr.
                     ModAddr(i) = LVAddr.Items(i).SubItems(1).Text.Trim
                     ModU0(i) = LVAddr.Items(i).SubItems(3).Text.Trim      '额定电压U0
-                    ModI0(i) = LVAddr.Items(i).SubItems(4).Text.Trim      '额定电流I0
-                    Modubb(i) = LVAddr.Items(i).SubItems(5).Text.Trim      '额定线电压Ubb
+                    ModI0(i) = LVAddr.Items(i).SubItems(5).Text.Trim      '额定电流I0
+                    Modubb(i) = LVAddr.Items(i).SubItems(4).Text.Trim      '额定线电压Ubb
                     ModIbb(i) = LVAddr.Items(i).SubItems(6).Text.Trim      '额定线电流Ibb
                     CmbDtAddr.Items.Add(LVAddr.Items(i).SubItems(1).Text.Trim)
                 Next
@@ -205,11 +206,11 @@ Partial Public Class FrmEX8017
                     Dim cEX8017 As New EX8017
                     ' The label takes its address from ModAddr(LoopModNum), the request from the
                     ' combo text. The route is zero-based, so index 0 is shown as route 1.
-                    LblDCS.Text = "电参数信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址第" & CStr(CmbReadLS.SelectedIndex + 1).Trim & "路"
+                    LblDCS.Text = "电参数信息：" & CStr(Val(CmbDtAddr.Text)).Trim & "号地址第" & CStr(CmbReadLS.SelectedIndex + 1).Trim & "路"
                     ss = cEX8017.ReadData(CInt(Val(CmbDtAddr.Text)), CmbReadLS.SelectedIndex)
                 Case "EX8018"
                     Dim cEX8018 As New EX8018
-                    LblDCS.Text = "电参数信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址第" & CStr(CmbReadLS.SelectedIndex + 1).Trim & "路"
+                    LblDCS.Text = "电参数信息：" & CStr(Val(CmbDtAddr.Text)).Trim & "号地址第" & CStr(CmbReadLS.SelectedIndex + 1).Trim & "路"
                     ss = cEX8018.ReadData(CInt(Val(CmbDtAddr.Text)), CmbReadLS.SelectedIndex)
 
             End Select

@@ -13,7 +13,6 @@ Public Class Frm9015 : Inherits Form : End Class
 Public Class Frm9033 : Inherits Form : End Class
 Public Class FrmDDSD113 : Inherits Form : End Class
 Public Class FrmDMSD : Inherits Form : End Class
-Public Class FrmEX8017 : Inherits Form : End Class
 Public Class FrmEX833 : Inherits Form : End Class
 Public Class FrmEX833I4G : Inherits Form : End Class
 Public Class FrmJMPD : Inherits Form : End Class
