@@ -362,7 +362,7 @@ Public Class EX25463
             Bin(0) = Addr
             Bin(1) = &H10
             Bin(2) = &H0
-            Bin(3) = &HC '清空高度正向有功电能
+            Bin(3) = &HC + Index * 2 '清空所选电能
             Bin(4) = &H0
             Bin(5) = &H2
             Bin(6) = &H4
@@ -551,7 +551,7 @@ Public Class EX25463
 
     Public Function SetWarnData(ByVal Addr As Integer, ByVal Mv As ModuleValue, ByVal IsUp As Boolean) As Byte()
         Dim Bin(20) As Byte, CRCStr As String
-        Dim data(13) As Byte
+        Dim data(13) As Double
         Dim DataUp(13), DataDown(13) As Double
         Dim vk As Double = 1
         Dim AppV As Double
@@ -825,9 +825,10 @@ Public Class EX25463
                             Else
                                 mv.IsDLZX = False
                             End If
-                        Case 4
+                        Case 4, 6
                             ' The time, 645-address and switch-state reads all return six data
-                            ' bytes, so LocalData.CommandName is what separates them. It is
+                            ' bytes, so LocalData.CommandName is what separates them; the
+                            ' alarm display read returns eight and takes the last branch. It is
                             ' cleared after use so that a later reply of the same size is not
                             ' taken for the same command.
                             If LocalData.CommandName = "读时钟" Then
@@ -844,7 +845,7 @@ Public Class EX25463
                             ElseIf LocalData.CommandName = "读645地址" Then
                                 mv.DataType = CommandType.Read645Addr
                                 LocalData.CommandName = ""
-                                For i As Integer = 5 To 10
+                                For i As Integer = 3 To 8
                                     mv.Addr645 &= Right("0" & Hex(Data(i)), 2)
                                 Next
                             ElseIf LocalData.CommandName = "读开关量" Then
@@ -871,7 +872,7 @@ Public Class EX25463
                                         mv.ChkPara(i - 2) = False
                                     End If
                                 Next
-                                mv.MCType = Data(5)
+                                mv.CFTime = Data(5)
                                 mv.FWTime = Data(6)
                                 If Data(6) = 0 Then
                                     mv.FWEnabled = False
@@ -907,7 +908,7 @@ Public Class EX25463
                                     If Mid(BinV, i + 1, 1) = "1" Then
                                         mv.DI0SX(7 - i) = True
                                     Else
-                                        mv.DI0XX(7 - i) = False
+                                        mv.DI0SX(7 - i) = False
                                     End If
                                 Next
                                 ' DI0SX(7) comes from the top bit of the byte before, Data(7).
@@ -1163,7 +1164,7 @@ Public Class EX25463
                             hsh.Add("总无功电能", xxwei)
                             mv.ValueHsh = hsh
                             mv.DNArr = arr
-                        Case 18
+                        Case 12
                             mv.DataType = CommandType.ReadData
                             mv.GatherTime = Now.ToString("yyyy-MM-dd hh:mm:ss")
                             Dim va As Double = zx * U0 * I0 * Ubb * Ibb
@@ -1208,7 +1209,7 @@ Public Class EX25463
                             mv.DataType = CommandType.SetTime
                         Case "0018"
                             mv.DataType = CommandType.Set645Addr
-                        Case "000C", "000E", "001A", "001C"
+                        Case "000C", "000E", "0010", "0012", "001A", "001C"
                             mv.DataType = CommandType.ClearElec
                         Case "0020", "0023"
                             mv.DataType = CommandType.SetJDQ

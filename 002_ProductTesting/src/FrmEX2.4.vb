@@ -297,62 +297,56 @@ Partial Public Class FrmEX2
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, ModItem.ValueHsh, CmbCommModel.Text.Trim, False)
                 End If
             ElseIf (ModItem.DataType = EX25463.CommandType.ReadYX) Then
+                ' Bit n of each alarm byte goes with the n-th value counted from 电压, so rows 6 to
+                ' 0 take the upper limits, 13 to 7 the lower ones, and the DO0 and DO1 records
+                ' follow their 状态位 row (bit 7). The status goes in the 是否报警 column.
                 For i As Integer = 7 To 1 Step -1
-                    Dim lSubItem As ListViewItem = LVWarn.Items(i)
+                    Dim lSubItem As ListViewItem = LVWarn.Items(i - 1)
                     If (ModItem.WarnSX(7 - i) = "1") Then
-                        lSubItem.SubItems(1).Text = "报警"
+                        lSubItem.SubItems(2).Text = "报警"
                     Else
-                        lSubItem.SubItems(1).Text = "正常"
+                        lSubItem.SubItems(2).Text = "正常"
                     End If
                 Next
 
                 For i As Integer = 7 To 1 Step -1
-                    Dim lSubItem As ListViewItem = LVWarn.Items(i)
-                    If (ModItem.WarnSX(14 - i) = "1") Then
-                        lSubItem.SubItems(1).Text = "报警"
+                    Dim lSubItem As ListViewItem = LVWarn.Items(i + 6)
+                    If (ModItem.WarnXX(7 - i) = "1") Then
+                        lSubItem.SubItems(2).Text = "报警"
                     Else
-                        lSubItem.SubItems(1).Text = "正常"
+                        lSubItem.SubItems(2).Text = "正常"
                     End If
                 Next
 
                 For i As Integer = 7 To 1 Step -1
-                    Dim lSubItem As ListViewItem = LVWarn.Items(i)
-                    If (ModItem.WarnSX(21 - i) = "1") Then
-                        lSubItem.SubItems(1).Text = "报警"
+                    Dim lSubItem As ListViewItem = LVWarn.Items(i + 14)
+                    If (ModItem.DI0SX(7 - i) = "1") Then
+                        lSubItem.SubItems(2).Text = "报警"
                     Else
-                        lSubItem.SubItems(1).Text = "正常"
+                        lSubItem.SubItems(2).Text = "正常"
                     End If
                 Next
 
-                Dim lSubItem1 As ListViewItem = LVWarn.Items(22)
+                Dim lSubItem1 As ListViewItem = LVWarn.Items(14)
                 If (ModItem.DI0SX(7) = "1") Then
-                    lSubItem1.SubItems(1).Text = "报警"
+                    lSubItem1.SubItems(2).Text = "报警"
                 Else
-                    lSubItem1.SubItems(1).Text = "正常"
+                    lSubItem1.SubItems(2).Text = "正常"
                 End If
                 lSubItem1 = LVWarn.Items(22)
                 If (ModItem.DI0XX(7) = "1") Then
-                    lSubItem1.SubItems(1).Text = "报警"
+                    lSubItem1.SubItems(2).Text = "报警"
                 Else
-                    lSubItem1.SubItems(1).Text = "正常"
+                    lSubItem1.SubItems(2).Text = "正常"
                 End If
 
 
                 For i As Integer = 7 To 1 Step -1
-                    Dim lSubItem As ListViewItem = LVWarn.Items(i)
-                    If (ModItem.WarnSX(29 - i) = "1") Then
-                        lSubItem.SubItems(1).Text = "报警"
+                    Dim lSubItem As ListViewItem = LVWarn.Items(i + 22)
+                    If (ModItem.DI0XX(7 - i) = "1") Then
+                        lSubItem.SubItems(2).Text = "报警"
                     Else
-                        lSubItem.SubItems(1).Text = "正常"
-                    End If
-                Next
-
-                For i As Integer = 7 To 1 Step -1
-                    Dim lSubItem As ListViewItem = LVWarn.Items(i)
-                    If (ModItem.WarnSX(36 - i) = "1") Then
-                        lSubItem.SubItems(1).Text = "报警"
-                    Else
-                        lSubItem.SubItems(1).Text = "正常"
+                        lSubItem.SubItems(2).Text = "正常"
                     End If
                 Next
                 TL2.Text = "读越限显示成功"
@@ -360,8 +354,8 @@ Partial Public Class FrmEX2
                 TL2.Text = "清除越限显示成功"
             ElseIf ModItem.DataType = EX25463.CommandType.ReadYaoXinOut Then
                 For i As Integer = 0 To 1
-                    Dim POn As Panel = GKGOut.Controls.Item("POutOn" & i.ToString.Trim)
-                    Dim POff As Panel = GKGOut.Controls.Item("POutOff" & i.ToString.Trim)
+                    Dim POn As Control = GKGOut.Controls.Item("POutOn" & i.ToString.Trim)
+                    Dim POff As Control = GKGOut.Controls.Item("POutOff" & i.ToString.Trim)
                     ' The on and off panels are shown one at a time. GKGOut must hold POutOn0/1
                     ' and POutOff0/1.
                     If ModItem.ArrSwitchState(i) < 1 Then
@@ -376,8 +370,8 @@ Partial Public Class FrmEX2
 
             ElseIf ModItem.DataType = EX25463.CommandType.ReadYaoXinIn Then
                 For i As Integer = 0 To 1
-                    Dim POn As Panel = GKGOut.Controls.Item("PINOn" & i.ToString.Trim)
-                    Dim POff As Panel = GKGOut.Controls.Item("PINOff" & i.ToString.Trim)
+                    Dim POn As Control = GKGIN.Controls.Item("PINOn" & i.ToString.Trim)
+                    Dim POff As Control = GKGIN.Controls.Item("PINOff" & i.ToString.Trim)
                     If ModItem.ArrSwitchState(i) < 1 Then
                         POff.Visible = True
                         POn.Visible = False
@@ -445,7 +439,7 @@ Partial Public Class FrmEX2
             ElseIf ModItem.DataType = EX25463.CommandType.ReadYaoXinIn Then
                 For i As Integer = 0 To 1
                     Dim POff As Panel = GKGIN.Controls.Item("PINOff" & i.ToString.Trim)
-                    Dim POn As Panel = GKGOut.Controls.Item("PINOn" & i.ToString.Trim)
+                    Dim POn As Control = GKGIN.Controls.Item("PINOn" & i.ToString.Trim)
                     If ModItem.ArrSwitchState(i) < 1 Then
                         POff.Visible = True
                         POn.Visible = False
@@ -458,7 +452,7 @@ Partial Public Class FrmEX2
             ElseIf ModItem.DataType = EX25463.CommandType.ReadYaoXinOut Then
                 For i As Integer = 0 To 1
                     Dim POff As Panel = GKGIN.Controls.Item("POutOff" & i.ToString.Trim)
-                    Dim POn As Panel = GKGOut.Controls.Item("POutOn" & i.ToString.Trim)
+                    Dim POn As Control = GKGOut.Controls.Item("POutOn" & i.ToString.Trim)
                     If ModItem.ArrSwitchState(i) < 1 Then
                         POff.Visible = True
                         POn.Visible = False

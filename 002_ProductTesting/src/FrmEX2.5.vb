@@ -101,6 +101,7 @@ Partial Public Class FrmEX2
             If LocalData.EquipData.ModName.Trim = "EX25463" Then
                 Dim Exx As New EX25463
                 ' SelectedIndex is -1 when no relay is chosen, and it is passed on unchanged.
+                LocalData.CommandName = "读开关量"
                 Data = Exx.ReadJDQState(Val(CmbDtAddr.Text), CmbJDQ.SelectedIndex)
                 LocalData.AddArr(Data, True)
 
@@ -111,7 +112,7 @@ Partial Public Class FrmEX2
                         LocalData.SerialPort1.DiscardInBuffer()
                         LocalData.SerialPort1.DiscardOutBuffer()
                         LocalData.SerialPort1.Write(Data, 0, Data.Length)
-                        TL2.Text = "通讯状态: 正在读取越限显示..."
+                        TL2.Text = "通讯状态: 正在读取开关量..."
                     Case "UDP"
                         UDP.Send(Val(SelectedID), Data)
                     Case "TCP"
@@ -125,7 +126,7 @@ Partial Public Class FrmEX2
                 Exit Sub
             End If
 
-            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取越限显示 报错:" & ex.Message & "时间:" & Now.ToString)
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取开关量 报错:" & ex.Message & "时间:" & Now.ToString)
 
             Exit Sub
         End Try
@@ -157,7 +158,7 @@ Partial Public Class FrmEX2
             If LocalData.EquipData.ModName.Trim = "EX25463" Then
                 Dim Exx As New EX25463
                 Dim JDQ As New EX25463.ModuleValue
-                JDQ.MCTime = ChkDP.Checked
+                JDQ.MCType = ChkDP.Checked
                 JDQ.YXEnabled = ChkYX.Checked
                 JDQ.FWEnabled = ChkFW.Checked
                 JDQ.FWTime = TxtFWYS.Text.Trim
