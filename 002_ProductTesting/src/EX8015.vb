@@ -103,7 +103,7 @@ Public Class EX8015
         Return btBZ
     End Function
     ''' <summary>
-    ''' Reads 12 registers starting at 57 + 29 * Index; Index 1 starts at 86 = 0x0056. The reply is
+    ''' Reads 12 registers starting at 57 + 48 * Index; Index 1 starts at 105 = 0x0069. The reply is
     ''' 29 bytes.
     ''' </summary>
     Public Function ReadElec(Addr As Integer, Index As Integer)
@@ -112,7 +112,7 @@ Public Class EX8015
         btBZ(1) = &H3
         Dim res As Long
         Dim btH, btL As Byte
-        Dim strGN As String = Right("0000" & Hex(57 + 29 * Index), 4)
+        Dim strGN As String = Right("0000" & Hex(57 + 48 * Index), 4)
         btBZ(2) = "&H" & Left(strGN, 2)
         btBZ(3) = "&H" & Right(strGN, 2)
         btBZ(4) = &H0

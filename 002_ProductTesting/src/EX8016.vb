@@ -119,8 +119,8 @@ Public Class EX8016
         Dim sumstr As String
         Dim aa As Long
         Dim a, b As Byte
-        ' Index 0 gives register 57 (00 39) and Index 1 gives 86 (00 56).
-        sumstr = Right$("0000" & Hex(57 + 29 * Index), 4)
+        ' Index 0 gives register 57 (00 39) and Index 1 gives 105 (00 69).
+        sumstr = Right$("0000" & Hex(57 + 48 * Index), 4)
         g(2) = ("&H" & Left(sumstr, 2))
         g(3) = ("&H" & Right(sumstr, 2))
         g(4) = 0

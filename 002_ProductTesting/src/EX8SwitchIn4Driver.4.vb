@@ -628,7 +628,7 @@ Partial Public Class EX8SwitchIn4Driver
                                 value = Format(p, "0.000") + ",kvarh," + ReadValue.GatherTime
                                 valueHsh.Add("开关输入闭合反向无功总电能", value)
 
-                                ReadValue.DNArr = dnAry
+                                ReadValue.DNKGLArr = dnAry
                                 ReadValue.ValueHsh = valueHsh
                             Else
                                 ReadValue.DataType = CommandType.ReadElec

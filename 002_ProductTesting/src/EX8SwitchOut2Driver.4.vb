@@ -759,7 +759,7 @@ Partial Public Class EX8SwitchOut2Driver
                                 strValue = Format(tmp1, "0.000") & ",kvarh," & RetModuleValue.GatherTime
                                 hshValue.Add("开关输入闭合反向无功总电能", strValue)
 
-                                RetModuleValue.DNArr = arrDNvalue
+                                RetModuleValue.DNKGLArr = arrDNvalue
                                 RetModuleValue.ValueHsh = hshValue
                             Else
                                 ' Both layouts use DataType ReadElec, and only the keys in

@@ -163,6 +163,7 @@ Partial Public Class FrmEX8
                 Case Is = "EX82"
                     Drive = New EX8SwitchOut2Driver()
                     ' Index 0 reads the energy counters; any other index reads the KGL counters.
+                    CommandName = IIf(CmbDNType.SelectedIndex = 0, "", "读开关电能")
                     If CmbDNType.SelectedIndex = 0 Then
                         S = Drive.ReadElec(Val(CmbDtAddr.Text))
                     Else
@@ -171,6 +172,7 @@ Partial Public Class FrmEX8
 
                 Case Is = "EX84"
                     Drive2 = New EX8SwitchIn4Driver()
+                    CommandName = IIf(CmbDNType.SelectedIndex = 0, "", "读开关电能")
                     If CmbDNType.SelectedIndex = 0 Then
                         S = Drive2.ReadElec(Val(CmbDtAddr.Text))
                     Else
