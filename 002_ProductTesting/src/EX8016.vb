@@ -369,14 +369,14 @@ Public Class EX8016
                         DL.Add("反向无功总电能", str)
                         aa.Add(str)
 
-                        tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
+                        tmpDN = PW * Data(11) * &H1000000 + PW * Data(12) * &H10000 + PW * Data(13) * &H100 + Data(14)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(37) * 256 + Data(38)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("总有功电能", str)
                         aa.Add(str)
 
-                        tmpDN = PW * Data(27) * &H1000000 + PW * Data(28) * &H10000 + PW * Data(29) * &H100 + Data(30)
+                        tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(43) * 256 + Data(44)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime

@@ -1183,7 +1183,7 @@ Public Class EX8018
         dataByte(0) = Addr
         dataByte(1) = &HF4
         dataByte(2) = 3 + Index
-        dataByte(3) = 18 * (Dntype + 1)
+        dataByte(3) = 80 * Dntype + 18
         dataByte(4) = &H0
         dataByte(5) = &H36
         dataByte(6) = &H6C
