@@ -119,8 +119,8 @@ Public Class EX8016
         Dim sumstr As String
         Dim aa As Long
         Dim a, b As Byte
-        ' Index 0 gives register 57 (00 39) and Index 1 gives 86 (00 56).
-        sumstr = Right$("0000" & Hex(57 + 29 * Index), 4)
+        ' Index 0 gives register 57 (00 39) and Index 1 gives 105 (00 69).
+        sumstr = Right$("0000" & Hex(57 + 48 * Index), 4)
         g(2) = ("&H" & Left(sumstr, 2))
         g(3) = ("&H" & Right(sumstr, 2))
         g(4) = 0
@@ -281,6 +281,7 @@ Public Class EX8016
                         ' reply is parsed.
                         If CommandName.Trim() = "读配置参数" Then
                             mv.DataType = CommandType.ReadPara
+                            CommandName = ""
                         Else
                             mv.DataType = CommandType.SearchData
                         End If
@@ -340,7 +341,7 @@ Public Class EX8016
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(33) * 256 + Data(34)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("正向有功电能", str)
+                        DL.Add("正向有功总电能", str)
                         ' DNArr gets the six totals in this order: forward active, reverse active,
                         ' forward reactive, reverse reactive, total active, total reactive. The
                         ' 97-byte reply uses a different order, so the same index means a
@@ -351,37 +352,38 @@ Public Class EX8016
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(35) * 256 + Data(36)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("反向有功电能", str)
+                        DL.Add("反向有功总电能", str)
                         aa.Add(str)
 
                         tmpDN = PW * Data(15) * &H1000000 + PW * Data(16) * &H10000 + PW * Data(17) * &H100 + Data(18)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(39) * 256 + Data(40)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("正向无功电能", str)
+                        DL.Add("正向无功总电能", str)
                         aa.Add(str)
 
                         tmpDN = PW * Data(19) * &H1000000 + PW * Data(20) * &H10000 + PW * Data(21) * &H100 + Data(22)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(41) * 256 + Data(42)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
-                        DL.Add("反向无功电能", str)
+                        DL.Add("反向无功总电能", str)
                         aa.Add(str)
 
-                        tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
+                        tmpDN = PW * Data(11) * &H1000000 + PW * Data(12) * &H10000 + PW * Data(13) * &H100 + Data(14)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(37) * 256 + Data(38)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("总有功电能", str)
                         aa.Add(str)
 
-                        tmpDN = PW * Data(27) * &H1000000 + PW * Data(28) * &H10000 + PW * Data(29) * &H100 + Data(30)
+                        tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(43) * 256 + Data(44)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("总无功电能", str)
                         aa.Add(str)
                         mv.DNArr = aa
+                        mv.ValueHsh = DL
                     Case 97
                         mv.DataType = CommandType.ReadDcs
                         mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
