@@ -75,7 +75,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电参数成功"
             ElseIf mModuleValue.DataType = EX833IDriver.CommandType.ReadElec Then
@@ -88,7 +88,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电能成功"
             ElseIf mModuleValue.DataType = EX833IDriver.CommandType.ReadModelBasicPara Then
@@ -240,7 +240,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电参数成功"
             ElseIf mModuleValue.DataType = EX833IIDriver.CommandTYpe.ReadElecPara Then
@@ -263,7 +263,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电能成功"
             ElseIf mModuleValue.DataType = EX833IIDriver.CommandTYpe.ReadModelBasicPara Then
@@ -366,7 +366,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电参数成功"
             ElseIf mModuleValue.DataType = EX833IIIDriver.CommandTYpe.ReadElecPara Then
@@ -387,7 +387,7 @@ Partial Public Class FrmEX833
                 If LocalData.UserName.Trim = "CheckTest" Then
                     LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, True)
                 Else
-                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim)
+                    LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mModuleValue.ValueHsh, Me.CmbCommModel.Text.Trim, False)
                 End If
                 Me.TL2.Text = "读电能成功"
             ElseIf mModuleValue.DataType = EX833IIIDriver.CommandTYpe.ReadModelBasicPara Then
