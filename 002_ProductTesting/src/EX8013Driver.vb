@@ -226,7 +226,7 @@ Public Class EX8013Driver
         cmd(1) = &H10
         cmd(2) = &H0
         cmd(3) = &HC
-        cmd(4) = &H4
+        cmd(4) = &H0
         cmd(5) = &H6
         cmd(6) = &HC
         For i = 0 To 11

@@ -6,7 +6,7 @@ Partial Public Class FrmEX833I4G
     ''' frames, basic parameters and then electrical values, and waits after each. All other cases
     ''' send one frame.
     ''' </summary>
-    Private Sub BtnManual_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnManual_Click(sender As System.Object, e As System.EventArgs) Handles BtnManual.Click
         Dim strOrder() As Byte
         Try
             CommandName = "读取基本电参数"
@@ -19,7 +19,7 @@ Partial Public Class FrmEX833I4G
                     Dim Value As New EX833_I_4G.ModuleValue
                     If Me.CmbWorkType.SelectedIndex = 0 Then
                         strOrder = EX833_I_4G.ReadBasicPara(CInt(Val(Me.CmbDtAddr.Text)))
-                        AddArr(strOrder)
+                        AddArr(strOrder, True)
                         Select Case Me.CmbCommModel.Text
                             Case "串口"
                                 ' Length in bytes of the frame about to be written.
@@ -61,7 +61,7 @@ Partial Public Class FrmEX833I4G
 
             ' Common send step. For EX833I4G in work type 0 this sends the ReadElec frame built
             ' above, after the first frame has already gone out.
-            AddArr(strOrder)
+            AddArr(strOrder, True)
             Select Case Me.CmbCommModel.Text
                 Case "串口"
                     mSendLength = UBound(strOrder) + 1
@@ -91,7 +91,7 @@ Partial Public Class FrmEX833I4G
     ''' polls the address selected in CmbDtAddr. All errors are swallowed, so a failing tick simply
     ''' sends nothing more.
     ''' </summary>
-    Private Sub TimReadData_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimReadData_Tick(sender As System.Object, e As System.EventArgs) Handles TimReadData.Tick
         Dim strOrder() As Byte
 
         Try
@@ -115,7 +115,7 @@ Partial Public Class FrmEX833I4G
                         Dim Value As New EX833_I_4G.ModuleValue
                         If Me.CmbWorkType.SelectedIndex = 0 Then
                             strOrder = EX833_I_4G.ReadBasicPara(ModAddr(LoopModNum))
-                            AddArr(strOrder)
+                            AddArr(strOrder, True)
                             Select Case Me.CmbCommModel.Text
                                 Case "串口"
                                     mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000
@@ -151,7 +151,7 @@ Partial Public Class FrmEX833I4G
                 End Select
 
 
-                AddArr(strOrder)
+                AddArr(strOrder, True)
                 Select Case Me.CmbCommModel.Text
                     Case "串口"
                         mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000
@@ -165,6 +165,7 @@ Partial Public Class FrmEX833I4G
                         TCP.Send(SelectedID, strOrder)
                 End Select
                 Delay(mWaitValue + 1000)
+                LoopModNum += 1
 
             Else
                 ' With nothing selected, SelectedIndex is -1 and ModAddr(-1) throws, so the tick
@@ -177,7 +178,7 @@ Partial Public Class FrmEX833I4G
                         Dim Value As New EX833_I_4G.ModuleValue
                         If Me.CmbWorkType.SelectedIndex = 0 Then
                             strOrder = EX833_I_4G.ReadBasicPara(ModAddr(LoopModNum))
-                            AddArr(strOrder)
+                            AddArr(strOrder, True)
                             Select Case Me.CmbCommModel.Text
                                 Case "串口"
                                     mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000
@@ -210,7 +211,7 @@ Partial Public Class FrmEX833I4G
                         End If
                 End Select
 
-                AddArr(strOrder)
+                AddArr(strOrder, True)
                 Select Case Me.CmbCommModel.Text
                     Case "串口"
                         mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000
@@ -234,7 +235,7 @@ Partial Public Class FrmEX833I4G
     ''' Disables the controls that send their own commands or change the loop and storage settings
     ''' while the timer is polling.
     ''' </summary>
-    Private Sub BtnStartGather_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnStartGather_Click(sender As System.Object, e As System.EventArgs) Handles BtnStartGather.Click
         BtnManual.Enabled = False
         BtnStartGather.Enabled = False
         BtnStopGather.Enabled = True
@@ -246,7 +247,7 @@ Partial Public Class FrmEX833I4G
     End Sub
 
 
-    Private Sub BtnStopGather_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnStopGather_Click(sender As System.Object, e As System.EventArgs) Handles BtnStopGather.Click
         BtnManual.Enabled = True
         BtnStartGather.Enabled = True
         BtnStopGather.Enabled = False
@@ -258,11 +259,11 @@ Partial Public Class FrmEX833I4G
         GSave.Enabled = True
     End Sub
 
-    Private Sub BtnQuery_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub BtnQuery_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnQuery.LinkClicked
         FrmHis.ShowDialog()
     End Sub
 
-    Private Sub BtnSet_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSet_Click(sender As System.Object, e As System.EventArgs) Handles BtnSet.Click
         ' Writes the same type and interval into every row of 存储设置. With no rows, nothing is saved
         ' and no message appears.
         Dim sql As String = "select * from 存储设置 "
@@ -283,7 +284,7 @@ Partial Public Class FrmEX833I4G
         End If
     End Sub
 
-    Private Sub TxtSaveSpan_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TxtSaveSpan_TextChanged(sender As System.Object, e As System.EventArgs) Handles TxtSaveSpan.TextChanged
         ' Empty or non-numeric text gives Val 0 and is reset to 1. Assigning Text fires this
         ' handler once more, and that second call leaves 1 unchanged. A value such as 0.5 also
         ' becomes 1, while 1.5 stays.
@@ -362,7 +363,7 @@ Partial Public Class FrmEX833I4G
     ''' <summary>
     ''' Sends the read request and returns without waiting; the reply is not read in this method.
     ''' </summary>
-    Private Sub BtnReadType_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnReadType_Click(sender As System.Object, e As System.EventArgs) Handles BtnReadType.Click
         Dim strOrder() As Byte
 
         Try
@@ -376,7 +377,7 @@ Partial Public Class FrmEX833I4G
                     strOrder = EX8013Driver.ReadWrokType(CInt(Val(Me.CmbDtAddr.Text)))
             End Select
 
-            AddArr(strOrder)
+            AddArr(strOrder, True)
 
             Select Case Me.CmbCommModel.Text
                 Case "串口"
@@ -401,7 +402,7 @@ Partial Public Class FrmEX833I4G
 
 #Region "设置工作模式"
 
-    Private Sub BtnSetType_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSetType_Click(sender As System.Object, e As System.EventArgs) Handles BtnSetType.Click
         Dim strOrder() As Byte
 
         Try
@@ -415,10 +416,11 @@ Partial Public Class FrmEX833I4G
                 Case "EX8013"
                     Dim EX8013Driver As New EX8013Driver
                     Dim ModuleValue As New EX8013Driver.ModuleValue
+                    ModuleValue.WorkTypeIndex = Me.CmbWorkType.SelectedIndex
                     strOrder = EX8013Driver.SetWorkType(CInt(Val(Me.CmbDtAddr.Text)), ModuleValue)
             End Select
 
-            AddArr(strOrder)
+            AddArr(strOrder, True)
 
             Select Case Me.CmbCommModel.Text
                 Case "串口"
@@ -441,7 +443,7 @@ Partial Public Class FrmEX833I4G
 
 #Region "读取参数"
 
-    Private Sub BtnReadPara_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnReadPara_Click(sender As System.Object, e As System.EventArgs) Handles BtnReadPara.Click
         Dim strOrder() As Byte
 
         Try
@@ -464,7 +466,7 @@ Partial Public Class FrmEX833I4G
                     strOrder = EX8013Driver.ReadPara(CInt(Val(Me.CmbDtAddr.Text)))
             End Select
 
-            AddArr(strOrder)
+            AddArr(strOrder, True)
 
             Select Case Me.CmbCommModel.Text
                 Case "串口"

@@ -11,7 +11,7 @@ Partial Public Class FrmEX833I4G
 	Private Delegate Sub ShowMsgStr(ByVal GPRSID As Long, ByVal ReceBytes() As Byte)
 
     '设置参数
-    Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSetPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPara.Click
         Try
             Dim Cmd() As Byte
             '需要进行判断
@@ -107,7 +107,7 @@ Partial Public Class FrmEX833I4G
     End Sub
 
 
-	Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub BtnSetPWD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPWD.Click
 		' Trim and UCase make the match ignore surrounding spaces and letter case. Panel1 is
 		' enabled only on a match and is disabled again on any other input.
 		If UCase(TxtPWD.Text.Trim) = "PELBEVAN9033" Then
@@ -119,10 +119,10 @@ Partial Public Class FrmEX833I4G
 
 
     '读取电量
-    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDND.Click
         Try
             Dim Cmd() As Byte
-
+            CommandName = "读取电能"
             '需要进行判断
             Select Case LocalData.EquipData.ModName.Trim
                 Case "EX833I4G"
@@ -154,7 +154,7 @@ Partial Public Class FrmEX833I4G
 
 
     '清除电量
-    Private Sub BtnClearDN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnClearDN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClearDN.Click
         Try
             Dim Cmd() As Byte
             '需要进行判断
@@ -188,14 +188,14 @@ Partial Public Class FrmEX833I4G
 
 
     '链接标签
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' TopMost keeps the message window above this form.
         FrmMsg.TopMost = True
         FrmMsg.Show()
     End Sub
 
 
-	Private Sub CmbWorkType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub CmbWorkType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbWorkType.SelectedIndexChanged
 		Dim Discriber As String
 		If CmbWorkType.SelectedIndex = 0 Then
             ' The name is matched here without Trim, unlike in the click handlers.
@@ -236,7 +236,7 @@ Partial Public Class FrmEX833I4G
     End Sub
 
 
-    Private Sub BtnReadIWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadIWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnReadIWarn.Click
         Try
             Dim Cmd() As Byte
             Select Case LocalData.EquipData.ModName.Trim
@@ -267,10 +267,11 @@ Partial Public Class FrmEX833I4G
 
 
     '读取量程变比
-    Private Sub CmbReadBB_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbReadBB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbReadBB.Click
         Try
             Dim Cmd() As Byte
             Dim EXObj As New EX833_I_4G
+            CommandName = "单台搜索"
             ' The EX833_I_4G driver builds this frame whatever model is selected, and it uses 0
             ' instead of the address in CmbDtAddr.
             Cmd = EXObj.SingleSearch(0)

@@ -11,7 +11,7 @@ Partial Public Class FrmEX833I4G
 
 #Region "之前窗体中的涉及函数"
 
-    Private Sub BtnZNJC_Click(sender As Object, e As EventArgs)
+    Private Sub BtnZNJC_Click(sender As Object, e As EventArgs) Handles BtnZNJC.Click
         Try
             CommandName = "单台搜索"
             ' BtnStopZNJC_Click sets this flag, and the loop checks it before each try. A True
@@ -170,7 +170,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
             GSingle.Visible = True
             GMax.Visible = False
@@ -183,7 +183,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub LVAddr_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub LVAddr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LVAddr.SelectedIndexChanged
         Dim l_SelCount As Integer = -1
         l_SelCount = LVAddr.SelectedItems.Count
         Dim l_Item As ListViewItem
@@ -204,7 +204,7 @@ Partial Public Class FrmEX833I4G
         End Try
     End Sub
 
-    Private Sub BtnPort_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub BtnPort_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked
         If EquipData.ModName.Trim = "DDSD114" Then
             FrmSetPortDDSD114.ShowDialog()
         Else
@@ -213,7 +213,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub ButnStartServe_Click(sender As Object, e As EventArgs)
+    Private Sub ButnStartServe_Click(sender As Object, e As EventArgs) Handles ButnStartServe.Click
         Try
 
 
@@ -292,7 +292,7 @@ Partial Public Class FrmEX833I4G
                     Else
                         TL1.Text = "服务状态: 服务启动失败."
                     End If
-                    AddHandler TCP.GPRSOnline, AddressOf cg
+                    AddHandler TCP.GPRSOnline, AddressOf GPRSOnLineEvent
                     AddHandler TCP.GPRSOffLine, AddressOf GPRSOffLineEvent
                     AddHandler TCP.DataArrivedHex, AddressOf DataReceiveEvent
                     ServerStarted = True
@@ -304,7 +304,7 @@ Partial Public Class FrmEX833I4G
                     Else
                         TL1.Text = "服务状态: 服务启动失败."
                     End If
-                    AddHandler UDP.GPRSOnline, AddressOf ch
+                    AddHandler UDP.GPRSOnline, AddressOf GPRSOnLineEvent
                     AddHandler UDP.GPRSOffLine, AddressOf GPRSOffLineEvent
                     AddHandler UDP.DataArrivedHex, AddressOf DataReceiveEvent
                     ServerStarted = True
@@ -323,6 +323,7 @@ Partial Public Class FrmEX833I4G
         ' The lock orders these adds with any other code that locks the same list.
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            SelectedID = ID
             Dim mStr As String
             mStr = "ID:" & ID.ToString.Trim & "IP:" & IP.Trim & "Port:" & Port.ToString.Trim
         End SyncLock
@@ -337,7 +338,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub ButnStop_Click(sender As Object, e As EventArgs)
+    Private Sub ButnStop_Click(sender As Object, e As EventArgs) Handles ButnStop.Click
         ServerStarted = False
         Select Case CmbCommModel.Text
             Case "串口"
@@ -347,13 +348,13 @@ Partial Public Class FrmEX833I4G
             Case "UDP"
                 If Not (UDP Is Nothing) Then
                     UDP.StopServe()
-                    TL2.Text = "服务状态: 服务已经关闭."
+                    TL1.Text = "服务状态: 服务已经关闭."
                 End If
 
             Case "TCP"
                 If Not (TCP Is Nothing) Then
                     TCP.StopServe()
-                    TL2.Text = "服务状态: 服务已经关闭."
+                    TL1.Text = "服务状态: 服务已经关闭."
                 End If
 
         End Select
@@ -365,7 +366,7 @@ Partial Public Class FrmEX833I4G
         ButnStop.Enabled = False
     End Sub
 
-    Private Sub ChkSave_CheckedChanged(sender As Object, e As EventArgs) '保存历史记录
+    Private Sub ChkSave_CheckedChanged(sender As Object, e As EventArgs) Handles ChkSave.CheckedChanged '保存历史记录
 
         If ChkSave.Checked Then
             GSave.Visible = True
@@ -398,7 +399,7 @@ Partial Public Class FrmEX833I4G
     End Sub
 
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
             GSingle.Visible = True
             GMax.Visible = False
@@ -412,7 +413,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub TimerSave_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerSave_Tick(sender As Object, e As EventArgs) Handles TimerSave.Tick
 
         Try
             Dim IsSave As Boolean
@@ -446,18 +447,18 @@ Partial Public Class FrmEX833I4G
     End Sub
 
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         '''''''''''''''''''''''显示时间
         TL3.Text = "当前时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss")
 
     End Sub
 
-    Private Sub TimSearchData_Tick(sender As Object, e As EventArgs)
+    Private Sub TimSearchData_Tick(sender As Object, e As EventArgs) Handles TimSearchData.Tick
 
         Try
 
             Dim P_CMD() As Byte
-
+            CommandName = "单台搜索"
             LblSearchAddr.Text = SearchAddr
             Select Case EquipData.ModName.Trim
                 Case "EX833I4G"
@@ -518,7 +519,7 @@ Partial Public Class FrmEX833I4G
         End Try
     End Sub
 
-    Private Sub BtnStartSearch_Click(sender As Object, e As EventArgs)  ' 启动搜索
+    Private Sub BtnStartSearch_Click(sender As Object, e As EventArgs) Handles BtnStartSearch.Click  ' 启动搜索
         If SerialPort1.IsOpen = False Then
             SerialPort1.Open()
         End If
@@ -542,7 +543,7 @@ Partial Public Class FrmEX833I4G
         RadioButton2.Enabled = False
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim l_MaxAddrCOunt As Integer
         Dim P1 As Integer
 
@@ -606,7 +607,7 @@ Partial Public Class FrmEX833I4G
 
     End Sub
 
-    Private Sub BtnStopZNJC_Click(sender As Object, e As EventArgs)
+    Private Sub BtnStopZNJC_Click(sender As Object, e As EventArgs) Handles BtnStopZNJC.Click
         BtnZNJC.Enabled = True
         BtnStopZNJC.Enabled = False
         RadioButton1.Enabled = True
@@ -617,7 +618,7 @@ Partial Public Class FrmEX833I4G
         Lblinf.Text = "已停止搜索"
     End Sub
 
-    Private Sub BtnStopSearch_Click(sender As Object, e As EventArgs)
+    Private Sub BtnStopSearch_Click(sender As Object, e As EventArgs) Handles BtnStopSearch.Click
         TxtStartAddr.Enabled = True
         TxtStopAddr.Enabled = True
         BtnStartSearch.Enabled = True

@@ -17,7 +17,6 @@ Public Class FrmEX2 : Inherits Form : End Class
 Public Class FrmEX8 : Inherits Form : End Class
 Public Class FrmEX8015 : Inherits Form : End Class
 Public Class FrmEX8017 : Inherits Form : End Class
-Public Class FrmEX833I4G : Inherits Form : End Class
 Public Class FrmJMPD : Inherits Form : End Class
 Public Class FrmTest : Inherits Form : End Class
 Public Class FrmDTSD2063000 : Inherits Form : End Class
