@@ -1918,7 +1918,7 @@ Public Class EX8610
                         Mv.DataType = CommandType.ClearMaxMin
                     Case Is = "0003"
                         Mv.DataType = CommandType.SetPara
-                    Case Is = "000C", "0400"
+                    Case Is = "000C"
                         Mv.DataType = CommandType.ClearElec
                     ' There are 14 time-rate slots of two registers each, 0x03A0 to 0x03BA,
                     ' matching Index 0 to 13 in SetTimeRate.

@@ -50,7 +50,7 @@ Partial Public Class FrmEX8610
         CmbDtAddr.Items.Add(1)
         CmbDtAddr.SelectedIndex = 0
         Str = "select * from 存储设置 "
-        Dt = DataQuery(Str)
+        Dt = Logic.DataQuery(Str)
         ' Only the first settings row is read. A null type falls back to minutes and a null
         ' interval to 5. A type other than 小时 or 分钟 leaves the radio buttons as designed.
         If Dt.Rows.Count > 0 Then
@@ -357,13 +357,13 @@ Partial Public Class FrmEX8610
         Dim Str As String = ""
         ' This is one comma-separated list spread over several lines. Each piece except the last
         ' must end with a comma, or two names merge.
-        Str = "通讯类型,通讯方式,地址,采集时间,相电压V1,相电压V2,相电压V3,相电压平均值,线电压V12,线电压V23,线电压V31,线电压平均值,"
-        Str = Str & "相电流I1,相电流I2,相电流I3,三相电流平均值,中线电流,分相有功功率P1,分相有功功率P2,分相有功功率P3,系统有功功率,"
-        Str = Str & "分相无功功率Q1,分相无功功率Q2,分相无功功率Q3,系统无功功率,分相视在功率S1,分相视在功率S2,分相视在功率S3,系统视在功率,"
-        Str = Str & "分相功率因数PF1,分相功率因数PF2,分相功率因数PF3,系统功率因数,电压不平衡度,电流不平衡度,相序,负载性质,有功功率需量,"
-        Str = Str & "无功功率需量,视在功率需量,"
-        Str = Str & "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,绝对值和有功电能,净有功电能,绝对值和无功电能,净无功电能"
+        Str = "通讯类型,通讯方式,地址,采集时间,A相电压Ua,B相电压Ub,C相电压Uc,线电压Uab,线电压Ubc,线电压Uca,"
+        Str = Str & "A相电流Ia,B相电流Ib,C相电流Ic,有功功率P,无功功率Q,视在功率S,功率因数PF,系统频率F,A相有功功率Pa,B相有功功率Pb,C相有功功率Pc,"
+        Str = Str & "A相无功功率Qa,B相无功功率Qb,C相无功功率Qc,A相视在功率Sa,B相视在功率Sb,C相视在功率Sc,"
+        Str = Str & "A相功率因数PFa,B相功率因数PFb,C相功率因数PFc,电压不平衡度,电流不平衡度,有功需量,无功需量,用电需量,"
+        Str = Str & "正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,总有功电度,总无功电度"
         LocalData.CreateTestRealTable(Str)
+        ModSTR = Str
 
         Str = "A相电压Ua,B相电压Ub,C相电压Uc,线电压Uab,线电压Ubc,线电压Uca,"
         Str = Str & "A相电流Ia,B相电流Ib,C相电流Ic,有功功率P,无功功率Q,视在功率S,功率因数PF,系统频率F,A相有功功率Pa,B相有功功率Pb,C相有功功率Pc,"

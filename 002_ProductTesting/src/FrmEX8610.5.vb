@@ -1,7 +1,7 @@
 Imports System.Net.Sockets
 Imports System.Windows.Forms
 Imports Microsoft.VisualBasic
-Imports EX8SwitchOut2Driver
+Imports ProductTesting.EX8610
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 

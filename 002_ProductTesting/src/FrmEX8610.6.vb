@@ -295,7 +295,7 @@ Partial Public Class FrmEX8610
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
 
             Dim mHyb_Module As New EX8610
@@ -392,9 +392,9 @@ Partial Public Class FrmEX8610
     End Sub
 
 
-    Private Sub BtnReadRateElec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadRateElec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRWRateElec.Click
         Try
-            CommandName = ""
+            CommandName = "读取费率电能"
 
             Dim mHyb_Module As New EX8610
             Dim ModCmdString() As Byte

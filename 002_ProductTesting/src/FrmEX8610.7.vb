@@ -137,6 +137,7 @@ Partial Public Class FrmEX8610
                 ' on starts from the chosen address.
                 LoopModNum = CmbDtAddr.SelectedIndex
             End If
+            Button3_Click(sender, e)
         Catch ex As Exception
             If SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")

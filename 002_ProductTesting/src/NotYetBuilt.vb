@@ -3,7 +3,6 @@
 Public Class Frm9033F : Inherits Form : End Class
 Public Class FrmHBDMSD60 : Inherits Form : End Class
 Public Class Frm84 : Inherits Form : End Class
-Public Class FrmEX8610 : Inherits Form : End Class
 Public Class FrmZhzj : Inherits Form : End Class
 Public Class FrmM48A : Inherits Form : End Class
 Public Class FrmEDAZL : Inherits Form : End Class
