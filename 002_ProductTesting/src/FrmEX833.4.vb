@@ -397,7 +397,7 @@ Partial Public Class FrmEX833
                         KS.BackColor = Color.Green
                     End If
                 Next
-                Me.TL2.Text = "读取上下限报警成功"
+                Me.TL2.Text = "读取开关量状态成功"
             ElseIf BD.DataType = EX836Driver.CommandTYpe.ReadRelay0 Or BD.DataType = EX836Driver.CommandTYpe.ReadRelay1 Then
                 If BD.ElecLevelType = True Then
                     Me.ChkDP.Checked = True

@@ -12,7 +12,7 @@ Partial Public Class FrmEX833
     ''' <summary>
     ''' Sends the current alarm read. Only EX833I builds a frame here.
     ''' </summary>
-    Private Sub BtnReadIWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadIWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnReadIWarn.Click
         LocalData.CommandName = "电流报警"
         Dim btArr As Byte()
         Try
@@ -36,7 +36,7 @@ Partial Public Class FrmEX833
                     LocalData.SerialPort1.DiscardInBuffer()
                     LocalData.SerialPort1.DiscardOutBuffer()
                     LocalData.SerialPort1.Write(btArr, 0, btArr.Length)
-                    TL2.Text = "通讯状态: 正在读取基本配置参数..."
+                    TL2.Text = "通讯状态: 正在读取电流报警..."
                 Case "UDP"
                     ' UDP takes SelectedID converted by Val, so non-numeric text becomes 0. TCP
                     ' takes the string as is.
@@ -62,7 +62,7 @@ Partial Public Class FrmEX833
     ''' <summary>
     ''' Builds the energy read frame for the selected model and sends it over the chosen transport.
     ''' </summary>
-    Private Sub BtnReadDND_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadDND_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnReadDND.Click
         Dim btArr As Byte()
         Try
             LocalData.CommandName = "读取电能参数"
@@ -120,7 +120,7 @@ Partial Public Class FrmEX833
     ''' Reads relay output states, waits, then reads switch input states. Only EX833IV and EX833V
     ''' are handled; any other model sends nothing. The UI thread is blocked for both waits.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
             Dim btArr As Byte()
             Dim Delay As Double
@@ -219,7 +219,7 @@ Partial Public Class FrmEX833
     ''' Asks the operator to confirm before sending anything. Only on Yes is output 0 commanded with
     ''' False, and the states are then read back.
     ''' </summary>
-    Private Sub POutOn0_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub POutOn0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles POutOn0.Click
         Try
             ' The prompt states the current state is closed and that Yes switches it open; No
             ' leaves the relay unchanged.
@@ -270,7 +270,7 @@ Partial Public Class FrmEX833
     ''' <summary>
     ''' Same flow as POutOn0_Click, but commands output 0 with True.
     ''' </summary>
-    Private Sub POutOff0_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub POutOff0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles POutOff0.Click
         Try
             ' The prompt states the current state is open and that Yes switches it closed; No
             ' leaves the relay unchanged.
@@ -317,7 +317,7 @@ Partial Public Class FrmEX833
     ''' <summary>
     ''' Same flow as POutOn0_Click, but commands output 1 with True.
     ''' </summary>
-    Private Sub POutOff1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub POutOff1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles POutOff1.Click
         Try
             Dim Response As Object = MsgBox("当前状态为'分'闸，选择 '是'控制为'合'闸；'否'则取消", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "分合闸控制")
             If Response = MsgBoxResult.Yes Then
@@ -362,7 +362,7 @@ Partial Public Class FrmEX833
     ''' <summary>
     ''' Same flow as POutOn0_Click, but commands output 1 with False.
     ''' </summary>
-    Private Sub POutOn1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub POutOn1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles POutOn1.Click
         Try
             Dim Response As Object = MsgBox("当前状态为'合'闸，选择 '是'控制为'分'闸；'否'则取消", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "分合闸控制")
             If Response = MsgBoxResult.Yes Then

@@ -14,7 +14,7 @@ Partial Public Class FrmEX833
     ''' the "EX4610" module name builds a frame here; for any other name Order stays Nothing and the
     ''' handler ends up in the Catch block.
     ''' </summary>
-    Private Sub BtnSetMC_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSetMC_Click(sender As System.Object, e As System.EventArgs) Handles BtnSetMC.Click
         Try
             Dim Order() As Byte
             Select Case LocalData.EquipData.ModName.Trim
@@ -60,7 +60,7 @@ Partial Public Class FrmEX833
         End Try
     End Sub
 
-    Private Sub BtnClearElec_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnClearElec_Click(sender As System.Object, e As System.EventArgs) Handles BtnClearElec.Click
         ' The comparison ignores case. A wrong entry or Cancel returns with no message and sends
         ' nothing.
         Dim strpwd = InputBox("请正确输入密码：", "密码输入")
@@ -103,13 +103,13 @@ Partial Public Class FrmEX833
         End Try
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' TopMost is set before Show so the message form opens above this form.
         FrmMsg.TopMost = True
         FrmMsg.Show()
     End Sub
 
-    Private Sub ChkDP_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ChkDP_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles ChkDP.CheckedChanged
         ' The MC label and text box are enabled only while ChkDP is checked.
         If ChkDP.Checked Then
             LblMC.Enabled = True
@@ -120,7 +120,7 @@ Partial Public Class FrmEX833
         End If
     End Sub
 
-    Private Sub CmdReadZX_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CmdReadZX_Click(sender As System.Object, e As System.EventArgs) Handles CmdReadZX.Click
         Try
             ' Only the read handlers set CommandName; the set handlers in this form leave it
             ' unchanged.
@@ -155,7 +155,7 @@ Partial Public Class FrmEX833
         End Try
     End Sub
 
-    Private Sub CmdSetZX_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CmdSetZX_Click(sender As System.Object, e As System.EventArgs) Handles CmdSetZX.Click
         Try
             Dim Order() As Byte
             Select Case LocalData.EquipData.ModName.Trim
@@ -201,7 +201,7 @@ Partial Public Class FrmEX833
         End Try
     End Sub
 
-    Private Sub Button8_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button8_Click(sender As System.Object, e As System.EventArgs) Handles Button8.Click
         Try
             LocalData.CommandName = "读取密码"
             Dim curOrder() As Byte
@@ -234,7 +234,7 @@ Partial Public Class FrmEX833
         End Try
     End Sub
 
-    Private Sub Button7_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button7_Click(sender As System.Object, e As System.EventArgs) Handles Button7.Click
         Try
             Dim Order() As Byte
             Select Case LocalData.EquipData.ModName.Trim
