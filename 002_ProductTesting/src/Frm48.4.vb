@@ -54,7 +54,12 @@ Partial Public Class Frm48
                 ' Frames are decoded in arrival order because they were dequeued FIFO into
                 ' ListData.
                 For Each bData As Byte() In ListData
-                    DataDeal("", bData)
+                    ' Decoded on the form's thread: DataDeal48 shows pictures and binds grids,
+                    ' whose windows must belong to that thread to take clicks.
+                    Try
+                        Invoke(New Action(Of String, Byte())(AddressOf DataDeal), "", bData)
+                    Catch ex As Exception
+                    End Try
                 Next
             End If
             '此处为队列操作
@@ -114,12 +119,7 @@ Partial Public Class Frm48
             InitListViewDCS(ListView1)
             InitListViewDCS(LVXL)
             Dim ColStr As String = ""
-            ColStr = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,AB线电压,BC线电压,CA线电压,频率,"
-            ColStr &= "进线A相电流,进线B相电流,进线C相电流,进线N相电流,"
-            ColStr &= "进线总有功功率,进线总无功功率,进线总视在功率,进线总功率因数,进线A相有功功率,进线B相有功功率,进线C相有功功率,"
-            ColStr &= "进线A相无功功率,进线B相无功功率,进线C相无功功率,进线A相视在功率,进线B相视在功率,进线C相视在功率,"
-            ColStr &= "进线A相功率因数,进线B相功率因数,进线C相功率因数,"
-            ColStr &= "进线总有功电能,进线总无功电能,进线A相有功电能,进线B相有功电能,进线C相有功电能,进线A相无功电能,进线B相无功电能,进线C相无功电能"
+            ColStr = "通讯类型,通讯方式,地址,采集时间,进线电压,进线电流,进线功率,进线电能"
             CreateTestRealTable(ColStr)
 
             ColStr = "进线电压,进线电流,进线功率"

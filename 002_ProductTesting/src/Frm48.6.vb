@@ -165,6 +165,8 @@ Partial Public Class Frm48
             End If
 
             If CheckXunHuan.Checked = True Then
+                ' Each tick moves on to the next address, back to the first after the last.
+                LoopModNum += 1
                 If LoopModNum > UBound(ModAddr) Then LoopModNum = 0
                 ' In loop mode the combo follows the address being read. Otherwise the combo
                 ' decides the index.
@@ -191,7 +193,6 @@ Partial Public Class Frm48
                                 TCP.Send(SelectedID, Buf)
                         End Select
                         Delay(mWaitValue + 1000)
-                        LoopModNum += 1
                 End Select
             Else
 

@@ -280,6 +280,7 @@ Partial Public Class Frm48
 
           '设置
         ElseIf LL_ModValue48.DataType = Modbus48.CommandType.SetPara Then
+          SetParaDeal()
           TL2.Text = "基本参数设置成功"
 
         ElseIf LL_ModValue48.DataType = Modbus48.CommandType.SetInU0 Then

@@ -63,12 +63,10 @@ class Modbus48(ModbusDevice):
         for i, v in enumerate(values):
             self.set_regs(start + 2 * i, [v >> 16 & 0xFFFF, v & 0xFFFF])
 
-    def set_ports(self):
-        code = BAUDS.index(self.baud) + 2 if self.baud in BAUDS else 5
-        regs = []
-        for _ in range(4):
-            regs += [code, 0x0800 | PARITY_CODE.get(self.parity, 0x10)]
-        self.set_regs(62, regs)
+    def set_ports(self, count=4):
+        """Port registers from the line settings the device answers at (port 1 always)."""
+        code = BAUDS.index(self.baud) + 2 if self.baud in BAUDS else 6
+        self.set_regs(62, [code, 0x0800 | PARITY_CODE.get(self.parity, 0x10)] * count)
 
     def clock(self):
         t = datetime.datetime.now() + self.clock_offset
@@ -78,6 +76,7 @@ class Modbus48(ModbusDevice):
     def function(self, fc, frame):
         if fc in (3, 4):
             self.clock()
+            self.set_ports(1)
         if fc == 5 and len(frame) >= 6:              # relay coil -> state register 209
             reply = super().function(fc, frame)
             on = frame[4] == 0xFF
