@@ -155,7 +155,7 @@ Partial Public Class FrmEX8
 
     End Sub
 
-    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDND.Click
         Try
             Dim S As Byte(), Drive As EX8SwitchOut2Driver
             Dim Drive2 As EX8SwitchIn4Driver
@@ -163,6 +163,7 @@ Partial Public Class FrmEX8
                 Case Is = "EX82"
                     Drive = New EX8SwitchOut2Driver()
                     ' Index 0 reads the energy counters; any other index reads the KGL counters.
+                    CommandName = IIf(CmbDNType.SelectedIndex = 0, "", "读开关电能")
                     If CmbDNType.SelectedIndex = 0 Then
                         S = Drive.ReadElec(Val(CmbDtAddr.Text))
                     Else
@@ -171,6 +172,7 @@ Partial Public Class FrmEX8
 
                 Case Is = "EX84"
                     Drive2 = New EX8SwitchIn4Driver()
+                    CommandName = IIf(CmbDNType.SelectedIndex = 0, "", "读开关电能")
                     If CmbDNType.SelectedIndex = 0 Then
                         S = Drive2.ReadElec(Val(CmbDtAddr.Text))
                     Else
