@@ -21,6 +21,17 @@ Public Class DeviceFixture
     Public ReadOnly Port As Integer
     Private ReadOnly Proc As Process
 
+    ''' <summary>The texts of the modal boxes (MessageBox, InputBox, dialogs) answered so far.</summary>
+    Public Shared ReadOnly Messages As New List(Of String)
+    ''' <summary>
+    ''' How the next modal boxes are answered: "Yes" for a Yes/No box, or the text an InputBox gets;
+    ''' Nothing closes them. OnModal, when set, sees each dialog form first.
+    ''' </summary>
+    Public Shared Answer As String
+    Public Shared OnModal As Action(Of Form)
+    Private Shared Closer As Timer
+    Private Shared CloserThread As Integer
+
     Public Sub New(ParamArray args() As String)
         Port = FreePort()
         Dim root As String = Dir
@@ -43,6 +54,33 @@ Public Class DeviceFixture
             End Try
         Loop
         Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & Port)
+        Messages.Clear()
+        Answer = Nothing
+        OnModal = Nothing
+        If Closer Is Nothing OrElse CloserThread <> Threading.Thread.CurrentThread.ManagedThreadId Then
+            ' ticks on the test's thread, also while a modal box pumps it
+            CloserThread = Threading.Thread.CurrentThread.ManagedThreadId
+            Closer = New Timer With {.Interval = 50}
+            AddHandler Closer.Tick, AddressOf AnswerModal
+            Closer.Start()
+        End If
+    End Sub
+
+    Private Shared Sub AnswerModal(sender As Object, e As EventArgs)
+        For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso Not x.InvokeRequired).ToList()
+            If OnModal IsNot Nothing Then OnModal(m)
+            Dim txt As FieldInfo = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Messages.Add(If(txt Is Nothing, m.Text, CStr(txt.GetValue(m))))
+            Dim box As TextBox = m.Controls.OfType(Of TextBox).FirstOrDefault()
+            If Answer IsNot Nothing AndAlso box IsNot Nothing Then
+                box.Text = Answer
+                m.DialogResult = DialogResult.OK
+            ElseIf Answer = "Yes" Then
+                m.DialogResult = DialogResult.Yes
+            Else
+                m.Close()
+            End If
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
