@@ -1,0 +1,201 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' Frm9011D (IXTETOR9011D, IXTETOR9033D, IXTETOR9133A, IXTETOR9133AT1, IXTETOR9133DP) as
+''' FrmDetails.InitEquip opens it, against the device stand-in at 9600 n,8,1 (Modbus RTU).
+''' </summary>
+<Collection("LocalData")>
+Public Class Frm9011DTests
+
+    Private Shared Function Open(ShortName As String) As Frm9011D
+        F.OpenProduct(ShortName)
+        Dim frm As New Frm9011D
+        frm.Show()
+        Return frm
+    End Function
+
+    ''' <summary>Brings the tab pages that hold the control to the front, as a user would.</summary>
+    Private Shared Sub Reveal(c As Control)
+        Dim p As Control = c.Parent
+        Do While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        Loop
+    End Sub
+
+    Private Shared Sub Click(frm As Form, Name As String)
+        F.Fire(F.Ctl(Of Control)(frm, Name), "Click")
+    End Sub
+
+    <Fact>
+    Public Sub SearchFillsAddressRangeAndRatios()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = ""
+                Click(frm, "BtnZNJC")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtU0").Text = "250"))
+                Assert.Equal("5", F.Ctl(Of TextBox)(frm, "TxtI0").Text)
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsValuesAndEnergy()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Click(frm, "BtnManual")
+                Dim dn = F.Ctl(Of ListView)(frm, "LvDN")
+                Assert.True(F.WaitFor(Function() dn.Items(0).SubItems.Count > 2 AndAlso dn.Items(0).SubItems(2).Text <> ""))
+                Assert.Equal("220.000", F.Ctl(Of ListView)(frm, "LVDCS").Items(0).SubItems(2).Text)
+                Assert.Equal("电压", New WorkLogicTest().DataQuery("select * from IXTETOR9011DReal where 地址='1'").Columns(5).ColumnName)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Meter9133AReadsValuesHarmonicsAndStoresByParameterType()
+        Using dev As New F("IXTETOR9133A@1")
+            Dim frm = Open("IXTETOR9133A")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Click(frm, "BtnManual")
+                Dim xb = F.Ctl(Of ListView)(frm, "LvDlzz")
+                Assert.True(F.WaitFor(Function() xb.Items(1).SubItems.Count > 2 AndAlso xb.Items(1).SubItems(2).Text = "100.00", 15000))
+                Assert.Equal("220.100", F.Ctl(Of ListView)(frm, "LVDCS").Items(1).SubItems(2).Text)
+                Dim row = New WorkLogicTest().DataQuery("select * from IXTETOR9133AReal where 地址='1'").Rows(0)
+                Assert.Equal("瞬时值", row("参数类型").ToString)
+                Assert.Equal("381.200", row("AB相电压").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BasicParametersAreRead()
+        Using dev As New F("IXTETOR9133A@1")
+            Dim frm = Open("IXTETOR9133A")
+            Try
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtDemandMeterTime").Text = "15"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
+                Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelayFlagsAndAlarmLimitsAreRead()
+        Using dev As New F("IXTETOR9033D@1")
+            Dim frm = Open("IXTETOR9033D")
+            Try
+                Click(frm, "BtnReadJDQ")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtCFYS").Text = "10"))
+                Assert.Equal("5", F.Ctl(Of TextBox)(frm, "TxtFWYS").Text)
+                Click(frm, "BtnReadSX1")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarnS10").Text = "242"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OverLimitAlarmsAreListed()
+        Using dev As New F("IXTETOR9133A@1")
+            Dim frm = Open("IXTETOR9133A")
+            Try
+                Click(frm, "BtnReadWarn")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVWarn")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 46))
+                Assert.Equal("报警", lv.Items(4).SubItems(2).Text)
+                Assert.Equal("正常", lv.Items(5).SubItems(2).Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SwitchInputsAndOutputsShowTheirState()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Dim onIn1 = F.Ctl(Of PictureBox)(frm, "PINOn1")
+                Reveal(onIn1)
+                Click(frm, "Button3")
+                Assert.True(F.WaitFor(Function() onIn1.Visible))
+                Assert.False(F.Ctl(Of PictureBox)(frm, "PINOn0").Visible)
+                Assert.True(F.Ctl(Of PictureBox)(frm, "POutOn0").Visible)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnalogOutputModeShowsThe4To20mAPanel()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Dim pdcs = F.Ctl(Of Panel)(frm, "Pdcs")
+                Reveal(pdcs)
+                Click(frm, "BtnReadYT")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbAOO").SelectedIndex = 1))
+                Assert.True(pdcs.Visible)
+                Assert.Equal("V", F.Ctl(Of Label)(frm, "LblDCSdw").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RangeSearchThenRatiosOfAllFound9133DP()
+        Using dev As New F("IXTETOR9133DP@1", "IXTETOR9133DP@2")
+            Dim frm = Open("IXTETOR9133DP")
+            Try
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "5"
+                Click(frm, "BtnStartSearch")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 2, 15000))
+                Click(frm, "BtnStopSearch")
+                Assert.Equal("IXTETOR9133DP", lv.Items(1).SubItems(8).Text)
+                Click(frm, "Button5")
+                Assert.True(F.WaitFor(Function() lv.Items(1).SubItems(5).Text = "1"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnergyIsReadBehindThePassword()
+        Using dev As New F("IXTETOR9133DP@1")
+            Dim frm = Open("IXTETOR9133DP")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "SDLC9033"
+                Click(frm, "BtnSetPWD")
+                Assert.True(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
+                Click(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND0").Text = FormatNumber(1234.56, 3)))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class

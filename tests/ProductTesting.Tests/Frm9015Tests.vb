@@ -1,0 +1,81 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' Frm9015 (IXTETOR9015 / 9017 / 9018) as FrmDetails.InitEquip opens it, against the device stand-in
+''' at address 1, 9600 n,8,1, in the form's default framing (ASCII).
+''' </summary>
+<Collection("LocalData")>
+Public Class Frm9015Tests
+
+    Private Shared Function Open(ShortName As String) As Frm9015
+        F.OpenProduct(ShortName)
+        Dim frm As New Frm9015
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTheModule()
+        Using dev As New F("IXTETOR9015@1")
+            Dim frm = Open("IXTETOR9015")
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9015"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RangeThenManualReadShowAndStoreTheChannels()
+        Using dev As New F("IXTETOR9015@1")
+            Dim frm = Open("IXTETOR9015")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadUI"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtU0").Text = "5"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(11).SubItems.Count > 2 AndAlso lv.Items(11).SubItems(2).Text = "6.000"))
+                Assert.Equal("0.500", lv.Items(0).SubItems(2).Text)
+                Dim row = New WorkLogicTest().DataQuery("select * from IXTETOR9015Real where 地址='1'").Rows(0)
+                Assert.Equal("6.000", row("通道11").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParameterReadFillsTheSettings()
+        Using dev As New F("IXTETOR9015@1")
+            Dim frm = Open("IXTETOR9015")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+                Assert.Equal("100", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Module9018RepliesAreParsedToo()
+        Using dev As New F("IXTETOR9018@1")
+            Dim frm = Open("IXTETOR9018")
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9018"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,137 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' Frm9033F (IXTETOR9033F) as FrmDetails.InitEquip opens it, against the device stand-in: one
+''' IXTETOR9033F at address 1, 9600 n,8,1, in the form's default framing (MODBUS-RTU).
+''' </summary>
+<Collection("LocalData")>
+Public Class Frm9033FTests
+
+    Private Shared Function Open() As Frm9033F
+        F.OpenProduct("IXTETOR9033F")
+        Dim frm As New Frm9033F
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTheMeterAndLogsItsFrames()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033F"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
+                Assert.Contains("RX:01 03 04 7D 05 01 01", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsAndStoresTheReadings()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(10).SubItems.Count > 2 AndAlso lv.Items(10).SubItems(2).Text = "50.000"))
+                Assert.Equal("220.000", lv.Items(0).SubItems(2).Text)
+                Dim row = New WorkLogicTest().DataQuery("select * from IXTETOR9033FReal where 地址='1'").Rows(0)
+                Assert.Equal("1567.500", row("有功功率").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StoredHistoryKeepsEachReadingInItsColumn()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                F.Ctl(Of TextBox)(frm, "TxtSaveSpan").Text = "1"
+                F.Ctl(Of CheckBox)(frm, "ChkSave").Checked = True
+                Dim logic As New WorkLogicTest
+                F.Fire(F.Ctl(Of Timer)(frm, "TimerSave"), "Tick")
+                Dim row = logic.DataQuery("select * from IXTETOR9033F order by 编号 desc").Rows(0)
+                Assert.Equal("50.000", row("频率").ToString)
+                Assert.Equal("171.625", row("A相无功功率").ToString)
+                Assert.Equal("123.450", row("正向有功总电能").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BroadcastParameterReadFillsTheSettings()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Assert.True(F.Ctl(Of CheckBox)(frm, "ChkGB").Checked)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+                Assert.Equal("MODBUS-RTU协议", F.Ctl(Of ComboBox)(frm, "CmbSetProtocol").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AlarmLimitsAndReactiveAlgorithmAreRead()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Fire(F.Ctl(Of Button)(frm, "Button4"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarnUP").Text = "225"))
+                Assert.Equal("25", F.Ctl(Of TextBox)(frm, "TxtWarnDown").Text)
+                F.Ctl(Of RadioButton)(frm, "ROpen").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "Button5"), "Click")
+                F.Ctl(Of RadioButton)(frm, "Rclose").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "Button6"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of RadioButton)(frm, "ROpen").Checked))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnergyClearOpensOnlyWithThePassword()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Dim pwd = F.Ctl(Of TextBox)(frm, "TxtPWD")
+                Dim panel = F.Ctl(Of Panel)(frm, "Panel1")
+                pwd.Text = "sdlc9034"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.False(panel.Enabled)
+                pwd.Text = "sdlc9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.True(panel.Enabled)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
+                Assert.True(F.WaitFor(Function() dn0.Text = "123.450"))
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Assert.True(F.WaitFor(Function() dn0.Text = "0.000"))
+                Assert.Equal("1.200", F.Ctl(Of TextBox)(frm, "TxtDN1").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,88 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' Frm9033 (IXTETOR9033A) as FrmDetails.InitEquip opens it, against the device stand-in: one
+''' IXTETOR9033A at address 1, 9600 n,8,1, in the form's ModBus协议 framing.
+''' </summary>
+<Collection("LocalData")>
+Public Class Frm9033Tests
+
+    Private Shared Function Open() As Frm9033
+        F.OpenProduct("IXTETOR9033A")
+        Dim frm As New Frm9033
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTheMeter()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033A"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadIsScaledByTheRangeAndStored()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
+                Assert.Equal("1567.500", lv.Items(6).SubItems(2).Text)
+                Dim row = New WorkLogicTest().DataQuery("select * from IXTETOR9033AReal where 地址='1'").Rows(0)
+                Assert.Equal("2.500", row("A相电流").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParameterReadFillsTheSettings()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+                Assert.Equal("1000", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnergyIsReadAndClearedBehindThePassword()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "SDLC9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.True(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
+                Assert.True(F.WaitFor(Function() dn0.Text = "123.46"))
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Assert.True(F.WaitFor(Function() dn0.Text = "0"))
+                Assert.Equal("1.25", F.Ctl(Of TextBox)(frm, "TxtDN1").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,75 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' FrmDDSD113 (DDSD11380) as FrmDetails.InitEquip opens it, against the device stand-in: one
+''' DDSD11380 at address 1, 9600 n,8,1 (Modbus RTU).
+''' </summary>
+<Collection("LocalData")>
+Public Class FrmDDSD113Tests
+
+    Private Shared Function Open() As FrmDDSD113
+        F.OpenProduct("DDSD11380")
+        Dim frm As New FrmDDSD113
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTheMeter()
+        Using dev As New F("DDSD11380@1")
+            Dim frm = Open()
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "DDSD-113-80"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsAndStoresValuesAndEnergy()
+        Using dev As New F("DDSD11380@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim dn = F.Ctl(Of ListView)(frm, "LvDN")
+                Assert.True(F.WaitFor(Function() dn.Items(0).SubItems.Count > 2 AndAlso dn.Items(0).SubItems(2).Text = "123.45"))
+                Assert.Equal("220.300", F.Ctl(Of ListView)(frm, "LVDCS").Items(0).SubItems(2).Text)
+                Dim row = New WorkLogicTest().DataQuery("select * from DDSD11380Real where 地址='1'").Rows(0)
+                Assert.Equal("220.300", row("相电压").ToString)
+                Assert.Equal("123.45", row("组合有功电能").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClockIsReadAndASingleFieldSetAndReadBack()
+        Using dev As New F("DDSD11380@1")
+            Dim frm = Open()
+            Try
+                F.Fire(F.Ctl(Of Timer)(frm, "Timer2"), "Tick")
+                Assert.Equal(Right("0" & CInt(Now.DayOfWeek), 2), F.Ctl(Of TextBox)(frm, "TxtWeek").Text)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime208"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读时钟成功"))
+                Assert.Equal(Now.ToString("MM"), F.Ctl(Of TextBox)(frm, "TxtMonth").Text)
+                Assert.True(F.Ctl(Of RadioButton)(frm, "RadioButton4").Checked)
+                Dim sec = F.Ctl(Of TextBox)(frm, "TxtSecond")
+                sec.Text = "45"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSet2"), "Click")
+                sec.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime0"), "Click")
+                Assert.True(F.WaitFor(Function() sec.Text = "45"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
