@@ -118,7 +118,9 @@ Partial Public Class Frm9011D
                 Loop
             End SyncLock
             For Each Buf As Byte() In TempArr
-                DataDeal("", Buf)
+                ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                ' from this thread break the text boxes' painting and end the program).
+                Me.Invoke(New Action(Sub() DataDeal("", Buf)))
             Next
             ManualReset.Reset()
         End While

@@ -188,7 +188,9 @@ Partial Public Class Frm9015
 
                 If Not TempArr Is Nothing Then
                     For Each Buf As String In TempArr
-                        DataDeal("", Buf)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Buf)))
                     Next
                 End If
                 ' Reset re-arms the wait, so the next pass blocks until another Set.
@@ -210,7 +212,9 @@ Partial Public Class Frm9015
 
                 If Not TemparrPlc Is Nothing Then
                     For Each Buf As Byte() In TemparrPlc
-                        DataDeal("", Buf)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Buf)))
                     Next
                 End If
                 ManualReset.Reset()

@@ -142,9 +142,13 @@ Partial Public Class Frm9033
             End SyncLock
             For Each Buf As Object In TempArr
                 If TypeOf Buf Is String Then
-                    DataDeal("", CStr(Buf))
+                    ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                    ' from this thread break the text boxes' painting and end the program).
+                    Me.Invoke(New Action(Sub() DataDeal("", CStr(Buf))))
                 Else
-                    DataDeal("", CType(Buf, Byte()))
+                    ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                    ' from this thread break the text boxes' painting and end the program).
+                    Me.Invoke(New Action(Sub() DataDeal("", CType(Buf, Byte()))))
                 End If
             Next
             ManualReset.Reset()

@@ -269,7 +269,9 @@ Partial Public Class Frm9033F
 
                 If alstring Is Nothing = False Then
                     For Each Addstring In alstring
-                        DataDeal("", Addstring)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Addstring)))
                     Next
                 End If
 
@@ -292,7 +294,9 @@ Partial Public Class Frm9033F
 
                 If al Is Nothing = False Then
                     For Each Adddata In al
-                        DataDeal("", Adddata)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Adddata)))
                     Next
                 End If
 

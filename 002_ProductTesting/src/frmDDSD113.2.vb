@@ -183,7 +183,9 @@ Partial Public Class FrmDDSD113
             If TempList IsNot Nothing Then
                 For Each ByteData As Byte() In TempList
                     ' The ID is passed as empty, so decoding depends only on the bytes.
-                    Call DataDeal("", ByteData)
+                    ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                    ' from this thread break the text boxes' painting and end the program).
+                    Me.Invoke(New Action(Sub() DataDeal("", ByteData)))
                 Next
             End If
             ManualReset.Reset()
