@@ -5,6 +5,9 @@ Modbus RTU slave (the form's ModBus协议 framing).  Registers as the driver dec
              (parity bits 7-6, baud code 3..7 in bits 3-0), Ubb, Ibb, update time/10 (high byte)
   0x0040 x17 Ua Ub Uc Ia Ib Ic P Q S PF (1/10000 of full scale), 4 spare, Pa Pb Pc
   0x000C x4  forward / reverse active energy, 32-bit (raw = kWh * 8640 at 250 V / 5 A)
+ASCII framing (CR-terminated), the same meter: $AAM -> !AA9033A, $AA2 -> !AA00<baud code>01,
+#AAA -> > + Ua Ia Ub Ib Uc Ic P Q PF as 7-character fractions, #AAP -> > + Pa Pb Pc,
+#AAZ / #AAW -> > + forward and reverse energy (8 hex digits each) + 00, %.../&... -> !AA.
 Writes: FC10 0x0004 x4 (address/line settings, Ubb, Ibb, update time) moves the device to its
 new address; FC10 zeros at 0x000C / 0x000E clear the energy.
 """
@@ -20,6 +23,41 @@ class IXTETOR9033A(ModbusDevice):
         self.set_regs(0x0040, [8800, 8808, 8792, 5000, 5010, 4990, 4180, 1373, 4400, 9500,
                                0, 0, 0, 0, 4180, 4182, 4178])
         self.set_regs(0x000C, [0x0010, 0x46A0, 0x0000, 0x2A30])
+
+    def handle(self, data):
+        if data[:1] in (b"$", b"#", b"%", b"&"):
+            return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
+        return super().handle(data)
+
+    def ascii(self, text):
+        try:
+            addr = int(text[1:3], 16)
+        except ValueError:
+            return None
+        if addr not in (self.address, 0):
+            return None
+        aa, cmd = "%02X" % self.address, text[0] + text[3:4]
+        frac = lambda regs: "".join("%+07.4f" % (r / 10000) for r in regs)
+        r = self.holding
+        if cmd == "$M":
+            out = "!" + aa + "9033A"
+        elif cmd == "$2":
+            out = "!" + aa + "00" + "%02d" % (r[0x0004] & 0x0F) + "01"
+        elif cmd == "#A":
+            out = ">" + frac([r[0x40], r[0x43], r[0x41], r[0x44], r[0x42], r[0x45], r[0x46], r[0x47], r[0x49]])
+        elif cmd == "#P":
+            out = ">" + frac([r[0x4E], r[0x4F], r[0x50]])
+        elif cmd in ("#Z", "#W"):
+            out = ">%04X%04X%04X%04X00" % (r[0x0C], r[0x0D], r[0x0E], r[0x0F])
+        elif text[0] == "%":
+            self.address = int(text[3:5], 16)
+            out = "!%02X" % self.address
+        elif text[0] == "&":
+            self.set_regs(0x000C, [0, 0, 0, 0])
+            out = "!" + aa
+        else:
+            return None
+        return (out + "\r").encode("ascii")
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
