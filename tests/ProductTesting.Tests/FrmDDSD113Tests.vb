@@ -72,4 +72,29 @@ Public Class FrmDDSD113Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub GatheringInTurnReadsEveryFoundMeter()
+        Using dev As New F("DDSD11380@1", "DDSD11380@2")
+            Dim frm = Open()
+            Try
+                Dim logic As New WorkLogicTest
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "5"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 2, 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
+                Dim since As String = Now.ToString("yyyy-MM-dd HH:mm:ss")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                Assert.True(F.WaitFor(Function() logic.DataQuery("select * from DDSD11380Real where 采集时间>='" & since & "'").Rows.Count = 2, 30000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
