@@ -9,8 +9,11 @@ Requests end in CR; replies too:
   #AAU  -> > + channels 8-11                                    (30 characters)
   %...  -> !AA                                                  (settings accepted)
 Readings are fractions of the range, e.g. +0.5000.
+IXTETOR9015 also answers Modbus RTU: 0x0000 x3 address/line byte (parity bits 7-6, baud code 3..7),
+update time/6.667 / unit (0 V), range x100; 0x0003 x12 channels in 1/10000 of the range;
+FC10 0x0000 x2 sets address, line byte and update time.
 """
-from devbase import Device
+from devbase import Device, ModbusDevice
 
 
 class AsciiModule(Device):
@@ -57,3 +60,30 @@ DEVICES = {
     "IXTETOR9017": lambda address=1: AsciiModule(address, "9017"),
     "IXTETOR9018": lambda address=1: AsciiModule(address, "9018"),
 }
+
+
+class Module9015(ModbusDevice):
+    """IXTETOR9015: the ASCII framing above, and Modbus RTU over the same values."""
+
+    def __init__(self, address=1):
+        super().__init__(address, 9600, "n")
+        self.text = AsciiModule(address, "9015")
+        self.set_regs(0x0000, [address << 8 | 0x06, 15 << 8 | 0, 500])
+        self.set_regs(0x0003, [int(round(v * 10000)) for v in self.text.channels])
+
+    def handle(self, data):
+        if data[:1] in (b"$", b"#", b"%"):
+            reply = self.text.handle(data)
+            self.address = self.text.address
+            return reply
+        return super().handle(data)
+
+    def function(self, fc, frame):
+        start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        reply = super().function(fc, frame)
+        if fc == 0x10 and start == 0x0000:
+            self.address = self.text.address = self.holding[0x0000] >> 8
+        return reply
+
+
+DEVICES["IXTETOR9015"] = lambda address=1: Module9015(address)
