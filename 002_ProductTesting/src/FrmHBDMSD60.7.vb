@@ -304,6 +304,8 @@ Partial Public Class FrmHBDMSD60
     Private Sub GPRSOnLineEvent(ByVal ID As Long, ByVal IP As String, ByVal Port As Integer)
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
+            ' The module that came online is the one the requests go to (as Frm48 joins it).
+            If Val(ID) <> 0 Then SelectedID = ID
         End SyncLock
     End Sub
 

@@ -34,6 +34,26 @@ Public Class FrmDTSD2063000Tests
             End Sub, "LCDGDTSD206_3000@1")
     End Sub
 
+    <Theory>
+    <InlineData("TCP", 17785)>
+    <InlineData("UDP", 17786)>
+    Public Sub ServerLinkReachesTheModuleThatComesOnline(kind As String, port As Integer)
+        Run(Sub(f)
+                Press(f.ButnStop)
+                f.CmbCommModel.SelectedItem = kind
+                f.TxtServerIP.Text = "127.0.0.1"
+                f.TxtPort.Text = port.ToString
+                Press(f.ButnStartServe)
+                Assert.Equal("服务状态: 服务启动成功.", f.TL1.Text)
+                Assert.True(WaitFor(Function() Val(Field(f, "SelectedID")) <> 0, 15000))
+                f.TabControl1.SelectedIndex = 1
+                Press(f.BtnManual)
+                Assert.True(WaitFor(Function() Num(Value(f.LVDCS, "A相电压")) = 220.0))
+                Press(f.ButnStop)
+                Assert.Equal("服务状态: 服务已经关闭.", f.TL1.Text)
+            End Sub, "LCDGDTSD206_3000@1", "--" & kind.ToLower, "127.0.0.1:" & port)
+    End Sub
+
     <Fact>
     Public Sub AutoSearchFindsTheMeter()
         Run(Sub(f)

@@ -35,6 +35,26 @@ Public Class FrmEDAZLTests
                            End Sub, "LCDGDDSD114@1")
     End Sub
 
+    <Theory>
+    <InlineData("TCP", 17787)>
+    <InlineData("UDP", 17788)>
+    Public Sub ServerLinkReachesTheModuleThatComesOnline(kind As String, port As Integer)
+        Run("DDSD113", Sub(f)
+                Press(f.ButnStop)
+                f.CmbCommModel.SelectedItem = kind
+                f.TxtServerIP.Text = "127.0.0.1"
+                f.TxtPort.Text = port.ToString
+                Press(f.ButnStartServe)
+                Assert.Equal("服务状态: 服务启动成功.", f.TL1.Text)
+                Assert.True(WaitFor(Function() Val(Field(f, "SelectedID")) <> 0, 15000))
+                f.TabControl1.SelectedIndex = 1
+                Press(f.BtnManual)
+                Assert.True(WaitFor(Function() Value(f.LVDCS, "相电压") IsNot Nothing))
+                Press(f.ButnStop)
+                Assert.Equal("服务状态: 服务已经关闭.", f.TL1.Text)
+            End Sub, "DDSD113@1", "--" & kind.ToLower, "127.0.0.1:" & port)
+    End Sub
+
     <Fact>
     Public Sub AutoSearchFindsTheCollector()
         Run("EDAZL4B", Sub(f)

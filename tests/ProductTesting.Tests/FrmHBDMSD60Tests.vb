@@ -31,6 +31,26 @@ Public Class FrmHBDMSD60Tests
             End Sub, "HBDMSD60@1")
     End Sub
 
+    <Theory>
+    <InlineData("TCP", 17781)>
+    <InlineData("UDP", 17782)>
+    Public Sub ServerLinkReachesTheModuleThatComesOnline(kind As String, port As Integer)
+        Run(Sub(f)
+                Press(f.ButnStop)
+                f.CmbCommModel.SelectedItem = kind
+                f.TxtServerIP.Text = "127.0.0.1"
+                f.TxtPort.Text = port.ToString
+                Press(f.ButnStartServe)
+                Assert.Equal("服务状态: 服务启动成功.", f.TL1.Text)
+                Assert.True(WaitFor(Function() Val(Field(f, "SelectedID")) <> 0, 15000))
+                f.TabControl1.SelectedIndex = 1
+                Press(f.BtnManual)
+                Assert.True(WaitFor(Function() Value(f.LVDCS, "A相电压") = "220.1"))
+                Press(f.ButnStop)
+                Assert.Equal("服务状态: 服务已经关闭.", f.TL1.Text)
+            End Sub, "HBDMSD60@1", "--" & kind.ToLower, "127.0.0.1:" & port)
+    End Sub
+
     <Fact>
     Public Sub AutoSearchSweepsBaudAndParityToTheDevice()
         Run(Sub(f)
