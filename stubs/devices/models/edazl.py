@@ -8,7 +8,7 @@ EDAZL (Modbus RTU):
             645 address (3 regs), store time, display time, ..., U0 (0008), I0, Ubb, Ibb
   0001      route count and its step (SetLS writes it with FC 0xF4)
   000C      pulse output (high byte)    000E x3 clock (BCD)   000E+8(g-1) x8 error clock g
-  0011 x32 / 0031 x16 live data of routes 1-4 / 5-6; 0011 x47 energies
+  0011 x32 / 0031 x16 live data of routes 1-4 / 5-6 (8 registers a route); 0011 x47 energies
   Writes: FC10 stores and echoes; FC 0xF4 (routes) and FC 0x57 (one energy) are echoed.
 DDSD113/114, DDSY115: FC03/FC10 over a register memory; each model's identity registers as its
 driver's search decodes them. Registers not set hold a plausible filler (0100 + register mod 50).
@@ -38,7 +38,11 @@ class EDAZL(Filled):
                                0x0000, 0x0000, 0x0001, 15, 5, 250, 100, 1, 1])
         self.holding[0x000C] = 0x0100
         self.set_regs(0x000E, [bcd(26) << 8 | bcd(12), bcd(15) << 8 | bcd(8), bcd(30) << 8 | 0])
-        self.set_regs(0x0011, [2200, 500, 1100, 0, 1234, 0, 56] * 6 + [0] * 5)
+        # route n at 0011 + 8(n-1): voltage, current, power (ratios of the ranges, 1/10000),
+        # forward and reverse energy (32-bit counts, kWh = count * U0*I0*Ubb*Ibb / 10800000)
+        for n in range(6):
+            fwd, rev = 432000 * (n + 1), 4320 * (n + 1)
+            self.set_regs(0x0011 + 8 * n, [8800 + n, 1000 + n, 880, fwd >> 16, fwd & 0xFFFF, rev >> 16, rev & 0xFFFF, 0])
 
     # the line settings as the search and parameter replies code them (register 0002, low byte)
     CODES = {300: 1, 600: 2, 1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7, 38400: 8}
