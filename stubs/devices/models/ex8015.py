@@ -38,7 +38,7 @@ class EX8015Device(ModbusDevice):
         super().__init__(address, baud, parity)
         code = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}.get(baud, 6)
         par = {"n": 0, "e": 1, "o": 2}.get(parity, 0)
-        self.set_regs(0, [model, 0x0012, 250, 50, address << 8 | par << 6 | code, 1, 1, 500, 60])
+        self.set_regs(0, [model, 0x0012, 250, 50, address << 8 | par << 6 | code, 1, 1, 5, 60])
         for r in range(routes):
             self.set_regs(32 + 48 * r, route_block(r, frac))
 
