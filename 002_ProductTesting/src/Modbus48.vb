@@ -50,6 +50,12 @@ Public Class Modbus48
         ReadPB ':校表
         SetPB ':写全部校表数据
         ReadXL ':读取相量
+        ReadOutDataZP1 ':读取出线三相总有功
+        ReadOutDataZQ1 ':读取出线三相总无功
+        ReadOutDataZPF1 ':读取出线三相总功率因数
+        ReadOutDataZS1 ':读取出线三相总视在
+        ReadOutDataZWG1 ':读取出线三相总无功电能
+        ReadOutDataZYG1 ':读取出线三相总有功电能
     End Enum
     '搜索单元
     Public Function SearchSingleCmd(ByVal Addr As Integer) As Byte()
@@ -1323,10 +1329,10 @@ Public Class Modbus48
                         Case "0046"
                             Mv.DataType = CommandType.SetInUbb
                     End Select
-                    ' Any start register from 130 to 170 counts as a calibration write and
-                    ' overrides the choice above. SetDataAllPB starts at 130, and SetDataPB may
-                    ' start anywhere in that range.
-                    If Data(2) * 256 + Data(3) >= 130 And Data(2) * 256 + Data(3) <= 170 Then
+                    ' Any start register from 130 to 178 (the 49 masking registers) counts as a
+                    ' calibration write and overrides the choice above. SetDataAllPB starts at 130,
+                    ' and SetDataPB may start anywhere in that range.
+                    If Data(2) * 256 + Data(3) >= 130 And Data(2) * 256 + Data(3) <= 178 Then
                         Mv.DataType = CommandType.SetPB
                     End If
                     Return Mv
