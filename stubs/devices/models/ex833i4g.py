@@ -1,0 +1,73 @@
+"""EX833I4G and EX8013 device stand-ins: AC measuring modules with a 4G link (drivers EX833_I_4G,
+EX8013Driver; form FrmEX833I4G).
+
+Modbus RTU over a register memory, laid out as the drivers read it:
+  0-5 identity: model code (E081 for EX833I4G, E013 for EX8013), U0 (250 V), I0 x10 (5.0 A),
+      address in the high byte of 3 with the baud/parity code (PP00BBBB, baud code = index + 3)
+      in its low byte, Ubb, Ibb; 3-7 parameters (ReadPara / SetPara with 0x10, which moves the
+      device to the new address, baud and parity); 1-5 ranges and ratios
+  0x0C energy: 2 u32 (EX833I4G) or 3 u32 (EX8013) counts
+  0x40 readings, raw / 10000 of the range (10 for EX833I4G, 28 for EX8013)
+  0x64 alarm flags (EX8013)
+  0x00 with FC 03 or 04: extended readings (16 / 24 registers)
+Work-mode frame "JY": 4A 59 addr cmd 02 d5 d6 sum 0D (cmd 02 read, 01 set; sum of bytes 0-6);
+the reply is 6A 4F addr cmd 02 m0 m1 sum 0D with 00 00 for burst mode and 00 01 for query mode.
+"""
+from devbase import ModbusDevice
+
+BAUDS = [1200, 2400, 4800, 9600, 19200]
+PARITIES = ["n", "e", "o"]
+READINGS = [8800, 8810, 8790, 15240, 15250, 15230, 6000, 6020, 5980, 1760,
+            1730, 5600, 9500, 5000, 1760, 1760, 1760, 577, 577, 577, 1866, 1866, 1866,
+            9500, 9500, 9500, 120, 150]
+
+
+class EX833I4G(ModbusDevice):
+    def __init__(self, address=1, baud=9600, parity="n", code=0xE081, name="EX833I4G"):
+        super().__init__(address, baud, parity)
+        self.name = name
+        self.mode = 1                                       # query mode
+        self.set_regs(0, [code, 250, 50, 0, 1, 1, 100, 30])
+        self.set_regs(0x40, READINGS)
+        self.set_u32(0x0C, [86400000, 1000000, 43200000])   # about 10000, 115.7, 5000 kWh
+        self.set_regs(0x64, [0x0001, 0x0004])
+        # extended readings (query mode): Ua Ub Uc Ia Ib Ic P Q PF F, exponents, signs, energy
+        ext = [22000, 22010, 21990, 30000, 30100, 29900, 19800, 6500, 9500, 5000,
+               0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0]
+        self.set_regs(0x00, ext, self.inputs)
+
+    def set_u32(self, start, values):
+        for i, v in enumerate(values):
+            self.set_regs(start + 2 * i, [v >> 16 & 0xFFFF, v & 0xFFFF])
+
+    def set_line(self):
+        b = BAUDS.index(self.baud) + 3 if self.baud in BAUDS else 6
+        p = PARITIES.index(self.parity) if self.parity in PARITIES else 0
+        self.holding[3] = self.address << 8 | p << 6 | b
+
+    def handle(self, data):
+        if len(data) >= 9 and data[0] == 0x4A and data[1] == 0x59:
+            if sum(data[:7]) % 256 != data[7] or data[2] not in (self.address, 0):
+                return None
+            if data[3] == 0x01:
+                self.mode = data[6] & 1
+            out = bytes([0x6A, 0x4F, self.address, data[3], 0x02, 0x00, self.mode])
+            return out + bytes([sum(out) % 256, 0x0D])
+        return super().handle(data)
+
+    def function(self, fc, frame):
+        if fc in (3, 4):
+            self.set_line()
+        reply = super().function(fc, frame)
+        if fc == 0x10 and len(frame) >= 9 and (frame[2] << 8 | frame[3]) == 3:
+            r3 = self.holding[3]
+            self.address = r3 >> 8
+            self.baud = BAUDS[(r3 & 0x0F) - 3] if 3 <= (r3 & 0x0F) <= 7 else self.baud
+            self.parity = PARITIES[(r3 >> 6) & 3] if (r3 >> 6) & 3 < 3 else self.parity
+        return reply
+
+
+DEVICES = {
+    "EX833I4G": lambda a: EX833I4G(a, code=0xE081, name="EX833I4G"),
+    "EX8013": lambda a: EX833I4G(a, code=0xE013, name="EX8013"),
+}
