@@ -23,6 +23,15 @@ Public Class FrmEX833Tests
         Return ""
     End Function
 
+    ''' <summary>Brings the control's tab pages to the front, as the user does before looking.</summary>
+    Friend Shared Sub ShowPage(c As Control)
+        Dim p As Control = c
+        Do While p IsNot Nothing
+            If TypeOf p Is TabPage AndAlso TypeOf p.Parent Is TabControl Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        Loop
+    End Sub
+
     <Fact>
     Public Sub SingleSearchSweepsBaudAndParityAndFillsTheFoundDevice()
         Using dev As New F("EX833III@7:2400:e")
@@ -58,4 +67,194 @@ Public Class FrmEX833Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RangeSearchListsEachDeviceAndPickingOneFillsTheSearchFields()
+        Using dev As New F("EX833I@2", "EX833I@3")
+            Dim frm As FrmEX833 = Open("EX833I")
+            Try
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Dim seen = EXDialogs.Answer(Sub() F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click"),
+                                     Function() F.Ctl(Of Button)(frm, "BtnStartSearch").Enabled)
+                Assert.Equal({"搜索完毕"}, seen)
+                Assert.Equal({"2", "3"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                lv.Items(1).Selected = True
+                Assert.Equal("3", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Ex4610GatherReadsTheChosenFormatUntilStopped()
+        Using dev As New F("EX4610@1")
+            Dim frm As FrmEX833 = Open("EX4610")
+            Try
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Ctl(Of ComboBox)(frm, "CmbGatherType").SelectedIndex = 1   ' LC格式
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                Dim dn = F.Ctl(Of ListView)(frm, "LvDN")
+                Assert.True(F.WaitFor(Function() Cell(dn, "正向有功总电能") <> "", 20000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+                Assert.False(F.Ctl(Of Timer)(frm, "TimReadData").Enabled)
+                Assert.NotEqual("", Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnergyIsReadAndClearedOnlyBehindThePassword()
+        Using dev As New F("EX833II@1")
+            Dim frm As FrmEX833 = Open("EX833II")
+            Try
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDND"), "Click")
+                Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtSetDND0")
+                Assert.True(F.WaitFor(Function() dn0.Text = "10000.0000"))
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "123"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.False(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "pelbevan9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.True(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN4"), "LinkClicked")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "电量清零成功"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDND"), "Click")
+                Assert.True(F.WaitFor(Function() dn0.Text = "0.0000"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationIsReadThenANewAddressAndBaudAreSetAndUsed()
+        Using dev As New F("EX833IV@1")
+            Dim frm As FrmEX833 = Open("EX833IV")
+            Try
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+                F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "5"
+                F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text = "4800"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbDtAddr").Text = "5"))
+                Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "频率") = "50.00"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CurrentAlarmAndSwitchesShowTheDeviceState()
+        Using dev As New F("EX833I@1", "EX833IV@2")
+            Dim frm As FrmEX833 = Open("EX833I")
+            Try
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadIWarn"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读取电流越限报警成功"))
+                Assert.Equal(Drawing.Color.Red, F.Ctl(Of Panel)(frm, "P2").BackColor)
+                Assert.Equal(Drawing.Color.Green, F.Ctl(Of Panel)(frm, "P0").BackColor)
+            Finally
+                frm.Close()
+            End Try
+            frm = Open("EX833IV")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "2"
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                ShowPage(F.Ctl(Of Button)(frm, "Button3"))
+                F.Fire(F.Ctl(Of Button)(frm, "Button3"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读开关量输入状态成功"))
+                Assert.True(F.Ctl(Of PictureBox)(frm, "PINOn0").Visible)
+                Assert.True(F.Ctl(Of PictureBox)(frm, "PINOff1").Visible)
+                Assert.True(F.Ctl(Of PictureBox)(frm, "POutOn0").Visible)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OverTcpTheRegisteredModuleAnswersAndTheFrameLogShowsBothWays()
+        Dim port As Integer = F.FreePort()
+        Using dev As New F("EX833III@1", "--tcp", "127.0.0.1:" & port)
+            F.OpenProduct("EX833III")
+            Dim frm As New FrmEX833
+            frm.Show()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "TCP"
+                F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
+                F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+                Assert.Equal("服务状态: 服务启动成功.", F.Ctl(Of ToolStripStatusLabel)(frm, "TL1").Text)
+                Assert.True(F.WaitFor(Function() frm.GetType().GetField("SelectedID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm) IsNot Nothing, 10000))
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.000"))
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
+                Assert.Contains("TX:01 03 00 40 00 1C", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+                Assert.Contains("RX:01 03 38 22 60", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryIsStoredFromTheRealTimeTable()
+        Using dev As New F("EX833V@1")
+            Dim frm As FrmEX833 = Open("EX833V")
+            Try
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") <> ""))
+                F.Ctl(Of RadioButton)(frm, "RbtnMinute").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtSaveSpan").Text = "1"
+                F.Ctl(Of CheckBox)(frm, "ChkSave").Checked = True
+                Dim before = New WorkLogicTest().DataQuery("select count(*) from EX833V").Rows(0)(0)
+                F.Fire(F.Ctl(Of Timer)(frm, "TimerSave"), "Tick")
+                Assert.Equal(before + 1, New WorkLogicTest().DataQuery("select count(*) from EX833V").Rows(0)(0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
+
+''' <summary>
+''' Runs act, then pumps the UI until the condition holds; each message box that opens meanwhile is
+''' closed and its text returned (the EX833 family's tests).
+''' </summary>
+Public Module EXDialogs
+    Public Function Answer(act As Action, Until As Func(Of Boolean), Optional ms As Integer = 30000) As List(Of String)
+        Dim seen As New List(Of String), handled As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each m In Application.OpenForms.Cast(Of Form).ToList()
+                                   If m.Modal AndAlso handled.Add(m) Then
+                                       Dim fld = m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       seen.Add(If(fld Is Nothing, m.Text, CStr(fld.GetValue(m))))
+                                       m.BeginInvoke(Sub() m.Close())
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+            ProductTesting.Tests.DeviceFixture.WaitFor(Function() Until() AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal), ms)
+        Finally
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+End Module
