@@ -254,9 +254,9 @@ Partial Public Class FrmEX833I4G
                         Case EX8013Driver.CommandType.ReadBasicPara, EX8013Driver.CommandType.ReadExpandPara
                             ShowReal(mv.ValueHsh)
                         Case EX8013Driver.CommandType.ReadElec
-                            TxtSetDND0.Text = mv.DNArr(0)
-                            TxtSetDND1.Text = mv.DNArr(1)
-                            TxtSetDND2.Text = mv.DNArr(2)
+                            TxtSetDND0.Text = mv.ValueHsh("第一路正向有功总电能").Split(",")(0)
+                            TxtSetDND1.Text = mv.ValueHsh("第二路正向有功总电能").Split(",")(0)
+                            TxtSetDND2.Text = mv.ValueHsh("第三路正向有功总电能").Split(",")(0)
                             Lblinf.Text = "读取电量成功"
                         Case EX8013Driver.CommandType.ReadPara
                             ShowPara(mv.Addr, mv.BtlIndex, mv.ParityIndex, mv.Ubb, mv.Ibb, mv.CurDataUpdateCyc, mv.BgLightTime, mv.Is_I_Positive_A, mv.Is_I_Positive_B, mv.Is_I_Positive_C)

@@ -32,7 +32,7 @@ class EX833(ModbusDevice):
         super().__init__(address, baud, parity)
         self.name = name
         self.code = code
-        self.set_regs(0, [code, 250, 50, 0, 1, 1, 1000 // 10, 30, 0, 0])
+        self.set_regs(0, [code, 250, 50, 0, 1, 1, 100 << 8, 30 << 8, 0, 0])   # cycle 1000 ms, backlight 30 s
         self.set_line()
         self.set_u32(0x0C, [86400000 + 1000000 * i for i in range(6)])   # about 10000 kWh
         self.set_u32(0x70, [4320000 + 100000 * i for i in range(6)])     # oil-engine energy

@@ -27,7 +27,7 @@ class EX833I4G(ModbusDevice):
         super().__init__(address, baud, parity)
         self.name = name
         self.mode = 1                                       # query mode
-        self.set_regs(0, [code, 250, 50, 0, 1, 1, 100, 30])
+        self.set_regs(0, [code, 250, 50, 0, 1, 1, 100 << 8, 30 << 8])   # cycle 1000 ms, backlight 30 s
         self.set_regs(0x40, READINGS)
         self.set_u32(0x0C, [86400000, 1000000, 43200000])   # about 10000, 115.7, 5000 kWh
         self.set_regs(0x64, [0x0001, 0x0004])

@@ -1,0 +1,172 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' FrmEX833I4G (EX833I4G, EX8013) as the program opens it (FrmDetails.InitEquip →
+''' FrmEX833I4G.Show), against the device stand-in.
+''' </summary>
+<Collection("LocalData")>
+Public Class FrmEX833I4GTests
+
+    Private Shared Function Open(Model As String) As FrmEX833I4G
+        F.OpenProduct(Model)
+        Dim frm As New FrmEX833I4G
+        frm.Show()
+        F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+        Return frm
+    End Function
+
+    Private Shared Function Cell(lv As ListView, Name As String) As String
+        For Each it As ListViewItem In lv.Items
+            If it.SubItems(1).Text = Name AndAlso it.SubItems.Count > 2 Then Return it.SubItems(2).Text
+        Next
+        Return ""
+    End Function
+
+    Private Shared Function Status(frm As Form) As String
+        Return F.Ctl(Of Label)(frm, "Lblinf").Text
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTheModuleAndARangeSearchListsEx8013s()
+        Using dev As New F("EX833I4G@4:4800:n", "EX8013@2", "EX8013@3")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设备搜索成功", 20000))
+                Assert.Equal("4", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+            Finally
+                frm.Close()
+            End Try
+            frm = Open("EX8013")
+            Try
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "2"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                Dim seen = EXDialogs.Answer(Sub() F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click"),
+                                            Function() F.Ctl(Of Button)(frm, "BtnStartSearch").Enabled)
+                Assert.Equal({"搜索完毕"}, seen)
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Assert.Equal({"EX8-013", "EX8-013"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WorkModeIsSetThenReadBackForEx8013()
+        Using dev As New F("EX8013@1")
+            Dim frm As FrmEX833I4G = Open("EX8013")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Dim cmb = F.Ctl(Of ComboBox)(frm, "CmbWorkType")
+                cmb.SelectedIndex = 0
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetType"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置工作模式成功"))
+                cmb.SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
+                Assert.Equal(0, cmb.SelectedIndex)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsBasicReadingsAndEnergyAndStoresThem()
+        Using dev As New F("EX833I4G@1")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() Cell(lv, "正向有功总电能") <> ""))
+                Assert.Equal("220.0", Cell(lv, "A相电压"))
+                Assert.Equal("10000.0000", Cell(lv, "正向有功总电能"))
+                Dim t = New WorkLogicTest().DataQuery("select * from EX833I4GReal where 地址='1'")
+                Assert.Equal("220.0", t.Rows(0)("A相电压").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PollingMovesThroughEachFoundAddress()
+        Using dev As New F("EX833I4G@2", "EX833I4G@3")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Try
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                For Each a In {"2", "3"}
+                    Dim it As New ListViewItem("")
+                    it.SubItems.AddRange({a, "EX8-33-I-4G", "250", "5", "1", "1"})
+                    lv.Items.Add(it)
+                Next
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                F.Fire(F.Ctl(Of Timer)(frm, "TimReadData"), "Tick")
+                F.Fire(F.Ctl(Of Timer)(frm, "TimReadData"), "Tick")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+                Dim t = New WorkLogicTest().DataQuery("select 地址 from EX833I4GReal order by 地址")
+                Assert.Equal({"2", "3"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Ex8013EnergyAlarmAndRangesAreShown()
+        Using dev As New F("EX8013@1")
+            Dim frm As FrmEX833I4G = Open("EX8013")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDND"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND2").Text = "5000.0000"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Assert.False(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "PELBEVAN9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnClearDN"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "电量清零成功"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadIWarn"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取电流越限报警成功"))
+                Assert.Equal(Drawing.Color.Red, F.Ctl(Of Panel)(frm, "P2").BackColor)
+                F.Fire(F.Ctl(Of Button)(frm, "CmbReadBB"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取量程变比成功"))
+                Assert.Equal("250", F.Ctl(Of TextBox)(frm, "TxtU01").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationIsReadAndSetOverUdp()
+        Dim port As Integer = F.FreePort()
+        Using dev As New F("EX833I4G@1", "--udp", "127.0.0.1:" & port)
+            F.OpenProduct("EX833I4G")
+            Dim frm As New FrmEX833I4G
+            frm.Show()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "UDP"
+                F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
+                F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+                Assert.True(F.WaitFor(Function() frm.GetType().GetField("SelectedID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm) IsNot Nothing, 10000))
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
+                Assert.Equal("1000", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
