@@ -188,7 +188,9 @@ Partial Public Class Frm9015
 
                 If Not TempArr Is Nothing Then
                     For Each Buf As String In TempArr
-                        DataDeal("", Buf)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Buf)))
                     Next
                 End If
                 ' Reset re-arms the wait, so the next pass blocks until another Set.
@@ -210,7 +212,9 @@ Partial Public Class Frm9015
 
                 If Not TemparrPlc Is Nothing Then
                     For Each Buf As Byte() In TemparrPlc
-                        DataDeal("", Buf)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Buf)))
                     Next
                 End If
                 ManualReset.Reset()
@@ -226,8 +230,8 @@ Partial Public Class Frm9015
         CurModName = EquipData.ModName.Trim
         Select Case CurModName
 
-            ' IXTETOR9015 and IXTETOR9017 use twelve channels plus a 协议类型 column; IXTETOR9018 uses six
-            ' channels without it.
+            ' IXTETOR9015 and IXTETOR9017 use twelve channels and IXTETOR9018 six, each with a 协议类型 column
+            ' (UpdateRealP writes it).
             Case "IXTETOR9015", "IXTETOR9017"
                 '设置数据协议
                 CmbProtocol.Items.Add("ASCII码")
@@ -265,7 +269,7 @@ Partial Public Class Frm9015
                 CmbProtocol.SelectedIndex = 0
                 InitListViewDCS(LVDCS)
                 SqlCreateTable = ""
-                SqlCreateTable = "通讯类型,通讯方式,地址,采集时间,通道0,通道1,通道2,通道3,通道4,通道5" '建表语句
+                SqlCreateTable = "通讯类型,通讯方式,地址,采集时间,协议类型,通道0,通道1,通道2,通道3,通道4,通道5" '建表语句
                 '调用建表语句创建表
                 CreateTestRealTable(SqlCreateTable)
                 FieldsList = "通道0,通道1,通道2,通道3,通道4,通道5"
@@ -277,85 +281,6 @@ Partial Public Class Frm9015
         End Select
     End Function
 
-    '清零
-    Private Function ClearDN(ByVal sender As Object, ByVal e As EventArgs)
-        Dim LinkBtn As LinkLabel
-        LinkBtn = sender
-        Dim LinkBtnName As String
-        Dim ChtNum As Integer '通道号
-        Dim SendArr() As Byte
-        Dim SendArrAsc As String
-        LinkBtnName = LinkBtn.Name.Trim
-        ' The LinkLabel name must end in one digit, the channel number: a name ending in "3" gives
-        ' 3. This conversion is outside the Try, so any other name throws to the caller.
-        ChtNum = Strings.Right(LinkBtnName.Trim, 1)
-        Try
-            Dim infstr As String
-            infstr = ""
-            ' Only the IXTETOR9033A builds a clear command here. Type 0 sends the ASCII string infstr,
-            ' types 1 and 2 send SendArr, and only the ModBus form (type 2) carries the channel
-            ' number.
-            If (EquipData.ModName.Trim = "IXTETOR9033A") Then
-                Dim IXTETOR9033A As New IXTETOR9033A
-                Dim ModValue As IXTETOR9033A.ModuleValue = New IXTETOR9033A.ModuleValue
-                If EquipData.ProtocolType = 0 Then
-                    infstr = IXTETOR9033A.ClearElecAsc(Val(CmbDtAddr.Text.Trim))
-                ElseIf EquipData.ProtocolType = 1 Then
-                    SendArr = IXTETOR9033A.ClearElecHex(Val(CmbDtAddr.Text.Trim))
-                ElseIf EquipData.ProtocolType = 2 Then
-                    SendArr = IXTETOR9033A.ClearElec(Val(CmbDtAddr.Text), ChtNum)
-                End If
-            End If
-            If EquipData.ProtocolType = 0 Then
-                AddArr(infstr, True)
-                Select Case CmbCommModel.Text
-                    Case "串口"
-                        mSendLength = infstr.Length
-                        ' TxtPause is in seconds: "2" gives 2000 ms, and the Delay below then
-                        ' waits 3000 ms.
-                        mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                        ' Both buffers are emptied first so leftover bytes are not taken as the
-                        ' reply to this command.
-                        SerialPort1.DiscardInBuffer()
-                        SerialPort1.DiscardOutBuffer()
-                        SerialPort1.Write(infstr.ToCharArray(), 0, infstr.Length)
-                        Lblinf.Text = "通讯状态: 正在清除电量..."
-                    Case "UDP"
-                        ' UDP addresses the client by the numeric value of SelectedID, TCP by the
-                        ' string itself.
-                        UDP.Send(Val(SelectedID), infstr)
-                    Case "TCP"
-                        TCP.Send(SelectedID, infstr)
-                End Select
-            Else
-                AddArr(SendArr, True)
-                Select Case CmbCommModel.Text
-                    Case "串口"
-                        mSendLength = UBound(SendArr) + 1
-                        mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                        SerialPort1.DiscardInBuffer()
-                        SerialPort1.DiscardOutBuffer()
-                        SerialPort1.Write(SendArr, 0, SendArr.Length)
-                        Lblinf.Text = "通讯状态: 正在清除电量..."
-                    Case "UDP"
-                        UDP.Send(Val(SelectedID), SendArr)
-                    Case "TCP"
-                        TCP.Send(SelectedID, SendArr)
-                End Select
-            End If
-            ' mWaitValue is only set on the serial path, so UDP and TCP wait whatever it last held
-            ' plus one second.
-            Delay(mWaitValue + 1000)
-        Catch ex As Exception
-            ' A closed port shows a prompt and is not logged; any other failure is logged with the
-            ' module, label name and time.
-            If Not SerialPort1.IsOpen Then
-                MessageBox.Show("请先打开串口")
-                Exit Function
-            End If
-            RecordError(EquipData.ModName.Trim + "清除" + LinkBtnName.Trim + " 报错:" + ex.Message + "时间:" + Now.ToString)
-        End Try
-    End Function
 #Region "初始化本地搜索的控件"
     Private Sub InitSearchListView(ByVal IsModbus As Boolean)
         ' Only items are cleared, so each further call adds another set of columns.
@@ -389,6 +314,11 @@ Partial Public Class Frm9015
 #Region "串口接收"
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text.
+            If EquipData.ProtocolType = 0 Then
+                DataReceiveEventASC(ID, System.Text.Encoding.ASCII.GetString(Data))
+                Exit Sub
+            End If
             ' Called from the receiving side; enqueue under the same lock the analysis loop drains
             ' with, then wake it.
             SyncLock (RealDataQueue.SyncRoot)
@@ -411,14 +341,16 @@ Partial Public Class Frm9015
 #End Region
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         Try
-            ' Every reading is logged, but only IXTETOR9015 and IXTETOR9017 readings are parsed.
-            AddArr(data, True)
+            ' Every reading is logged and parsed by its model's DataDeal.
+            AddArr(data, False)
             Dim Num As Double = 1
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9015"
                     DataDeal9015(data)
                 Case "IXTETOR9017"
                     DataDeal9017(data)
+                Case "IXTETOR9018"
+                    DataDeal9018(data)
             End Select
         Catch ex As Exception
         End Try
@@ -430,13 +362,15 @@ Partial Public Class Frm9015
             If data = "" Then
                 Exit Sub
             End If
-            AddArr(data, True)
+            AddArr(data, False)
             Dim Num As Double = 1
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9015"
                     DataDeal9015(data)
                 Case "IXTETOR9017"
                     DataDeal9017(data)
+                Case "IXTETOR9018"
+                    DataDeal9018(data)
             End Select
         Catch ex As Exception
         End Try

@@ -76,7 +76,7 @@ Partial Public Class Frm9033F
         Strsql = "select * from 存储设置 "
         ' Only the first row of the storage settings is read. A null type means minute storage and
         ' a null interval means 5. Any other type text leaves both radio buttons as they were.
-        tmptab = DataQuery(Strsql)
+        tmptab = Logic.DataQuery(Strsql)
         If tmptab.Rows.Count > 0 Then
             If IsDBNull(tmptab.Rows(0).Item("存储类型")) = True Then
                 RbtnHour.Checked = False
@@ -269,7 +269,9 @@ Partial Public Class Frm9033F
 
                 If alstring Is Nothing = False Then
                     For Each Addstring In alstring
-                        DataDeal("", Addstring)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Addstring)))
                     Next
                 End If
 
@@ -292,7 +294,9 @@ Partial Public Class Frm9033F
 
                 If al Is Nothing = False Then
                     For Each Adddata In al
-                        DataDeal("", Adddata)
+                        ' DataDeal writes the form's controls, so it runs on the form's thread (under Mono, writes
+                        ' from this thread break the text boxes' painting and end the program).
+                        Me.Invoke(New Action(Sub() DataDeal("", Adddata)))
                     Next
                 End If
 
