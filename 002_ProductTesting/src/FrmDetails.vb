@@ -103,10 +103,10 @@ Public Class FrmDetails
                 Dim result As DialogResult
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
-                    ' The updater is started before Application.Exit, whose FormClosing handler
-                    ' ends the process with End.
+                    ' The updater is started first; closing this window then ends the process
+                    ' through FormClosing's End (under Mono, End inside Application.Exit hangs).
                     System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
-                    Application.Exit()
+                    Me.Close()
                 End If
             Else
             End If
@@ -312,7 +312,7 @@ Public Class FrmDetails
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
                     System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
-                    Application.Exit()
+                    Me.Close()
 
                 End If
             Else
@@ -448,7 +448,7 @@ Public Class FrmDetails
                 result = MessageBox.Show("有新版本，是否更新？", "升级", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.OK Then
                     System.Diagnostics.Process.Start(Application.StartupPath & "\AutoUpdater.exe")
-                    Application.Exit()
+                    Me.Close()
                 End If
             Else
                 MessageBox.Show("已更新至最高版本！")
