@@ -35,6 +35,7 @@ Public Class FrmTool
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        System.Diagnostics.Process.Start(Application.StartupPath & "\645\DLT645规约电能表抄表模拟软件.exe")
+        ' Written with '/', so that under Mono too the 645 folder is that program's startup folder.
+        System.Diagnostics.Process.Start(Application.StartupPath & "/645/DLT645规约电能表抄表模拟软件.exe")
     End Sub
 End Class
