@@ -176,7 +176,7 @@ Partial Public Class FrmZhzj
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
         End SyncLock
-        TVAddr.Items.Add(ID & "," & IP & ":" & Port)
+        If Not TVAddr.Items.Contains(ID & "," & IP & ":" & Port) Then TVAddr.Items.Add(ID & "," & IP & ":" & Port)
     End Sub
 
     Private Sub GPRSOffLineEvent(ByVal ID As Long, ByVal IP As String, ByVal Port As Integer)
