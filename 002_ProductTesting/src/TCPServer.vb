@@ -195,6 +195,9 @@ Public Class TCPServer
             If ServerSocket Is Nothing Then
                 Exit Try
             End If
+            ' Marked stopped before the socket closes, so the pending accept that the close
+            ' completes does not start another accept on the closed socket.
+            mIsServeStart = False
             If ServerSocket.Connected Then
                 ServerSocket.Shutdown(SocketShutdown.Both)
                 ServerSocket.Close()
@@ -203,7 +206,6 @@ Public Class TCPServer
             End If
 
             ServerSocket = Nothing
-            mIsServeStart = False
             SyncLock GPRSList.SyncRoot
                 GPRSList.Clear()
             End SyncLock
