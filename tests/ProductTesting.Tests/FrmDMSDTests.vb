@@ -67,7 +67,7 @@ Public Class FrmDMSDTests
                              f.TxtStartAddr.Text = "2"
                              f.TxtStopAddr.Text = "3"
                              Press(f.BtnStartSearch)
-                             Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                             Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                              Assert.Equal(2, f.LVAddr.Items.Count)
                              f.TabControl1.SelectedIndex = 1
                              ' 1 address, 3 U0, 4 Ubb, 5 I0, 6 Ibb
@@ -94,7 +94,7 @@ Public Class FrmDMSDTests
                              f.TxtStartAddr.Text = "1"
                              f.TxtStopAddr.Text = "2"
                              Press(f.BtnStartSearch)
-                             Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                             Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                              f.TabControl1.SelectedIndex = 1
                              f.CheckXunHuan.Checked = True
                              f.TimReadData.Interval = 100

@@ -71,7 +71,7 @@ Public Class FrmDTSD2063000Tests
                 f.TxtStartAddr.Text = "1"
                 f.TxtStopAddr.Text = "2"
                 Press(f.BtnStartSearch)
-                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                 Assert.Equal("MIVOTIX-DTSD206-3000", f.LVAddr.Items(1).SubItems(2).Text)
                 f.LVAddr.Items(1).Selected = True
                 Assert.Equal("2", f.TxtAddr.Text)
@@ -98,7 +98,7 @@ Public Class FrmDTSD2063000Tests
                 f.TxtStartAddr.Text = "4"
                 f.TxtStopAddr.Text = "5"
                 Press(f.BtnStartSearch)
-                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                 f.TabControl1.SelectedIndex = 1
                 f.CheckXunHuan.Checked = True
                 f.TimReadData.Interval = 100

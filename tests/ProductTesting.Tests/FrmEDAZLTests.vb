@@ -72,7 +72,7 @@ Public Class FrmEDAZLTests
                                f.TxtStartAddr.Text = "1"
                                f.TxtStopAddr.Text = "2"
                                Press(f.BtnStartSearch)
-                               Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                               Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                                Assert.Equal({"DDSD114", "V1.2"}, {f.LVAddr.Items(1).SubItems(2).Text, f.LVAddr.Items(1).SubItems(7).Text})
                                f.LVAddr.Items(1).Selected = True
                                Assert.Equal("2", f.TxtAddr.Text)
@@ -86,7 +86,7 @@ Public Class FrmEDAZLTests
                            f.TxtStartAddr.Text = "3"
                            f.TxtStopAddr.Text = "3"
                            Press(f.BtnStartSearch)
-                           Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                           Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 1, 15000))
                            Assert.Equal("DDSD-113-11-05", f.LVAddr.Items(0).SubItems(2).Text)
                            Press(f.Button3)
                            Assert.True(WaitFor(Function() f.LVAddr.Items(0).SubItems(7).Text.StartsWith("V")))
@@ -113,7 +113,7 @@ Public Class FrmEDAZLTests
                            f.TxtStartAddr.Text = "1"
                            f.TxtStopAddr.Text = "2"
                            Press(f.BtnStartSearch)
-                           Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                           Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                            f.TabControl1.SelectedIndex = 1
                            f.CheckXunHuan.Checked = True
                            f.TimReadData.Interval = 100

@@ -70,7 +70,7 @@ Public Class FrmHBDMSD60Tests
                 f.TxtStartAddr.Text = "1"
                 f.TxtStopAddr.Text = "3"
                 Press(f.BtnStartSearch)
-                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                 Assert.Equal({"1", "3"}, f.LVAddr.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                 f.LVAddr.Items(1).Selected = True
                 Press(f.Button3) ' the ranges of every row
@@ -102,7 +102,7 @@ Public Class FrmHBDMSD60Tests
                 f.TxtStartAddr.Text = "1"
                 f.TxtStopAddr.Text = "2"
                 Press(f.BtnStartSearch)
-                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled, 15000))
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 2, 15000))
                 f.TabControl1.SelectedIndex = 1
                 f.CheckXunHuan.Checked = True
                 f.TimReadData.Interval = 100

@@ -2,17 +2,13 @@ Imports System.Reflection
 Imports ProductTesting
 
 ''' <summary>
-''' Helpers for the meter test forms (FrmDMSD, FrmDTSD2063000, FrmEDAZL, FrmHBDMSD60): the device
-''' stand-in (stubs/devices/devsim.py) on a port of its own, the form opened as FrmDetails.InitEquip
-''' opens it (the product's catalogue row in LocalData.EquipData, Test.mdb open), and a UI thread
-''' that pumps while a test waits for what the device answered.
+''' Helpers for the meter test forms (FrmDMSD, FrmDTSD2063000, FrmEDAZL, FrmHBDMSD60) on top of the
+''' shared DeviceFixture: the form opened as FrmDetails.InitEquip opens it, on a UI thread of its own,
+''' its message boxes noted and closed, its buttons pressed on their own tab pages.
 ''' </summary>
 Public MustInherit Class MeterFormTestBase
 
-    Private Shared ReadOnly Dir As String = IO.Path.GetDirectoryName(New Uri(GetType(WorkLogic).Assembly.CodeBase).LocalPath)
-    Private Const Jet As String = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;Data Source="
     Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
-    Private Shared NextPort As Integer = 17700
     Private Shared Closer As Timer
     ''' <summary>The texts of the message boxes closed since the form was opened.</summary>
     Protected Shared ReadOnly Messages As New List(Of String)
@@ -26,13 +22,6 @@ Public MustInherit Class MeterFormTestBase
         th.SetApartmentState(Threading.ApartmentState.STA)
         th.Start()
     End Sub
-
-    Private Class CatalogueLogic
-        Inherits WorkLogic
-        Sub New()
-            Constr = Jet & Dir & "\data.mdb"
-        End Sub
-    End Class
 
     ''' <summary>Runs body on the UI thread and rethrows what it threw.</summary>
     Protected Shared Sub Ui(body As Action)
@@ -50,55 +39,15 @@ Public MustInherit Class MeterFormTestBase
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
-    ''' <summary>Pumps the UI until cond holds (or the time is up); returns cond.</summary>
     Protected Shared Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 8000) As Boolean
-        Dim t = Now.AddMilliseconds(ms)
-        Do Until cond() OrElse Now > t
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return cond()
+        Return DeviceFixture.WaitFor(cond, ms)
     End Function
 
-    ''' <summary>
-    ''' The device stand-in with the given devices (devsim.py syntax) on a fresh port; the serial
-    ''' stand-in finds it through SerialDeviceHost. Dispose stops it.
-    ''' </summary>
+    ''' <summary>The device stand-in (DeviceFixture) with the given devices; Dispose stops it.</summary>
     Protected Class Devices
-        Implements IDisposable
-        Private ReadOnly Proc As Process
-
+        Inherits DeviceFixture
         Public Sub New(ParamArray devs() As String)
-            Dim port = Threading.Interlocked.Increment(NextPort)
-            Dim root = AppDomain.CurrentDomain.BaseDirectory
-            Do Until IO.File.Exists(IO.Path.Combine(root, "stubs", "devices", "devsim.py"))
-                root = IO.Path.GetDirectoryName(root.TrimEnd("/"c))
-            Loop
-            Dim cmd = $"""{IO.Path.Combine(root, "stubs", "devices", "devsim.py")}"" {String.Join(" ", devs)} --serial-port {port}"
-            Dim log = Environment.GetEnvironmentVariable("FDM_DEVLOG") ' a folder for the stand-in's frame log
-            If log Is Nothing Then
-                Proc = Process.Start(New ProcessStartInfo("python3", cmd & " --quiet") With {.UseShellExecute = False})
-            Else
-                Proc = Process.Start(New ProcessStartInfo("sh", $"-c ""exec python3 {cmd.Replace("""", "")} > {log}/devsim{port}.log 2>&1""") With {.UseShellExecute = False})
-            End If
-            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & port)
-            Dim ok = False
-            For i = 1 To 100
-                Try
-                    Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
-                        ok = True
-                    End Using
-                    Exit For
-                Catch ex As Net.Sockets.SocketException
-                    Threading.Thread.Sleep(50)
-                End Try
-            Next
-            Assert.True(ok, "device stand-in did not start")
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Proc.Kill()
-            Proc.WaitForExit()
+            MyBase.New(devs)
         End Sub
     End Class
 
@@ -107,24 +56,7 @@ Public MustInherit Class MeterFormTestBase
     ''' Test.mdb as FrmDetails_Load does, and shows a new form of type T (its Load opens the link).
     ''' </summary>
     Protected Shared Function Open(Of T As {Form, New})(shortName As String) As T
-        Dim row As DataRow = New CatalogueLogic().DataQuery("select * from 产品列表 where 产品名称简称='" & shortName & "'").Rows(0)
-        With LocalData.EquipData
-            .ModID = row("产品ID").ToString.Trim
-            .ModName = row("产品名称简称").ToString.Trim
-            .ModRealName = row("产品名称").ToString.Trim
-            .ModBtlstr = row("波特率组合").ToString.Trim
-            .ModBtlStrSearch = row("搜索波特率").ToString.Trim
-            .ModbtlIndex = row("波特率默认值")
-            .ModVerfyStr = row("校验位组合").ToString.Trim
-            .ModVerfyStrSearch = row("搜索校验").ToString.Trim
-            .ModVerfyIndex = row("校验位默认值")
-            .ModProtrolstr = row("通讯方式组合").ToString.Trim
-            .ModProtrolIndex = row("通讯方式默认值")
-        End With
-        LocalData.ConstrTest = Jet & Dir & "\Test.mdb"
-        If LocalData.con IsNot Nothing Then LocalData.con.Close()
-        LocalData.con = Activator.CreateInstance(GetType(WorkLogic).Assembly.GetType("System.Data.OleDb.OleDbConnection"), LocalData.ConstrTest)
-        LocalData.con.Open()
+        DeviceFixture.OpenProduct(shortName)
         LocalData.CommandName = ""
         Messages.Clear()
         If Closer Is Nothing Then
@@ -141,13 +73,8 @@ Public MustInherit Class MeterFormTestBase
         End If
         Dim f As New T
         f.Show()
-        Ctl(Of TextBox)(f, "TxtPause").Text = "0"
+        CType(f.Controls.Find("TxtPause", True)(0), TextBox).Text = "0" ' no extra pause between request and reply
         Return f
-    End Function
-
-    ''' <summary>The form's control of that name (controls are Friend to the program).</summary>
-    Protected Shared Function Ctl(Of C As Control)(f As Form, name As String) As C
-        Return CType(f.Controls.Find(name, True)(0), C)
     End Function
 
     ''' <summary>
@@ -161,17 +88,6 @@ Public MustInherit Class MeterFormTestBase
             c = c.Parent
         Loop
         b.PerformClick()
-    End Sub
-
-    Protected Shared Sub Click(f As Form, name As String)
-        Dim c = f.Controls.Find(name, True)(0)
-        If TypeOf c Is Button Then
-            CType(c, Button).PerformClick()
-        Else
-            ' link labels and others: the handler the program joined to the control
-            Dim m = f.GetType().GetMethod(name & If(TypeOf c Is LinkLabel, "_LinkClicked", "_Click"), BindingFlags.NonPublic Or BindingFlags.Instance)
-            m.Invoke(f, {c, If(TypeOf c Is LinkLabel, New LinkLabelLinkClickedEventArgs(Nothing), EventArgs.Empty)})
-        End If
     End Sub
 
     ''' <summary>Value column of the row named name in a parameter list.</summary>
