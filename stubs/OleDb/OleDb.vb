@@ -52,6 +52,8 @@ Namespace Global.System.Data.OleDb
         Function Sql(ByVal text As String) As String
             If text Is Nothing Then Return text
             text = Regex.Replace(text, "^(\s*CREATE\s+(?:UNIQUE\s+)?INDEX\s+)(\S+)(\s+ON\s+)([^\s(]+)", "$1[$4_$2]$3$4", RegexOptions.IgnoreCase)
+            ' Jet takes column names that begin with a digit (1路电压); SQLite takes them quoted.
+            If Regex.IsMatch(text, "^\s*CREATE\s+TABLE\b", RegexOptions.IgnoreCase) Then text = Regex.Replace(text, "([(,]\s*)(\d[^\s,()\[\]]*)(?=\s+\w)", "$1[$2]")
             text = Regex.Replace(text, "\bleft\s*\(([^,()]+),\s*(\d+)\s*\)\s*(=|<>)\s*(\d+)\b", "substr($1,1,$2)$3'$4'", RegexOptions.IgnoreCase)
             text = Regex.Replace(text, "\bleft\s*\(([^,()]+),", "substr($1,1,", RegexOptions.IgnoreCase)
             Return text

@@ -8,7 +8,7 @@ Imports ProductTesting
 <Collection("LocalData")>
 Public Class DataLayerTests
 
-    Private Const Cols As String = "通讯类型,通讯方式,地址,采集时间,电压"
+    Private Const Cols As String = "通讯类型,通讯方式,地址,采集时间,电压,1路电压"
 
     ''' <summary>
     ''' Under the test host Application.StartupPath is the host's folder, not the one that holds the
@@ -74,13 +74,14 @@ Public Class DataLayerTests
         Assert.True(LocalData.CreateTestSaveTable(Cols))
         Assert.True(LocalData.CreateTestRealTable(Cols))
 
-        Dim Hsh As New Dictionary(Of String, String) From {{"电压", "220.5,V,2026-12-15 08:00:00"}}
+        Dim Hsh As New Dictionary(Of String, String) From {{"电压", "220.5,V,2026-12-15 08:00:00"}, {"1路电压", "12.0,V,2026-12-15 08:00:00"}}
         LocalData.UpdateReal("1", "DLTEST1", Hsh, "串口", False)
         Hsh("电压") = "221.0,V,2026-12-15 08:01:00"
         LocalData.UpdateReal("1", "DLTEST1", Hsh, "串口", False)
         Dim live As DataTable = New WorkLogicTest().DataQuery("select * from DLTEST1Real")
         Assert.Equal(1, live.Rows.Count)
         Assert.Equal("221.0", live.Rows(0)("电压"))
+        Assert.Equal("12.0", live.Rows(0)("1路电压"))
 
         LocalData.SaveHis()
         Assert.Equal(1, Count("select * from DLTEST1 where 地址='1' and 电压='221.0'"))
