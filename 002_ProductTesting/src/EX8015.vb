@@ -269,32 +269,32 @@ Public Class EX8015
                         ' entry is "value,unit,time".
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("正向有功总电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         res = ycss * Data(7) * 256 * 256 * 256 + ycss * Data(8) * 256 * 256 _
                         + ycss * Data(9) * 256 + Data(10)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("反向有功总电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         res = ycss * Data(15) * 256 * 256 * 256 + ycss * Data(16) * 256 * 256 _
                         + ycss * Data(17) * 256 + Data(18)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("正向无功总电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         res = ycss * Data(19) * 256 * 256 * 256 + ycss * Data(20) * 256 * 256 _
                         + ycss * Data(21) * 256 + Data(22)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("反向无功总电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         res = ycss * Data(11) * 256 * 256 * 256 + ycss * Data(12) * 256 * 256 _
                         + ycss * Data(13) * 256 + Data(14)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("总有功电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         res = ycss * Data(23) * 256 * 256 * 256 + ycss * Data(24) * 256 * 256 _
                         + ycss * Data(25) * 256 + Data(26)
                         str = Format(res * U0 * I0 * Ubb * Ibb / 7200000, "#0.0000") & ",kWh," & mv.GatherTime
                         dct.Add("总无功电能", str)
-                        Darr.Add(str)
+                        Darr.Add(str.Split(",")(0))
                         mv.DNArr = Darr
                         mv.ValueHsh = dct
                     Case 85

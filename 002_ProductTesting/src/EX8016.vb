@@ -229,7 +229,7 @@ Public Class EX8016
         ' ",kWh,<time>" after the value. Example with U0 250, I0 5 and both ratios 1: a value of
         ' 0.001 gives 9,000,000 = &H895440, sent as 00 89 54 40. Only the last 8 hex digits are
         ' kept, so with those settings anything from about 0.4773 up loses its high bits.
-        Dim nn As Double = 7200000 * mv.DNArr(ElecType) * mv.U0 * mv.I0 * mv.Ubb * mv.Ibb
+        Dim nn As Double = 7200000 * mv.SetDn(ElecType) * mv.U0 * mv.I0 * mv.Ubb * mv.Ibb
         str = Right$("0000000000" & Hex(nn), 8)
         g(13) = Val("&h" & Mid(str, 1, 2))
         g(14) = Val("&h" & Mid(str, 3, 2))
@@ -346,42 +346,42 @@ Public Class EX8016
                         ' forward reactive, reverse reactive, total active, total reactive. The
                         ' 97-byte reply uses a different order, so the same index means a
                         ' different total depending on which reply filled it.
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
 
                         tmpDN = PW * Data(7) * &H1000000 + PW * Data(8) * &H10000 + PW * Data(9) * &H100 + Data(10)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(35) * 256 + Data(36)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("反向有功总电能", str)
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
 
                         tmpDN = PW * Data(15) * &H1000000 + PW * Data(16) * &H10000 + PW * Data(17) * &H100 + Data(18)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(39) * 256 + Data(40)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("正向无功总电能", str)
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
 
                         tmpDN = PW * Data(19) * &H1000000 + PW * Data(20) * &H10000 + PW * Data(21) * &H100 + Data(22)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(41) * 256 + Data(42)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("反向无功总电能", str)
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
 
                         tmpDN = PW * Data(11) * &H1000000 + PW * Data(12) * &H10000 + PW * Data(13) * &H100 + Data(14)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(37) * 256 + Data(38)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("总有功电能", str)
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
 
                         tmpDN = PW * Data(23) * &H1000000 + PW * Data(24) * &H10000 + PW * Data(25) * &H100 + Data(26)
                         tmpDN = tmpDN / 10
                         str = Format(tmpDN + (PW * Data(43) * 256 + Data(44)) / 10000, "#0.0000")
                         str = str & ",kWh," & mv.GatherTime
                         DL.Add("总无功电能", str)
-                        aa.Add(str)
+                        aa.Add(str.Split(",")(0))
                         mv.DNArr = aa
                         mv.ValueHsh = DL
                     Case 97

@@ -518,6 +518,11 @@ Partial Public Class FrmEX8015
                     LocalData.Delay(mWaitValue + 1000)
             End Select
 
+
+            ' The next tick reads the next address of the list.
+            If CheckXunHuan.Checked Then
+                LoopModNum += 1
+            End If
         Catch ex As Exception
         End Try
 
