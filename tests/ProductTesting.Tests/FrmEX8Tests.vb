@@ -1,0 +1,119 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' FrmEX8 (EX82, EX84) as the program opens it (FrmDetails.InitEquip → FrmEX8.Show), one
+''' test per job, against the device stand-in (9600 n,8,1 unless a test says otherwise).
+''' </summary>
+<Collection("LocalData")>
+Public Class FrmEX8Tests
+
+    Private Shared Function Open(model As String) As FrmEX8
+        F.OpenProduct(model)
+        Dim frm As New FrmEX8
+        frm.Show()
+        C(Of TextBox)(frm, "TxtPause").Text = "0.2"
+        Return frm
+    End Function
+
+    Private Shared Function C(Of T)(frm As Form, name As String) As T
+        Return F.Ctl(Of T)(frm, name)
+    End Function
+
+    Private Shared Sub Click(frm As Form, name As String)
+        F.Fire(C(Of Object)(frm, name), "Click")
+    End Sub
+
+    Private Shared Function Status(frm As Form) As String
+        Return C(Of ToolStripStatusLabel)(frm, "TL2").Text
+    End Function
+
+    Private Shared Function Value(lv As ListView, name As String) As String
+        For Each it As ListViewItem In lv.Items
+            If it.SubItems.Count > 2 AndAlso it.SubItems(1).Text = name Then Return it.SubItems(2).Text
+        Next
+        Return Nothing
+    End Function
+
+    <Theory>
+    <InlineData("EX82")>
+    <InlineData("EX84")>
+    Public Sub SingleSearchSweepsBaudAndParityAndShowsTheEnhancedTabs(model As String)
+        Using dev As New F(model & "@9:19200:n")
+            Dim frm = Open(model)
+            Try
+                Click(frm, "BtnZNJC")
+                Assert.True(F.WaitFor(Function() C(Of Label)(frm, "Lblinf").Text = "设备搜索成功", 30000))
+                Assert.Equal("9", C(Of TextBox)(frm, "TxtAddr").Text)
+                Assert.Equal("EX8增强型", C(Of Label)(frm, "LblModType").Text)
+                Assert.Equal(19200, LocalData.P_BTL)
+                Assert.Equal(5, C(Of TabControl)(frm, "TabControl3").TabPages.Count)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManualReadShowsAndStoresTheValues()
+        Using dev As New F("EX82@1")
+            Dim frm = Open("EX82")
+            Try
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Click(frm, "BtnManual")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能") IsNot Nothing))
+                Assert.Equal("220.000", Value(C(Of ListView)(frm, "LVDCS"), "相电压V1"))
+                Assert.Equal("1234.500", Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能"))
+                Dim row = New WorkLogicTest().DataQuery("select * from EX82Real where 地址='1'").Rows(0)
+                Assert.Equal("220.000", row("相电压V1").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParametersClockAndEnergyBehindThePassword()
+        Using dev As New F("EX82@1")
+            Dim frm = Open("EX82")
+            Try
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                Click(frm, "BtnReadTime208")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtYear").Text = "26"))
+                Assert.Equal("08", C(Of TextBox)(frm, "TxtHour").Text)
+                C(Of TextBox)(frm, "TxtPWD").Text = "IXTETOR9033A"
+                Click(frm, "BtnSetPWD")
+                Assert.True(C(Of Panel)(frm, "PElec").Enabled)
+                Click(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "1,234.5000"))
+                C(Of ComboBox)(frm, "CmbDNType").SelectedIndex = 1
+                Click(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "100.1000"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QualityAnglesStatisticsAndSwitchesAreRead()
+        Using dev As New F("EX84@1")
+            Dim frm = Open("EX84")
+            Try
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Click(frm, "BtnReadXWJ")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读相位角成功"))
+                Click(frm, "Button5")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读最小值成功"))
+                Assert.True(C(Of ListView)(frm, "LVMax").Items.Count >= 17)
+                Click(frm, "BtnReadRateTime")
+                Assert.True(F.WaitFor(Function() Status(frm).StartsWith("读费率时段")))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
