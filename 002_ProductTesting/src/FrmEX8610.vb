@@ -318,7 +318,7 @@ Partial Public Class FrmEX8610
 #End Region
     Dim mShowMsgStr As ShowMsgStr
 
-    Dim IsStopReadYaoXin As Boolean                         '是否停止定时读遥信开关量
+    Dim IsStopReadYaoXin As Boolean = True                  '是否停止定时读遥信开关量
 
     Dim mChangeText As ChangeText
 

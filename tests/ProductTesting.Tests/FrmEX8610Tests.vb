@@ -1,0 +1,155 @@
+Imports ProductTesting
+Imports F = ProductTesting.Tests.DeviceFixture
+
+''' <summary>
+''' FrmEX8610 as the program opens it (FrmDetails.InitEquip → FrmEX8610.Show; its Load opens the
+''' first serial port at 9600 n,8,1), against the device stand-in.
+''' </summary>
+<Collection("LocalData")>
+Public Class FrmEX8610Tests
+
+    Private Shared Function Open() As FrmEX8610
+        F.OpenProduct("EX8610")
+        Dim frm As New FrmEX8610
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Shared Function Cell(lv As ListView, Name As String) As String
+        For Each it As ListViewItem In lv.Items
+            If it.SubItems(1).Text = Name AndAlso it.SubItems.Count > 2 Then Return it.SubItems(2).Text
+        Next
+        Return ""
+    End Function
+
+    Private Shared Function TL2(frm As Form) As String
+        Return F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text
+    End Function
+
+    Private Shared Sub Press(frm As Form, Name As String)
+        Dim b As Control = F.Ctl(Of Control)(frm, Name)
+        FrmEX833Tests.ShowPage(b)
+        F.Fire(b, "Click")
+    End Sub
+
+    <Fact>
+    Public Sub SearchFindsTheMeterAndAManualReadIsShownAndStored()
+        Using dev As New F("EX8610@9:19200:o")
+            Dim frm As FrmEX8610 = Open()
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "9", 30000))
+                Assert.Equal("电力监控仪表", F.Ctl(Of Label)(frm, "LblModType").Text)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Press(frm, "BtnManual")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() Cell(lv, "A相电压Ua") <> ""))
+                Dim t = New WorkLogicTest().DataQuery("select * from EX8610Real where 地址='9'")
+                Assert.Equal(Cell(lv, "A相电压Ua"), t.Rows(0)("A相电压Ua").ToString)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PowerQualityClockAndMaxMinAreRead()
+        Using dev As New F("EX8610@1")
+            Dim frm As FrmEX8610 = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Press(frm, "BtnReadElecQ")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ListView)(frm, "LVXBI3").Items.Count = 25, 20000))
+                Assert.Equal("02.100%", F.Ctl(Of Label)(frm, "Lblxb0").Text)
+                Press(frm, "BtnReadTime208")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取时钟成功"))
+                Assert.Equal(Now.ToString("yy"), F.Ctl(Of TextBox)(frm, "TxtYear").Text)
+                Press(frm, "Button5")
+                Dim lmin = F.Ctl(Of ListView)(frm, "LVMin")
+                Assert.True(F.WaitFor(Function() lmin.Items.Count = 17 AndAlso lmin.Items(16).SubItems.Count > 2, 15000))
+                Assert.Equal("U1", F.Ctl(Of ListView)(frm, "LVMax").Items(0).SubItems(1).Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnergyIsReadAndClearedBehindThePasswordAndRatesAreRead()
+        Using dev As New F("EX8610@1")
+            Dim frm As FrmEX8610 = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Press(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND0").Text = "10000.000"))
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "0000"
+                Press(frm, "BtnSetPWD")
+                Assert.False(F.Ctl(Of LinkLabel)(frm, "LblClearDN0").Enabled)
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "PELBEVAN9033"
+                Press(frm, "BtnSetPWD")
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "电能清零成功"))
+                Press(frm, "BtnReadRateTime")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取费率时段成功"))
+                Assert.Equal("6", F.Ctl(Of ComboBox)(frm, "CmbRateHour").Text)
+                Press(frm, "BtnRWRateElec")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取费率电能成功"))
+                Assert.Equal("115.7407", F.Ctl(Of TextBox)(frm, "TxtRateElec0").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesRelaysLimitsAndOverLimitFlagsAreRead()
+        Using dev As New F("EX8610@1")
+            Dim frm As FrmEX8610 = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Press(frm, "Button3")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取开关量成功" AndAlso F.Ctl(Of PictureBox)(frm, "POutOn0").Visible))
+                Assert.True(F.Ctl(Of PictureBox)(frm, "PINOn0").Visible)
+                Press(frm, "BtnReadSX")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarnx16").Text <> "", 15000))
+                Assert.Equal("15", F.Ctl(Of TextBox)(frm, "TxtWarn0").Text)
+                Press(frm, "BtnReadJDQ")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取继电器参数成功"))
+                Press(frm, "CmdReadYX")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取越限标志成功"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationDirectDisplayAndAnalogAreReadAndSet()
+        Using dev As New F("EX8610@1")
+            Dim frm As FrmEX8610 = Open()
+            Try
+                Assert.StartsWith("串口状态: 串口", F.Ctl(Of ToolStripStatusLabel)(frm, "TL1").Text)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Press(frm, "CmdReadModPz")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取基本配置参数成功"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
+                Assert.Equal("V1.00", F.Ctl(Of TextBox)(frm, "TxtVer").Text)
+                Press(frm, "CmdReadZX")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取电量直显功能成功"))
+                Assert.Equal("15", F.Ctl(Of TextBox)(frm, "txtDMDSWin").Text)
+                F.Ctl(Of CheckBox)(frm, "Check5").Checked = True
+                Press(frm, "CmdSetZX")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "设置电量直显功能成功"))
+                F.Ctl(Of TextBox)(frm, "txtDMDSWin").Text = "40"
+                Dim seen = EXDialogs.Answer(Sub() Press(frm, "CmdSetYuan"), Function() True)
+                Assert.Equal({"需量滑动窗时间为1-30分钟"}, seen)
+                Press(frm, "cmdAnalog")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟模块输入信号成功"))
+                Assert.Equal("12000", F.Ctl(Of TextBox)(frm, "txtAnalog0").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
