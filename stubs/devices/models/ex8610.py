@@ -45,10 +45,10 @@ class EX8610(ModbusDevice):
         self.set_regs(0x100, [210, 180, 220, 350, 330, 360])
         for k in range(6):
             self.set_regs(0x106 + 0x33 * k, [10000] + [max(0, 300 - 12 * i) for i in range(24)])
-        self.set_regs(0x300, [9200, 0x1812, 0x1508, 0x3000] * 9)     # max U/I with time
-        self.set_regs(0x322, [6000, 0x1812, 0x1508, 0x3000] * 8)     # max P..Dmd_S with time
-        self.set_regs(0x344, [8400, 0x1812, 0x1503, 0x1000] * 9)
-        self.set_regs(0x366, [1000, 0x1812, 0x1503, 0x1000] * 8)
+        self.set_regs(0x300, [9200, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 9)     # max U/I with time
+        self.set_regs(0x322, [6000, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 8)     # max P..Dmd_S with time
+        self.set_regs(0x344, [8400, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 9)
+        self.set_regs(0x366, [1000, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 8)
         for i in range(14):
             self.set_regs(0x3A0 + 2 * i, [(6 + i) << 8 | 0, (i % 4) + 1])
         self.set_u32(0x400, [1000000 * (i + 1) for i in range(16)])
