@@ -9,7 +9,7 @@ Modbus RTU over a register memory, laid out as the drivers read it:
   0x0C energy: 2 u32 (EX833I4G) or 3 u32 (EX8013) counts
   0x40 readings, raw / 10000 of the range (10 for EX833I4G, 28 for EX8013)
   0x64 alarm flags (EX8013)
-  0x00 with FC 03 or 04: extended readings (16 / 24 registers)
+  0x00 with FC 03 or 04 and 16 / 24 registers: the extended readings (FC 03 with 6: identity)
 Work-mode frame "JY": 4A 59 addr cmd 02 d5 d6 sum 0D (cmd 02 read, 01 set; sum of bytes 0-6);
 the reply is 6A 4F addr cmd 02 m0 m1 sum 0D with 00 00 for burst mode and 00 01 for query mode.
 """
@@ -56,6 +56,9 @@ class EX833I4G(ModbusDevice):
         return super().handle(data)
 
     def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6 and frame[2:4] == b"\x00\x00" and frame[5] in (16, 24):
+            frame = bytes([frame[0], 4]) + frame[2:]        # extended readings by FC 03 too
+            return bytes([self.address, 3]) + super().function(4, frame)[2:]
         if fc in (3, 4):
             self.set_line()
         reply = super().function(fc, frame)
