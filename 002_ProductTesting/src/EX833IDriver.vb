@@ -210,14 +210,14 @@ Public Class EX833IDriver
     ''' </summary>
     ''' <remarks>这个报警值是需要转换后发送的</remarks>
     Public Function SetIWarnUpper(Addr As Integer, ByVal mv As ModuleValue) As Byte()
-        Dim Bin(50) As Byte
+        Dim Bin(12) As Byte
         Bin(0) = CByte(Addr)
         Bin(1) = &H10
         Bin(2) = &H0
         Bin(3) = &H28
         Bin(4) = &H0
         Bin(5) = &H3
-        Bin(6) = &H2C
+        Bin(6) = &H6
         Dim value As Double = 1
         ' This is the inverse of the read-back in DealData: raw = limit * 10000 / Ibb / I0. With
         ' I0 = 5 and Ibb = 1, 6 A gives 12000, sent as &H2E then &HE0. Ibb and I0 must be nonzero
@@ -250,14 +250,14 @@ Public Class EX833IDriver
     ''' </summary>
     ''' <remarks>这个报警值是需要转换后发送的</remarks>
     Public Function SetIWarnLower(Addr As Integer, ByVal mv As ModuleValue) As Byte()
-        Dim Bin(50) As Byte
+        Dim Bin(12) As Byte
         Bin(0) = CByte(Addr)
         Bin(1) = &H10
         Bin(2) = &H0
         Bin(3) = &H34
         Bin(4) = &H0
         Bin(5) = &H3
-        Bin(6) = &H2C
+        Bin(6) = &H6
         Dim value As Double = 1
         Bin(7) = (value * Val(mv.I_Warn_LowerLimit_A) * 10000 / mv.Ibb / mv.I0) \ 256
         Bin(8) = (value * Val(mv.I_Warn_LowerLimit_A) * 10000 / mv.Ibb / mv.I0) Mod 256
@@ -479,7 +479,7 @@ Public Class EX833IDriver
                         Case "0028" '电流报警
                             mv.DataType = CommandType.SetIWarnUpper
                         Case "0034" '电流报警
-                            mv.DataType = CommandType.SetIWarnUpper
+                            mv.DataType = CommandType.SetIWarnLower
                     End Select
             End Select
             Return mv

@@ -229,6 +229,39 @@ Public Class FrmEX833Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CurrentLimitsAreSetAndReadBackAndEx833VLimitControlIsRead()
+        Using dev As New F("EX833I@1", "EX833V@2")
+            Dim frm As FrmEX833 = Open("EX833I")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtWarn0").Text = "4.5"
+                F.Ctl(Of TextBox)(frm, "TxtWarnX2").Text = "0.5"
+                F.Fire(F.Ctl(Of Button)(frm, "Button1"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "设置电流下限值成功"))
+                F.Ctl(Of TextBox)(frm, "TxtWarn0").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "Button2"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读电流下限值成功"))
+                Assert.Equal("4.5", F.Ctl(Of TextBox)(frm, "TxtWarn0").Text)
+                Assert.Equal("0.5", F.Ctl(Of TextBox)(frm, "TxtWarnX2").Text)
+            Finally
+                frm.Close()
+            End Try
+            frm = Open("EX833V")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "2"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadJDQ"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读继电器状态及控制使能成功"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadSX"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读报警下限成功"))
+                Assert.NotEqual("", F.Ctl(Of TextBox)(frm, "TxtWarns50").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
