@@ -1572,6 +1572,19 @@ Public Class EX8610
                         Vhash.Add("总无功电度", Str2)
                         Mv.DNArr = Arr1
                         Mv.ValueHsh = Vhash
+                    Case 28
+                        Mv.DataType = CommandType.ReadKGLElec
+                        If ISzxDl Then
+                            U1 = U0 * Ubb
+                            I1 = I0 * Ibb
+                        Else
+                            U1 = U0
+                            I1 = I0
+                        End If
+                        For I = 0 To 7
+                            Temp = J * Data(3 + I * 4) * (&HFFFFFF + 1) + J * Data(4 + I * 4) * 65536 + J * Data(5 + I * 4) * 256 + Data(6 + I * 4)
+                            Mv.DNKGLArr.Add(Temp * U1 * I1 / 10800000)
+                        Next
                     Case 30
                         ' This reverses SetWarnUD. Example: a register value of 11000 with U0 250
                         ' gives back 275.

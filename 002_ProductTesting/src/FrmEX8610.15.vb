@@ -68,6 +68,11 @@ Partial Public Class FrmEX8610
                     PElec.Controls("TxtSetDND" & i).Text = Format(Mv.DNArr(i), "0.000")
                 Next
                 TL2.Text = "读取电能成功"
+            Case EX8610.CommandType.ReadKGLElec
+                For i As Integer = 0 To Math.Min(5, Mv.DNKGLArr.Count - 1)
+                    PElec.Controls("TxtSetDND" & i).Text = Format(Mv.DNKGLArr(i), "0.000")
+                Next
+                TL2.Text = "读取开关量控制电能成功"
             Case EX8610.CommandType.ReadPara
                 TxtSetAddr.Text = Mv.Addr
                 CmbSetBTL.SelectedIndex = Mv.Btl485

@@ -81,9 +81,9 @@ Module LocalData
             Dim Sql As String = ""
             Dim tableName As String = ""
             If IsTest = True Then
-                ' With IsTest the table is ModName & "testReal", otherwise ModName & "Real". The
+                ' With IsTest the table is ModName & "Realtest", otherwise ModName & "Real". The
                 ' table must already exist.
-                tableName = ModName & "testReal"
+                tableName = ModName & "Realtest"
             Else
                 tableName = ModName & "Real"
             End If

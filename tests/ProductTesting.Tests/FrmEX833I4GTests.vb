@@ -43,9 +43,8 @@ Public Class FrmEX833I4GTests
                 F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
                 F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "2"
                 F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
-                Dim seen = EXDialogs.Answer(Sub() F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click"),
-                                            Function() F.Ctl(Of Button)(frm, "BtnStartSearch").Enabled)
-                Assert.Equal({"搜索完毕"}, seen)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Assert.True(F.WaitFor(Function() F.Messages.Contains("搜索完毕"), 30000))
                 Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
                 Assert.Equal({"EX8-013", "EX8-013"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
             Finally

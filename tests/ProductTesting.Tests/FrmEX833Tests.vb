@@ -76,9 +76,8 @@ Public Class FrmEX833Tests
                 F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
                 F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
                 Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
-                Dim seen = EXDialogs.Answer(Sub() F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click"),
-                                     Function() F.Ctl(Of Button)(frm, "BtnStartSearch").Enabled)
-                Assert.Equal({"搜索完毕"}, seen)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Assert.True(F.WaitFor(Function() F.Messages.Contains("搜索完毕"), 30000))
                 Assert.Equal({"2", "3"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                 lv.Items(1).Selected = True
                 Assert.Equal("3", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
@@ -264,30 +263,3 @@ Public Class FrmEX833Tests
 
 End Class
 
-''' <summary>
-''' Runs act, then pumps the UI until the condition holds; each message box that opens meanwhile is
-''' closed and its text returned (the EX833 family's tests).
-''' </summary>
-Public Module EXDialogs
-    Public Function Answer(act As Action, Until As Func(Of Boolean), Optional ms As Integer = 30000) As List(Of String)
-        Dim seen As New List(Of String), handled As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each m In Application.OpenForms.Cast(Of Form).ToList()
-                                   If m.Modal AndAlso handled.Add(m) Then
-                                       Dim fld = m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       seen.Add(If(fld Is Nothing, m.Text, CStr(fld.GetValue(m))))
-                                       m.BeginInvoke(Sub() m.Close())
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-            ProductTesting.Tests.DeviceFixture.WaitFor(Function() Until() AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal), ms)
-        Finally
-            t.Dispose()
-        End Try
-        Return seen
-    End Function
-End Module

@@ -82,6 +82,9 @@ Public Class FrmEX8610Tests
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 Press(frm, "BtnReadDND")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND0").Text = "10000.000"))
+                F.Ctl(Of ComboBox)(frm, "CmbDNType").SelectedIndex = 1
+                Press(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND1").Text = "2000.000"))
                 F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "0000"
                 Press(frm, "BtnSetPWD")
                 Assert.False(F.Ctl(Of LinkLabel)(frm, "LblClearDN0").Enabled)
@@ -141,8 +144,8 @@ Public Class FrmEX8610Tests
                 Press(frm, "CmdSetZX")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "设置电量直显功能成功"))
                 F.Ctl(Of TextBox)(frm, "txtDMDSWin").Text = "40"
-                Dim seen = EXDialogs.Answer(Sub() Press(frm, "CmdSetYuan"), Function() True)
-                Assert.Equal({"需量滑动窗时间为1-30分钟"}, seen)
+                Press(frm, "CmdSetYuan")
+                Assert.Equal({"需量滑动窗时间为1-30分钟"}, F.Messages)
                 Press(frm, "cmdAnalog")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟模块输入信号成功"))
                 Assert.Equal("12000", F.Ctl(Of TextBox)(frm, "txtAnalog0").Text)

@@ -7,7 +7,7 @@ Modbus RTU (01 02 03 05 06 10) over a register memory, laid out as EX8610.vb rea
       9 direct-display flags (ratio on readings, ratio on energy), 0x0A switch mode and demand
       window; 3-8 are the parameters (SetPara writes them and the device moves to the new
       address, baud and parity)
-  0x0C energy (6 u32), 0x20 clock (YY MM DD hh mm ss, one byte each; it runs), 0x2A / 0x2F relays
+  0x0C energy (6 u32), 0x50 x16 switch-controlled energy (8 u32, a block of its own), 0x20 clock (YY MM DD hh mm ss, one byte each; it runs), 0x2A / 0x2F relays
   0x40 readings (38): Ua Ub Uc Uab Ubc Uca Ia Ib Ic P Q S PF F Pa Pb Pc Qa Qb Qc Sa Sb Sc PFa PFb
       PFc Uunb Iunb demand P Q S, phase angles; raw / 10000 of the range (F / 100)
   0x80 / 0xA0 upper / lower limits (17), 0xC0 over-limit flags (11), 0x100 THD (6),
@@ -71,6 +71,11 @@ class EX8610(ModbusDevice):
         self.set_regs(0x20, [t.year % 100 << 8 | t.month, t.day << 8 | t.hour, t.minute << 8 | t.second])
 
     def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6 and frame[2:6] == bytes([0, 0x50, 0, 0x10]):
+            out = bytes([self.address, 3, 32])
+            for i in range(8):
+                out += (8640000 * (i + 1)).to_bytes(4, "big")   # 1000 kWh, 2000 kWh ...
+            return out
         if fc in (3, 4):
             self.set_line()
             self.clock()
