@@ -242,7 +242,7 @@ Partial Public Class FrmLCDGDTSD209
             If proArrList IsNot Nothing Then
                 For Each C As Byte() In proArrList
 
-                    DataDeal("", C)
+                    Me.Invoke(New Action(Sub() DataDeal("", C)))
 
 
                 Next

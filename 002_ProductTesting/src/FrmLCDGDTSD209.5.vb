@@ -105,6 +105,8 @@ Partial Public Class FrmLCDGDTSD209
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
             Dim t As String = "ID:" + ID.ToString().Trim() + "IP:" + IP.Trim() + "Port:" + Port.ToString().Trim()
+            ' The module that came online is the one the requests go to (as Frm48 joins it).
+            If Val(ID) <> 0 Then SelectedID = ID
         End SyncLock
 
     End Sub

@@ -140,7 +140,7 @@ Partial Public Class FrmTest
             ' An unlisted model name leaves cmd as Nothing.
             Select Case LocalData.EquipData.ModName.Trim
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIX_DTSD206 As New MIVOTIX_DTSD206Driver()
                     cmd = MIVOTIX_DTSD206.SearchSingleCmd(SearchAddr)
                 Case "LCDGDTSD106"
@@ -385,7 +385,7 @@ Partial Public Class FrmTest
 
             Select Case LocalData.EquipData.ModName.Trim
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIX_DTSD206 As New MIVOTIX_DTSD206Driver()
 
                     cmd = MIVOTIX_DTSD206.ReadData(LocalData.ModAddr(LoopModNum))

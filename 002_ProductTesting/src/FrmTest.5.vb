@@ -19,7 +19,7 @@ Partial Public Class FrmTest
                     Dim mData() As Byte = Nothing
                     Dim MIVOTIXDrive As Object = Nothing
                     Select Case LocalData.EquipData.ModName.Trim()
-                        Case "LCDGDTSD206"
+                        Case "LCDGDTSD206", "LCDGDTSD207"
                             MIVOTIXDrive = New MIVOTIX_DTSD206Driver()
                         Case "LCDGDTSD106"
                             MIVOTIXDrive = New MIVOTIX_DTSD106Driver()
@@ -88,7 +88,7 @@ Partial Public Class FrmTest
                     Dim mData() As Byte = Nothing
                     Dim MIVOTIXDrive As Object = Nothing
                     Select Case LocalData.EquipData.ModName.Trim()
-                        Case "LCDGDTSD206"
+                        Case "LCDGDTSD206", "LCDGDTSD207"
                             MIVOTIXDrive = New MIVOTIX_DTSD206Driver()
                         Case "LCDGDTSD106"
                             MIVOTIXDrive = New MIVOTIX_DTSD106Driver()
@@ -157,7 +157,7 @@ Partial Public Class FrmTest
             Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
             Dim mData() As Byte = Nothing
             Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
                 Case "LCDGDTSD106"
@@ -196,7 +196,7 @@ Partial Public Class FrmTest
             End If
 
             Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
                 Case "LCDGDTSD106"
@@ -232,7 +232,7 @@ Partial Public Class FrmTest
             Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
             Dim mData() As Byte = Nothing
             Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
                 Case "LCDGDTSD106"
@@ -260,7 +260,7 @@ Partial Public Class FrmTest
             LocalData.Delay(mWaitValue + 800)
 
             Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
                 Case "LCDGDTSD106"
@@ -374,7 +374,7 @@ Partial Public Class FrmTest
             Dim mData() As Byte = Nothing
             Select Case LocalData.EquipData.ModName.Trim()
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     mData = MIVOTIXDrive.ReadDataSJ(LocalData.ModAddr(LoopModNum))
                     LocalData.AddArr(mData, True)
@@ -412,7 +412,7 @@ Partial Public Class FrmTest
             Dim mData() As Byte = Nothing
             Select Case LocalData.EquipData.ModName.Trim()
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
                     ' The chosen energy type is stored in LocalData.CommandName before the request
                     ' is built, and the same text appears in the status label.

@@ -14,7 +14,7 @@ Partial Public Class FrmTest
 
             Select Case LocalData.EquipData.ModName.Trim
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim objDriver As New MIVOTIX_DTSD206Driver
                     ArrayCommand = objDriver.ReadPara(Val(CmbDtAddr.Text))
                 Case "LCDGDTSD106"
@@ -68,7 +68,7 @@ Partial Public Class FrmTest
 
             Select Case LocalData.EquipData.ModName.Trim
 
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim objDriver As New MIVOTIX_DTSD206Driver
                     Dim objData As New MIVOTIX_DTSD206Driver.ModuleValue
 
@@ -241,7 +241,7 @@ Partial Public Class FrmTest
             Select Case LocalData.EquipData.ModName.Trim
 
                 ' Only this model records the selected type as the command name.
-                Case "LCDGDTSD206"
+                Case "LCDGDTSD206", "LCDGDTSD207"
                     Dim objDriver As New MIVOTIX_DTSD206Driver
                     LocalData.CommandName = CmbDNType.Text.Trim
                     ' Indexes 0–4 are passed straight through as the register type. Indexes 5, 6
