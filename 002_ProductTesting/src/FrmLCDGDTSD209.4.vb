@@ -397,7 +397,7 @@ Partial Public Class FrmLCDGDTSD209
             '从控件集合中找出对应名称为 TextBoxName 的控件：
             Dim TxtDN As TextBox = Panel4.Controls("TxtDN" & i.ToString.Trim)
 
-            LblDN = Panel4.Controls("LblDN" & i.ToString.Trim)
+            Dim LblDN As Label = Panel4.Controls("LblDN" & i.ToString.Trim)
             Dim Lbl1 As Label = Panel4.Controls("LblDNDW" & i.ToString.Trim)
 
             TxtDN.Visible = True

@@ -162,7 +162,7 @@ Partial Public Class FrmLCDGDTSD209
                         ' order of the save table.
                         sndStr = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,A相电流,B相电流,C相电流,总有功功率,总无功功率,总视在功率,总功率因数,频率,"
                         sndStr &= "A相有功功率,B相有功功率,C相有功功率,A相无功功率,B相无功功率,C相无功功率,A相视在功率,B相视在功率,C相视在功率,"
-                        sndStr += "A相功率因数,B相功率因数,C相功率因数,正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,组合有功总电能,组合无功1总电能"
+                        sndStr += "A相功率因数,B相功率因数,C相功率因数,正向有功总电能,反向有功总电能,正向无功总电能,反向无功总电能,组合有功总电能,组合无功1总电能,组合无功2总电能"
                 End Select
                 CreateTestSaveTable(sndStr)
                 TimerSave.Enabled = True

@@ -125,7 +125,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                 '调用TV1ChangeText 函数修改TextBox的内容
                 Dim Args() As Object = {Me.LV2, ModuleValue.ValueHsh}
                 Me.Invoke(Me.mChangeText, Args)
-                Me.TL2.Text = "读实际值电参数成功"
+                Me.TL2.Text = "读实际值电能成功"
             ElseIf ModuleValue.DataType = LCDGDTSDZIGBEEDriver.CommandType.ReadPara Then    '读基本电参数
                 Me.TxtSetAddr.Text = ModuleValue.Addr
                 ' BtlIndex and VerfyIndex must be within the item counts of the combo boxes, or
@@ -260,7 +260,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                     End If
                 Next
                 Me.TL2.Text = "读继电器输出状态成功"
-            ElseIf ModuleValue.DataType = LCDGDTSDZIGBEEDriver.CommandType.ReadSJEelcZHYG Then
+            ElseIf ModuleValue.DataType = LCDGDTSDZIGBEEDriver.CommandType.SetSwitchState Then
                 Me.TL2.Text = "设置继电器输出成功"
             End If
         Else

@@ -90,7 +90,7 @@ Partial Public Class FrmTest
                 Obj(0) = Me.LV2
                 Obj(1) = Dr05.ValueHsh
                 Me.Invoke(Me.mChangeText, Obj)
-                Me.TL2.Text = "读实际值电参数成功"
+                Me.TL2.Text = "读实际值电能成功"
             ElseIf Dr05.DataType = MIVOTIX_DTSD206Driver.CommandType.ReadPara Then
                 Me.TxtSetI0.Text = Dr05.I0
                 Me.TxtSetAddr.Text = Dr05.Addr

@@ -717,7 +717,6 @@ Partial Public Class FrmTest
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        If MessageBox.Show("确定将电能清零吗？", "系统提示", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
         SendCmd(Drv208.ClearDN(Val(CmbDtAddr.Text)), "电能清零")
     End Sub
 
