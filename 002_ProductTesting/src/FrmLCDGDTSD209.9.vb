@@ -307,6 +307,7 @@ Partial Public Class FrmLCDGDTSD209
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCDGDTSD209", "LCDGDTSD6000"
                     Dim dtinfo As New MIVOTIX_DTSD209Driver
+                    CommandName = LocalData.EquipData.ModName.Trim ' as BtnManual: the model tells the decoder the layout
                     SendData(dtinfo.ReadData(ModAddr(LoopModNum)))
                     TL2.Text = "通讯状态: 正在采集电参数..."
                     Delay(mWaitValue + 1000)
@@ -371,10 +372,12 @@ Partial Public Class FrmLCDGDTSD209
     End Sub
 
     Private Sub BtnReadDCSSJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDCSSJ.Click
+        LocalData.CommandName = LocalData.EquipData.ModName.Trim
         ReadCmd("读取实际值电参数", Function(d, a) d.ReadDataSJ(a))
     End Sub
 
     Private Sub BtnReadDNSJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDNSJ.Click
+        LocalData.CommandName = LocalData.EquipData.ModName.Trim
         ReadCmd("读取实际值电能", Function(d, a) d.ReadElecSJ(a))
     End Sub
 #End Region
@@ -394,14 +397,14 @@ Partial Public Class FrmLCDGDTSD209
     End Sub
 
     ''' <summary>
-    ''' Event record n: 7 registers from &amp;H2600 + n - 1 (the start register is named nowhere
+    ''' Event record n: 11 registers (the 27-byte record DealData reads) from &amp;H2600 + n - 1 (the start register is named nowhere
     ''' in the code; it follows the five freeze blocks below).
     ''' </summary>
     Private Sub CmdReadHisSJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdReadHisSJ.Click
         Dim Num As Integer = Val(CmbHisNum_SJ.Text)
         LvHis_SJ.Items.Clear()
         LocalData.CommandName = "事件记录"
-        ReadCmd("读取事件记录", Function(d, a) d.ReadHistory_DayDJ(a, &H2600, Num, 7))
+        ReadCmd("读取事件记录", Function(d, a) d.ReadHistory_DayDJ(a, &H2600, Num, 11))
     End Sub
 
     ''' <summary>
@@ -473,10 +476,16 @@ Partial Public Class FrmLCDGDTSD209
         objData.ICfx = RC0.Checked
         objData.ZXStr = ""
         For j As Integer = 0 To 5
-            Dim Chk As CheckBox = CType(Gpara.Controls("ChkZX" & j.ToString.Trim), CheckBox)
+            Dim Chk As CheckBox = CType(GPBB.Controls("ChkZX" & j.ToString.Trim), CheckBox)
             objData.ZXStr &= IIf(Chk.Checked, "1", "0")
         Next
         objData.MCData = Val(TxtSetMC.Text.Trim)
+        objData.U0 = Val(txtU0S.Text.Trim)
+        objData.I0 = Val(txtI0S.Text.Trim)
+        objData.PassWord = Microsoft.VisualBasic.Right("000000" & TxtPassword.Text.Trim, 6)
+        objData.ActPower = PowerBits("radActPower", 4)
+        objData.ForPower1 = PowerBits("radForPower1", 8)
+        objData.ForPower2 = PowerBits("radForPower2", 8)
         ReadCmd("设置基本参数项", Function(d, a) d.SetPara(a, objData))
     End Sub
 
@@ -726,10 +735,16 @@ Partial Public Class FrmLCDGDTSD209
                 Me.RC0.Checked = Dr.ICfx : Me.RC1.Checked = Not Dr.ICfx
                 If Not Dr.ZXStr Is Nothing AndAlso Not Dr.ZXStr.Trim = "" Then
                     For i As Integer = 0 To 5
-                        Dim Chk As CheckBox = DirectCast(Me.Gpara.Controls("ChkZX" & i), CheckBox)
+                        Dim Chk As CheckBox = DirectCast(Me.GPBB.Controls("ChkZX" & i), CheckBox)
                         Chk.Checked = (CDbl(Mid(Dr.ZXStr, i + 1, 1)) = 1)
                     Next
                 End If
+                Me.txtU0S.Text = Dr.U0
+                Me.txtI0S.Text = Dr.I0
+                Me.TxtPassword.Text = Dr.PassWord
+                ShowPowerBits("radActPower", Dr.ActPower)
+                ShowPowerBits("radForPower1", Dr.ForPower1)
+                ShowPowerBits("radForPower2", Dr.ForPower2)
                 Me.TL2.Text = "读基本电参数成功"
             Case MIVOTIX_DTSD209Driver.CommandType.SetPara
                 SetParaDeal()
@@ -905,5 +920,27 @@ Partial Public Class FrmLCDGDTSD209
         TxtServerIP.Visible = IsNet : TxtServerIP.Enabled = IsNet
         TxtPort.Visible = IsNet : TxtPort.Enabled = IsNet
         BtnPort.Visible = Not IsNet
+    End Sub
+
+    ''' <summary>
+    ''' The flag groups GPActPower/GPForPower1/GPForPower2: flag k is the radio pair Name(2k) (0) /
+    ''' Name(2k+1) (1), the hex digit after the name counting the buttons.
+    ''' </summary>
+    Private Function PowerBits(ByVal Name As String, ByVal Count As Integer) As String
+        Dim Bits As String = ""
+        For k As Integer = 0 To Count - 1
+            Dim Rad As RadioButton = CType(Me.Controls.Find(Name & Hex(2 * k + 1), True)(0), RadioButton)
+            Bits &= IIf(Rad.Checked, "1", "0")
+        Next
+        Return Bits
+    End Function
+
+    Private Sub ShowPowerBits(ByVal Name As String, ByVal Bits As String)
+        If Bits Is Nothing Then Exit Sub
+        For k As Integer = 0 To Bits.Length - 1
+            Dim IsOne As Boolean = Mid(Bits, k + 1, 1) = "1"
+            CType(Me.Controls.Find(Name & Hex(2 * k), True)(0), RadioButton).Checked = Not IsOne
+            CType(Me.Controls.Find(Name & Hex(2 * k + 1), True)(0), RadioButton).Checked = IsOne
+        Next
     End Sub
 End Class

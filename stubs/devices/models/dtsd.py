@@ -8,8 +8,10 @@ Modbus RTU register map as these drivers read it (raw values scaled by the drive
               version 1.00), 3C64 (6000), 0166 (ZIGBEE)
   the parameter block starts at the same registers: 0002 (206), 0003 (106, ZIGBEE), 0001 (209)
   000C.. energies, 0040.. live data, 006C/00A0.. raw values, 00D2/00DA/00DE/00EA energy bases,
-  0020 x11 alarm limits, 001A/001D x3 relay settings (ZIGBEE), 0200 x34 storage/tariff block,
-  0230 slave types, 0300/0340/0350 slave data (6000)
+  0020 x11 alarm limits, 001A/001D x3 relay settings (ZIGBEE), 0200 x34 storage interval, 14
+  tariff periods (hour, minute | rate) and settlement days, 0230 slave types, 0300/0340/0350
+  slave data (6000), 2000..2600 + n-1 freeze and event records (where the forms read them)
+A tariff period written at 03A0 + 2i (SetTimeRate) lands in period i of the 0200 block.
 Coils 0000/0001: the two relays (ZIGBEE, function 01 reads, 05 switches).
 Writes: FC10/FC06/FC05 store and echo; a parameter write moves the address and line settings.
 Energy base values come framed "DLS" addr 10 reg count bytes data CRC and are acknowledged
@@ -18,6 +20,10 @@ Energy base values come framed "DLS" addr 10 reg count bytes data CRC and are ac
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
 from devbase import ModbusDevice, crc16
+
+
+def bcd(n):
+    return (n // 10) << 4 | n % 10
 
 
 class DTSD(ModbusDevice):
@@ -36,6 +42,11 @@ class DTSD(ModbusDevice):
         self.set_regs(0x001A, [0x0003, 0x0A05, 0x0A00])
         self.set_regs(0x001D, [0x0001, 0x0502, 0x0300])
         self.coils[0] = True
+        # 0200: storage interval, then 14 tariff periods (hour, minute BCD | rate), settlement days
+        self.set_regs(0x0200, [15] + sum([[bcd((6 + 2 * i) % 24) << 8 | 0x30, 1 + i % 4] for i in range(14)], [])
+                      + [5, 0x0100, 0x1500, 0x2500, 0x0101])
+        for kind in range(7):
+            self.set_regs(0x2000 + kind * 0x100, [bcd(20) << 8 | bcd(26), bcd(12) << 8 | bcd(15), bcd(8) << 8 | 0])
 
     def function(self, fc, frame):
         # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings
@@ -45,7 +56,11 @@ class DTSD(ModbusDevice):
             for r in range(start, start + count):
                 self.holding.setdefault(r, 1000 + r % 100)
         reply = super().function(fc, frame)
-        if fc == 0x10 and (frame[2] << 8 | frame[3]) == self.para_start:
+        start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        if fc == 0x10 and 0x03A0 <= start < 0x03A0 + 28:
+            # a tariff period written at 03A0 + 2i is period i of the 0200 block
+            self.set_regs(0x0201 + start - 0x03A0, self.get_regs(start, 2))
+        if fc == 0x10 and start == self.para_start:
             self.address = self.holding[3] >> 8 or self.address
             self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[3] & 0x0F, self.baud)
             self.parity = {v: k for k, v in self.PARITY.items()}.get(self.holding[3] >> 6 & 3, self.parity)
