@@ -852,6 +852,8 @@ Partial Public Class FrmLCDGDTSDZIGBEE
             objData.ZXStr &= IIf(Chk.Checked, "1", "0")
         Next
         objData.MCData = Val(TxtSetMC.Text.Trim)
+        objData.PANID = TxtPANID.Text.Trim
+        objData.SC = CmbSC.Text.Trim
         ReadCmd("设置基本参数项", Function(d, a) d.SetPara(a, objData))
     End Sub
 

@@ -33,6 +33,11 @@ Partial Public Class FrmLCDGDTSDZIGBEE
         CmbDNType.Items.Clear()
         CmbDNType.Items.AddRange(New String() {"组合有功电能", "正向有功电能", "反向有功电能", "组合无功1电能", "组合无功2电能", "4象限无功总电能", "无功总电能", "单相有功电能"})
         CmbDNType.SelectedIndex = 0
+        ' ZigBee channels 11-26, as the two hex digits ReadPara shows
+        CmbSC.Items.Clear()
+        For i As Integer = 11 To 26
+            CmbSC.Items.Add(Microsoft.VisualBasic.Right("00" & Hex(i), 2))
+        Next
         CmbJDQ.Items.Clear()
         CmbJDQ.Items.AddRange(New String() {"继电器1", "继电器2"})
         CmbJDQ.SelectedIndex = 0

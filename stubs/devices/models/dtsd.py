@@ -6,7 +6,8 @@ Modbus RTU register map as these drivers read it (raw values scaled by the drive
   0000 x6/x8  model word, U0, I0*10, address<<8 | parity<<6 | baud code, Ubb, Ibb (the search);
               model word 0137 (206/207), DB03 (106, version in register 7), D164 (209: 209<<8 |
               version 1.00), 3C64 (6000), 0166 (ZIGBEE)
-  the parameter block starts at the same registers: 0002 (206), 0003 (106, ZIGBEE), 0001 (209)
+  the parameter block starts at the same registers: 0002 (206), 0003 (106, ZIGBEE), 0001 (209);
+  ZIGBEE: 0009 PANID, 000A channel
   000C.. energies, 0040.. live data, 006C/00A0.. raw values, 00D2/00DA/00DE/00EA energy bases,
   0020 x11 alarm limits, 001A/001D x3 relay settings (ZIGBEE), 0200 x34 storage interval, 14
   tariff periods (hour, minute | rate) and settlement days, 0230 slave types, 0300/0340/0350
@@ -37,8 +38,9 @@ class DTSD(ModbusDevice):
         self.set_regs(0x000C, [0, 12345, 0, 678, 0, 2345, 0, 456, 0, 13023, 0, 2801, 0, 1111])
         self.set_regs(0x0040, [8800, 8810, 8790, 6000, 6010, 5990, 7900, 1200, 8000, 9870, 5000,
                                2630, 2640, 2630, 400, 400, 400, 2660, 2670, 2660, 987, 988, 986, 12, 25])
-        self.set_regs(0x0020, [2600, 2600, 2600, 600, 600, 600, 4000, 4000, 4000, 1000, 5500,
-                               1800, 1800, 1800, 0, 0, 0, 0, 0, 0, 500, 4500])
+        # alarm limits, upper then lower, in 1/10000 of the range: 260 V / 6 A … and 180 V / 0 A …
+        self.set_regs(0x0020, [10400, 10400, 10400, 12000, 12000, 12000, 9000, 9000, 9000, 1000, 5500,
+                               7200, 7200, 7200, 0, 0, 0, 0, 0, 0, 500, 4500])
         self.set_regs(0x001A, [0x0003, 0x0A05, 0x0A00])
         self.set_regs(0x001D, [0x0001, 0x0502, 0x0300])
         self.coils[0] = True
@@ -85,11 +87,17 @@ def dtsd6000(address):
     return d
 
 
+def zigbee(address):
+    d = DTSD(address, 0x0166, 3)
+    d.set_regs(0x0009, [0x1A2B, 0x000F])                          # PANID, channel
+    return d
+
+
 DEVICES = {
     "LCDGDTSD206": lambda address: DTSD(address, 0x0137, 2),
     "LCDGDTSD207": lambda address: DTSD(address, 0x0137, 2),
     "LCDGDTSD106": lambda address: DTSD(address, 0xDB03, 3, 0x0012),
     "LCDGDTSD209": lambda address: DTSD(address, 0xD164, 1),
     "LCDGDTSD6000": dtsd6000,
-    "LCDGDTSDZIGBEE": lambda address: DTSD(address, 0x0166, 3),
+    "LCDGDTSDZIGBEE": zigbee,
 }
