@@ -15,6 +15,7 @@ Partial Public Class Frm9015
             ' mvalue is never assigned.
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "读元器件"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     ' ProtocolType 0 builds an ASCII string, 1 a hex byte frame, and any other
                     ' value the plain byte frame. The send block below branches on the same value.
@@ -95,6 +96,7 @@ Partial Public Class Frm9015
             mstr = ""
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "设置元器件"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
                     Dim tCmb As ComboBox
@@ -170,6 +172,7 @@ Partial Public Class Frm9015
             mstr = ""
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "读报警"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     If EquipData.ProtocolType = 0 Then
                         mstr = mIXTETOR9018.ReadWarnAsc(Val(CmbDtAddr.Text), 0)
@@ -235,6 +238,7 @@ Partial Public Class Frm9015
             mstr = ""
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "读报警"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     If EquipData.ProtocolType = 0 Then
                         mstr = mIXTETOR9018.ReadWarnAsc(Val(CmbDtAddr.Text), 1)
@@ -297,6 +301,7 @@ Partial Public Class Frm9015
             mstr = ""
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "设置报警"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
                     mModuleValue.WarnData = TxtWarnUP.Text
@@ -367,6 +372,7 @@ Partial Public Class Frm9015
             mstr = ""
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "设置报警"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
                     mModuleValue.WarnData = TxtWarnDown.Text

@@ -275,6 +275,12 @@ Partial Public Class Frm9015
                 FieldsList = "通道0,通道1,通道2,通道3,通道4,通道5"
                 AddDCS(LVDCS, FieldsList)
                 TabControl2.TabIndex = 0
+                '通道底数的通道: TxtTDDS0..5
+                CmbTD.Items.Clear()
+                For i As Integer = 0 To 5
+                    CmbTD.Items.Add("通道" & i)
+                Next
+                CmbTD.SelectedIndex = 0
                 P9018.Visible = True
                 LblUpdateTime.Visible = False
                 TxtUpdateTime.Visible = False

@@ -354,7 +354,7 @@ Partial Public Class Frm9015
                     ' U0 is kept only for modules other than IXTETOR9017 and IXTETOR9015.
                     If LocalData.EquipData.ModName <> "IXTETOR9017" And LocalData.EquipData.ModName <> "IXTETOR9015" Then
                         ReDim LocalData.ModU0(0)
-                        LocalData.ModU0(0) = TxtU0.Text
+                        LocalData.ModU0(0) = Val(TxtU0.Text)
                     End If
 
                     '刷新地址

@@ -288,6 +288,7 @@ Partial Public Class Frm9015
             Str = ""
             Select Case (LocalData.EquipData.ModName.Trim)
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "读通道底数"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mValue As New IXTETOR9018.ModuleValue
 
@@ -359,6 +360,7 @@ Partial Public Class Frm9015
             Str = ""
             Select Case (LocalData.EquipData.ModName.Trim)
                 Case "IXTETOR9018"
+                    LocalData.CommandName = "设置通道底数"
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mValue As New IXTETOR9018.ModuleValue
                     mValue.TDIndex = CmbTD.SelectedIndex

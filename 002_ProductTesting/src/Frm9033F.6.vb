@@ -209,7 +209,7 @@ Partial Public Class Frm9033F
                 TxtSetUbb.Text = mv.Ubb
                 TxtSetIbb.Text = mv.Ibb
                 TL2.Text = "读量程和变比成功"
-            Case IXTETOR9033F.CommandType.ReadData
+            Case IXTETOR9033F.CommandType.ReadData, IXTETOR9033F.CommandType.ReadPAsc
                 Invoke(mChangeText, LVDCS, mv.ValueHsh)
                 LocalData.UpdateRealP(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mv.ValueHsh, CmbCommModel.Text.Trim, LocalData.UserName.Trim = "CheckTest", CmbProtocol.Text.Trim)
                 TL2.Text = "读电参数成功"

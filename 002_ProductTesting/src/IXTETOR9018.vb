@@ -760,13 +760,13 @@ Public Class IXTETOR9018
                 ' sent. A matched branch clears it so a later frame is not decoded as the same
                 ' command. If no branch matches, DataType stays 0, which is no CommandType member,
                 ' and a ModuleValue is still returned.
-                If CommandName = "设备搜索" Then
+                If CommandName = "搜索设备" Then
                     CommandName = ""
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SearchData
                     Mv.Addr = Data(2)
                     Mv.ModType = "IXTETOR9018"
 
-                ElseIf CommandName = "读数据" Then
+                ElseIf CommandName = "读取数据" Then
 
                     ' Channels are two bytes each from index 5 (5–6 … 15–16), so the reply needs
                     ' at least 19 bytes including checksum and CR. Each entry is "value,,time".
@@ -825,7 +825,7 @@ Public Class IXTETOR9018
                 ElseIf CommandName = "设置报警" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SetWarn
                     CommandName = ""
-                ElseIf CommandName = "读配置" Then
+                ElseIf CommandName = "读配置参数" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Readpara
                     CommandName = ""
                     Mv.Addr = Data(6)
@@ -858,7 +858,7 @@ Public Class IXTETOR9018
                         Case "0111"
                             Mv.Btlindex = 4
                     End Select
-                ElseIf CommandName = "写配置" Then
+                ElseIf CommandName = "写配置参数" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Setpara
                     CommandName = ""
                 End If
@@ -873,11 +873,12 @@ Public Class IXTETOR9018
                     Case 0
                         ' SearchData also reads one register at 0x0000, so a search reply and a
                         ' config reply have the same shape. Only CommandName tells them apart.
-                        If CommandName = "读配置" Then
+                        If CommandName = "读配置参数" Then
 
                             Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Readpara
                         Else
                             Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SearchData
+                            Mv.ModType = "IXTETOR9018"
                         End If
                         Mv.Addr = Data(4)
                         Gather = Microsoft.VisualBasic.Right("00" & Hex(Data(3)), 2) '地址位
@@ -962,7 +963,7 @@ Public Class IXTETOR9018
                 ElseIf CommandName = "设置报警" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SetWarn
                     CommandName = ""
-                ElseIf CommandName = "写配置" Then
+                ElseIf CommandName = "写配置参数" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Setpara
                     CommandName = ""
                 End If
@@ -1036,7 +1037,7 @@ Public Class IXTETOR9018
             ElseIf CommandName = "设置报警" Then
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SetWarn
                 CommandName = ""
-            ElseIf CommandName = "读配置" Then
+            ElseIf CommandName = "读配置参数" Then
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Readpara
                 CommandName = ""
                 Mv.Addr = Val("&h" & Microsoft.VisualBasic.Mid(Data, 2, 2))
@@ -1065,7 +1066,7 @@ Public Class IXTETOR9018
                 ElseIf Gathertype = "0111" Then
                     Mv.Btlindex = 4
                 End If
-            ElseIf CommandName = "写配置" Then
+            ElseIf CommandName = "写配置参数" Then
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.Setpara
                 CommandName = ""
 

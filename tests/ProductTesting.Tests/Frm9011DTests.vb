@@ -145,6 +145,49 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
+    Public Sub SwitchOutputClickTurnsItOff()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Dim onOut0 = F.Ctl(Of PictureBox)(frm, "POutOn0")
+                Reveal(onOut0)
+                Click(frm, "Button3")
+                Assert.True(F.WaitFor(Function() onOut0.Visible))
+                Click(frm, "POutOn0")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of PictureBox)(frm, "POutOff0").Visible AndAlso Not onOut0.Visible))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoteOutputAndAnalogSetValuesAreSetAndReadBack()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Dim init = F.Ctl(Of TextBox)(frm, "TxtYTOutInit")
+                Dim out = F.Ctl(Of TextBox)(frm, "TxtYTOut")
+                Reveal(init)
+                init.Text = "8"
+                out.Text = "12"
+                Click(frm, "BtnSetYTOut")
+                Click(frm, "BtnReadYTOut")
+                Assert.True(F.WaitFor(Function() init.Text = "8" AndAlso out.Text = "12"))
+                Dim amax = F.Ctl(Of TextBox)(frm, "TxtAMAX")
+                Dim amin = F.Ctl(Of TextBox)(frm, "TxtAMIN")
+                amax.Text = "200"
+                amin.Text = "20"
+                Click(frm, "BtnSetMode")
+                Click(frm, "BtnReadMODE")
+                Assert.True(F.WaitFor(Function() amax.Text = "200" AndAlso amin.Text = "20"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnalogOutputModeShowsThe4To20mAPanel()
         Using dev As New F("IXTETOR9011D@1")
             Dim frm = Open("IXTETOR9011D")
@@ -183,7 +226,7 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
-    Public Sub EnergyIsReadBehindThePassword()
+    Public Sub EnergyIsReadAndSetBehindThePassword()
         Using dev As New F("IXTETOR9133DP@1")
             Dim frm = Open("IXTETOR9133DP")
             Try
@@ -191,7 +234,13 @@ Public Class Frm9011DTests
                 Click(frm, "BtnSetPWD")
                 Assert.True(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
                 Click(frm, "BtnReadDND")
-                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND0").Text = FormatNumber(1234.56, 3)))
+                Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtSetDND0")
+                Assert.True(F.WaitFor(Function() dn0.Text = FormatNumber(1234.56, 3)))
+                dn0.Text = "100"
+                Click(frm, "BtnSetDN")
+                dn0.Text = ""
+                Click(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() dn0.Text = FormatNumber(100, 3)))
             Finally
                 frm.Close()
             End Try

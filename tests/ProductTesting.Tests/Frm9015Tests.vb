@@ -65,6 +65,55 @@ Public Class Frm9015Tests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("IXTETOR9015", 1, "0.500")>
+    <InlineData("IXTETOR9017", 1, "0.100")>
+    <InlineData("IXTETOR9017", 2, "0.100")>
+    <InlineData("IXTETOR9018", 1, "12.340")>
+    <InlineData("IXTETOR9018", 2, "12.340")>
+    Public Sub OtherFramingsSearchAndRead(model As String, protocol As Integer, channel0 As String)
+        Using dev As New F(model & "@1")
+            Dim frm = Open(model)
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = model))
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                If model = "IXTETOR9015" Then
+                    F.Fire(F.Ctl(Of Button)(frm, "BtnReadUI"), "Click")
+                    Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtU0").Text = "5"))
+                End If
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = channel0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub Module9018ChannelBaseValueIsSetAndRead(protocol As Integer)
+        Using dev As New F("IXTETOR9018@1")
+            Dim frm = Open("IXTETOR9018")
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS0")
+                ds.Text = "12"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetDS"), "Click")
+                ds.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDS"), "Click")
+                Assert.True(F.WaitFor(Function() ds.Text = "12"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Module9018RepliesAreParsedToo()
         Using dev As New F("IXTETOR9018@1")

@@ -49,6 +49,50 @@ Public Class Frm9033FTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub OtherFramingsSearchAndRead(protocol As Integer)
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033F"))
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(10).SubItems.Count > 2 AndAlso lv.Items(10).SubItems(2).Text = "50.000"))
+                Assert.Equal("220.000", lv.Items(0).SubItems(2).Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelayOpensAndCloses()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Ctl(Of TabControl)(frm, "TabControl3").SelectedIndex = 1
+                F.Answer = "Yes"
+                Dim pOn = F.Ctl(Of PictureBox)(frm, "POutOn0")
+                Dim pOff = F.Ctl(Of PictureBox)(frm, "POutOff0")
+                F.Fire(F.Ctl(Of Button)(frm, "Button7"), "Click")
+                Assert.True(F.WaitFor(Function() pOff.Visible AndAlso Not pOn.Visible))
+                F.Fire(pOff, "Click")
+                Assert.True(F.WaitFor(Function() pOn.Visible AndAlso Not pOff.Visible))
+                F.Fire(pOn, "Click")
+                Assert.True(F.WaitFor(Function() pOff.Visible AndAlso Not pOn.Visible))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub StoredHistoryKeepsEachReadingInItsColumn()
         Using dev As New F("IXTETOR9033F@1")

@@ -48,6 +48,31 @@ Public Class Frm9033Tests
     End Sub
 
     <Fact>
+    Public Sub HexFramingSearchesReadsAndClearsEnergy()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033A"))
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
+                Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
+                Assert.Equal("123.46", dn0.Text)
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "SDLC9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Assert.True(F.WaitFor(Function() dn0.Text = "0"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ParameterReadFillsTheSettings()
         Using dev As New F("IXTETOR9033A@1")
             Dim frm = Open()
@@ -57,6 +82,30 @@ Public Class Frm9033Tests
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
                 Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
                 Assert.Equal("1000", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(1, "BtnSetAddrHex")>
+    <InlineData(2, "BtnSetPara")>
+    Public Sub AddressIsSetAndTheMeterIsFoundThere(protocol As Integer, button As String)
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Dim addr = F.Ctl(Of TextBox)(frm, "TxtSetAddr")
+                Assert.True(F.WaitFor(Function() addr.Text = "1"))
+                addr.Text = "5"
+                F.Fire(F.Ctl(Of Button)(frm, button), "Click")
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
+                F.Ctl(Of TextBox)(frm, "TxtAddr").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "5"))
             Finally
                 frm.Close()
             End Try

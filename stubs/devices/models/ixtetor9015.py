@@ -9,11 +9,17 @@ Requests end in CR; replies too:
   #AAU  -> > + channels 8-11                                    (30 characters)
   %...  -> !AA                                                  (settings accepted)
 Readings are fractions of the range, e.g. +0.5000.
+IXTETOR9015 and IXTETOR9017 in the LW (hex) framing: 4C 57 addr command [parameters] sum 0D,
+command 1 search / read settings, 2 set (new address, baud code, update time), 3 read, 4 range;
+answered 6C 63 addr ... sum 0D (the sum over the bytes from the address on): search
+6C 63 addr <baud code> 00 00 <update time> sum 0D, read 6C 63 addr + 12 channels (2 bytes,
+1/10000 of the range for 9015, 1/1000 for 9017) sum 0D, range 6C 63 addr <unit> <range x100>
+sum 0D, set 6C 63 addr sum 0D.
 IXTETOR9015 also answers Modbus RTU: 0x0000 x3 address/line byte (parity bits 7-6, baud code 3..7),
 update time/6.667 / unit (0 V), range x100; 0x0003 x12 channels in 1/10000 of the range;
 FC10 0x0000 x2 sets address, line byte and update time.
 """
-from devbase import Device, ModbusDevice
+from devbase import Device, ModbusDevice, crc16
 
 
 class AsciiModule(Device):
@@ -23,6 +29,8 @@ class AsciiModule(Device):
         self.channels = [0.1 * (i + 1) for i in range(12)]
 
     def handle(self, data):
+        if data[:2] == b"LW":
+            return self.lw(data)
         text = data.decode("ascii", "replace").strip("\r\n")
         if len(text) < 3:
             return None
@@ -54,6 +62,27 @@ class AsciiModule(Device):
             return None
         return (out + "\r").encode("ascii")
 
+    def lw(self, data):
+        if len(data) < 6 or data[2] not in (self.address, 0) or sum(data[2:-2]) % 256 != data[-2]:
+            return None
+        cmd, a = data[3], self.address
+        if cmd == 1:
+            body = [a, 0x06, 0, 0, 15]
+        elif cmd == 2 and len(data) >= 9:
+            self.address = data[4]
+            body = [a]
+        elif cmd == 3:
+            scale = 1000 if self.model == "9017" else 10000
+            body = [a]
+            for v in self.channels:
+                raw = int(round(v * scale))
+                body += [raw >> 8 & 0xFF, raw & 0xFF]
+        elif cmd == 4:
+            body = [a, 0, 0x01, 0xF4]
+        else:
+            return None
+        return b"\x6c\x63" + bytes(body) + bytes([sum(body) % 256, 0x0D])
+
 
 DEVICES = {
     "IXTETOR9015": lambda address=1: AsciiModule(address, "9015"),
@@ -72,7 +101,7 @@ class Module9015(ModbusDevice):
         self.set_regs(0x0003, [int(round(v * 10000)) for v in self.text.channels])
 
     def handle(self, data):
-        if data[:1] in (b"$", b"#", b"%"):
+        if data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW":
             reply = self.text.handle(data)
             self.address = self.text.address
             return reply
@@ -87,3 +116,168 @@ class Module9015(ModbusDevice):
 
 
 DEVICES["IXTETOR9015"] = lambda address=1: Module9015(address)
+
+
+class Module9017(Module9015):
+    """IXTETOR9017: the ASCII and LW framings above, and Modbus RTU: 0x0000 address, line byte
+    (parity bits 7-6, baud code 3..7); 0x0001 update-time byte (high); 0x0003 x12 channels in
+    1/1000 of the range. Writes are FC06 with a count and byte count (the driver's long form):
+    0x0000 address and line byte (moves the device), 0x0001 the update time."""
+
+    def __init__(self, address=1):
+        ModbusDevice.__init__(self, address, 9600, "n")
+        self.text = AsciiModule(address, "9017")
+        self.set_regs(0x0000, [address << 8 | 0x06, 15 << 8])
+        self.set_regs(0x0003, [int(round(v * 1000)) for v in self.text.channels])
+
+    def function(self, fc, frame):
+        if fc == 6 and len(frame) >= 9:
+            start = frame[2] << 8 | frame[3]
+            self.holding[start] = frame[7] << 8 | frame[8]
+            reply = bytes([self.address]) + frame[1:6]
+            if start == 0x0000:
+                self.address = self.text.address = frame[7]
+            return reply
+        return super().function(fc, frame)
+
+
+def word(v):
+    """A value in 1/100 as the driver's HexToNum reads it: sign bit and 15-bit magnitude."""
+    return (0x8000 if v < 0 else 0) | min(abs(v), 0x7FFF)
+
+
+def unword(hi, lo):
+    w = hi << 8 | lo
+    return -(w & 0x7FFF) if w & 0x8000 else w
+
+
+class Module9018(Device):
+    """IXTETOR9018, six channels (values in 1/100), with channel base values, component types
+    and two alarm limits (type, value), in the three framings of the form:
+      ASCII: $AAM -> !AA9018, #AA -> > + 6 x 7 characters, $AA2 -> !AA00<baud code>01,
+        $AAS0n -> !AAS<n><base value>, %AAS0n<value> sets it; $AAL -> !AA + 6 x 2-digit types,
+        %AAL<6 x 2 digits> sets them; $AAJH / $AAJL -> !AAJ<H/L>0<type><value>, %AAJ<H/L>0<type>
+        <value> sets it; %AA<new addr>00<line byte>00 sets address and line; sets answer !AA.
+      LW hex: 4C 57 addr length fc register(2) count(1) [data] sum 0D over registers 0x0000
+        (line byte, address), 0x0001 x6 channels, 0x0007 x6 base values, 0x000D x3 types,
+        0x0010 / 0x0012 x2 alarm (type, value); writes FC06 0x0000 (address, line byte),
+        FC06 0x0001+n base value n, FC10 0x0000 x3 types, FC10 0x0003 / 0x0005 alarm
+        (0, type, value). Answers 6C 63 addr 03 bytecount data sum 0D / 6C 63 addr fc sum 0D.
+      Modbus RTU: 0x0000 (line byte, address), 0x0001 x6 base values, 0x0007 x3 types,
+        0x000A / 0x000C x2 alarm (type, value), 0x000E x6 channels; FC10 writes the same
+        registers (the alarm write carries 4 data bytes under a count of 1)."""
+
+    def __init__(self, address=1, baud=9600, parity="n"):
+        super().__init__(address, baud, parity)
+        self.line = 0x06
+        self.ch = [1234, -150, 300, 450, 600, 750]
+        self.ds = [0] * 6
+        self.yqj = [1, 2, 3, 1, 2, 3]
+        self.warn = [[1, 5000], [1, 1000]]
+
+    def handle(self, data):
+        if data[:2] == b"LW":
+            return self.lw(data)
+        if data[:1] in (b"$", b"#", b"%"):
+            return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
+        return self.rtu(data)
+
+    def view(self, modbus):
+        regs = {0: self.line << 8 | self.address}
+        types = [self.yqj[2 * i] << 8 | self.yqj[2 * i + 1] for i in range(3)]
+        warns = [self.warn[0][0], word(self.warn[0][1]), self.warn[1][0], word(self.warn[1][1])]
+        if modbus:
+            layout = [(1, map(word, self.ds)), (7, types), (0x0A, warns), (0x0E, map(word, self.ch))]
+        else:
+            layout = [(1, map(word, self.ch)), (7, map(word, self.ds)), (0x0D, types),
+                      (0x10, warns[:2]), (0x12, warns[2:])]
+        for start, values in layout:
+            for i, v in enumerate(values):
+                regs[start + i] = v
+        return regs
+
+    def read(self, start, count, modbus):
+        regs = self.view(modbus)
+        out = bytes([self.address, 3, 2 * count])
+        for i in range(count):
+            r = regs.get(start + i, 0)
+            out += bytes([r >> 8, r & 0xFF])
+        return out
+
+    def lw(self, data):
+        if len(data) < 10 or data[2] not in (self.address, 0) or sum(data[2:-2]) % 256 != data[-2]:
+            return None
+        a, fc, reg, d = self.address, data[4], data[5] << 8 | data[6], data[8:-2]
+        if fc == 3:
+            body = self.read(reg, data[7], False)
+        else:
+            if fc == 6 and reg == 0:
+                self.address, self.line = d[0], d[1]
+            elif fc == 6 and 1 <= reg <= 6:
+                self.ds[reg - 1] = unword(d[0], d[1])
+            elif fc == 0x10 and reg == 0:
+                self.yqj = list(d[:6])
+            elif fc == 0x10 and reg in (3, 5):
+                self.warn[(reg - 3) // 2] = [d[1], unword(d[2], d[3])]
+            body = bytes([a, fc])
+        return b"\x6c\x63" + body + bytes([sum(body) % 256, 0x0D])
+
+    def rtu(self, data):
+        if len(data) < 8 or crc16(data[:-2]) != data[-2:] or data[0] not in (self.address, 0):
+            return None
+        fc, reg = data[1], data[2] << 8 | data[3]
+        if fc == 3:
+            body = self.read(reg, data[5], True)
+        elif fc == 0x10:
+            d = data[7:-2]
+            body = bytes([self.address]) + data[1:6]
+            if reg == 0:
+                self.line, self.address = d[0], d[1]
+            elif 1 <= reg <= 6:
+                self.ds[reg - 1] = unword(d[0], d[1])
+            elif reg == 7:
+                self.yqj = list(d[:6])
+            elif reg in (0x0A, 0x0C):
+                self.warn[(reg - 0x0A) // 2] = [d[1], unword(d[2], d[3])]
+        else:
+            return None
+        return body + crc16(body)
+
+    def ascii(self, text):
+        try:
+            addr = int(text[1:3], 16)
+        except ValueError:
+            return None
+        if addr not in (self.address, 0):
+            return None
+        aa, rest, f = "%02X" % self.address, text[3:], lambda v: "%+07.3f" % (v / 100)
+        out = "!" + aa
+        if text[0] == "$" and rest == "M":
+            out += "9018"
+        elif text[0] == "#" and rest == "":
+            out = ">" + "".join(f(v) for v in self.ch)
+        elif text[0] == "$" and rest == "2":
+            out += "00%02d01" % (self.line & 0x0F)
+        elif text[0] == "$" and rest[:2] == "S0":
+            n = int(rest[2:])
+            out += "S%d" % n + f(self.ds[n])
+        elif text[0] == "%" and rest[:2] == "S0":
+            self.ds[int(rest[2])] = int(round(float(rest[3:]) * 100))
+        elif text[0] == "$" and rest == "L":
+            out += "".join("%02d" % t for t in self.yqj)
+        elif text[0] == "%" and rest[:1] == "L":
+            self.yqj = [int(rest[1 + 2 * i:3 + 2 * i]) for i in range(6)]
+        elif text[0] == "$" and rest[:1] == "J":
+            w = self.warn[0 if rest[1:2] == "H" else 1]
+            out += "J" + rest[1:2] + "0%d" % w[0] + f(w[1])
+        elif text[0] == "%" and rest[:1] == "J":
+            self.warn[0 if rest[1:2] == "H" else 1] = [int(rest[3]), int(round(float(rest[4:]) * 100))]
+        elif text[0] == "%" and len(rest) == 8:
+            self.address, self.line = int(rest[0:2], 16), int(rest[4:6], 16)
+        else:
+            return None
+        return (out + "\r").encode("ascii")
+
+
+DEVICES["IXTETOR9017"] = lambda address=1: Module9017(address)
+DEVICES["IXTETOR9018"] = lambda address=1: Module9018(address)

@@ -8,6 +8,11 @@ Modbus RTU slave (the form's ModBus协议 framing).  Registers as the driver dec
 ASCII framing (CR-terminated), the same meter: $AAM -> !AA9033A, $AA2 -> !AA00<baud code>01,
 #AAA -> > + Ua Ia Ub Ib Uc Ic P Q PF as 7-character fractions, #AAP -> > + Pa Pb Pc,
 #AAZ / #AAW -> > + forward and reverse energy (8 hex digits each) + 00, %.../&... -> !AA.
+LW hex framing: 4C 57 addr command [parameter] sum 0D, command 20 search, 21 set address,
+22 set baud code, 30 read, 31 clear energy; answered in the same framing, 4C 57 addr command
+[data] sum 0D (the sum over the bytes from the address on): 20 -> 4C 57 addr 20 00 sum 0D, 30 ->
+Ua Ia Ub Ib Uc Ic P Q PF Pa Pb Pc (2 bytes each), 6 spare bytes, forward and reverse energy
+(4 bytes each) after 4C 57 addr 30 0E, others 4C 57 addr command sum 0D.
 Writes: FC10 0x0004 x4 (address/line settings, Ubb, Ibb, update time) moves the device to its
 new address; FC10 zeros at 0x000C / 0x000E clear the energy.
 """
@@ -25,6 +30,8 @@ class IXTETOR9033A(ModbusDevice):
         self.set_regs(0x000C, [0x0010, 0x46A0, 0x0000, 0x2A30])
 
     def handle(self, data):
+        if data[:2] == b"LW":
+            return self.lw(data)
         if data[:1] in (b"$", b"#", b"%", b"&"):
             return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
         return super().handle(data)
@@ -58,6 +65,29 @@ class IXTETOR9033A(ModbusDevice):
         else:
             return None
         return (out + "\r").encode("ascii")
+
+    def lw(self, data):
+        if len(data) < 6 or data[2] not in (self.address, 0) or sum(data[2:-2]) % 256 != data[-2]:
+            return None
+        a, cmd, r = self.address, data[3], self.holding
+        body = [a, cmd]
+        if cmd == 0x20:
+            body.append(0)
+        elif cmd == 0x21:
+            self.address = data[4]
+            self.holding[0x0004] = self.address << 8 | self.holding[0x0004] & 0xFF
+        elif cmd == 0x22:
+            self.holding[0x0004] = self.holding[0x0004] & 0xFFF0 | data[4] & 0x0F
+        elif cmd == 0x31:
+            self.set_regs(0x000C, [0, 0, 0, 0])
+        elif cmd == 0x30:
+            body.append(0x0E)
+            for reg in (0x40, 0x43, 0x41, 0x44, 0x42, 0x45, 0x46, 0x47, 0x49, 0x4E, 0x4F, 0x50,
+                        0x51, 0x52, 0x53, 0x0C, 0x0D, 0x0E, 0x0F):
+                body += [r.get(reg, 0) >> 8, r.get(reg, 0) & 0xFF]
+        else:
+            return None
+        return b"LW" + bytes(body) + bytes([sum(body) % 256, 0x0D])
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1

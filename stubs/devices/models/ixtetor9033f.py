@@ -12,6 +12,19 @@ sum 0D sets address, baud code and protocol; both answer 6C 63 addr baud flags s
 Writes: FC06 0x0000 address/baud, 0x0001 ratios, 0x0002 relay, 0x0003 algorithm (the long FC06
 frames carry a count and a byte count like FC10); FC10 0x0000 x12 sets the energies,
 FC10 0x000C x3 sets the alarm item and limits.
+The same meter in the form's other three framings (CmbProtocol):
+  ASCII (CR-terminated): $AAM -> !AA9033F, $AA2 -> !AA00<baud code><flags> (9 characters),
+    $AA3 -> !AA<U0/2><I0><Ubb><Ibb> (2 hex each), #AAA -> > + Ua Ia Ub Ib Uc Ic P Q PF as
+    7-character fractions, #AAP -> > + Pa Pb Pc Qa Qb Qc (fractions of U0*I0) and the frequency
+    in Hz, #AAW -> > + the four 48-bit energies in hex + 2 check digits, #AAK -> > + switch
+    byte, alarm item, upper, lower (hex); #AAK00VV sets the relay, %AA<Ubb><Ibb> the ratios,
+    %AA<new addr>000<baud code>00 address and baud, %AA<item><upper><lower> the alarm,
+    &AA<4 x 12 hex><sum> the energies; each answered !AA.
+  LW hex: 4C 57 addr length fc register(2) count(1) [data] sum 0D, the Modbus register map
+    above; answers 6C 63 addr 03 bytecount data sum 0D (reads), 6C 63 addr fc sum 0D (writes),
+    the sum over the bytes from the address on.
+  Modbus-ASCII: ":" + the Modbus frame in hex + 2 check digits (ASCII sum, as the driver makes
+    it) + CR LF, answered the same way.
 """
 from devbase import ModbusDevice
 
@@ -23,6 +36,7 @@ class IXTETOR9033F(ModbusDevice):
 
     def __init__(self, address=1, baud=9600, parity="n"):
         super().__init__(address, baud, parity)
+        self.ubb, self.ibb = 1, 1
         self.baud_code, self.flags = 7, 0x03   # 9600 (list index 4, sent as index + 3); Modbus-RTU
         self.set_regs(0x0000, [125 << 8 | 5, address << 8 | 1])
         self.set_regs(0x0002, [8800, 5000, 8808, 5010, 8792, 4990, 4180, 1373, 9500])
@@ -43,7 +57,93 @@ class IXTETOR9033F(ModbusDevice):
                 self.address, self.baud_code, self.flags = data[7], data[8], data[9]
             body = bytes([self.address, self.baud_code, self.flags])
             return bytes([0x6C, 0x63]) + body + bytes([sum(body) % 256, 0x0D])
+        if data[:2] == b"LW" and len(data) >= 10:
+            return self.lw(data)
+        if data[:1] == b":":
+            return self.modascii(data.decode("ascii", "replace").strip("\r\n"))
+        if data[:1] in (b"$", b"#", b"%", b"&"):
+            return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
         return super().handle(data)
+
+    def set_ratios(self, ubb, ibb):
+        self.ubb, self.ibb = ubb, ibb
+        self.holding[0x0001] = self.holding[0x0001] & 0xFF00 | ibb
+
+    def set_relay(self, on):
+        self.holding[0x001F] = self.holding.get(0x001F, 0) & 0xFEFF | (0x0100 if on else 0)
+
+    def lw(self, data):
+        if sum(data[2:-2]) % 256 != data[-2] or data[2] not in (self.address, 0):
+            return None
+        a, fc, count = self.address, data[4], data[7]
+        if fc == 3:
+            frame = bytes([a, 3, data[5], data[6], 0, count])
+        else:
+            frame = bytes([a, fc, data[5], data[6], 0, count, 2 * count]) + data[8:-2]
+        reply = self.function(fc, frame)
+        if reply is None:
+            return None
+        body = reply if fc == 3 else reply[:2]
+        return b"\x6c\x63" + body + bytes([sum(body) % 256, 0x0D])
+
+    def modascii(self, text):
+        try:
+            frame = bytes.fromhex(text[1:-2])
+        except ValueError:
+            return None
+        if len(frame) < 6 or frame[0] not in (self.address, 0):
+            return None
+        body = ":" + self.function(frame[1], bytes([self.address]) + frame[1:]).hex().upper()
+        return (body + "%02X" % (sum(body[1:].encode()) % 256) + "\r\n").encode("ascii")
+
+    def ascii(self, text):
+        try:
+            addr = int(text[1:3], 16)
+        except ValueError:
+            return None
+        if addr not in (self.address, 0):
+            return None
+        aa, r, rest = "%02X" % self.address, self.holding, text[3:]
+        frac = lambda regs: "".join("%+07.4f" % (v / 10000) for v in regs)
+        if text[0] == "$" and rest == "M":
+            out = "!" + aa + "9033F"
+        elif text[0] == "$" and rest == "2":
+            out = "!" + aa + "00%02X%X" % (self.baud_code, self.flags & 0x0F)
+        elif text[0] == "$" and rest == "3":
+            out = "!" + aa + "%04X%02X%02X" % (r[0x0000], self.ubb, self.ibb)
+        elif text[0] == "#" and rest == "A":
+            out = ">" + frac(self.get_regs(0x0002, 9))
+        elif text[0] == "#" and rest == "P":
+            out = ">" + frac(self.get_regs(0x000B, 6)) + "%+07.3f" % (r[0x0011] / 100)
+        elif text[0] == "#" and rest == "W":
+            e = self.get_regs(0x0012, 12)
+            out = ">" + "".join("%04X" % v for v in e) + "00"
+        elif text[0] == "#" and rest == "K":
+            out = ">%04X%04X%04X" % (r[0x001F], r[0x0020], r[0x0021])
+        elif text[0] == "#" and rest[:3] == "K00":
+            self.set_relay(int(rest[3:5], 16) & 1)
+            out = "!" + aa
+        elif text[0] == "%" and len(rest) == 4:
+            self.set_ratios(int(rest[0:2], 16), int(rest[2:4], 16))
+            out = "!" + aa
+        elif text[0] == "%" and len(rest) == 9:
+            self.address, self.baud_code = int(rest[0:2], 16), int(rest[5])
+            self.holding[0x0001] = self.address << 8 | self.holding[0x0001] & 0xFF
+            out = "!" + aa
+        elif text[0] == "%" and len(rest) == 10:
+            self.holding[0x001F] = r[0x001F] & 0xFF00 | int(rest[0:2], 16)
+            self.set_regs(0x0020, [int(rest[2:6], 16), int(rest[6:10], 16)])
+            out = "!" + aa
+        elif text[0] == "&" and len(rest) >= 48:
+            regs = []
+            for i in range(4):
+                raw = int(rest[12 * i:12 * i + 12], 16)
+                regs += [raw >> 32 & 0xFFFF, raw >> 16 & 0xFFFF, raw & 0xFFFF]
+            self.set_regs(0x0012, regs)
+            out = "!" + aa
+        else:
+            return None
+        return (out + "\r").encode("ascii")
 
     def function(self, fc, frame):
         a = self.address
@@ -52,6 +152,10 @@ class IXTETOR9033F(ModbusDevice):
             value = frame[7] << 8 | frame[8]
             if start == 0x0003:
                 self.holding[0x0022] = value & 0xFF
+            elif start == 0x0002:
+                self.set_relay(value & 1)
+            elif start == 0x0001:
+                self.set_ratios(frame[7], frame[8])
             return bytes([a]) + frame[1:6]
         if fc == 6 and start == 0x0000:          # new address and baud code
             reply = bytes([a]) + frame[1:6]
