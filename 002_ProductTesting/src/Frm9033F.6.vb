@@ -308,12 +308,12 @@ Partial Public Class Frm9033F
 
     Private Sub CmbProtocol_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbProtocol.SelectedIndexChanged
         LocalData.EquipData.ProtocolType = CmbProtocol.SelectedIndex
-        If ManualReset Is Nothing Then
-            ManualReset = New ManualResetEvent(False)
-            ComPortThread = New Thread(AddressOf AnylizeData)
-            ComPortThread.IsBackground = True
-            ComPortThread.Start() '开始线程
-        End If
+        ' As in Frm9015 and Frm9033: a new event and parse thread for each protocol, since
+        ' AnylizeData takes strings or bytes by the protocol it was waiting under.
+        ManualReset = New ManualResetEvent(False)
+        ComPortThread = New Thread(AddressOf AnylizeData)
+        ComPortThread.IsBackground = True
+        ComPortThread.Start() '开始线程
     End Sub
 
     Private Sub ChkGB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkGB.CheckedChanged

@@ -778,22 +778,22 @@ Public Class IXTETOR9018
                     ' factor that pushes it above 255 throws OverflowException.
                     MvData = HexToNum(CByte(GSfc * Data(5)), CByte(Data(6))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("0通道", Gather)
+                    Mvhsh.Add("通道0", Gather)
                     MvData = HexToNum(CByte(GSfc * Data(7)), CByte(Data(8))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("1通道", Gather)
+                    Mvhsh.Add("通道1", Gather)
                     MvData = HexToNum(CByte(GSfc * Data(9)), CByte(Data(10))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("2通道", Gather)
+                    Mvhsh.Add("通道2", Gather)
                     MvData = HexToNum(CByte(GSfc * Data(11)), CByte(Data(12))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("3通道", Gather)
+                    Mvhsh.Add("通道3", Gather)
                     MvData = HexToNum(CByte(GSfc * Data(13)), CByte(Data(14))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("4通道", Gather)
+                    Mvhsh.Add("通道4", Gather)
                     MvData = HexToNum(CByte(GSfc * Data(15)), CByte(Data(16))) / 100
                     Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                    Mvhsh.Add("5通道", Gather)
+                    Mvhsh.Add("通道5", Gather)
                     Mv.ValueHsh = Mvhsh
                 ElseIf CommandName = "读通道底数" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadTDDS
@@ -922,22 +922,22 @@ Public Class IXTETOR9018
                             Mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                             MvData = HexToNum(CByte(GSfc * Data(3)), CByte(Data(4))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("0通道", Gather)
+                            Mvhsh.Add("通道0", Gather)
                             MvData = HexToNum(CByte(GSfc * Data(5)), CByte(Data(6))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("1通道", Gather)
+                            Mvhsh.Add("通道1", Gather)
                             MvData = HexToNum(CByte(GSfc * Data(7)), CByte(Data(8))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("2通道", Gather)
+                            Mvhsh.Add("通道2", Gather)
                             MvData = HexToNum(CByte(GSfc * Data(9)), CByte(Data(10))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("3通道", Gather)
+                            Mvhsh.Add("通道3", Gather)
                             MvData = HexToNum(CByte(GSfc * Data(11)), CByte(Data(12))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("4通道", Gather)
+                            Mvhsh.Add("通道4", Gather)
                             MvData = HexToNum(CByte(GSfc * Data(13)), CByte(Data(14))) / 100
                             Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                            Mvhsh.Add("5通道", Gather)
+                            Mvhsh.Add("通道5", Gather)
                             Mv.ValueHsh = Mvhsh
                         End If
                     ' Three registers carry six one-byte component types, one per channel 0..5.
@@ -1084,22 +1084,22 @@ Public Class IXTETOR9018
                 Mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 2, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("0通道", Gather)
+                Mvhsh.Add("通道0", Gather)
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 9, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("1通道", Gather)
+                Mvhsh.Add("通道1", Gather)
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 16, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("2通道", Gather)
+                Mvhsh.Add("通道2", Gather)
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 23, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("3通道", Gather)
+                Mvhsh.Add("通道3", Gather)
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 30, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("4通道", Gather)
+                Mvhsh.Add("通道4", Gather)
                 MvData = GSfc * Val((Microsoft.VisualBasic.Mid(Data, 37, 7)))
                 Gather = Format(MvData, "#0.000") + ",," + Mv.GatherTime
-                Mvhsh.Add("5通道", Gather)
+                Mvhsh.Add("通道5", Gather)
                 Mv.ValueHsh = Mvhsh
             End If
         End If

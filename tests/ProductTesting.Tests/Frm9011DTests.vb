@@ -162,18 +162,14 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
-    Public Sub RemoteOutputAndAnalogSetValuesAreSetAndReadBack()
+    Public Sub AnalogSetValuesThenRemoteOutputAreSetAndReadBack()
         Using dev As New F("IXTETOR9011D@1")
             Dim frm = Open("IXTETOR9011D")
             Try
-                Dim init = F.Ctl(Of TextBox)(frm, "TxtYTOutInit")
-                Dim out = F.Ctl(Of TextBox)(frm, "TxtYTOut")
-                Reveal(init)
-                init.Text = "8"
-                out.Text = "12"
-                Click(frm, "BtnSetYTOut")
-                Click(frm, "BtnReadYTOut")
-                Assert.True(F.WaitFor(Function() init.Text = "8" AndAlso out.Text = "12"))
+                Reveal(F.Ctl(Of Panel)(frm, "Pdcs"))
+                Click(frm, "BtnReadYT")
+                Dim aoo = F.Ctl(Of ComboBox)(frm, "CmbAOO")
+                Assert.True(F.WaitFor(Function() aoo.SelectedIndex = 1))
                 Dim amax = F.Ctl(Of TextBox)(frm, "TxtAMAX")
                 Dim amin = F.Ctl(Of TextBox)(frm, "TxtAMIN")
                 amax.Text = "200"
@@ -181,6 +177,16 @@ Public Class Frm9011DTests
                 Click(frm, "BtnSetMode")
                 Click(frm, "BtnReadMODE")
                 Assert.True(F.WaitFor(Function() amax.Text = "200" AndAlso amin.Text = "20"))
+                aoo.SelectedIndex = 0
+                Click(frm, "BtnSetYT")
+                Dim init = F.Ctl(Of TextBox)(frm, "TxtYTOutInit")
+                Dim out = F.Ctl(Of TextBox)(frm, "TxtYTOut")
+                Assert.True(F.WaitFor(Function() init.Visible AndAlso init.Enabled))
+                init.Text = "8"
+                out.Text = "12"
+                Click(frm, "BtnSetYTOut")
+                Click(frm, "BtnReadYTOut")
+                Assert.True(F.WaitFor(Function() init.Text = "8" AndAlso out.Text = "12"))
             Finally
                 frm.Close()
             End Try

@@ -102,6 +102,7 @@ Public Class Frm9033Tests
                 Assert.True(F.WaitFor(Function() addr.Text = "1"))
                 addr.Text = "5"
                 F.Fire(F.Ctl(Of Button)(frm, button), "Click")
+                F.WaitFor(Function() False, 1500) ' the user's pause before searching again
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
                 F.Ctl(Of TextBox)(frm, "TxtAddr").Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
