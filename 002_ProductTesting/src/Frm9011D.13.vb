@@ -1123,7 +1123,8 @@ Partial Public Class Frm9011D
             If LocalData.EquipData.ModName.Trim <> "IXTETOR9133DP" Then Exit Sub
             Dim mv As New IXTETOR9133ADP.ModuleValue
             For i As Integer = 0 To 3
-                mv.DNArr.Add(Val(Panel1.Controls("TxtSetDND" & i).Text))
+                ' CDbl: the boxes show the read values with thousands separators (FormatNumber)
+                mv.DNArr.Add(CDbl(Panel1.Controls("TxtSetDND" & i).Text))
             Next
             SendCmd(New IXTETOR9133ADP().SetElec(Val(CmbDtAddr.Text), mv), "正在设置电能")
             LocalData.Delay(mWaitValue + 1000)

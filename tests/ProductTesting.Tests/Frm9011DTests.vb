@@ -175,6 +175,7 @@ Public Class Frm9011DTests
                 amax.Text = "200"
                 amin.Text = "20"
                 Click(frm, "BtnSetMode")
+                F.WaitFor(Function() False, 1500) ' the user's pause: the set sends and does not wait
                 Click(frm, "BtnReadMODE")
                 Assert.True(F.WaitFor(Function() amax.Text = "200" AndAlso amin.Text = "20"))
                 aoo.SelectedIndex = 0
@@ -242,11 +243,13 @@ Public Class Frm9011DTests
                 Click(frm, "BtnReadDND")
                 Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtSetDND0")
                 Assert.True(F.WaitFor(Function() dn0.Text = FormatNumber(1234.56, 3)))
-                dn0.Text = "100"
+                Dim dn1 = F.Ctl(Of TextBox)(frm, "TxtSetDND1")
+                dn1.Text = "20"
                 Click(frm, "BtnSetDN")
-                dn0.Text = ""
+                dn1.Text = ""
                 Click(frm, "BtnReadDND")
-                Assert.True(F.WaitFor(Function() dn0.Text = FormatNumber(100, 3)))
+                Assert.True(F.WaitFor(Function() dn1.Text = FormatNumber(20, 3)))
+                Assert.Equal(FormatNumber(1234.56, 3), dn0.Text)
             Finally
                 frm.Close()
             End Try
