@@ -156,6 +156,9 @@ class IXTETOR9033F(ModbusDevice):
                 self.set_relay(value & 1)
             elif start == 0x0001:
                 self.set_ratios(frame[7], frame[8])
+            elif start == 0x0000:                # LW / Modbus-ASCII: new address and baud code
+                self.address, self.baud_code = frame[7], frame[8]
+                self.holding[0x0001] = self.address << 8 | self.holding[0x0001] & 0xFF
             return bytes([a]) + frame[1:6]
         if fc == 6 and start == 0x0000:          # new address and baud code
             reply = bytes([a]) + frame[1:6]
