@@ -235,7 +235,9 @@ Partial Class FrmGatherS
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DataGridView1.DefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DataGridView1.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
+        ' Not EditOnEnter: that keeps a cell in edit each time WorkLogic clears and refills the bound
+        ' RealData table, and Mono's grid then drops its rows (a 重复测试 tick still takes one click).
+        Me.DataGridView1.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnKeystrokeOrF2
         Me.DataGridView1.Location = New System.Drawing.Point(3, 25)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.RowHeadersWidth = 35

@@ -1179,6 +1179,8 @@ Public Class FrmGatherS
             DataGridView1.Columns("备注").Visible = False
             DataGridView1.Columns("编号").Visible = False
             DataGridView1.Columns("数据块标识编码").Visible = False
+            ' Mono's grid sizes AllCells columns only when told to.
+            DataGridView1.AutoResizeColumns()
             Return True
         Catch ex As Exception
             Return False
@@ -1687,6 +1689,7 @@ Public Class FrmGatherS
         If IsReadNext = True Then
             IsReadNext = False
             ReadData(TXAddr)
+            DataGridView1.AutoResizeColumns()
         End If
     End Sub
     Private Function ShowData_DJ(ByVal Data0 As DataOut) As Boolean

@@ -3,8 +3,17 @@ Imports DLT645规约电能表抄表模拟软件
 ''' <summary>数据读取 (FrmGatherS): the reading plan and 抄读数据 against the meter stand-in.</summary>
 <Collection("Meter line")>
 Public Class GatherSTests
-    Private Shared Function Grid(ByVal f As FrmGatherS) As IEnumerable(Of DataRow)
-        Return CType(f.DataGridView1.DataSource, DataView).Table.Rows.Cast(Of DataRow).ToList()
+    ''' <summary>The rows as the grid shows them; a shown cell too narrow for its text reads "(cut)".</summary>
+    Private Shared Function Grid(ByVal f As FrmGatherS) As List(Of Dictionary(Of String, String))
+        Dim Rows As New List(Of Dictionary(Of String, String))
+        For Each r As DataGridViewRow In f.DataGridView1.Rows
+            Dim Cells As New Dictionary(Of String, String)
+            For Each c As DataGridViewCell In r.Cells
+                Cells(c.OwningColumn.Name) = If(c.OwningColumn.Visible And c.OwningColumn.Width < c.PreferredSize.Width, "(cut)", Convert.ToString(c.FormattedValue))
+            Next
+            Rows.Add(Cells)
+        Next
+        Return Rows
     End Function
 
     Private Shared Sub Pick(ByVal f As FrmGatherS, ByVal name As String)
@@ -26,12 +35,13 @@ Public Class GatherSTests
         Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
         Pick(f, "00010")    ' (当前)正向有功总电能
         Pick(f, "20006")    ' 电压数据块
+        Dim Started As DateTime = Now.AddSeconds(-1)
         Assert.Equal({"检测完成"}, ReadAll(f))
         Dim Rows = Grid(f)
         Dim Energy = Rows.First(Function(r) r("标识编码") = "00010000")
         Assert.Equal("1235.56", Energy("数据值"))
         Assert.Equal("成功", Energy("操作结果"))
-        Assert.Equal(Now.Hour, Date.Parse(Energy("时间")).Hour)
+        Assert.InRange(Date.Parse(Energy("时间")), Started, Now)
         Assert.Equal("220.1", Rows.First(Function(r) r("数据项名称") = "A相电压" And r("数据块标识编码") <> "无")("数据值"))
         Assert.Equal("220.5", Rows.First(Function(r) r("数据项名称") = "C相电压" And r("数据块标识编码") <> "无")("数据值"))
         f.Close()
@@ -55,7 +65,7 @@ Public Class GatherSTests
             Pick(f, "29999")
             Pick(f, "20003")    ' A相电压
             Assert.Equal({"检测完成"}, ReadAll(f))
-            Assert.Equal("无请求数据", Grid(f).First(Function(r) r("标识编码") = "028000FE")("操作结果").ToString.Trim)
+            Assert.Equal("无请求数据", Grid(f).First(Function(r) r("标识编码") = "028000FE")("操作结果").Trim)
             Assert.Equal("220.1", Grid(f).First(Function(r) r("标识编码") = "02010100")("数据值"))
             f.Close()
         Finally
