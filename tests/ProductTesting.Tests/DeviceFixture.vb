@@ -30,7 +30,6 @@ Public Class DeviceFixture
     Public Shared Answer As String
     Public Shared OnModal As Action(Of Form)
     Private Shared Closer As Timer
-    Private Shared CloserThread As Integer
 
     Public Sub New(ParamArray args() As String)
         Port = FreePort()
@@ -57,13 +56,12 @@ Public Class DeviceFixture
         Messages.Clear()
         Answer = Nothing
         OnModal = Nothing
-        If Closer Is Nothing OrElse CloserThread <> Threading.Thread.CurrentThread.ManagedThreadId Then
-            ' ticks on the test's thread, also while a modal box pumps it
-            CloserThread = Threading.Thread.CurrentThread.ManagedThreadId
-            Closer = New Timer With {.Interval = 50}
-            AddHandler Closer.Tick, AddressOf AnswerModal
-            Closer.Start()
-        End If
+        ' ticks on the test's thread, also while a modal box pumps it; made anew for each test, as
+        ' a test may run on another thread than the last (and thread ids are reused)
+        If Closer IsNot Nothing Then Closer.Dispose()
+        Closer = New Timer With {.Interval = 50}
+        AddHandler Closer.Tick, AddressOf AnswerModal
+        Closer.Start()
     End Sub
 
     Private Shared Sub AnswerModal(sender As Object, e As EventArgs)
