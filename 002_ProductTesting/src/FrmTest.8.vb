@@ -302,6 +302,8 @@ Partial Public Class FrmTest
                 TabControl3.TabPages.Add(TabPage5)
                 TabControl3.TabPages.Add(TabPage7)
                 If Model <> "LCDGDTSD106" Then TabControl2.TabPages.Add(TabPage6)
+                GclearDN.Visible = (Model = "LCDGDTSD106") ' its links clear 106 energies only
+                Lblu0.Text = "电压量程(V)："
                 PModType.Visible = False
                 BtnReadType.Visible = False
                 Button3.Visible = False
@@ -316,6 +318,7 @@ Partial Public Class FrmTest
             Case "LCDGDTSD208"
                 TabControl3.TabPages.Add(TabPage8)
                 PModType.Visible = True
+                Lblu0.Text = "电压量程(V)："
                 RealStr = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,A相电流,B相电流,C相电流,瞬时总有功功率,A相有功功率,B相有功功率,C相有功功率,"
                 RealStr &= "瞬时总无功功率,A相无功功率,B相无功功率,C相无功功率,瞬时总视在功率,A相视在功率,B相视在功率,C相视在功率,总功率因数,A相功率因数,B相功率因数,C相功率因数,"
                 RealStr &= "A相相角,B相相角,C相相角,频率,"
@@ -470,8 +473,8 @@ Partial Public Class FrmTest
                         Next
                     Next
                     If IsFindMod = False Then
-                        Lblinf.Text = "通讯状态:获取地址失败，请检查串口"
                         BtnStopZNJC_Click(sender, e)
+                        Lblinf.Text = "通讯状态:获取地址失败，请检查串口"
                     End If
                 Case "UDP"
                     UDP.Send(Val(SelectedID), Cmd)
