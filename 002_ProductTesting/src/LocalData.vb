@@ -184,7 +184,7 @@ Module LocalData
             Dim Sql As String = ""
             Dim tableName As String = ""
             If IsTest = True Then
-                tableName = ModName & "testReal"
+                tableName = ModName & "Realtest"
             Else
                 tableName = ModName & "Real"
             End If
@@ -226,7 +226,7 @@ Module LocalData
             Dim Sql As String = ""
             Dim tableName As String = ""
             If IsTest = True Then
-                tableName = ModName & "testReal"
+                tableName = ModName & "Realtest"
             Else
                 tableName = ModName & "Real"
             End If
@@ -326,7 +326,7 @@ Module LocalData
             Dim Sql As String = ""
             Dim tableName As String = ""
             If IsTest = True Then
-                tableName = ModName & "testReal"
+                tableName = ModName & "Realtest"
             Else
                 tableName = ModName & "Real"
             End If
