@@ -1,49 +1,62 @@
+Imports System.Net
 Imports System.Net.Sockets
 Imports DLT645规约电能表抄表模拟软件
 
 ''' <summary>
 ''' What every test of part 001 stands on: the device stand-in (stubs/devices/devsim.py) running
 ''' one DL/T645-2007 meter, 000000000001 at 2400 e,8,1, behind the serial stand-in, and the
-''' program's database. Under the test host Application.StartupPath is the host's own folder, so
-''' the "Data" folder the program opens there (StartupPath\Data\Data.mdb) is linked to the one the
-''' build put beside the program in the test output, for the run.
+''' program's database (StartupPath\Data\Data.mdb), made anew from Data.sql for the run.
+''' Other runs of these tests may go on at the same time on the machine, so each run has a port
+''' of its own and its own folder: Mono takes Application.StartupPath from the process's first
+''' argument, the shared test host's folder, so the program beside the tests is made that argument.
 ''' </summary>
 Public Class MeterLine
     Implements IDisposable
 
-    Public Const Port As Integer = 18850
+    Public Shared Port As Integer
     Public Const Meter As String = "000000000001"
     Private ReadOnly Sim As Process
-    Private ReadOnly DataLink As String = IO.Path.Combine(Application.StartupPath, "Data")
+
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Private Shared Function mono_runtime_set_main_args(argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> argv() As String) As Integer
+    End Function
 
     Public Sub New()
+        mono_runtime_set_main_args(1, {New Uri(GetType(WorkLogic).Assembly.CodeBase).LocalPath})
         Dim Root As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until IO.Directory.Exists(IO.Path.Combine(Root, "stubs", "devices"))
             Root = IO.Path.GetDirectoryName(Root.TrimEnd("/"c))
         Loop
+        ' The first port of 18850-18899 that no other run holds.
+        Port = Enumerable.Range(18850, 50).First(Function(p)
+                                                     Try
+                                                         Dim l As New TcpListener(IPAddress.Loopback, p)
+                                                         l.Start()
+                                                         l.Stop()
+                                                         Return True
+                                                     Catch ex As SocketException
+                                                         Return False
+                                                     End Try
+                                                 End Function)
         Sim = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" DLT645@1 --serial-port {1} --quiet", IO.Path.Combine(Root, "stubs", "devices", "devsim.py"), Port)) With {.UseShellExecute = False})
-        Dim Deadline As DateTime = Now.AddSeconds(10)
+        Dim Deadline As DateTime = Now.AddSeconds(30)
         Do
             Try
                 Using c As New TcpClient("127.0.0.1", Port)
                 End Using
                 Exit Do
             Catch ex As SocketException
-                If Now > Deadline Then Throw
+                If Now > Deadline Or Sim.HasExited Then Throw New InvalidOperationException("devsim did not start on port " & Port, ex)
                 Threading.Thread.Sleep(100)
             End Try
         Loop
         Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & Port)
-        Dim Data As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
-        If IO.Directory.Exists(DataLink) Then IO.Directory.Delete(DataLink)
-        Process.Start("ln", String.Format("-s ""{0}"" ""{1}""", Data, DataLink)).WaitForExit()
-        IO.File.Delete(IO.Path.Combine(Data, "Data.mdb"))
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Data", "Data.mdb"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not Sim.HasExited Then Sim.Kill()
         Sim.WaitForExit()
-        IO.File.Delete(DataLink)
     End Sub
 End Class
 
@@ -54,15 +67,15 @@ End Class
 
 ''' <summary>Running the program's forms as a user would.</summary>
 Friend Module UI
-    ''' <summary>Lets the forms' timers and replies run until done() holds (or the time is up).</summary>
     ''' <summary>Shows the form and lets it settle before a test clicks on it.</summary>
     Function Shown(Of T As Form)(ByVal f As T) As T
         f.Show()
-        Pump(Function() f.Visible And f.IsHandleCreated, 5)
+        Assert.True(Pump(Function() f.Visible And f.IsHandleCreated, 30), f.Name & " did not come up")
         Pump(Function() False, 0.2)
         Return f
     End Function
 
+    ''' <summary>Lets the forms' timers and replies run until done() holds (or the time is up).</summary>
     Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Double = 20) As Boolean
         Dim Deadline As DateTime = Now.AddSeconds(seconds)
         Do Until done()

@@ -10,7 +10,11 @@ Public Class MeterOpsTests
         If Not SerialPortHandle.IsOpen Then SerialPortHandle.Open()
         SerialPortHandle.DiscardInBuffer()
         SerialPortHandle.Write(Buf, 0, Buf.Length)
-        Threading.Thread.Sleep(500)
+        Dim Deadline As DateTime = Now.AddSeconds(10)
+        Do While SerialPortHandle.BytesToRead = 0 And Now < Deadline
+            Threading.Thread.Sleep(20)
+        Loop
+        Threading.Thread.Sleep(50)
         Dim Reply(SerialPortHandle.BytesToRead - 1) As Byte
         SerialPortHandle.Read(Reply, 0, Reply.Length)
         Return Driver.DataDeal0(Reply).Data
