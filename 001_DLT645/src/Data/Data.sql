@@ -1,5 +1,6 @@
 -- Data\Data.mdb of the DL/T645 meter reader (opened by WorkLogic): made from this file by the
 -- Jet/OleDb stand-in (stubs/OleDb) when the .mdb is missing or older than this file.
+-- Yes/No columns are never Null, as Jet's: a Null written to one is stored as No (0).
 
 -- ModInfo: the meters on the line (FrmConnect). 编号 (FrmConnect's grid) and ID (the address
 -- combos' ValueMember) both number the row: the trigger fills 编号 from ID on insert.
@@ -9,8 +10,8 @@ CREATE TABLE ModInfo (
   模块地址 VARCHAR(12),
   协议 VARCHAR(20),
   FE个数 VARCHAR(2),
-  是否通讯 BOOLEAN,
-  通讯是否成功 BOOLEAN,
+  是否通讯 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  通讯是否成功 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   通讯标志 VARCHAR(10)
 );
 CREATE TRIGGER ModInfo编号 AFTER INSERT ON ModInfo WHEN NEW.编号 IS NULL
@@ -36,11 +37,11 @@ CREATE TABLE BasicOrder (
   数据长度 INTEGER,
   小数位数 INTEGER,
   单位 VARCHAR(10),
-  读 BOOLEAN,
-  写 BOOLEAN,
+  读 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  写 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   深度 VARCHAR(20),
-  符号位 BOOLEAN,
-  是否下挂 BOOLEAN
+  符号位 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  是否下挂 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0
 );
 INSERT INTO BasicOrder VALUES (1, '00001', '电能量', NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, 1, 0, '1', 0, 0);
 INSERT INTO BasicOrder VALUES (2, '00002', '组合有功', NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, 1, 0, '1.1', 0, 0);
@@ -503,19 +504,19 @@ CREATE TABLE RealOrder (
   数据长度 INTEGER,
   小数位数 INTEGER,
   单位 VARCHAR(10),
-  读 BOOLEAN,
-  写 BOOLEAN,
+  读 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  写 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   深度 VARCHAR(20),
-  符号位 BOOLEAN,
-  是否下挂 BOOLEAN,
-  当前命令 BOOLEAN,
-  后续帧 BOOLEAN,
-  数据块 BOOLEAN,
+  符号位 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  是否下挂 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  当前命令 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  后续帧 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  数据块 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   当前块 INTEGER,
-  是否完成 BOOLEAN,
+  是否完成 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   地址 VARCHAR(12),
   检测次数 INTEGER,
-  重复测试 BOOLEAN
+  重复测试 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0
 );
 
 -- RealData: one result row per item of the plan (and per field or block member).
@@ -533,7 +534,7 @@ CREATE TABLE RealData (
   深度 VARCHAR(20),
   数据块标识编码 VARCHAR(8),
   备注 VARCHAR(100),
-  重复测试 BOOLEAN,
+  重复测试 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   表号 VARCHAR(20),
   序号 VARCHAR(10),
   参数名 VARCHAR(50),
