@@ -1394,8 +1394,9 @@ Public Class FrmGatherS
                     End Using
                     TmpTable = TmpSet.Tables(0)
                     Dim Sql As String = "select * from RealOrder"
-                    RealOrderTable = Logic_RealOrder.DataQuery(Sql)
-                    RealOrderTable.TableName = "RealOrder"
+                    ' The plan goes into the table WorkLogic refills (as 增加>> does), so the imported
+                    ' rows come back with their keys and later reads can update them.
+                    RealOrderTable = Logic_RealOrder.GetDataTable(Sql)
                     If RealOrderTable.Rows.Count > 0 Then
                         ' Tree highlights are cleared before the old plan rows are marked deleted,
                         ' while 深度 can still be read.

@@ -21,6 +21,26 @@ Public Class GatherSTests
         f.BtnAdd.PerformClick()
     End Sub
 
+    ''' <summary>Runs act while the file dialog it opens is given the path and confirmed.</summary>
+    Private Shared Sub WithFile(ByVal dialog As FileDialog, ByVal path As String, ByVal act As Action)
+        Dim Field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog)
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               Dim Name As ComboBox = Field("fileNameComboBox")
+                               If Name.Visible Then
+                                   T.Stop()
+                                   Name.Text = path
+                                   CType(Field("openSaveButton"), Button).PerformClick()
+                               End If
+                           End Sub
+        T.Start()
+        Try
+            act()
+        Finally
+            T.Stop()
+        End Try
+    End Sub
+
     Private Shared Function ReadAll(ByVal f As FrmGatherS) As List(Of String)
         Return Answering(Sub()
                              f.BtnReadData.PerformClick()
@@ -44,6 +64,26 @@ Public Class GatherSTests
         Assert.InRange(Date.Parse(Energy("时间")), Started, Now)
         Assert.Equal("220.1", Rows.First(Function(r) r("数据项名称") = "A相电压" And r("数据块标识编码") <> "无")("数据值"))
         Assert.Equal("220.5", Rows.First(Function(r) r("数据项名称") = "C相电压" And r("数据块标识编码") <> "无")("数据值"))
+        f.Close()
+    End Sub
+
+    ''' <summary>导出方案 writes the plan, 导入方案 brings it back after 全部删, and it is read, twice.</summary>
+    <Fact>
+    Public Sub PlanExportedThenImportedAndRead()
+        Connect()
+        Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
+        Pick(f, "00015")    ' (当前)正向有功电能数据块
+        Dim Plan As String = IO.Path.Combine(IO.Path.GetTempPath(), "dlt645plan" & MeterLine.Port & ".xml")
+        IO.File.Delete(Plan)
+        WithFile(f.SaveFileDialog1, Plan, Sub() f.BtnOutPut.PerformClick())
+        f.BtnDelAll.PerformClick()
+        Assert.Empty(Grid(f))
+        WithFile(f.OpenFileDialog1, Plan, Sub() f.BtnInput.PerformClick())
+        IO.File.Delete(Plan)
+        For Each Pass In {1, 2}
+            Assert.Equal({"检测完成"}, ReadAll(f))
+            Assert.Equal("308.64", Grid(f).First(Function(r) r("标识编码") = "00010100")("数据值"))
+        Next
         f.Close()
     End Sub
 
