@@ -53,8 +53,8 @@ Partial Public Class FrmM48A
         End If
         '------------------------------------------设置波特率、校验(4个端口)
         For k As Integer = 0 To 3
-            Dim CmbBtl As ComboBox = Gpara.Controls.Item("CmbSetBTL" & k.ToString.Trim)
-            Dim CmbVerfy As ComboBox = Gpara.Controls.Item("CmbSetVerfy" & k.ToString.Trim)
+            Dim CmbBtl As ComboBox = Me.Controls.Find("CmbSetBTL" & k.ToString.Trim, True)(0)
+            Dim CmbVerfy As ComboBox = Me.Controls.Find("CmbSetVerfy" & k.ToString.Trim, True)(0)
             If EquipData.ModBtlstr.Trim <> "" Then
                 CmbBtl.Items.Clear()
                 For Each s As String In EquipData.ModBtlstr.Trim.Split(",")
@@ -268,6 +268,22 @@ Partial Public Class FrmM48A
 
     Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
         Timer2.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' 串口 uses the port dialog; TCP and UDP show the server address and port boxes.
+    ''' </summary>
+    Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
+        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
+        Label51.Visible = IsNet
+        Label51.Enabled = IsNet
+        Label52.Visible = IsNet
+        Label52.Enabled = IsNet
+        TxtServerIP.Visible = IsNet
+        TxtServerIP.Enabled = IsNet
+        TxtPort.Visible = IsNet
+        TxtPort.Enabled = IsNet
+        BtnPort.Visible = Not IsNet
     End Sub
 
 End Class

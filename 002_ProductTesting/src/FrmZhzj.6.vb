@@ -176,7 +176,7 @@ Partial Public Class FrmZhzj
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
         End SyncLock
-        TVAddr.Items.Add(ID & "," & IP & ":" & Port)
+        If Not TVAddr.Items.Contains(ID & "," & IP & ":" & Port) Then TVAddr.Items.Add(ID & "," & IP & ":" & Port)
     End Sub
 
     Private Sub GPRSOffLineEvent(ByVal ID As Long, ByVal IP As String, ByVal Port As Integer)
@@ -410,6 +410,7 @@ Partial Public Class FrmZhzj
         Try
             LblSearchAddr.Text = SearchAddr
             SendData(New Modzhzj().SearchSingleCmd(SearchAddr), "通讯状态: 正在搜索设备...")
+            LocalData.Delay(mWaitValue + 600)
             If SearchAddr < StopAddr Then
                 SearchAddr = SearchAddr + 1
             Else

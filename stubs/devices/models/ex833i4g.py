@@ -9,7 +9,7 @@ Modbus RTU over a register memory, laid out as the drivers read it:
   0x0C energy: 2 u32 (EX833I4G) or 3 u32 (EX8013) counts
   0x40 readings, raw / 10000 of the range (10 for EX833I4G, 28 for EX8013)
   0x64 alarm flags (EX8013)
-  0x00 with FC 03 or 04: extended readings (16 / 24 registers)
+  0x00 with FC 03 or 04 and 16 / 24 registers: the extended readings (FC 03 with 6: identity)
 Work-mode frame "JY": 4A 59 addr cmd 02 d5 d6 sum 0D (cmd 02 read, 01 set; sum of bytes 0-6);
 the reply is 6A 4F addr cmd 02 m0 m1 sum 0D with 00 00 for burst mode and 00 01 for query mode.
 """
@@ -18,7 +18,7 @@ from devbase import ModbusDevice
 BAUDS = [1200, 2400, 4800, 9600, 19200]
 PARITIES = ["n", "e", "o"]
 READINGS = [8800, 8810, 8790, 15240, 15250, 15230, 6000, 6020, 5980, 1760,
-            1730, 5600, 9500, 5000, 1760, 1760, 1760, 577, 577, 577, 1866, 1866, 1866,
+            1730, 5600, 9500, 5000, 5280, 5280, 5280, 1730, 1730, 1730, 5600, 5600, 5600,
             9500, 9500, 9500, 120, 150]
 
 
@@ -56,6 +56,9 @@ class EX833I4G(ModbusDevice):
         return super().handle(data)
 
     def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6 and frame[2:4] == b"\x00\x00" and frame[5] in (16, 24):
+            frame = bytes([frame[0], 4]) + frame[2:]        # extended readings by FC 03 too
+            return bytes([self.address, 3]) + super().function(4, frame)[2:]
         if fc in (3, 4):
             self.set_line()
         reply = super().function(fc, frame)

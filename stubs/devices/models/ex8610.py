@@ -7,7 +7,7 @@ Modbus RTU (01 02 03 05 06 10) over a register memory, laid out as EX8610.vb rea
       9 direct-display flags (ratio on readings, ratio on energy), 0x0A switch mode and demand
       window; 3-8 are the parameters (SetPara writes them and the device moves to the new
       address, baud and parity)
-  0x0C energy (6 u32), 0x20 clock (YY MM DD hh mm ss, one byte each; it runs), 0x2A / 0x2F relays
+  0x0C energy (6 u32), 0x50 x16 switch-controlled energy (8 u32, a block of its own), 0x20 clock (YY MM DD hh mm ss, one byte each; it runs), 0x2A / 0x2F relays
   0x40 readings (38): Ua Ub Uc Uab Ubc Uca Ia Ib Ic P Q S PF F Pa Pb Pc Qa Qb Qc Sa Sb Sc PFa PFb
       PFc Uunb Iunb demand P Q S, phase angles; raw / 10000 of the range (F / 100)
   0x80 / 0xA0 upper / lower limits (17), 0xC0 over-limit flags (11), 0x100 THD (6),
@@ -24,7 +24,7 @@ from devbase import ModbusDevice
 BAUDS = [1200, 2400, 4800, 9600, 19200]
 PARITIES = ["n", "e", "o"]
 READINGS = [8800, 8810, 8790, 15240, 15250, 15230, 6000, 6020, 5980,
-            5280, 1730, 5600, 9500, 5000, 1760, 1760, 1760, 577, 577, 577, 1866, 1866, 1866,
+            5280, 1730, 5600, 9500, 5000, 5280, 5280, 5280, 1730, 1730, 1730, 5600, 5600, 5600,
             9500, 9500, 9500, 120, 150, 5000, 1700, 5500, 0, 12000, 12000, 12000, 1800, 1800, 1800]
 
 
@@ -45,10 +45,10 @@ class EX8610(ModbusDevice):
         self.set_regs(0x100, [210, 180, 220, 350, 330, 360])
         for k in range(6):
             self.set_regs(0x106 + 0x33 * k, [10000] + [max(0, 300 - 12 * i) for i in range(24)])
-        self.set_regs(0x300, [9200, 0x1812, 0x1508, 0x3000] * 9)     # max U/I with time
-        self.set_regs(0x322, [6000, 0x1812, 0x1508, 0x3000] * 8)     # max P..Dmd_S with time
-        self.set_regs(0x344, [8400, 0x1812, 0x1503, 0x1000] * 9)
-        self.set_regs(0x366, [1000, 0x1812, 0x1503, 0x1000] * 8)
+        self.set_regs(0x300, [9200, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 9)     # max U/I with time
+        self.set_regs(0x322, [6000, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 8)     # max P..Dmd_S with time
+        self.set_regs(0x344, [8400, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 9)
+        self.set_regs(0x366, [1000, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 8)
         for i in range(14):
             self.set_regs(0x3A0 + 2 * i, [(6 + i) << 8 | 0, (i % 4) + 1])
         self.set_u32(0x400, [1000000 * (i + 1) for i in range(16)])
@@ -71,6 +71,11 @@ class EX8610(ModbusDevice):
         self.set_regs(0x20, [t.year % 100 << 8 | t.month, t.day << 8 | t.hour, t.minute << 8 | t.second])
 
     def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6 and frame[2:6] == bytes([0, 0x50, 0, 0x10]):
+            out = bytes([self.address, 3, 32])
+            for i in range(8):
+                out += (8640000 * (i + 1)).to_bytes(4, "big")   # 1000 kWh, 2000 kWh ...
+            return out
         if fc in (3, 4):
             self.set_line()
             self.clock()
