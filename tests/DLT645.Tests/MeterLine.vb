@@ -27,8 +27,9 @@ Public Class MeterLine
         Do Until IO.Directory.Exists(IO.Path.Combine(Root, "stubs", "devices"))
             Root = IO.Path.GetDirectoryName(Root.TrimEnd("/"c))
         Loop
-        ' The first port of 18850-18899 that no other run holds.
-        Port = Enumerable.Range(18850, 50).First(Function(p)
+        ' The first port of 18851-18899 that no other run holds (18850 is left to runs of the
+        ' earlier fixture, which took it without looking).
+        Port = Enumerable.Range(18851, 49).First(Function(p)
                                                      Try
                                                          Dim l As New TcpListener(IPAddress.Loopback, p)
                                                          l.Start()
