@@ -63,7 +63,7 @@ Public MustInherit Class MeterFormTestBase
             ' message boxes and dialogs the program opens are noted and closed
             Closer = New Timer With {.Interval = 50}
             AddHandler Closer.Tick, Sub()
-                                        For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                        For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso Not x.InvokeRequired).ToList()
                                             Dim txt = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                             Messages.Add(If(txt Is Nothing, m.Text, CStr(txt.GetValue(m))))
                                             m.Close()
