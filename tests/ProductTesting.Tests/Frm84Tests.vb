@@ -84,14 +84,6 @@ Public Class TestFormDevices
 
     ''' <summary>Opens the product's form as FrmDetails.InitEquip does (its Load opens the port).</summary>
     Public Shared Function Open(Of T As {Form, New})(shortName As String) As T
-        ' The meter-form tests close every modal window of the process from their own thread; while
-        ' these tests answer their dialogs themselves, that closer is stopped (it starts anew with
-        ' the next meter-form test).
-        Dim closer = GetType(MeterFormTestBase).GetField("Closer", BindingFlags.NonPublic Or BindingFlags.Static)
-        If closer.GetValue(Nothing) IsNot Nothing Then
-            DirectCast(closer.GetValue(Nothing), Timer).Stop()
-            closer.SetValue(Nothing, Nothing)
-        End If
         DeviceFixture.OpenProduct(shortName)
         Dim f As New T
         f.Show()
