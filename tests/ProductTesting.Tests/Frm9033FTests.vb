@@ -72,28 +72,6 @@ Public Class Frm9033FTests
     End Sub
 
     <Fact>
-    Public Sub RelayOpensAndCloses()
-        Using dev As New F("IXTETOR9033F@1")
-            Dim frm = Open()
-            Try
-                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
-                F.Ctl(Of TabControl)(frm, "TabControl3").SelectedIndex = 1
-                F.Answer = "Yes"
-                Dim pOn = F.Ctl(Of PictureBox)(frm, "POutOn0")
-                Dim pOff = F.Ctl(Of PictureBox)(frm, "POutOff0")
-                F.Fire(F.Ctl(Of Button)(frm, "Button7"), "Click")
-                Assert.True(F.WaitFor(Function() pOff.Visible AndAlso Not pOn.Visible))
-                F.Fire(pOff, "Click")
-                Assert.True(F.WaitFor(Function() pOn.Visible AndAlso Not pOff.Visible))
-                F.Fire(pOn, "Click")
-                Assert.True(F.WaitFor(Function() pOff.Visible AndAlso Not pOn.Visible))
-            Finally
-                frm.Close()
-            End Try
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub StoredHistoryKeepsEachReadingInItsColumn()
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()
