@@ -29,6 +29,8 @@ Public Class DeviceFixture
     ''' </summary>
     Public Shared Answer As String
     Public Shared OnModal As Action(Of Form)
+    ''' <summary>Set while a test answers its dialogs itself.</summary>
+    Public Shared Paused As Boolean
     Private Shared Closer As Timer
 
     Public Sub New(ParamArray args() As String)
@@ -65,6 +67,7 @@ Public Class DeviceFixture
     End Sub
 
     Private Shared Sub AnswerModal(sender As Object, e As EventArgs)
+        If Paused Then Return
         For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso Not x.InvokeRequired).ToList()
             If OnModal IsNot Nothing Then OnModal(m)
             Dim txt As FieldInfo = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -83,6 +86,7 @@ Public Class DeviceFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("SerialDeviceHost", Nothing)
+        Closer.Stop()
         If Not Proc.HasExited Then Proc.Kill()
         Proc.WaitForExit()
     End Sub

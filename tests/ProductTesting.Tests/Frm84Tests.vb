@@ -73,9 +73,11 @@ Public Class TestFormDevices
                                Next
                            End Sub
         t.Start()
+        DeviceFixture.Paused = True
         Try
             act()
         Finally
+            DeviceFixture.Paused = False
             t.Dispose()
         End Try
         Return seen
