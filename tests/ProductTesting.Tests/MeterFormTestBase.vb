@@ -11,7 +11,7 @@ Public MustInherit Class MeterFormTestBase
     Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
     Private Shared Closer As Timer
     ''' <summary>The texts of the message boxes closed since the form was opened.</summary>
-    Protected Shared ReadOnly Messages As New List(Of String)
+    Protected Shared ReadOnly Messages As List(Of String) = DeviceFixture.Messages
 
     Shared Sub New()
         Dim th As New Threading.Thread(Sub()
