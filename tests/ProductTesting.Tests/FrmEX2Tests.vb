@@ -89,6 +89,7 @@ Public Class FrmEX2Tests
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
                 Click(frm, "BtnRead645Addr115")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "Txt645Addr").Text = "000012345678"))
+                C(Of RadioButton)(frm, "RadioButton4").Checked = True ' 自定义时间: the boxes keep what is read
                 Click(frm, "BtnReadTime208")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读时钟成功"))
                 Assert.Equal("26", C(Of TextBox)(frm, "TxtYear").Text)

@@ -80,6 +80,7 @@ Public Class FrmEX8Tests
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                C(Of RadioButton)(frm, "RadioButton4").Checked = True ' 自定义时间: the boxes keep what is read
                 Click(frm, "BtnReadTime208")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtYear").Text = "26"))
                 Assert.Equal("08", C(Of TextBox)(frm, "TxtHour").Text)
