@@ -91,10 +91,13 @@ Public Class UDPServer
 
     Public Sub StopServe()
         Try
-            ServerSocket.Shutdown(SocketShutdown.Both)
+            If ServerSocket Is Nothing Then Exit Try
+            ' Marked stopped before the socket closes, so the pending receive that the close
+            ' completes does not start another receive on the closed socket.
+            mIsServeStart = False
+            If ServerSocket.Connected Then ServerSocket.Shutdown(SocketShutdown.Both)
             ServerSocket.Close()
             ServerSocket = Nothing
-            mIsServeStart = False
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -156,7 +159,7 @@ Public Class UDPServer
         Catch ex As Exception
 
         Finally
-            If ServerSocket Is Nothing Then
+            If ServerSocket Is Nothing Or mIsServeStart = False Then
 
             Else
                 ServerSocket.BeginReceiveFrom(Buffer, 0, LBufferSize, SocketFlags.None, Remote, AddressOf ReceiveCallBack, ServerSocket)
