@@ -48,7 +48,7 @@ Public Class GatherSTests
                          End Sub)
     End Function
 
-    ''' <summary>正向有功 and 电压 added from the tree, read: each item shows value, 成功 and the time read.</summary>
+    ''' <summary>正向有功 and 电压 added from the tree, read: each item shows value, 成功 and the time read; 导出数据 writes both.</summary>
     <Fact>
     Public Sub ReadsEnergyAndVoltage()
         Connect()
@@ -64,6 +64,10 @@ Public Class GatherSTests
         Assert.InRange(Date.Parse(Energy("时间")), Started, Now)
         Assert.Equal("220.1", Rows.First(Function(r) r("数据项名称") = "A相电压" And r("数据块标识编码") <> "无")("数据值"))
         Assert.Equal("220.5", Rows.First(Function(r) r("数据项名称") = "C相电压" And r("数据块标识编码") <> "无")("数据值"))
+        f.BtnOdata.PerformClick()   ' 导出数据: the sheet keeps 操作结果
+        Dim Sheet = MiniExcelLibs.MiniExcel.Query(Microsoft.Office.Interop.Excel.Application.LastSavedFile).Cast(Of IDictionary(Of String, Object)).ToList()
+        Dim Item = Sheet.First(Function(r) Equals(r("C"), "00010000"))
+        Assert.Equal({"1235.56", "成功"}, {Item("D"), Item(Sheet(0).First(Function(c) Equals(c.Value, "操作结果")).Key)})
         f.Close()
     End Sub
 

@@ -519,7 +519,8 @@ CREATE TABLE RealOrder (
   重复测试 BOOLEAN NOT NULL ON CONFLICT REPLACE DEFAULT 0
 );
 
--- RealData: one result row per item of the plan (and per field or block member).
+-- RealData: one result row per item of the plan (and per field or block member). 导出数据 of
+-- 数据读取 leaves out columns 0 and 6 (编号, 设置数据), which its grid hides.
 CREATE TABLE RealData (
   编号 INTEGER PRIMARY KEY AUTOINCREMENT,
   时间 VARCHAR(20),
@@ -527,8 +528,8 @@ CREATE TABLE RealData (
   标识编码 VARCHAR(8),
   数据值 VARCHAR(100),
   单位 VARCHAR(10),
-  操作结果 VARCHAR(50),
   设置数据 VARCHAR(100),
+  操作结果 VARCHAR(50),
   地址 VARCHAR(12),
   命令序号 VARCHAR(10),
   深度 VARCHAR(20),
