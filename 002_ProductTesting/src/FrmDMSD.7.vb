@@ -1,9 +1,8 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' What FrmDMSD calls and no file held: Load and the receive chain, the LCDGDMSD60 reply decoder,
-''' the link, search and storage handlers and the buttons without code; written as FrmHBDMSD60,
-''' Frm48 and FrmDDSD113 have them.
+''' FrmDMSD's Load and receive chain, the LCDGDMSD60 reply decoder, the link, search and storage
+''' handlers, and the handlers of the remaining buttons.
 ''' </summary>
 Partial Public Class FrmDMSD
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,7 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' The link, search, list, storage and settings handlers of the form that no file held, written
-''' as the sibling forms (FrmDDSD113, Frm48, FrmEX8610) have them.
+''' The link, search, list, storage and settings handlers of the form.
 ''' </summary>
 Partial Public Class FrmEDAZL
     Inherits System.Windows.Forms.Form

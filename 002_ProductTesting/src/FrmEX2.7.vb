@@ -1,8 +1,8 @@
 Imports System.Threading
 
 ''' <summary>
-''' The link, search, gathering, storage and command handlers of FrmEX2 that no first-commit file
-''' holds, written after the sibling forms (Frm48, FrmEX8015, Frm9011D) that hold the same pieces.
+''' FrmEX2's link (serial, TCP, UDP), the search, the list, gathering and storage, and the
+''' handlers of the parameter, limit and switch commands.
 ''' </summary>
 Partial Public Class FrmEX2
     Inherits System.Windows.Forms.Form

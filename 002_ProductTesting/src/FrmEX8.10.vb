@@ -1,10 +1,10 @@
 Imports System.Threading
 
 ''' <summary>
-''' The delegates, list refreshes, link, search, gathering, storage and command handlers of FrmEX8
-''' that no first-commit file holds, written after the sibling forms (FrmEX2, FrmEX8015, FrmEX8610)
-''' that hold the same pieces. The EX82 and EX84 drivers share their method names, so the driver
-''' is taken late-bound, as BtnSetTime208_Click does.
+''' FrmEX8's delegates and list refreshes, its link (serial, TCP, UDP), search, gathering and
+''' storage, and the handlers of the parameter, rate, switch and alarm commands. The EX82 and EX84
+''' drivers share their method names, so the driver is taken late-bound, as BtnSetTime208_Click
+''' does.
 ''' </summary>
 Partial Public Class FrmEX8
     Inherits System.Windows.Forms.Form

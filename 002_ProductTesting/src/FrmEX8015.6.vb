@@ -1,8 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' The link, search and list pieces of FrmEX8015 that no first-commit file holds, written after
-''' the sibling forms (Frm48, FrmEX2) that hold the same pieces, and the EX8016 reply handling,
+''' FrmEX8015's link (serial, TCP, UDP), search and list handlers, and the EX8016 reply handling,
 ''' the same as DealWarnEX8015 with the EX8016 driver.
 ''' </summary>
 Partial Public Class FrmEX8015

@@ -1,9 +1,9 @@
 Imports System.Threading
 
 ''' <summary>
-''' The delegates, reply handling, link, search, gathering, storage and command handlers of
-''' FrmEX8017 that no first-commit file holds, written after the sibling forms (FrmEX8015, FrmEX2,
-''' Frm48) that hold the same pieces and after the EX8018 driver's commands and replies.
+''' FrmEX8017's delegates and reply handling (EX8017 and EX8018), its link (serial, TCP, UDP),
+''' search, gathering and storage, and the handlers of the energy, parameter, relay, control-word
+''' and alarm commands of the EX8018 driver.
 ''' Bit lists (alarm words, control words, current directions, inputs) are read low bit first:
 ''' item k of a list is bit k Mod 16 of word k \ 16.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO.Ports
 
 ''' <summary>
 ''' The link, search, list and storage handlers of the form, and the list fillers its decoder
-''' calls, as the sibling forms (Frm48, FrmDMSD) have them.
+''' calls.
 ''' </summary>
 Partial Public Class FrmHBDMSD60
     Inherits System.Windows.Forms.Form

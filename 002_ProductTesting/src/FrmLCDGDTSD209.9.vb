@@ -1,8 +1,8 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' The link, search, gathering, storage, settings and history handlers of the form and its reply
-''' decoder, which no file held; written as the sibling forms (FrmTest, Frm48, FrmDMSD) have them.
+''' The link, search, gathering, storage, settings and history handlers of the form, and its reply
+''' decoder.
 ''' </summary>
 Partial Public Class FrmLCDGDTSD209
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,8 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' The handlers of the form that no file held, carried over from the sibling FrmLCDGDTSD209 (its own
-''' and those written for it) with the ZIGBEE builders of the same names.
+''' The link, search, gathering, storage and settings handlers of the form, and the receive chain
+''' that hands each reply to its decoder; the requests come from the ZIGBEE driver's builders.
 ''' </summary>
 Partial Public Class FrmLCDGDTSDZIGBEE
     Inherits System.Windows.Forms.Form

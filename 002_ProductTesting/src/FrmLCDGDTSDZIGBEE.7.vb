@@ -1,6 +1,6 @@
 ''' <summary>
-''' The per-model setup, display and the relay, limit and remote-control handlers of the form that
-''' no file held; written from its decoders (.4.vb) and the ZIGBEE driver's builders.
+''' The per-model setup, display and the relay, limit and remote-control handlers of the form,
+''' sending the ZIGBEE driver's requests; the replies go to the form's decoders.
 ''' </summary>
 Partial Public Class FrmLCDGDTSDZIGBEE
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,7 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' The link, receive chain, per-model setup, display and the handlers of the form that no file
-''' held; written as the sibling forms (FrmDTSD2063000, Frm48, FrmDMSD) have them.
+''' The link, receive chain, per-model setup, display and the handlers of the form.
 ''' </summary>
 Partial Public Class FrmTest
     Inherits System.Windows.Forms.Form

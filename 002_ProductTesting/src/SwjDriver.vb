@@ -1,6 +1,5 @@
 ''' <summary>
-''' The base class EX8SwitchOut2Driver names. No file holds it and the driver uses none of its
-''' members, so it stands empty.
+''' The base class of EX8SwitchOut2Driver. The driver uses none of its members, so it is empty.
 ''' </summary>
 Public Class SwjDriver
 End Class
