@@ -795,6 +795,8 @@ Partial Public Class FrmTest
             Case MIVOTIX_DTSD208Driver.CommandType.ReadUIBB
                 TxtUBB208.Text = Dr.Ubb
                 TxtIBB208.Text = Dr.Ibb
+                TxtU0208.Text = Dr.U0
+                TxtI0208.Text = Dr.I0
                 Me.TL2.Text = "读量程成功"
             Case MIVOTIX_DTSD208Driver.CommandType.ReadTime
                 RadioButton4.Checked = True
@@ -813,8 +815,17 @@ Partial Public Class FrmTest
                 CmbMC208.SelectedIndex = Dr.MCList
                 Me.TL2.Text = "读脉冲输出成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetAddr
+                Dim TmpIndex As Integer = Math.Max(CmbDtAddr.SelectedIndex, 0)
+                LocalData.ModAddr(TmpIndex) = Val(TxtSetAddr208.Text)
+                CmbDtAddr.Items(TmpIndex) = LocalData.ModAddr(TmpIndex)
                 Me.TL2.Text = "设置地址成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetBTL
+                If CmbCommModel.Text = "串口" Then
+                    LocalData.P_BTL = Val(CmbSetBTL208.Text)
+                    LocalData.ComSettings = CmbSetParity208.Text & "," & CmbSetDataBit208.Text & "," & CmbSetStopBit208.Text
+                    ButnStop_Click(Nothing, Nothing)
+                    ButnStartServe_Click(Nothing, Nothing)
+                End If
                 Me.TL2.Text = "设置波特率成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetTime
                 Me.TL2.Text = "设置时钟成功"

@@ -192,8 +192,13 @@ Public Class FrmTestTests
                                Assert.Equal("1", f.TxtSetAddr208.Text)
                                Assert.True(Done(f.BtnReadBTL208, "读波特率成功"))
                                Assert.Equal("9600", f.CmbSetBTL208.Text)
+                               f.CmbSetBTL208.SelectedItem = "2400"
                                Assert.True(Done(f.BtnSetBtl208, "设置波特率成功"))
+                               Assert.Contains("已经打开,2400,n,8,1", f.TL1.Text)
+                               Assert.True(Done(f.BtnReadBTL208, "读波特率成功"))
+                               Assert.Equal("2400", f.CmbSetBTL208.Text)
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
+                               Assert.Equal("220", f.TxtU0208.Text)
                                f.TxtUBB208.Text = "10"
                                Assert.True(Done(f.BtnSetUI208, "设置量程成功"))
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
@@ -218,8 +223,11 @@ Public Class FrmTestTests
                                Assert.True(Done(f.BtnSetMC20810, "设置脉冲输出成功"))
                                Assert.True(Done(f.Button1, "编程开关打开成功"))
                                Assert.True(Done(f.Button2, "电能清零成功"))
+                               Assert.True(Done(f.BtnManual, "读电能成功"))
+                               Assert.Equal("0.00", Value(f.LvDN, "组合有功总电能"))
                                f.TxtSetAddr208.Text = "7"
                                Assert.True(Done(f.BtnSetAddr208, "设置地址成功"))
+                               Assert.True(Done(f.BtnReadAddr208, "读地址成功"))
                            End Sub, "LCDGDTSD208@1")
     End Sub
 

@@ -5,10 +5,11 @@ Modbus RTU register map as the driver reads it:
   0007      address (low byte);  0009 x4  Ubb, Ibb, U0, I0 (0007 x6 is the search)
   000D x4   display flags, pulse constant, password (3 bytes)
   0064 x2   baud code (4/8/16/32/64 = 600..9600), data bits<<8 | parity<<4 | stop bits
-  0100 x22  live data;  016E x44 energies;  11E1 pulse output port (0-2)
+  0100 x22  energies;  016E x44 live data;  11E1 pulse output port (0-2)
 Function 53 (model and version): version word (x1000) then 14 ASCII characters.
 Writes: FC10 (0007, 0064, 0000, 000D, 0009, 11E1, A000 programming switch, 11E0 energy clear)
-and FC06 (11E1) store and echo; a new address at 0007 takes effect at once.
+and FC06 (11E1) store and echo; a new address at 0007 and a new line at 0064 take effect
+at once, and a write at 11E0 clears the energies.
 Registers not set hold a plausible filler (1000 + register mod 100).
 """
 import sys, os
@@ -37,6 +38,11 @@ class DTSD208(ModbusDevice):
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0x0007:
             self.address = self.holding[7] & 0xFF or self.address
+        if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0x0064:
+            self.baud = {4: 600, 8: 1200, 16: 2400, 32: 4800, 64: 9600}.get(self.holding[0x64] & 0xFF, self.baud)
+            self.parity = {1: "n", 2: "e", 4: "o"}.get(self.holding[0x65] >> 4 & 0xF, self.parity)
+        if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0x11E0:
+            self.set_regs(0x0100, [0] * 22)
         return reply
 
     def custom(self, fc, frame):
