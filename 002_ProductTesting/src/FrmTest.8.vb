@@ -144,7 +144,7 @@ Partial Public Class FrmTest
     End Sub
 
     ''' <summary>
-    ''' Runs on the serial port's own thread: reads what has arrived, logs it and raises ReceiveD.
+    ''' Runs on the serial port's own thread: reads what has arrived and raises ReceiveD.
     ''' </summary>
     Private Sub ComReceive(ByVal Com As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
         Try
@@ -155,7 +155,6 @@ Partial Public Class FrmTest
                     If Num <= 0 Then Exit Sub
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-                    Invoke(mShowMsgStr, 0, ComBuf)
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If

@@ -234,12 +234,14 @@ Public Class FrmTestTests
     <Fact>
     Public Sub FrameLogShowsWhatWasSentAndReceived()
         Run("LCDGDTSD206", Sub(f)
+                               Dim log = ProductTesting.My.MyProject.Forms.FrmMsg
+                               log.RichTextBox1.Clear()
                                Press(f.BtnManual)
                                Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
                                f.GetType().GetMethod("LinkLabel1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.LinkLabel1, New LinkLabelLinkClickedEventArgs(Nothing)})
-                               Dim log = ProductTesting.My.MyProject.Forms.FrmMsg
                                Assert.True(log.Visible)
                                Assert.Contains("RX:01 03", log.RichTextBox1.Text)
+                               Assert.Equal(2, Split(log.RichTextBox1.Text, "RX:").Length - 1) ' one line per reply
                                log.Hide()
                            End Sub, "LCDGDTSD206@1")
     End Sub
