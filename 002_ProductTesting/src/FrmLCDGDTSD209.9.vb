@@ -316,7 +316,7 @@ Partial Public Class FrmLCDGDTSD209
                     Delay(mWaitValue + 1000)
             End Select
             If CheckXunHuan.Checked = True Then
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
         End Try

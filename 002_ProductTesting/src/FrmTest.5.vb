@@ -223,7 +223,7 @@ Partial Public Class FrmTest
                     TCP.Send(SelectedID, mData)
             End Select
             LocalData.Delay(mWaitValue + 1500)
-            LoopModNum = LoopModNum + 1
+            LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
         Else
             ' In single mode, the combo box chooses the module. A SelectedIndex of -1 makes
             ' ModAddr(-1) throw.

@@ -113,6 +113,8 @@ Public Class FrmTestTests
                                Press(f.BtnStartGather)
                                Assert.True(WaitFor(Function() Rows("select * from LCDGDTSD207Real").Rows.Count = 2, 20000))
                                Press(f.BtnStopGather)
+                               Press(f.BtnReadPara)
+                               Assert.True(WaitFor(Function() f.TL2.Text = "读基本电参数成功"))
                            End Sub, "LCDGDTSD207@4", "LCDGDTSD207@5")
     End Sub
 
