@@ -572,8 +572,8 @@ Partial Public Class FrmLCDGDTSD209
             Dim R As DataGridViewRow = DataGridView1.Rows(i)
             Dim mv As New MIVOTIX_DTSD209Driver.ModuleValue
             mv.TimeRateNum = Val(R.Cells(1).Value) - 1
-            mv.TimeRateHour = Val(R.Cells(2).Value)
-            mv.TimeRateMinute = Val(R.Cells(3).Value)
+            mv.TimeRateHour = Val("&H" & R.Cells(2).Value)
+            mv.TimeRateMinute = Val("&H" & R.Cells(3).Value)
             Dim Index As Integer = i
             ReadCmd("设置费率时段", Function(d, a) d.SetTimeRate(a, mv, Index))
             Delay(mWaitValue + 500)

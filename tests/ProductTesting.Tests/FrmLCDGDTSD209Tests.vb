@@ -213,12 +213,13 @@ Public Class FrmLCDGDTSD209Tests
                                 Press(f.CmdSetFL) ' a mistake the code checks
                                 Assert.Contains("费率:1-4  时:0-23  分:0-59", Messages)
                                 f.DataGridView1.Rows(0).Cells(1).Value = "2"
-                                f.DataGridView1.Rows(0).Cells(2).Value = "9"
+                                f.DataGridView1.Rows(0).Cells(2).Value = "17"
+                                f.DataGridView1.Rows(0).Cells(3).Value = "30"
                                 Press(f.CmdSetFL)
                                 Assert.True(WaitFor(Function() f.TL2.Text = "设置费率时段完成"))
                                 Press(f.CmdReadFL)
-                                Assert.True(WaitFor(Function() CStr(f.DataGridView1.Rows(0).Cells(2).Value) = "9"))
-                                Assert.Equal("2", CStr(f.DataGridView1.Rows(0).Cells(1).Value))
+                                Assert.True(WaitFor(Function() f.TL2.Text = "读费率时段成功"))
+                                Assert.Equal({"2", "17", "30"}, {CStr(f.DataGridView1.Rows(0).Cells(1).Value), CStr(f.DataGridView1.Rows(0).Cells(2).Value), CStr(f.DataGridView1.Rows(0).Cells(3).Value)})
                             End Sub, "LCDGDTSD6000@1")
     End Sub
 
