@@ -80,7 +80,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
         Next
         mv.CfTimer = Val(TxtCFYS.Text)
         mv.FwTimer = Val(TxtFWYS.Text)
-        mv.McTimer = Val(TxtMC.Text)
+        mv.McTimer = Val(TxtMC.Text) * 10
         If CmbJDQ.SelectedIndex = 0 Then
             ReadCmd("设置继电器1", Function(d, a) d.SetSwitchState0(a, mv))
         Else

@@ -162,9 +162,10 @@ Public Class FrmLCDGDTSDZIGBEETests
                 Press(f.BtnSetJDQ) ' a mistake the code checks
                 Assert.Contains("延时值必须为数值", Messages)
                 f.TxtCFYS.Text = "20"
+                f.TxtMC.Text = "4"
                 Assert.True(Done(f, f.BtnSetJDQ, "设置设置继电器1状态及延时值成功"))
                 Assert.True(Done(f, f.BtnReadJDQ, "读开关量输出控制标志成功"))
-                Assert.Equal("20", f.TxtCFYS.Text)
+                Assert.Equal({"20", "4"}, {f.TxtCFYS.Text, f.TxtMC.Text})
                 f.CmbJDQ.SelectedIndex = 1
                 Assert.True(Done(f, f.BtnReadJDQ, "读开关量输出控制标志成功"))
             End Sub, "LCDGDTSDZIGBEE@1")
