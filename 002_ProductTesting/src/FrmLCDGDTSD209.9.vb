@@ -8,7 +8,7 @@ Partial Public Class FrmLCDGDTSD209
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Runs on the serial port's own thread: reads what has arrived, logs it and raises ReceiveD.
+    ''' Runs on the serial port's own thread: reads what has arrived and raises ReceiveD.
     ''' </summary>
     Private Sub ComReceive(ByVal Com As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
         Try
@@ -18,7 +18,6 @@ Partial Public Class FrmLCDGDTSD209
                     Dim Num As Integer = CType(Com, SerialPort).BytesToRead
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-                    Invoke(mShowMsgStr, 0, ComBuf)
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If
@@ -317,7 +316,7 @@ Partial Public Class FrmLCDGDTSD209
                     Delay(mWaitValue + 1000)
             End Select
             If CheckXunHuan.Checked = True Then
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
         End Try
@@ -573,8 +572,8 @@ Partial Public Class FrmLCDGDTSD209
             Dim R As DataGridViewRow = DataGridView1.Rows(i)
             Dim mv As New MIVOTIX_DTSD209Driver.ModuleValue
             mv.TimeRateNum = Val(R.Cells(1).Value) - 1
-            mv.TimeRateHour = Val(R.Cells(2).Value)
-            mv.TimeRateMinute = Val(R.Cells(3).Value)
+            mv.TimeRateHour = Val("&H" & R.Cells(2).Value)
+            mv.TimeRateMinute = Val("&H" & R.Cells(3).Value)
             Dim Index As Integer = i
             ReadCmd("设置费率时段", Function(d, a) d.SetTimeRate(a, mv, Index))
             Delay(mWaitValue + 500)

@@ -143,7 +143,7 @@ Partial Public Class FrmTest
     End Sub
 
     ''' <summary>
-    ''' Runs on the serial port's own thread: reads what has arrived, logs it and raises ReceiveD.
+    ''' Runs on the serial port's own thread: reads what has arrived and raises ReceiveD.
     ''' </summary>
     Private Sub ComReceive(ByVal Com As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
         Try
@@ -154,7 +154,6 @@ Partial Public Class FrmTest
                     If Num <= 0 Then Exit Sub
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-                    Invoke(mShowMsgStr, 0, ComBuf)
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If
@@ -794,6 +793,8 @@ Partial Public Class FrmTest
             Case MIVOTIX_DTSD208Driver.CommandType.ReadUIBB
                 TxtUBB208.Text = Dr.Ubb
                 TxtIBB208.Text = Dr.Ibb
+                TxtU0208.Text = Dr.U0
+                TxtI0208.Text = Dr.I0
                 Me.TL2.Text = "读量程成功"
             Case MIVOTIX_DTSD208Driver.CommandType.ReadTime
                 RadioButton4.Checked = True
@@ -812,8 +813,17 @@ Partial Public Class FrmTest
                 CmbMC208.SelectedIndex = Dr.MCList
                 Me.TL2.Text = "读脉冲输出成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetAddr
+                Dim TmpIndex As Integer = Math.Max(CmbDtAddr.SelectedIndex, 0)
+                LocalData.ModAddr(TmpIndex) = Val(TxtSetAddr208.Text)
+                CmbDtAddr.Items(TmpIndex) = LocalData.ModAddr(TmpIndex)
                 Me.TL2.Text = "设置地址成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetBTL
+                If CmbCommModel.Text = "串口" Then
+                    LocalData.P_BTL = Val(CmbSetBTL208.Text)
+                    LocalData.ComSettings = CmbSetParity208.Text & "," & CmbSetDataBit208.Text & "," & CmbSetStopBit208.Text
+                    ButnStop_Click(Nothing, Nothing)
+                    ButnStartServe_Click(Nothing, Nothing)
+                End If
                 Me.TL2.Text = "设置波特率成功"
             Case MIVOTIX_DTSD208Driver.CommandType.SetTime
                 Me.TL2.Text = "设置时钟成功"

@@ -113,6 +113,8 @@ Public Class FrmTestTests
                                Press(f.BtnStartGather)
                                Assert.True(WaitFor(Function() Rows("select * from LCDGDTSD207Real").Rows.Count = 2, 20000))
                                Press(f.BtnStopGather)
+                               Press(f.BtnReadPara)
+                               Assert.True(WaitFor(Function() f.TL2.Text = "读基本电参数成功"))
                            End Sub, "LCDGDTSD207@4", "LCDGDTSD207@5")
     End Sub
 
@@ -192,8 +194,13 @@ Public Class FrmTestTests
                                Assert.Equal("1", f.TxtSetAddr208.Text)
                                Assert.True(Done(f.BtnReadBTL208, "读波特率成功"))
                                Assert.Equal("9600", f.CmbSetBTL208.Text)
+                               f.CmbSetBTL208.SelectedItem = "2400"
                                Assert.True(Done(f.BtnSetBtl208, "设置波特率成功"))
+                               Assert.Contains("已经打开,2400,n,8,1", f.TL1.Text)
+                               Assert.True(Done(f.BtnReadBTL208, "读波特率成功"))
+                               Assert.Equal("2400", f.CmbSetBTL208.Text)
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
+                               Assert.Equal("220", f.TxtU0208.Text)
                                f.TxtUBB208.Text = "10"
                                Assert.True(Done(f.BtnSetUI208, "设置量程成功"))
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
@@ -218,20 +225,25 @@ Public Class FrmTestTests
                                Assert.True(Done(f.BtnSetMC20810, "设置脉冲输出成功"))
                                Assert.True(Done(f.Button1, "编程开关打开成功"))
                                Assert.True(Done(f.Button2, "电能清零成功"))
+                               Assert.True(Done(f.BtnManual, "读电能成功"))
+                               Assert.Equal("0.00", Value(f.LvDN, "组合有功总电能"))
                                f.TxtSetAddr208.Text = "7"
                                Assert.True(Done(f.BtnSetAddr208, "设置地址成功"))
+                               Assert.True(Done(f.BtnReadAddr208, "读地址成功"))
                            End Sub, "LCDGDTSD208@1")
     End Sub
 
     <Fact>
     Public Sub FrameLogShowsWhatWasSentAndReceived()
         Run("LCDGDTSD206", Sub(f)
+                               Dim log = ProductTesting.My.MyProject.Forms.FrmMsg
+                               log.RichTextBox1.Clear()
                                Press(f.BtnManual)
                                Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
                                f.GetType().GetMethod("LinkLabel1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.LinkLabel1, New LinkLabelLinkClickedEventArgs(Nothing)})
-                               Dim log = ProductTesting.My.MyProject.Forms.FrmMsg
                                Assert.True(log.Visible)
                                Assert.Contains("RX:01 03", log.RichTextBox1.Text)
+                               Assert.Equal(2, Split(log.RichTextBox1.Text, "RX:").Length - 1) ' one line per reply
                                log.Hide()
                            End Sub, "LCDGDTSD206@1")
     End Sub
