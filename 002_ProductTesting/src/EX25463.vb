@@ -466,7 +466,7 @@ Public Class EX25463
         Dim data(5) As Byte
         Dim B_8 As String
         ' The first flag byte is built as an eight-character bit string, most significant first,
-        ' and each four-character half goes through BCDToHex. A set YXEnabled writes "0" in its
+        ' and each four-character half goes through BCDToHex. A set YXEnabled writes "1" in its
         ' position.
         If Mv.MCType Then
             B_8 = "10"
@@ -474,8 +474,8 @@ Public Class EX25463
             B_8 = "00"
         End If
         If Mv.YXEnabled Then
-            B_8 += "0"
-        Else : B_8 += "1"
+            B_8 += "1"
+        Else : B_8 += "0"
         End If
         B_8 += "00000"
         data(0) = Val("&H" & BCDToHex(Left(B_8, 4)) & BCDToHex(Right(B_8, 4)) & "&")
@@ -1007,13 +1007,13 @@ Public Class EX25463
                                 mv.WarnDataUp(4) = Format(zx * ((zx * Data(11) * 256 + Data(12))) * va / 10000, "0.0000")
                                 mv.WarnDataUp(5) = Format(zx * BM(Data(13), Data(14)) / 10000, "0.0000")
                                 mv.WarnDataUp(6) = zx * ((zx * Data(15) * 256 + Data(16))) / 100
-                                mv.WarnDataDown(0) = Math.Abs((zx * ((zx * Data(17) * 256 + Data(18))) * U0 * Ubb / 10000))
-                                mv.WarnDataDown(1) = Math.Abs((zx * ((zx * Data(19) * 256 + Data(20))) * I0 * Ibb / 10000))
-                                mv.WarnDataDown(2) = Format(zx * BM(Data(21), Data(22)) * va / 10000, "0.0000")
-                                mv.WarnDataDown(3) = Format(zx * BM(Data(23), Data(24)) * va / 10000, "0.0000")
-                                mv.WarnDataDown(4) = Math.Abs(zx * Data(25) * 256 + Data(26)) * va / 10000
-                                mv.WarnDataDown(5) = Format(zx * BM(Data(27), Data(28)) / 10000, "0.0000")
-                                mv.WarnDataDown(6) = zx * ((zx * Data(29) * 256 + Data(30))) / 100
+                                mv.WarnDataDown(0) = Math.Abs((zx * ((zx * Data(19) * 256 + Data(20))) * U0 * Ubb / 10000))
+                                mv.WarnDataDown(1) = Math.Abs((zx * ((zx * Data(21) * 256 + Data(22))) * I0 * Ibb / 10000))
+                                mv.WarnDataDown(2) = Format(zx * BM(Data(23), Data(24)) * va / 10000, "0.0000")
+                                mv.WarnDataDown(3) = Format(zx * BM(Data(25), Data(26)) * va / 10000, "0.0000")
+                                mv.WarnDataDown(4) = Math.Abs(zx * Data(27) * 256 + Data(28)) * va / 10000
+                                mv.WarnDataDown(5) = Format(zx * BM(Data(29), Data(30)) / 10000, "0.0000")
+                                mv.WarnDataDown(6) = zx * ((zx * Data(31) * 256 + Data(32))) / 100
                             Else
                                 Dim va As Double = zx * U0 * I0 * Ubb * Ibb
                                 mv.WarnDataUp(0) = (zx * ((zx * Data(3) * 256 + Data(4))) * U0 * Ubb / 10000)
@@ -1023,13 +1023,13 @@ Public Class EX25463
                                 mv.WarnDataUp(4) = Format(zx * ((zx * Data(11) * 256 + Data(12))) * va / 10000, "0.0000")
                                 mv.WarnDataUp(5) = Format(zx * BM(Data(13), Data(14)) / 10000, "0.0000")
                                 mv.WarnDataUp(6) = zx * ((zx * Data(15) * 256 + Data(16))) / 100
-                                mv.WarnDataDown(0) = Math.Abs((zx * ((zx * Data(17) * 256 + Data(18))) * U0 * Ubb / 10000))
-                                mv.WarnDataDown(1) = Math.Abs((zx * ((zx * Data(19) * 256 + Data(20))) * I0 * Ibb / 10000))
-                                mv.WarnDataDown(2) = Format(zx * BM(Data(21), Data(22)) * va / 10000, "0.0000")
-                                mv.WarnDataDown(3) = Format(zx * BM(Data(23), Data(24)) * va / 10000, "0.0000")
-                                mv.WarnDataDown(4) = Math.Abs(zx * Data(25) * 256 + Data(26)) * va / 10000
-                                mv.WarnDataDown(5) = Format(zx * BM(Data(27), Data(28)) / 10000, "0.0000")
-                                mv.WarnDataDown(6) = Math.Abs(zx * ((zx * Data(29) * 256 + Data(30))) / 100)
+                                mv.WarnDataDown(0) = Math.Abs((zx * ((zx * Data(19) * 256 + Data(20))) * U0 * Ubb / 10000))
+                                mv.WarnDataDown(1) = Math.Abs((zx * ((zx * Data(21) * 256 + Data(22))) * I0 * Ibb / 10000))
+                                mv.WarnDataDown(2) = Format(zx * BM(Data(23), Data(24)) * va / 10000, "0.0000")
+                                mv.WarnDataDown(3) = Format(zx * BM(Data(25), Data(26)) * va / 10000, "0.0000")
+                                mv.WarnDataDown(4) = Math.Abs(zx * Data(27) * 256 + Data(28)) * va / 10000
+                                mv.WarnDataDown(5) = Format(zx * BM(Data(29), Data(30)) / 10000, "0.0000")
+                                mv.WarnDataDown(6) = Math.Abs(zx * ((zx * Data(31) * 256 + Data(32))) / 100)
                             End If
 
                         Case 20

@@ -120,6 +120,20 @@ Public Class FrmEX2Tests
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量数据成功"))
                 Assert.Equal("10", C(Of TextBox)(frm, "TxtCFYS").Text)
                 Assert.Equal("500", C(Of TextBox)(frm, "TxtMC").Text)
+                C(Of CheckBox)(frm, "ChkYX").Checked = False
+                Click(frm, "BtnSetJDQ")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置继电器输出状态成功"))
+                Click(frm, "BtnReadJDQ")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读开关量数据成功"))
+                Assert.False(C(Of CheckBox)(frm, "ChkYX").Checked)
+                Click(frm, "BtnReadSX")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读电量限值成功"))
+                C(Of TextBox)(frm, "TxtWarnx50").Text = "190"
+                Click(frm, "BtnSetSX")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置电量限值成功"))
+                C(Of TextBox)(frm, "TxtWarnx50").Text = ""
+                Click(frm, "BtnReadSX")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtWarnx50").Text = "190"))
                 C(Of TabControl)(frm, "TabControl3").SelectedTab = C(Of TabPage)(frm, "TabPage7")
                 Click(frm, "Button3")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量输入状态成功"))
