@@ -84,6 +84,12 @@ Public Class FrmEX8Tests
                 Click(frm, "BtnReadTime208")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtYear").Text = "26"))
                 Assert.Equal("08", C(Of TextBox)(frm, "TxtHour").Text)
+                C(Of TextBox)(frm, "TxtYear").Text = "25"
+                Click(frm, "BtnSetTime208")
+                Assert.True(F.WaitFor(Function() Status(frm) = "时钟设定成功"))
+                Click(frm, "BtnReadTime208")
+                Assert.True(F.WaitFor(Function() Status(frm) = "时钟读取成功"))
+                Assert.Equal("25", C(Of TextBox)(frm, "TxtYear").Text)
                 C(Of TextBox)(frm, "TxtPWD").Text = "IXTETOR9033A"
                 Click(frm, "BtnSetPWD")
                 Assert.True(C(Of Panel)(frm, "PElec").Enabled)
@@ -106,6 +112,7 @@ Public Class FrmEX8Tests
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Click(frm, "BtnReadXWJ")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读相位角成功"))
+                Assert.Equal("120.00度", C(Of TextBox)(frm, "TxtXWJ1").Text)
                 Click(frm, "Button5")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读最小值成功"))
                 Assert.True(C(Of ListView)(frm, "LVMax").Items.Count >= 17)

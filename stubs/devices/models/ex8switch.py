@@ -45,12 +45,19 @@ class EX8SwitchDevice(ModbusDevice):
                               p, p, p, p, q, q, q, q, s, s, s, s, 9400, 9400, 9400, 9400,
                               120, 250, 0x0000, p, q, s])
         self.set_regs(0x124, [150, 230, 180, 210, 90, 160, 140, 200])   # harmonics, 0.01 %
-        self.set_regs(0x09, [0x00FF, 0x0000])                 # phase-angle display bits
+        self.set_regs(0x09, [0x0000, 0x0000])                 # phase-angle display bits: slots 0-4
         self.set_regs(0x1F5, [0, 12000, 24000, 0, 12000, 24000, 3000, 3000])  # angles, 0.01 deg
         self.set_regs(0x200, [8900 + k for k in range(0x77)])            # maxima
         self.set_regs(0x277, [8700 + k for k in range(0x77)])            # minima
         self.coils.update({0: True, 1: False})
         self.discrete.update({k: k % 2 == 0 for k in range(inputs)})
+
+    def function(self, fc, frame):
+        reply = super().function(fc, frame)
+        # the clock is written as BCD bytes and read back as binary ones
+        if fc == 0x10 and frame[2] << 8 | frame[3] == 0xE0:
+            self.set_regs(0xE0, [int("%x" % (r & 0xFF)) for r in self.get_regs(0xE0, 6)])
+        return reply
 
 
 DEVICES = {
