@@ -1262,17 +1262,17 @@ Public Class EX8018
         dataByte(4) = &H0
         dataByte(5) = &H2
         dataByte(6) = &H4
-        ' MCData is text converted to Byte on assignment, so it must parse as 0 to 255.
-        dataByte(7) = MV.MCData
+        ' MCData is sent in tenths, so it must parse as 0 to 25.5.
+        dataByte(7) = MV.MCData * 10
         strBin = "00000"
 
-        ' Flags are written inverted: True appends "0" and False appends "1". McType True, XHorDK
-        ' False and IsLock True give "00000010".
-        If MV.McType Then strBin &= "0" Else If Not MV.McType Then strBin &= "1"
+        ' True appends "1" and False appends "0". McType True, XHorDK False and IsLock True give
+        ' "00000101".
+        If MV.McType Then strBin &= "1" Else If Not MV.McType Then strBin &= "0"
 
-        If MV.XHorDK Then strBin &= "0" Else If Not MV.XHorDK Then strBin &= "1"
+        If MV.XHorDK Then strBin &= "1" Else If Not MV.XHorDK Then strBin &= "0"
 
-        If MV.IsLock Then strBin &= "0" Else If Not MV.IsLock Then strBin &= "1"
+        If MV.IsLock Then strBin &= "1" Else If Not MV.IsLock Then strBin &= "0"
         hex5 = ""
         hex5 = LocalData.BCDToHex(Left(strBin, 4)) & LocalData.BCDToHex(Right(strBin, 4))
 

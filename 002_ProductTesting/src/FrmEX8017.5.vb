@@ -341,7 +341,7 @@ Partial Public Class FrmEX8017
                 TL2.Text = "设置继电器成功"
             Case EX8018.CommandType.ReadKZZ
                 Invoke(mSetKZZ, New Object() {Mv.Kzzstr})
-                If LocalData.KZZIndex = CmbKZZ.Items.Count - 1 Then
+                If LocalData.KZZIndex = 2 Then
                     TxtTimeJG.Text = Mv.SCJG
                     TxtCS.Text = Mv.SCCS
                 End If
@@ -693,7 +693,7 @@ Partial Public Class FrmEX8017
             SendCmd(NewDrive().ReadData(LocalData.ModAddr(LoopModNum), CmbReadLS.SelectedIndex), "正在采集电参数")
             LocalData.Delay(mWaitValue + 1000)
             If CheckXunHuan.Checked Then
-                LoopModNum += 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
         End Try
@@ -774,6 +774,7 @@ Partial Public Class FrmEX8017
         Panel3.Enabled = (UCase(TxtPWD.Text.Trim) = "IXTETOR9033A")
         GroupBox14.Enabled = Panel3.Enabled
         GroupBox16.Enabled = Panel3.Enabled
+        g1.Enabled = Panel3.Enabled
     End Sub
 
     Private Sub BtnReadDNZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDNZ.Click
