@@ -159,7 +159,7 @@ Public Class EX8015
         btBZ(11) = 2
         btBZ(12) = &HFD
         Dim strDn As Double
-        strDn = 7200000 * (mv.SetDn((ElecType))) * mv.U0 * mv.I0 * mv.Ubb * mv.Ibb
+        strDn = 7200000 * (mv.SetDn((ElecType))) / mv.U0 / mv.I0 / mv.Ubb / mv.Ibb
         ' Hex rounds the Double to a whole number and Right(..., 8) keeps only its low 32 bits,
         ' sent high byte first in bytes 13 to 16.
         CMD = Right("0000000000" & Hex(strDn), 8)

@@ -4,8 +4,9 @@ EX8016).
 Stands for the real module on the RS485 line or behind the program's TCP/UDP server: a Modbus RTU
 register memory laid out as the drivers read and write it, with a measurement block of 48
 registers per route from register 32 (energies from register 57 of each block). Energy presets
-come as function 0xF4 and are answered as a register write (function 0x10 echo), the reply the
-drivers decode. Identity: "EX8-015"/"EX8-016", version 1.2, 250 V / 5 A, ratios 1, 9600 n,8,1.
+come as function 0xF4, are stored in the route's energy words and are answered as a register
+write (function 0x10 echo), the reply the drivers decode. Identity: "EX8-015"/"EX8-016", version
+1.2, 250 V / 5 A, ratios 1, 9600 n,8,1.
 """
 from devbase import ModbusDevice
 
@@ -43,7 +44,11 @@ class EX8015Device(ModbusDevice):
             self.set_regs(32 + 48 * r, route_block(r, frac))
 
     def custom(self, fc, frame):
-        if fc == 0xF4 and len(frame) >= 6:
+        if fc == 0xF4 and len(frame) >= 17:
+            # identifier 126 + 20 * route + 4 * kind; kinds 0-3 are words 0, 2, 6, 8 of the energies
+            route, kind = divmod(frame[3] - 126, 20)
+            self.set_regs(57 + 48 * route + (0, 2, 6, 8)[kind // 4],
+                          [frame[13] << 8 | frame[14], frame[15] << 8 | frame[16]])
             return bytes([self.address, 0x10]) + frame[2:6]
         return super().custom(fc, frame)
 
