@@ -30,6 +30,9 @@ Usage:
   --gap MS         idle time that ends a request on a line (default 30)
   --list           print the known models and exit
 
+A model whose device has report() sends that frame by itself (an alarm it holds has changed) when
+devsim gets SIGUSR1 (kill -USR1 PID): on each serial line where it hears, to the TCP and UDP servers.
+
 Serial stand-in link (one TCP connection per opened port): the port sends messages of one kind
 byte, a 4-byte big-endian length and the payload: b"S" with "name,baud,parity,databits,stopbits"
 (ASCII; sent at open and whenever a setting changes), b"D" with the bytes written. Replies come
@@ -40,6 +43,7 @@ import argparse
 import glob
 import importlib.util
 import os
+import signal
 import socket
 import socketserver
 import struct
@@ -51,6 +55,7 @@ HERE = os.path.dirname(os.path.abspath(__file__))
 sys.path.insert(0, HERE)
 
 QUIET = False
+LINKS = []  # (sims on a link, send): where the devices' own reports go
 
 
 def log(*args):
@@ -87,6 +92,19 @@ class Sim:
             except Exception as ex:  # a model's fault must not end the stand-in
                 log("device %s@%s error: %r" % (self.device.name, self.device.address, ex))
                 return None
+
+
+def send_reports(*_):
+    for sims, send in list(LINKS):
+        for sim in sims():
+            if hasattr(sim.device, "report"):
+                with sim.lock:
+                    frame = sim.device.report()
+                log("%s@%d reports %s" % (sim.device.name, sim.device.address, hexs(frame)))
+                try:
+                    send(frame)
+                except OSError:
+                    pass
 
 
 def parse_device(text, models, place):
@@ -128,6 +146,9 @@ class SerialLine(socketserver.BaseRequestHandler):
         inbuf = b""
         pending = b""
         last = 0.0
+        link = (lambda: [s for s in self.server.sims if s.device.hears(settings[1], settings[2])
+                         and (s.line is None or s.line.lower() == settings[0].lower())], sock.sendall)
+        LINKS.append(link)
         while True:
             timeout = None
             if pending:
@@ -163,6 +184,7 @@ class SerialLine(socketserver.BaseRequestHandler):
                         sock.sendall(reply)
                     except OSError:
                         break
+        LINKS.remove(link)
 
 
 class SerialServer(socketserver.ThreadingTCPServer):
@@ -218,6 +240,7 @@ def tcp_module(sims, host, port, gap):
             sock.setsockopt(socket.IPPROTO_TCP, socket.TCP_NODELAY, 1)
             sock.sendall(registration(sim.tcp_id))
             log("tcp %s: registered with %s:%d" % (sim.tcp_id, host, port))
+            LINKS.append((lambda: sims, sock.sendall))
             pending = b""
             while True:
                 sock.settimeout(gap if pending else None)
@@ -241,6 +264,7 @@ def tcp_module(sims, host, port, gap):
             pass
         finally:
             sock.close()
+            LINKS[:] = [k for k in LINKS if k[1] != sock.sendall]
         log("tcp %s: server gone, retrying" % sim.tcp_id)
         time.sleep(1)
 
@@ -264,6 +288,7 @@ def udp_module(sims, host, port):
             time.sleep(5)
 
     threading.Thread(target=beat, daemon=True).start()
+    LINKS.append((lambda: sims, lambda frame: sock.sendto(head + frame, (host, port))))
     log("udp %s: on %s:%d, sending to %s:%d" % (uid, me[0], me[1], host, port))
     while True:
         try:
@@ -307,6 +332,7 @@ def main(argv=None):
         log("device %s@%d %d,%s line %s id %s" % (d.name, d.address, d.baud, d.parity,
                                                    s.line or "*", s.tcp_id))
     gap = args.gap / 1000.0
+    signal.signal(signal.SIGUSR1, send_reports)
     groups = {}
     for s in sims:
         groups.setdefault(s.tcp_id, []).append(s)

@@ -91,6 +91,11 @@ Public Class DeviceFixture
         Proc.WaitForExit()
     End Sub
 
+    ''' <summary>Each device that reports by itself sends its report (devsim's SIGUSR1).</summary>
+    Public Sub Report()
+        Process.Start("kill", "-USR1 " & Proc.Id).WaitForExit()
+    End Sub
+
     Public Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()

@@ -110,11 +110,14 @@ Public Class FrmEX8015Tests
                 C(Of CheckBox)(frm, "CheckXunHuan").Checked = True
                 Click(frm, "BtnStartGather")
                 Dim lbl = C(Of Label)(frm, "LblDCS")
-                Assert.True(F.WaitFor(Function() lbl.Text.Contains("4号地址"), 15000))
                 Assert.True(F.WaitFor(Function() lbl.Text.Contains("2号地址"), 15000))
+                Assert.True(F.WaitFor(Function() lbl.Text.Contains("4号地址"), 15000))
                 Click(frm, "BtnStopGather")
                 Assert.Equal("220", Value(C(Of ListView)(frm, "LVDCS"), "A相电压"))
                 Assert.Equal("1234.6234", Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能"))
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读基本参数配置成功"))
             Finally
                 frm.Close()
             End Try
@@ -181,8 +184,8 @@ Public Class FrmEX8015Tests
 
     <Fact>
     Public Sub EnergyIsReadAndSetPerRouteBehindThePassword()
-        Using dev As New F("EX8016@1")
-            Dim frm = Open("EX8016")
+        Using dev As New F("EX8015@1")
+            Dim frm = Open("EX8015")
             Try
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Dim panel = C(Of Panel)(frm, "Panel1")
@@ -194,10 +197,12 @@ Public Class FrmEX8015Tests
                 Assert.True(panel.Enabled)
                 C(Of ComboBox)(frm, "CmbDNLS").SelectedIndex = 2
                 Click(frm, "BtnReadDND")
-                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "1236.6234"))
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "1236.5000"))
                 C(Of TextBox)(frm, "TxtSetDND0").Text = "100"
                 Click(frm, "BtnSetElec0")
                 Assert.True(F.WaitFor(Function() Status(frm) = "电能设置成功"))
+                Click(frm, "BtnReadDND")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "100.0000"))
             Finally
                 frm.Close()
             End Try

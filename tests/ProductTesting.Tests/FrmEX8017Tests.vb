@@ -92,7 +92,7 @@ Public Class FrmEX8017Tests
                 ToConfig(frm, "TabPage5")
                 C(Of TextBox)(frm, "TxtPWD").Text = "IXTETOR9033A"
                 Click(frm, "BtnSetPWD")
-                Assert.True(C(Of GroupBox)(frm, "GroupBox14").Enabled)
+                Assert.True(C(Of GroupBox)(frm, "GroupBox14").Enabled And C(Of GroupBox)(frm, "g1").Enabled)
                 Click(frm, "BtnReadDN")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDL5").Text = "100.600"))
                 C(Of TextBox)(frm, "TxtSetDL5").Text = "abc"
@@ -144,6 +144,12 @@ Public Class FrmEX8017Tests
                 Assert.True(F.WaitFor(Function() Status(frm) = "读继电器功能成功"))
                 Assert.Equal("5", C(Of TextBox)(frm, "TxtMC0").Text)
                 Assert.True(C(Of RadioButton)(frm, "RXH11").Checked)
+                C(Of RadioButton)(frm, "Rmc11").Checked = True
+                C(Of TextBox)(frm, "TxtMC0").Text = "7"
+                Click(frm, "BtnSetJDQ1")
+                Click(frm, "BtnReadJDQ1")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtMC0").Text = "7"))
+                Assert.True(C(Of RadioButton)(frm, "Rmc11").Checked And C(Of RadioButton)(frm, "RXH11").Checked)
                 Click(frm, "BtnReadKG")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读继电器状态成功"))
                 F.Fire(C(Of PictureBox)(frm, "PicFen2"), "Click")
@@ -166,7 +172,7 @@ Public Class FrmEX8017Tests
     End Sub
 
     <Fact>
-    Public Sub SwitchInputsOfEX8017AreShown()
+    Public Sub SwitchInputsControlWordAndReportsOfEX8017AreShown()
         Using dev As New F("EX8017@1")
             Dim frm = Open("EX8017")
             Try
@@ -175,6 +181,16 @@ Public Class FrmEX8017Tests
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量输入成功"))
                 Assert.True(C(Of CheckBox)(frm, "ChkData0").Checked)
                 Assert.False(C(Of CheckBox)(frm, "ChkData2").Checked)
+                ToConfig(frm, "TabPage10")
+                Dim kzz = C(Of ComboBox)(frm, "CmbKZZ")
+                kzz.SelectedIndex = kzz.Items.Count - 1
+                Click(frm, "BtnReadKZ")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtTimeJG").Text = "10"))
+                Assert.Equal("3", C(Of TextBox)(frm, "TxtCS").Text)
+                dev.Report()
+                Dim lbj = C(Of ListView)(frm, "LBJ")
+                Assert.True(F.WaitFor(Function() lbj.Items.Count > 2))
+                Assert.Equal({"SPD失效告警", "变位", "报警"}, {lbj.Items(1).SubItems(1).Text, lbj.Items(1).SubItems(2).Text, lbj.Items(1).SubItems(3).Text})
             Finally
                 frm.Close()
             End Try
