@@ -449,7 +449,7 @@ Partial Public Class FrmEX2
             SendCmd(Exx.ReadElec(LocalData.ModAddr(LoopModNum)), "正在采集电能")
             LocalData.Delay(mWaitValue + 1000)
             If CheckXunHuan.Checked Then
-                LoopModNum += 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
         End Try

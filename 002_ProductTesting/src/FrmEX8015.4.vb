@@ -521,7 +521,7 @@ Partial Public Class FrmEX8015
 
             ' The next tick reads the next address of the list.
             If CheckXunHuan.Checked Then
-                LoopModNum += 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
         End Try
