@@ -930,9 +930,6 @@ Public Class IXTETOR9011D
                             mv.ValueHsh = dic
                         Case Is = 30
                             mv.DataType = CommandType.ReadSwitchLimit
-                            For i As Integer = 0 To 15
-                                Data(i) = sndu * Data(i * 2 + 3) * 256% + Data(i * 2 + 4)
-                            Next
                             Dim VallH As Double
                             VallH = sndu * U0 * Ubb * I0 * Ibb
                             mv.SwitchParaWarnUpperLimit(0) = (sndu * Data(3) * 256% + sndu * Data(4)) * U0 * Ubb / 10000

@@ -112,6 +112,36 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
+    Public Sub AlarmLimitsOf9011DAreRead()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Click(frm, "BtnReadSX")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarns50").Text = "242"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AlarmsOf9011DAreCleared()
+        Using dev As New F("IXTETOR9011D@1")
+            Dim frm = Open("IXTETOR9011D")
+            Try
+                Dim lv = F.Ctl(Of ListView)(frm, "LVWarn")
+                Click(frm, "BtnReadWarn")
+                Assert.True(F.WaitFor(Function() lv.Items.Count > 7 AndAlso lv.Items(7).SubItems(2).Text = "报警"))
+                Click(frm, "Button1")
+                Click(frm, "BtnReadWarn")
+                Assert.True(F.WaitFor(Function() lv.Items(7).SubItems(2).Text = "正常"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OverLimitAlarmsAreListed()
         Using dev As New F("IXTETOR9133A@1")
             Dim frm = Open("IXTETOR9133A")

@@ -34,10 +34,14 @@ class Meter(ModbusDevice):
         reply = super().function(fc, frame)
         if fc == 0x10 and start == 0x0004:   # parameter block: the device moves to its new address
             self.address = self.holding[0x0004] >> 8
+        if fc == 0x10 and start == 0x0026:   # alarm clear (0xFFFF to 0x0026 x2): the flags drop
+            self.set_regs(self.flags, [0] * 4)
         return reply
 
 
 class IXTETOR9011D(Meter):
+    flags = 0x0054
+
     def __init__(self, address=1):
         super().__init__(address, 0x9011)
         self.set_regs(0x0048, [8800, 5000, 4180, 1373, 4400, 9500, 5000, 4100, 80, 1370])
@@ -45,6 +49,8 @@ class IXTETOR9011D(Meter):
 
 
 class IXTETOR9033D(Meter):
+    flags = 0x0064
+
     def __init__(self, address=1):
         super().__init__(address, 0x9033)
         self.set_regs(0x0040, [8800, 8808, 8792, 15240, 15250, 15230, 5000, 5010, 4990, 0,
