@@ -1019,6 +1019,7 @@ Public Class IXTETOR9018
                 ' Stored in hundredths, so "+12.340" gives 1234. The Integer assignment rounds, so
                 ' the floating-point error in 12.34 * 100 does not show.
                 Mv.TDData = Val(Microsoft.VisualBasic.Mid(Data, 6, 7)) * 100
+                Mv.TDIndex = Val(Microsoft.VisualBasic.Mid(Data, 5, 1))
             ElseIf CommandName.Trim = "读元器件" Then
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadYQJ
                 CommandName = ""

@@ -102,7 +102,8 @@ Public Class Frm9015Tests
             Try
                 F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
-                Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS0")
+                F.Ctl(Of ComboBox)(frm, "CmbTD").SelectedIndex = 2
+                Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS2")
                 ds.Text = "12"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetDS"), "Click")
                 ds.Text = ""
