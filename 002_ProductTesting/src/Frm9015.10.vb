@@ -305,10 +305,9 @@ Partial Public Class Frm9015
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
                     mModuleValue.WarnData = TxtWarnUP.Text
-                    ' Upper limit is index 0 with flag "H". The ASCII builder reads the index only
-                    ' from mModuleValue, while the hex and plain builders also take it as an
-                    ' argument, so the two must match.
-                    mModuleValue.WarnTypeIndex = 0
+                    ' Upper limit is flag "H" (index 0 for the hex and plain builders); the alarm
+                    ' type is the one chosen in CmbWarnType.
+                    mModuleValue.WarnTypeIndex = CmbWarnType.SelectedIndex
                     mModuleValue.WarnUpOrDown = "H"
 
                     If EquipData.ProtocolType = 0 Then
@@ -376,7 +375,7 @@ Partial Public Class Frm9015
                     Dim mIXTETOR9018 As New IXTETOR9018
                     Dim mModuleValue As New IXTETOR9018.ModuleValue
                     mModuleValue.WarnData = TxtWarnDown.Text
-                    mModuleValue.WarnTypeIndex = 1
+                    mModuleValue.WarnTypeIndex = CmbWarnType.SelectedIndex
                     mModuleValue.WarnUpOrDown = "L"
 
                     If EquipData.ProtocolType = 0 Then

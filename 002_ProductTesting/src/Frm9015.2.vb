@@ -281,6 +281,14 @@ Partial Public Class Frm9015
                     CmbTD.Items.Add("通道" & i)
                 Next
                 CmbTD.SelectedIndex = 0
+                '元器件类型、报警类型: 驱动按序号发送的代码0..9
+                For i As Integer = 0 To 9
+                    CmbWarnType.Items.Add(i.ToString)
+                    For j As Integer = 0 To 5
+                        Dim Cmb As ComboBox = GroupBox1.Controls("CmbYQJ" & j.ToString.Trim)
+                        Cmb.Items.Add(i.ToString)
+                    Next
+                Next
                 P9018.Visible = True
                 LblUpdateTime.Visible = False
                 TxtUpdateTime.Visible = False

@@ -116,6 +116,28 @@ Public Class Frm9015Tests
     End Sub
 
     <Fact>
+    Public Sub Module9018TypesAreShownAndSet()
+        Using dev As New F("IXTETOR9018@1")
+            Dim frm = Open("IXTETOR9018")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Dim yqj = F.Ctl(Of ComboBox)(frm, "CmbYQJ5")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadYQJ"), "Click")
+                Assert.True(F.WaitFor(Function() yqj.Text = "3"))
+                yqj.SelectedIndex = 7
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetYQJ"), "Click")
+                yqj.SelectedIndex = -1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadYQJ"), "Click")
+                Assert.True(F.WaitFor(Function() yqj.Text = "7"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadWarnUP"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbWarnType").Text = "1"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Module9018RepliesAreParsedToo()
         Using dev As New F("IXTETOR9018@1")
             Dim frm = Open("IXTETOR9018")
