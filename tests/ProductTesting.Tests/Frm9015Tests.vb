@@ -58,7 +58,13 @@ Public Class Frm9015Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
                 Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
-                Assert.Equal("100", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+                Dim upd = F.Ctl(Of TextBox)(frm, "TxtUpdateTime")
+                Assert.Equal("100", upd.Text)
+                upd.Text = "200"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                upd.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() upd.Text = "200"))
             Finally
                 frm.Close()
             End Try

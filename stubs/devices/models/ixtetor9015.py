@@ -27,6 +27,7 @@ class AsciiModule(Device):
         super().__init__(address, baud, parity)
         self.model = model
         self.channels = [0.1 * (i + 1) for i in range(12)]
+        self.code, self.upd, self.unit, self.range = 6, 15, 0, 500
 
     def handle(self, data):
         if data[:2] == b"LW":
@@ -45,9 +46,9 @@ class AsciiModule(Device):
         if cmd == "$" and rest == "M":
             out = "!" + aa + self.model
         elif cmd == "$" and rest == "2":
-            out = "!" + aa + "00" + "06" + "0F"
+            out = "!" + aa + "00" + "%02d%02X" % (self.code, self.upd)
         elif cmd == "$" and rest == "3":
-            out = "!" + aa + "00" + "01F4"
+            out = "!" + aa + "%02d%04X" % (self.unit, self.range)
         elif cmd == "#" and rest == "":
             out = ">" + "".join("%+07.4f" % v for v in self.channels[:8])
         elif cmd == "#" and rest == "U":
@@ -55,6 +56,7 @@ class AsciiModule(Device):
         elif cmd == "%":
             try:
                 self.address = int(rest[0:2], 16)
+                self.line(int(rest[5]), int(rest[6:8], 16))
             except ValueError:
                 pass
             out = "!" + "%02X" % self.address
@@ -67,9 +69,10 @@ class AsciiModule(Device):
             return None
         cmd, a = data[3], self.address
         if cmd == 1:
-            body = [a, 0x06, 0, 0, 15]
+            body = [a, self.code, 0, 0, self.upd]
         elif cmd == 2 and len(data) >= 9:
             self.address = data[4]
+            self.line(data[5], data[6])
             body = [a]
         elif cmd == 3:
             scale = 1000 if self.model == "9017" else 10000
@@ -78,10 +81,16 @@ class AsciiModule(Device):
                 raw = int(round(v * scale))
                 body += [raw >> 8 & 0xFF, raw & 0xFF]
         elif cmd == 4:
-            body = [a, 0, 0x01, 0xF4]
+            body = [a, self.unit, self.range >> 8, self.range & 0xFF]
         else:
             return None
         return b"\x6c\x63" + bytes(body) + bytes([sum(body) % 256, 0x0D])
+
+    def line(self, code, upd):
+        """A set's baud code (3..7 = 1200..19200) moves the line; the update-time count is kept."""
+        if 3 <= code <= 7:
+            self.code, self.baud = code, 1200 << (code - 3)
+        self.upd = upd
 
 
 DEVICES = {
@@ -103,7 +112,7 @@ class Module9015(ModbusDevice):
     def handle(self, data):
         if data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW":
             reply = self.text.handle(data)
-            self.address = self.text.address
+            self.address, self.baud = self.text.address, self.text.baud
             return reply
         return super().handle(data)
 
