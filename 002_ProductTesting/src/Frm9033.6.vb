@@ -301,6 +301,10 @@ Partial Public Class Frm9033
                         TxtSetI0.Text = mv.I0
                         TxtSetUbb.Text = mv.Ubb
                         TxtSetIbb.Text = mv.Ibb
+                        TxtU0.Text = mv.U0
+                        TxtI0.Text = mv.I0
+                        TxtUbb.Text = mv.Ubb
+                        TxtIbb.Text = mv.Ibb
                         TxtUpdateTime.Text = mv.UpdateTime
                         LocalData.ModU0(LoopModNum) = mv.U0
                         LocalData.ModI0(LoopModNum) = mv.I0
@@ -357,7 +361,11 @@ Partial Public Class Frm9033
                 If mv.DnArr.Count > 1 Then TxtDN1.Text = mv.DnArr(1)
                 If mv.DnArr.Count > 2 Then TxtDN2.Text = mv.DnArr(2)
                 TL2.Text = "读电能成功"
-            Case IXTETOR9033A.CommandType.SetAddrBtlAsc, IXTETOR9033A.CommandType.SetAddrhex, IXTETOR9033A.CommandType.SetBtlhex, IXTETOR9033A.CommandType.SetPara
+            Case IXTETOR9033A.CommandType.SetAddrBtlAsc, IXTETOR9033A.CommandType.SetAddrhex
+                LocalData.ModAddr(CmbDtAddr.SelectedIndex) = TxtSetAddr.Text
+                CmbDtAddr.Items(CmbDtAddr.SelectedIndex) = TxtSetAddr.Text
+                TL2.Text = "设置基本参数成功"
+            Case IXTETOR9033A.CommandType.SetBtlhex, IXTETOR9033A.CommandType.SetPara
                 TL2.Text = "设置基本参数成功"
             Case IXTETOR9033A.CommandType.ClearElecAsc, IXTETOR9033A.CommandType.ClearElecHex, IXTETOR9033A.CommandType.ClearElec
                 TL2.Text = "清除电能成功"

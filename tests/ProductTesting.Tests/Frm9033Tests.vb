@@ -35,6 +35,9 @@ Public Class Frm9033Tests
             Dim frm = Open()
             Try
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadUI"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtU0").Text = "250"))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                 Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
                 Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
@@ -103,6 +106,7 @@ Public Class Frm9033Tests
                 addr.Text = "5"
                 F.Fire(F.Ctl(Of Button)(frm, button), "Click")
                 F.WaitFor(Function() False, 1500) ' the user's pause before searching again
+                If protocol = 1 Then Assert.Equal("5", F.Ctl(Of ComboBox)(frm, "CmbDtAddr").Text)
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
                 F.Ctl(Of TextBox)(frm, "TxtAddr").Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
