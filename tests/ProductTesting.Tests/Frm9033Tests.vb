@@ -118,6 +118,27 @@ Public Class Frm9033Tests
     End Sub
 
     <Fact>
+    Public Sub AsciiBaudIsSetAndReadBack()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 0
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"
+                Dim btl = F.Ctl(Of ComboBox)(frm, "CmbSetBTL")
+                btl.Text = "4800"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                F.WaitFor(Function() False, 1500)
+                btl.SelectedIndex = -1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() btl.Text = "4800"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EnergyIsReadAndClearedBehindThePassword()
         Using dev As New F("IXTETOR9033A@1")
             Dim frm = Open()

@@ -58,6 +58,7 @@ class IXTETOR9033A(ModbusDevice):
             out = ">%04X%04X%04X%04X00" % (r[0x0C], r[0x0D], r[0x0E], r[0x0F])
         elif text[0] == "%":
             self.address = int(text[3:5], 16)
+            r[0x0004] = self.address << 8 | r[0x0004] & 0xF0 | int(text[7:9]) & 0x0F
             out = "!%02X" % self.address
         elif text[0] == "&":
             self.set_regs(0x000C, [0, 0, 0, 0])
