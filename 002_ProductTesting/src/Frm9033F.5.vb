@@ -271,10 +271,10 @@ Partial Public Class Frm9033F
         Dim i As Integer, buf As String, bufHex As Byte()
         ' Calls the stop-search handler first, before this loop starts sending.
         BtnStopSearch_Click(sender, e)
-        LocalData.CommandName = "读量程"
         For i = 0 To LVAddr.Items.Count - 1
             ' The current row is kept in a field rather than a local variable.
             SelLItem = LVAddr.Items(i)
+            LocalData.CommandName = "读量程"
             ' The Try sits inside the loop, so a failed row is logged and the next row is still
             ' sent. The exception is a closed port, which exits the whole loop.
             Try

@@ -2100,8 +2100,8 @@ Public Class IXTETOR9033F
                             mv.Addr = Data(0)
                             mv.U0 = 2 * Data(3)
                             mv.I0 = Data(4)
-                            mv.Addr = Data(5)
-                            mv.Ubb = Data(6)
+                            mv.Ubb = Data(5)
+                            mv.Ibb = Data(6)
 
 
                             mv.ModType = "IXTETOR9033F"

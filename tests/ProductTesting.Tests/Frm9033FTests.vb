@@ -72,6 +72,35 @@ Public Class Frm9033FTests
     End Sub
 
     <Fact>
+    Public Sub RatiosAreSetAndReadForEveryFoundMeter()
+        Using dev As New F("IXTETOR9033F@1", "IXTETOR9033F@2")
+            Dim frm = Open()
+            Try
+                Dim tabs = F.Ctl(Of TabControl)(frm, "TabControl1")
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 2, 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                tabs.SelectedIndex = 2
+                F.Ctl(Of TextBox)(frm, "TxtSetUbb").Text = "3"
+                F.Ctl(Of TextBox)(frm, "TxtSetIbb").Text = "2"
+                F.Fire(F.Ctl(Of Button)(frm, "Button1"), "Click")
+                F.WaitFor(Function() False, 1500)
+                tabs.SelectedIndex = 0
+                F.Fire(F.Ctl(Of Button)(frm, "Button9"), "Click")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems(5).Text = "3" AndAlso lv.Items(1).SubItems(5).Text = "1"))
+                Assert.Equal("2", lv.Items(0).SubItems(6).Text)
+                Assert.Equal(2, lv.Items.Count)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StoredHistoryKeepsEachReadingInItsColumn()
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()

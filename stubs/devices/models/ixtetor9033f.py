@@ -2,7 +2,7 @@
 
 Modbus RTU slave (the form's default framing).  Measurements are fractions of full scale in
 1/10000 (U0 250 V, I0 5 A), as the driver decodes them:
-  0x0000 x2  search / range: (U0/2, I0), (address, ratio)
+  0x0000 x2  search / range: (U0/2, I0), (Ubb, Ibb)
   0x0002 x9  Ua Ia Ub Ib Uc Ic P Q PF          0x000B x7  Pa Pb Pc Qa Qb Qc, frequency 0.01 Hz
   0x0012 x12 four 48-bit energies (raw = kWh * 9.6e6 at 250 V / 5 A)
   0x001E     apparent power   0x001F x3 switch inputs + alarm item, upper, lower limit
@@ -38,7 +38,7 @@ class IXTETOR9033F(ModbusDevice):
         super().__init__(address, baud, parity)
         self.ubb, self.ibb = 1, 1
         self.baud_code, self.flags = 7, 0x03   # 9600 (list index 4, sent as index + 3); Modbus-RTU
-        self.set_regs(0x0000, [125 << 8 | 5, address << 8 | 1])
+        self.set_regs(0x0000, [125 << 8 | 5, 1 << 8 | 1])
         self.set_regs(0x0002, [8800, 5000, 8808, 5010, 8792, 4990, 4180, 1373, 9500])
         self.set_regs(0x000B, [4180, 4185, 4175, 1373, 1372, 1374, 5000])
         self.set_energies([123.45, 1.20, 45.60, 0.30])
@@ -67,7 +67,7 @@ class IXTETOR9033F(ModbusDevice):
 
     def set_ratios(self, ubb, ibb):
         self.ubb, self.ibb = ubb, ibb
-        self.holding[0x0001] = self.holding[0x0001] & 0xFF00 | ibb
+        self.holding[0x0001] = ubb << 8 | ibb
 
     def set_relay(self, on):
         self.holding[0x001F] = self.holding.get(0x001F, 0) & 0xFEFF | (0x0100 if on else 0)
@@ -128,7 +128,6 @@ class IXTETOR9033F(ModbusDevice):
             out = "!" + aa
         elif text[0] == "%" and len(rest) == 9:
             self.address, self.baud_code = int(rest[0:2], 16), int(rest[5])
-            self.holding[0x0001] = self.address << 8 | self.holding[0x0001] & 0xFF
             out = "!" + aa
         elif text[0] == "%" and len(rest) == 10:
             self.holding[0x001F] = r[0x001F] & 0xFF00 | int(rest[0:2], 16)
@@ -158,12 +157,10 @@ class IXTETOR9033F(ModbusDevice):
                 self.set_ratios(frame[7], frame[8])
             elif start == 0x0000:                # LW / Modbus-ASCII: new address and baud code
                 self.address, self.baud_code = frame[7], frame[8]
-                self.holding[0x0001] = self.address << 8 | self.holding[0x0001] & 0xFF
             return bytes([a]) + frame[1:6]
         if fc == 6 and start == 0x0000:          # new address and baud code
             reply = bytes([a]) + frame[1:6]
             self.address = frame[4]
-            self.holding[0x0001] = self.address << 8 | 1
             return reply
         if fc == 0x10 and start == 0x0000:       # energies, six bytes each from byte 7
             data = frame[7:]
