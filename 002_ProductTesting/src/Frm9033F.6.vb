@@ -500,6 +500,7 @@ Partial Public Class Frm9033F
             mv.Ibb = ModIbb(LoopModNum)
             mv.TDindex = ChtNum
             '只清除所选通道(4 为全部)，其余通道保持读到的值
+            BtnReadDN_Click(sender, e)
             For i As Integer = 0 To 3
                 If i <> ChtNum And ChtNum <> 4 And Panel1.Controls.ContainsKey("TxtDN" & i) Then mv.SetElecArr(i) = Val(Panel1.Controls("TxtDN" & i).Text)
             Next

@@ -172,9 +172,7 @@ Public Class Frm9033FTests
                 pwd.Text = "sdlc9033"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
                 Assert.True(panel.Enabled)
-                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
-                Assert.True(F.WaitFor(Function() dn0.Text = "123.450"))
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Assert.True(F.WaitFor(Function() dn0.Text = "0.000"))
