@@ -237,7 +237,7 @@ Partial Public Class FrmDDSD113
         Try
             ' Empty or non-numeric text gives Val 0, so the lower bound rejects it along with real
             ' zeros.
-            If Val(TxtAddr.Text.Trim) < 1 Or Val(TxtAddr.Text.Trim) > 247 Then
+            If Val(TxtSetAddr.Text.Trim) < 1 Or Val(TxtSetAddr.Text.Trim) > 247 Then
                 MessageBox.Show("地址范围为1-247")
                 Exit Sub
             End If
@@ -245,7 +245,7 @@ Partial Public Class FrmDDSD113
                 Case "DDSD11380"
                     Dim device As New DDSD11380
                     Dim mduleval As New DDSD11380.ModuleValue
-                    mduleval.Addr = TxtAddr.Text
+                    mduleval.Addr = TxtSetAddr.Text
                     Dim Arr() As Byte = device.Setaddr06(Val(CmbDtAddr.Text), mduleval)
                     LocalData.AddArr(Arr, True)
                     Select Case CmbCommModel.Text

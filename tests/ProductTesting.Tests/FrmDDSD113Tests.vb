@@ -73,6 +73,28 @@ Public Class FrmDDSD113Tests
     End Sub
 
     <Fact>
+    Public Sub AddressAndBaudAreSetAndTheMeterAnswersThere()
+        Using dev As New F("DDSD11380@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Dim addr = F.Ctl(Of TextBox)(frm, "TxtSetAddr")
+                Dim btl = F.Ctl(Of ComboBox)(frm, "CmbSetBTL")
+                addr.Text = "7"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSet0"), "Click")
+                btl.Text = "4800"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSet1"), "Click")
+                addr.Text = ""
+                btl.SelectedIndex = -1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() addr.Text = "7" AndAlso btl.Text = "4800"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GatheringInTurnReadsEveryFoundMeter()
         Using dev As New F("DDSD11380@1", "DDSD11380@2")
             Dim frm = Open()
