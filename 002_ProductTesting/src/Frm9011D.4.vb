@@ -134,9 +134,6 @@ Partial Public Class Frm9011D
 
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
-            ' This runs on the receive thread, and Invoke blocks it until the UI has shown the
-            ' frame.
-            Invoke(mShowMsgStr, New Object() {0, Data})
             ' The queue is filled here and drained on another thread, so every access needs this
             ' lock.
             SyncLock RealDataQueue.SyncRoot

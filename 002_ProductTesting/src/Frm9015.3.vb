@@ -111,7 +111,6 @@ Partial Public Class Frm9015
                         Delay(mWaitValue)
                         temp = CType(Com, System.IO.Ports.SerialPort).BytesToRead()
                         mDStr = CType(Com, System.IO.Ports.SerialPort).ReadExisting()
-                        Me.Invoke(mShowMsgStrASC, New Object() {0, mDStr})
                         RaiseEvent ReceiveStr(0, mDStr)
                     Else
                         Delay(mWaitValue)
@@ -120,7 +119,6 @@ Partial Public Class Frm9015
                         ' nothing.
                         ReDim mData(mReceiveLen - 1)
                         CType(Com, System.IO.Ports.SerialPort).Read(mData, 0, mData.Length)
-                        Me.Invoke(mShowMsgStr, New Object() {0, mData})
                         RaiseEvent ReceiveD(0, mData)
                     End If
                 End If

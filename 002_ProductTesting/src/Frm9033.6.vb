@@ -225,12 +225,10 @@ Partial Public Class Frm9033
                 Delay(mWaitValue)
                 If CmbProtocol.SelectedIndex = 0 Then
                     Dim mDStr As String = CType(Com, SerialPort).ReadExisting()
-                    Me.Invoke(mShowMsgStrASC, New Object() {0, mDStr})
                     RaiseEvent ReceiveStr(0, mDStr)
                 Else
                     ReDim mData(CType(Com, SerialPort).BytesToRead() - 1)
                     CType(Com, SerialPort).Read(mData, 0, mData.Length)
-                    Me.Invoke(mShowMsgStr, New Object() {0, mData})
                     RaiseEvent ReceiveD(0, mData)
                 End If
             End If

@@ -90,13 +90,11 @@ Partial Public Class Frm9033F
                     Delay(mWaitValue)
                     If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
                         mDStr = CType(Com, SerialPort).ReadExisting()
-                        Me.Invoke(mShowMsgStrASC, New Object() {0, mDStr})
                         RaiseEvent ReceiveStr(0, mDStr)
                     Else
                         mReceiveLen = CType(Com, SerialPort).BytesToRead()
                         ReDim mData(mReceiveLen - 1)
                         CType(Com, SerialPort).Read(mData, 0, mData.Length)
-                        Me.Invoke(mShowMsgStr, New Object() {0, mData})
                         RaiseEvent ReceiveD(0, mData)
                     End If
                 End If

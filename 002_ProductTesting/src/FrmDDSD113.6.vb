@@ -94,7 +94,6 @@ Partial Public Class FrmDDSD113
                 LocalData.Delay(mWaitValue)
                 ReDim mData(CType(Com, SerialPort).BytesToRead() - 1)
                 CType(Com, SerialPort).Read(mData, 0, mData.Length)
-                Me.Invoke(mShowMsgStr, New Object() {0, mData})
                 RaiseEvent ReceiveD(0, mData)
             End If
         Catch ex As Exception

@@ -20,11 +20,13 @@ Public Class Frm9033FTests
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()
             Try
+                Dim log = ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1
+                log.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033F"))
                 Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
-                Assert.Contains("RX:01 03 04 7D 05 01 01", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+                Assert.Single(Split(log.Text, "RX:01 03 04 7D 05 01 01").Skip(1))
             Finally
                 frm.Close()
             End Try
