@@ -475,7 +475,7 @@ Partial Public Class Frm9011D
                 If LoopModNum > UBound(LocalData.ModAddr) Then LoopModNum = 0
                 CmbDtAddr.SelectedIndex = LoopModNum
                 BtnManual_Click(sender, e)
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             Else
                 BtnManual_Click(sender, e)
             End If

@@ -276,7 +276,7 @@ Partial Public Class Frm9015
                         LocalData.Delay(mWaitValue + 1000)
                 End Select
                 '轮询下一台
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             Else
                 ' Without cycling, the address follows the combo selection. With nothing selected,
                 ' SelectedIndex is -1, ModAddr(-1) throws, and the round ends in the Catch without

@@ -665,7 +665,7 @@ Partial Public Class Frm9033
                 CmbDtAddr.SelectedIndex = LoopModNum
                 BtnManual_Click(sender, e)
                 LocalData.Delay(mWaitValue + 1000)
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             Else
                 LoopModNum = CmbDtAddr.SelectedIndex
                 BtnManual_Click(sender, e)

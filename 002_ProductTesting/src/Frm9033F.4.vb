@@ -26,9 +26,7 @@ Partial Public Class Frm9033F
             ' In loop mode each tick polls the next address in LocalData.ModAddr. Otherwise it
             ' polls the address currently selected in CmbDtAddr.
             If CheckXunHuan.Checked = True Then
-                ' The wrap is checked before use, not after the increment. LoopModNum can
-                ' therefore sit at UBound + 1 between ticks and is only reset here. A negative
-                ' value is not caught by this check.
+                ' A negative value is not caught by this check.
                 If LoopModNum > UBound(LocalData.ModAddr) Then LoopModNum = 0
                 ' This assumes the combo box lists the addresses in the same order as
                 ' LocalData.ModAddr. An index the combo box does not have throws, and the tick
@@ -326,7 +324,7 @@ Partial Public Class Frm9033F
                     End If
                     ' LoopModNum only moves on inside the IXTETOR9033F branch. If ModName is anything
                     ' else, loop mode re-selects the same address on every tick and sends nothing.
-                    LoopModNum = LoopModNum + 1
+                    LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
                     ' This is an extra pause after the last request for an address, on top of the
                     ' one after each request. With a pause of 0.5 s and protocol 0, one tick takes
                     ' 3 × 1500 + 1500 = 6000 ms. The fallback branch sends four requests, so it

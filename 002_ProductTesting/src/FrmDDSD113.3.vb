@@ -357,7 +357,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
             '轮询下一台
-            If CheckXunHuan.Checked Then LoopModNum = LoopModNum + 1
+            If CheckXunHuan.Checked Then LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
         Catch ex As Exception
         End Try
     End Sub

@@ -139,6 +139,31 @@ Public Class Frm9033Tests
     End Sub
 
     <Fact>
+    Public Sub ParametersAreReadAfterGatheringInTurn()
+        Using dev As New F("IXTETOR9033A@1", "IXTETOR9033A@2")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ListView)(frm, "LVAddr").Items.Count = 2, 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                Dim cmb = F.Ctl(Of ComboBox)(frm, "CmbDtAddr")
+                F.WaitFor(Function() cmb.SelectedIndex = 1, 15000) ' the second meter read: the turn is over
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读配置成功"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EnergyIsReadAndClearedBehindThePassword()
         Using dev As New F("IXTETOR9033A@1")
             Dim frm = Open()
