@@ -225,12 +225,10 @@ Partial Public Class Frm9033
                 Delay(mWaitValue)
                 If CmbProtocol.SelectedIndex = 0 Then
                     Dim mDStr As String = CType(Com, SerialPort).ReadExisting()
-                    Me.Invoke(mShowMsgStrASC, New Object() {0, mDStr})
                     RaiseEvent ReceiveStr(0, mDStr)
                 Else
                     ReDim mData(CType(Com, SerialPort).BytesToRead() - 1)
                     CType(Com, SerialPort).Read(mData, 0, mData.Length)
-                    Me.Invoke(mShowMsgStr, New Object() {0, mData})
                     RaiseEvent ReceiveD(0, mData)
                 End If
             End If
@@ -301,6 +299,10 @@ Partial Public Class Frm9033
                         TxtSetI0.Text = mv.I0
                         TxtSetUbb.Text = mv.Ubb
                         TxtSetIbb.Text = mv.Ibb
+                        TxtU0.Text = mv.U0
+                        TxtI0.Text = mv.I0
+                        TxtUbb.Text = mv.Ubb
+                        TxtIbb.Text = mv.Ibb
                         TxtUpdateTime.Text = mv.UpdateTime
                         LocalData.ModU0(LoopModNum) = mv.U0
                         LocalData.ModI0(LoopModNum) = mv.I0
@@ -357,7 +359,11 @@ Partial Public Class Frm9033
                 If mv.DnArr.Count > 1 Then TxtDN1.Text = mv.DnArr(1)
                 If mv.DnArr.Count > 2 Then TxtDN2.Text = mv.DnArr(2)
                 TL2.Text = "读电能成功"
-            Case IXTETOR9033A.CommandType.SetAddrBtlAsc, IXTETOR9033A.CommandType.SetAddrhex, IXTETOR9033A.CommandType.SetBtlhex, IXTETOR9033A.CommandType.SetPara
+            Case IXTETOR9033A.CommandType.SetAddrBtlAsc, IXTETOR9033A.CommandType.SetAddrhex
+                LocalData.ModAddr(CmbDtAddr.SelectedIndex) = TxtSetAddr.Text
+                CmbDtAddr.Items(CmbDtAddr.SelectedIndex) = TxtSetAddr.Text
+                TL2.Text = "设置基本参数成功"
+            Case IXTETOR9033A.CommandType.SetBtlhex, IXTETOR9033A.CommandType.SetPara
                 TL2.Text = "设置基本参数成功"
             Case IXTETOR9033A.CommandType.ClearElecAsc, IXTETOR9033A.CommandType.ClearElecHex, IXTETOR9033A.CommandType.ClearElec
                 TL2.Text = "清除电能成功"
@@ -659,7 +665,7 @@ Partial Public Class Frm9033
                 CmbDtAddr.SelectedIndex = LoopModNum
                 BtnManual_Click(sender, e)
                 LocalData.Delay(mWaitValue + 1000)
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             Else
                 LoopModNum = CmbDtAddr.SelectedIndex
                 BtnManual_Click(sender, e)

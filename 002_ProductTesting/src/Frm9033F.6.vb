@@ -90,13 +90,11 @@ Partial Public Class Frm9033F
                     Delay(mWaitValue)
                     If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
                         mDStr = CType(Com, SerialPort).ReadExisting()
-                        Me.Invoke(mShowMsgStrASC, New Object() {0, mDStr})
                         RaiseEvent ReceiveStr(0, mDStr)
                     Else
                         mReceiveLen = CType(Com, SerialPort).BytesToRead()
                         ReDim mData(mReceiveLen - 1)
                         CType(Com, SerialPort).Read(mData, 0, mData.Length)
-                        Me.Invoke(mShowMsgStr, New Object() {0, mData})
                         RaiseEvent ReceiveD(0, mData)
                     End If
                 End If
@@ -500,6 +498,7 @@ Partial Public Class Frm9033F
             mv.Ibb = ModIbb(LoopModNum)
             mv.TDindex = ChtNum
             '只清除所选通道(4 为全部)，其余通道保持读到的值
+            BtnReadDN_Click(sender, e)
             For i As Integer = 0 To 3
                 If i <> ChtNum And ChtNum <> 4 And Panel1.Controls.ContainsKey("TxtDN" & i) Then mv.SetElecArr(i) = Val(Panel1.Controls("TxtDN" & i).Text)
             Next

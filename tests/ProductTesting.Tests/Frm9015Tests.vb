@@ -58,7 +58,13 @@ Public Class Frm9015Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
                 Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
-                Assert.Equal("100", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+                Dim upd = F.Ctl(Of TextBox)(frm, "TxtUpdateTime")
+                Assert.Equal("100", upd.Text)
+                upd.Text = "200"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                upd.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() upd.Text = "200"))
             Finally
                 frm.Close()
             End Try
@@ -102,12 +108,35 @@ Public Class Frm9015Tests
             Try
                 F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
-                Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS0")
+                F.Ctl(Of ComboBox)(frm, "CmbTD").SelectedIndex = 2
+                Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS2")
                 ds.Text = "12"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetDS"), "Click")
                 ds.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDS"), "Click")
                 Assert.True(F.WaitFor(Function() ds.Text = "12"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Module9018TypesAreShownAndSet()
+        Using dev As New F("IXTETOR9018@1")
+            Dim frm = Open("IXTETOR9018")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Dim yqj = F.Ctl(Of ComboBox)(frm, "CmbYQJ5")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadYQJ"), "Click")
+                Assert.True(F.WaitFor(Function() yqj.Text = "3"))
+                yqj.SelectedIndex = 7
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetYQJ"), "Click")
+                yqj.SelectedIndex = -1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadYQJ"), "Click")
+                Assert.True(F.WaitFor(Function() yqj.Text = "7"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadWarnUP"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbWarnType").Text = "1"))
             Finally
                 frm.Close()
             End Try

@@ -20,11 +20,13 @@ Public Class Frm9033FTests
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()
             Try
+                Dim log = ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1
+                log.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033F"))
                 Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
-                Assert.Contains("RX:01 03 04 7D 05 01 01", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+                Assert.Single(Split(log.Text, "RX:01 03 04 7D 05 01 01").Skip(1))
             Finally
                 frm.Close()
             End Try
@@ -65,6 +67,35 @@ Public Class Frm9033FTests
                 Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
                 Assert.True(F.WaitFor(Function() lv.Items(10).SubItems.Count > 2 AndAlso lv.Items(10).SubItems(2).Text = "50.000"))
                 Assert.Equal("220.000", lv.Items(0).SubItems(2).Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RatiosAreSetAndReadForEveryFoundMeter()
+        Using dev As New F("IXTETOR9033F@1", "IXTETOR9033F@2")
+            Dim frm = Open()
+            Try
+                Dim tabs = F.Ctl(Of TabControl)(frm, "TabControl1")
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 2, 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                tabs.SelectedIndex = 2
+                F.Ctl(Of TextBox)(frm, "TxtSetUbb").Text = "3"
+                F.Ctl(Of TextBox)(frm, "TxtSetIbb").Text = "2"
+                F.Fire(F.Ctl(Of Button)(frm, "Button1"), "Click")
+                F.WaitFor(Function() False, 1500)
+                tabs.SelectedIndex = 0
+                F.Fire(F.Ctl(Of Button)(frm, "Button9"), "Click")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems(5).Text = "3" AndAlso lv.Items(1).SubItems(5).Text = "1"))
+                Assert.Equal("2", lv.Items(0).SubItems(6).Text)
+                Assert.Equal(2, lv.Items.Count)
             Finally
                 frm.Close()
             End Try
@@ -143,9 +174,7 @@ Public Class Frm9033FTests
                 pwd.Text = "sdlc9033"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
                 Assert.True(panel.Enabled)
-                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
-                Assert.True(F.WaitFor(Function() dn0.Text = "123.450"))
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Assert.True(F.WaitFor(Function() dn0.Text = "0.000"))

@@ -35,6 +35,9 @@ Public Class Frm9033Tests
             Dim frm = Open()
             Try
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadUI"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtU0").Text = "250"))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                 Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
                 Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
@@ -103,10 +106,57 @@ Public Class Frm9033Tests
                 addr.Text = "5"
                 F.Fire(F.Ctl(Of Button)(frm, button), "Click")
                 F.WaitFor(Function() False, 1500) ' the user's pause before searching again
+                If protocol = 1 Then Assert.Equal("5", F.Ctl(Of ComboBox)(frm, "CmbDtAddr").Text)
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
                 F.Ctl(Of TextBox)(frm, "TxtAddr").Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "5"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AsciiBaudIsSetAndReadBack()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 0
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"
+                Dim btl = F.Ctl(Of ComboBox)(frm, "CmbSetBTL")
+                btl.Text = "4800"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                F.WaitFor(Function() False, 1500)
+                btl.SelectedIndex = -1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() btl.Text = "4800"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParametersAreReadAfterGatheringInTurn()
+        Using dev As New F("IXTETOR9033A@1", "IXTETOR9033A@2")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtStartAddr").Text = "1"
+                F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "3"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ListView)(frm, "LVAddr").Items.Count = 2, 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                Dim cmb = F.Ctl(Of ComboBox)(frm, "CmbDtAddr")
+                F.WaitFor(Function() cmb.SelectedIndex = 1, 15000) ' the second meter read: the turn is over
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读配置成功"))
             Finally
                 frm.Close()
             End Try
