@@ -344,7 +344,7 @@ Partial Public Class Frm48
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("A")
                         Item.SubItems.Add(Now().ToString("yyyy-MM-dd HH:mm:ss"))
-                    Case Modbus48.CommandType.ReadOutDataZP '功率
+                    Case Modbus48.CommandType.ReadOutDataP '功率
                         Item.SubItems.Add("出线第" & CStr(n + 1) & "路功率")
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kW")
@@ -364,7 +364,7 @@ Partial Public Class Frm48
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kVA")
                         Item.SubItems.Add(Now().ToString("yyyy-MM-dd HH:mm:ss"))
-                    Case Modbus48.CommandType.ReadOutDataZYG
+                    Case Modbus48.CommandType.ReadOutDataYG
                         Item.SubItems.Add("出线第" & CStr(n + 1) & "路电能")
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kWh")

@@ -119,6 +119,9 @@ Public Class Frm48Tests
                 Assert.Equal("12345.6700", Value(C(Of ListView)(frm, "LvDN"), "进线电能"))
                 Click(frm, "BtnReadDCSSJ")
                 Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LV"), "出线第2路电流") = "1.070"))
+                C(Of ComboBox)(frm, "CmbParaType").SelectedIndex = 1
+                Click(frm, "BtnReadDCSSJ")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LV"), "出线第2路功率") = "0.230"))
             Finally
                 frm.Close()
             End Try

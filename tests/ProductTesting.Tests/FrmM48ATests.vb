@@ -91,6 +91,12 @@ Public Class FrmM48ATests
                    Click(f, "BtnReadDCSSJ")
                    Expect(f, "读出线参数成功")
                    Assert.Equal(48, C(Of ListView)(f, "LV").Items.Count)
+                   For Each t In {1, 2}
+                       C(Of ComboBox)(f, "CmbParaType").SelectedIndex = t
+                       Click(f, "BtnReadDCSSJ")
+                       Assert.True(WaitFor(Function() C(Of ListView)(f, "LV").Items.Count = 48))
+                       Assert.Equal({"0.200", "100.0000"}(t - 1), C(Of ListView)(f, "LV").Items(0).SubItems(2).Text)
+                   Next
                Finally
                    f.Close()
                End Try
