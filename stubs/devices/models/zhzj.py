@@ -4,7 +4,8 @@ Modzhzj driver.
 Stand-in for the real module, which can't be had here. Modbus RTU over a register memory (see
 devbase.ModbusDevice), laid out as the driver reads it:
   0000..0001 model text "ZHZJ", 0002 version x100, 0003..0005 645 address (BCD), 0006 address,
-  0007 port (baud code + 4 | 0x40 e / 0x80 o), 0008/0009 downstream devices, 000A model-2 letter,
+  0007 port (baud code + 4 | 0x40 e / 0x80 o; the line it runs on, SetPara moves it),
+  0008/0009 downstream devices, 000A model-2 letter,
   0010 GPRS enable, 0060.. network (gateway, mask, MAC, IP, three sockets, reset),
   0090..0092 freeze / day-cut / load-record settings, 0093..0096 clock (BCD, with week day),
   00A0.. alarm settings (kinds, buzzer, time-signal limits, 64 over-current limits),
@@ -16,6 +17,9 @@ switch bytes). 0x67 clears energy (8-byte reply).
 """
 import time
 from devbase import ModbusDevice
+
+BAUDS = [2400, 4800, 9600, 19200, 38400, 57600]   # the catalogue's list; code = index + 4
+PARITY = {"n": 0, "e": 0x40, "o": 0x80}
 
 
 def bcd(n):
@@ -34,7 +38,7 @@ class Zhzj(ModbusDevice):
         super().__init__(address, baud, parity)
         h = self.set_regs
         h(0x0000, words(b"ZHZJ") + [123] + words(bytes.fromhex("000000123456")) + [address])
-        h(0x0007, [7, 3, 5, ord("B") << 8])        # 19200 (code 7) n, downstream 3 and 5, model 2 "B"
+        h(0x0008, [3, 5, ord("B") << 8])           # downstream 3 and 5, model 2 "B"
         h(0x0010, [1])
         net = bytes([192, 168, 1, 1, 255, 255, 255, 0, 0x00, 0x1A, 0x2B, 0x3C, 0x4D, 0x5E,
                      127, 0, 0, 1]) + bytes(15)
@@ -72,6 +76,7 @@ class Zhzj(ModbusDevice):
 
     def function(self, fc, frame):
         a = self.address
+        self.holding[7] = BAUDS.index(self.baud) + 4 | PARITY[self.parity]
         if fc == 3 and len(frame) >= 6:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
             data = None
@@ -90,6 +95,8 @@ class Zhzj(ModbusDevice):
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 3:
             self.address = self.holding[6] & 0xFF
+            self.baud = BAUDS[(self.holding[7] & 0x1F) - 4]
+            self.parity = {v: k for k, v in PARITY.items()}[self.holding[7] & 0xC0]
         return reply
 
 
