@@ -10,8 +10,8 @@ devbase.ModbusDevice), laid out as the drivers read it:
   012B switch-module link state (bit = 0 is OK), 0120.. harmonics (60/30), 012C.. incoming
   electrical values (32-bit, as the 135/159-byte decoders read them), 016D.. switch states
   (016E relay), 017C.. out-line data blocks, 0640/064E demand (60/30), 0727.. zero masking.
-Other framings: 0x13/0x12 frozen data (time + total + 84 energies), 0x75 clear energy,
-0x05 on coil 0 switches the relay register 016E.
+Other framings: 0x13/0x12 frozen data (time + the stored total and 84 out-line energies),
+0x75 clear energy (incoming and out-line), 0x05 on coil 0 switches the relay register 016E.
 """
 import time
 from devbase import ModbusDevice
@@ -96,13 +96,14 @@ class Meter84(ModbusDevice):
             stamp = bytes([bcd(t.tm_year % 100), bcd(t.tm_mon), bcd(t.tm_mday), bcd(t.tm_hour)])
             if fc == 0x12:
                 stamp = bytes(frame[2:6])
-            body = stamp + (1234567).to_bytes(4, "big")
-            for i in range(84):
-                body += (100000 + 1000 * i if i < self.lines else 0).to_bytes(4, "big")
+            regs = self.get_regs(0x012C + 28, 2) + self.get_regs(850, 2 * self.lines)
+            body = stamp + b"".join(v.to_bytes(2, "big") for v in regs) + bytes(4 * (84 - self.lines))
             return bytes([a, fc, len(body) >> 8, len(body) & 0xFF]) + body
         if fc == 0x75:
             for r in list(range(28, 32)) + list(range(53, 65)):    # Ep, Eq totals and phases
                 self.holding[0x012C + r] = 0
+            for r in list(range(850, 1186)) + list(range(1400, 1512)):   # out-line energies
+                self.holding[r] = 0
             return bytes([a]) + frame[1:6]
         if fc == 5 and len(frame) >= 6 and (frame[2] << 8 | frame[3]) == 0:
             self.holding[0x016E] = 1 if frame[4] == 0xFF else 0
