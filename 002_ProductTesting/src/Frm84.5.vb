@@ -271,7 +271,7 @@ Partial Public Class Frm84
                         Me.TCP.Send(Me.SelectedID, b_array)
                 End Select
                 Delay(mWaitValue + 1000)
-                LoopModNum = LoopModNum + 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(ModAddr) + 1)
             Else
                 LoopModNum = CmbDtAddr.SelectedIndex
 

@@ -194,7 +194,7 @@ Partial Public Class FrmM48A
                         End Select
                         LocalData.Delay(mWaitValue + 1000)                                          '延时
                 End Select
-                LoopModNum += 1
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             Else
                 ' Single mode always reads the address currently selected in CmbDtAddr.
                 LoopModNum = CmbDtAddr.SelectedIndex

@@ -257,6 +257,8 @@ Public Class Frm84Tests
                    Click(f, "BtnStopGather")
                    Assert.Contains("电参数信息：1号地址", seen)
                    Assert.Contains("电参数信息：3号地址", seen)
+                   Click(f, "BtnReadPara")
+                   Expect(f, "读基本参数配置成功")
                Finally
                    f.Close()
                End Try
