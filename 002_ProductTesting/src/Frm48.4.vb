@@ -73,7 +73,7 @@ Partial Public Class Frm48
             Dim sqlstring As String = "select * from 量程变比48  order by 路数 asc"
             ' Every row's range, ratio and voltage cells are blanked and the table is passed to
             ' LogicLL.Edit before it is shown, so the grids open with those cells empty.
-            Dtable = LogicLL.GetDataTable(sqlstring)
+            Dtable = LogicLL.GetDataTable(sqlstring).Copy
             For Each r As DataRow In Dtable.Rows
                 r("电流量程") = ""
                 r("电流变比") = ""

@@ -339,7 +339,7 @@ Partial Public Class Frm48
           ' Edit writes the refreshed values back before the grid is bound. Each grid then hides
           ' the other value columns and locks column 0.
           LogicLL.Edit(dt)
-          DataGridView1.DataSource = dt
+          DataGridView1.DataSource = dt.Copy
           DataGridView1.Columns(2).Visible = False
           DataGridView1.Columns(3).Visible = False
           DataGridView1.Columns(0).ReadOnly = True
@@ -355,7 +355,7 @@ Partial Public Class Frm48
             dt.Rows(i).Item("电流变比") = LL_ModValue48.OutIbb(i)
           Next
           LogicLL.Edit(dt)
-          DataGridView2.DataSource = dt
+          DataGridView2.DataSource = dt.Copy
           DataGridView2.Columns(1).Visible = False
           DataGridView2.Columns(3).Visible = False
           DataGridView2.Columns(0).ReadOnly = True
@@ -372,7 +372,7 @@ Partial Public Class Frm48
             dt.Rows(i).Item("电压") = LL_ModValue48.OutU(i)
           Next
           LogicLL.Edit(dt)
-          DataGridView3.DataSource = dt
+          DataGridView3.DataSource = dt.Copy
           DataGridView3.Columns(1).Visible = False
           DataGridView3.Columns(2).Visible = False
           DataGridView3.Columns(0).ReadOnly = True

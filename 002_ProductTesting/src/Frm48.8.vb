@@ -172,7 +172,7 @@ Partial Public Class Frm48
                     row(Cname) = SameValue
                 Next
                 LogicLL.Edit(DT)
-                GV.DataSource = DT
+                GV.DataSource = DT.Copy
             End If
         Else
 
@@ -192,7 +192,7 @@ Partial Public Class Frm48
                         Next
                     Next
                     LogicLL.Edit(DT)
-                    GV.DataSource = DT
+                    GV.DataSource = DT.Copy
                 End If
             Else
                 Return True

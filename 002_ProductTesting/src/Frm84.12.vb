@@ -272,7 +272,10 @@ Partial Public Class Frm84
                 End While
             End SyncLock
             For Each bData As Byte() In ListData
-                DataDeal("", bData)
+                Try
+                    Invoke(New Action(Of String, Byte())(AddressOf DataDeal), "", bData)
+                Catch ex As Exception
+                End Try
             Next
             ManualReset.Reset()
         End While

@@ -181,7 +181,7 @@ Partial Public Class Frm84
                         dt.Rows(i).Item("电流量程") = ModV.OutI(i)
                     Next
                     LogicLL.Edit(dt)
-                    Me.DataGridView1.DataSource = dt
+                    Me.DataGridView1.DataSource = dt.Copy
                     ' The three grids bind the same table but hide different columns. Column 0 is
                     ' kept read-only in each.
                     Me.DataGridView1.Columns(2).Visible = False
@@ -204,7 +204,7 @@ Partial Public Class Frm84
                         dt.Rows(i).Item("电流变比") = ModV.OutIbb(i)
                     Next
                     LogicLL.Edit(dt)
-                    Me.DataGridView2.DataSource = dt
+                    Me.DataGridView2.DataSource = dt.Copy
                     Me.DataGridView2.Columns(1).Visible = False
                     Me.DataGridView2.Columns(3).Visible = False
                     Me.DataGridView2.Columns(4).Visible = False
@@ -223,7 +223,7 @@ Partial Public Class Frm84
                         dt.Rows(i).Item("电压") = ModV.OutU(i)
                     Next
                     LogicLL.Edit(dt)
-                    Me.DataGridView3.DataSource = dt
+                    Me.DataGridView3.DataSource = dt.Copy
                     Me.DataGridView3.Columns(1).Visible = False
                     Me.DataGridView3.Columns(2).Visible = False
                     Me.DataGridView3.Columns(4).Visible = False

@@ -189,7 +189,7 @@ Partial Public Class Frm84
                     Next
                     '先更新到数据库 
                     LogicLL.Edit(dt)
-                    DataGridView1.DataSource = dt
+                    DataGridView1.DataSource = dt.Copy
                     ' Columns 0 and 1 stay visible, and column 0 cannot be edited.
                     DataGridView1.Columns(2).Visible = False
                     DataGridView1.Columns(3).Visible = False
@@ -212,7 +212,7 @@ Partial Public Class Frm84
                     Next
                     '先更新到数据库 
                     LogicLL.Edit(dt)
-                    DataGridView2.DataSource = dt
+                    DataGridView2.DataSource = dt.Copy
                     ' Columns 0 and 2 stay visible, and column 0 cannot be edited.
                     DataGridView2.Columns(1).Visible = False
                     DataGridView2.Columns(3).Visible = False
@@ -239,7 +239,7 @@ Partial Public Class Frm84
                     Next
                     '先更新到数据库 
                     LogicLL.Edit(dt)
-                    DataGridView4.DataSource = dt
+                    DataGridView4.DataSource = dt.Copy
                     ' Columns 0 and 4 stay visible, and column 0 cannot be edited.
                     DataGridView4.Columns(1).Visible = False
                     DataGridView4.Columns(2).Visible = False
@@ -264,7 +264,7 @@ Partial Public Class Frm84
                     Next
                     '先更新到数据库 
                     LogicLL.Edit(dt)
-                    DataGridView3.DataSource = dt
+                    DataGridView3.DataSource = dt.Copy
                     ' Columns 0 and 3 stay visible, and column 0 cannot be edited.
                     DataGridView3.Columns(1).Visible = False
                     DataGridView3.Columns(2).Visible = False

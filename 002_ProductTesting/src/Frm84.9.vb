@@ -116,7 +116,7 @@ Partial Public Class Frm84
                     R(Cname) = SameValue
                 Next
                 LogicLL.Edit(tb)
-                GV.DataSource = tb
+                GV.DataSource = tb.Copy
             End If
         Else
             '数据不同
@@ -134,7 +134,7 @@ Partial Public Class Frm84
                         Next
                     Next
                     LogicLL.Edit(tb)
-                    GV.DataSource = tb
+                    GV.DataSource = tb.Copy
                 End If
             Else
                 Return True

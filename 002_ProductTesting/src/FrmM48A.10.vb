@@ -55,7 +55,10 @@ Partial Public Class FrmM48A
                 ' Frames are decoded in arrival order because they were dequeued FIFO into
                 ' ListData.
                 For Each bData As Byte() In ListData
-                    DataDeal("", bData)
+                    Try
+                        Invoke(New Action(Of String, Byte())(AddressOf DataDeal), "", bData)
+                    Catch ex As Exception
+                    End Try
                 Next
             End If
             '此处为队列操作
@@ -69,7 +72,7 @@ Partial Public Class FrmM48A
             Dim sqlstring As String = "select * from 量程变比48  order by 路数 asc"
             ' Every row's range, ratio and voltage cells are blanked and the table is passed to
             ' LogicLL.Edit before it is shown, so the grids open with those cells empty.
-            Dtable = LogicLL.GetDataTable(sqlstring)
+            Dtable = LogicLL.GetDataTable(sqlstring).Copy
             For Each r As DataRow In Dtable.Rows
                 r("电流量程") = ""
                 r("电流变比") = ""

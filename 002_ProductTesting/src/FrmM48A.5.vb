@@ -286,7 +286,7 @@ Partial Public Class FrmM48A
                     ' The decoded values are written back to the table before the grid is bound to
                     ' it.
                     LogicLL.Edit(dtb1)  '对表格进行更新
-                    DataGridView1.DataSource = dtb1     '将表格绑定到控件上
+                    DataGridView1.DataSource = dtb1.Copy     '将表格绑定到控件上
 
                     ' Each of the three grids hides a different pair of columns 1 to 3. Because
                     ' the query uses select *, these indexes depend on the table's column order.
@@ -311,7 +311,7 @@ Partial Public Class FrmM48A
                     Next
 
                     LogicLL.Edit(dtb1)  '对表格进行更新
-                    DataGridView2.DataSource = dtb1     '将表格绑定到控件上
+                    DataGridView2.DataSource = dtb1.Copy     '将表格绑定到控件上
 
                     DataGridView2.Columns(1).Visible = False
                     DataGridView2.Columns(3).Visible = False
@@ -334,7 +334,7 @@ Partial Public Class FrmM48A
                     Next
 
                     LogicLL.Edit(dtb1)  '对表格进行更新
-                    DataGridView3.DataSource = dtb1     '将表格绑定到控件上
+                    DataGridView3.DataSource = dtb1.Copy     '将表格绑定到控件上
 
                     DataGridView3.Columns(1).Visible = False
                     DataGridView3.Columns(2).Visible = False

@@ -175,7 +175,7 @@ Partial Public Class FrmM48A
                     row(Cname) = SameValue
                 Next
                 LogicLL.Edit(dtb)
-                GV.DataSource = dtb
+                GV.DataSource = dtb.Copy
             End If
         Else
             If Hsh.Count > 0 Then '开始修改数据表中的值
@@ -197,7 +197,7 @@ Partial Public Class FrmM48A
                         Next
                     Next
                     LogicLL.Edit(dtb)
-                    GV.DataSource = dtb
+                    GV.DataSource = dtb.Copy
                 End If
             Else
                 ' With no pending edits, nothing is read or saved and the grid is left unchanged.

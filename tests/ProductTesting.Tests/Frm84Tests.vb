@@ -388,6 +388,12 @@ Public Class Frm84Tests
         Ui(Sub()
                Dim f = Form("MODBUS84", 1)
                Try
+                   C(Of CheckBox)(f, "ChkAllBB").Checked = True
+                   C(Of TextBox)(f, "TxtOutBB").Text = "12"
+                   Click(f, "Button1")
+                   Expect(f, "设置出线电流变比成功")
+                   Click(f, "Button2")
+                   Expect(f, "读出线电流变比成功")
                    C(Of CheckBox)(f, "ChkAllI").Checked = True
                    C(Of TextBox)(f, "TxtOutI").Text = "7.5"
                    Click(f, "BtnSetI")
