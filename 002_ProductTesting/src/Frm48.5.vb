@@ -24,10 +24,6 @@ Partial Public Class Frm48
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
 
-                    ' Invoke runs the display delegate on the UI thread and blocks this thread
-                    ' until it returns. The frame is shown before ReceiveD is raised.
-                    Invoke(mShowMsgStr, 0, ComBuf)
-
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If

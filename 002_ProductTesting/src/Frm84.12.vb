@@ -223,7 +223,6 @@ Partial Public Class Frm84
                     Dim Num As Integer = CType(Com, SerialPort).BytesToRead
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-                    Invoke(mShowMsgStr, 0, ComBuf)
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If
