@@ -223,7 +223,6 @@ Partial Public Class Frm84
                     Dim Num As Integer = CType(Com, SerialPort).BytesToRead
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-                    Invoke(mShowMsgStr, 0, ComBuf)
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If
             End If
@@ -272,7 +271,10 @@ Partial Public Class Frm84
                 End While
             End SyncLock
             For Each bData As Byte() In ListData
-                DataDeal("", bData)
+                Try
+                    Invoke(New Action(Of String, Byte())(AddressOf DataDeal), "", bData)
+                Catch ex As Exception
+                End Try
             Next
             ManualReset.Reset()
         End While

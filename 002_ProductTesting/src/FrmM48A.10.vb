@@ -55,7 +55,10 @@ Partial Public Class FrmM48A
                 ' Frames are decoded in arrival order because they were dequeued FIFO into
                 ' ListData.
                 For Each bData As Byte() In ListData
-                    DataDeal("", bData)
+                    Try
+                        Invoke(New Action(Of String, Byte())(AddressOf DataDeal), "", bData)
+                    Catch ex As Exception
+                    End Try
                 Next
             End If
             '此处为队列操作
@@ -69,7 +72,7 @@ Partial Public Class FrmM48A
             Dim sqlstring As String = "select * from 量程变比48  order by 路数 asc"
             ' Every row's range, ratio and voltage cells are blanked and the table is passed to
             ' LogicLL.Edit before it is shown, so the grids open with those cells empty.
-            Dtable = LogicLL.GetDataTable(sqlstring)
+            Dtable = LogicLL.GetDataTable(sqlstring).Copy
             For Each r As DataRow In Dtable.Rows
                 r("电流量程") = ""
                 r("电流变比") = ""
@@ -347,7 +350,7 @@ Partial Public Class FrmM48A
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("A")
                         Item.SubItems.Add(Now().ToString("yyyy-MM-dd HH:mm:ss"))
-                    Case Modbus48.CommandType.ReadOutDataZP '功率
+                    Case Modbus48.CommandType.ReadOutDataP '功率
                         Item.SubItems.Add("出线第" & CStr(n + 1) & "路功率")
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kW")
@@ -367,7 +370,7 @@ Partial Public Class FrmM48A
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kVA")
                         Item.SubItems.Add(Now().ToString("yyyy-MM-dd HH:mm:ss"))
-                    Case Modbus48.CommandType.ReadOutDataZYG
+                    Case Modbus48.CommandType.ReadOutDataYG
                         Item.SubItems.Add("出线第" & CStr(n + 1) & "路电能")
                         Item.SubItems.Add(mv.OutData(n))
                         Item.SubItems.Add("kWh")
@@ -470,10 +473,6 @@ Partial Public Class FrmM48A
                     Dim Num As Integer = CType(Com, SerialPort).BytesToRead
                     Dim ComBuf(Num - 1) As Byte
                     CType(Com, SerialPort).Read(ComBuf, 0, ComBuf.Length)
-
-                    ' Invoke runs the display delegate on the UI thread and blocks this thread
-                    ' until it returns. The frame is shown before ReceiveD is raised.
-                    Invoke(mShowMsgStr, 0, ComBuf)
 
                     RaiseEvent ReceiveD(0, ComBuf)
                 End If

@@ -119,6 +119,9 @@ Public Class Frm48Tests
                 Assert.Equal("12345.6700", Value(C(Of ListView)(frm, "LvDN"), "进线电能"))
                 Click(frm, "BtnReadDCSSJ")
                 Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LV"), "出线第2路电流") = "1.070"))
+                C(Of ComboBox)(frm, "CmbParaType").SelectedIndex = 1
+                Click(frm, "BtnReadDCSSJ")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LV"), "出线第2路功率") = "0.230"))
             Finally
                 frm.Close()
             End Try
@@ -405,9 +408,12 @@ Public Class Frm48Tests
                 Dim log As Form = Application.OpenForms.Cast(Of Form).First(Function(x) x.GetType().Name = "FrmMsg" AndAlso Not x.InvokeRequired)
                 Assert.True(log.Visible)
                 ToPage(frm, 1)
-                Click(frm, "BtnManual")
                 Dim box = F.Ctl(Of RichTextBox)(log, "RichTextBox1")
-                Assert.True(F.WaitFor(Function() box.Text.Contains("RX:01 03 10 00 00 55 FC")))
+                box.Clear()
+                Click(frm, "BtnManual")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读电参数成功"))
+                Assert.Contains("RX:01 03 10 00 00 55 FC", box.Text)
+                Assert.Single(Text.RegularExpressions.Regex.Matches(box.Text, "RX:"))
                 Assert.Contains("TX:01 03 00 C8 00 08", box.Text)
                 log.Hide()
             Finally

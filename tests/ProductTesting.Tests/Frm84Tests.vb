@@ -257,6 +257,8 @@ Public Class Frm84Tests
                    Click(f, "BtnStopGather")
                    Assert.Contains("电参数信息：1号地址", seen)
                    Assert.Contains("电参数信息：3号地址", seen)
+                   Click(f, "BtnReadPara")
+                   Expect(f, "读基本参数配置成功")
                Finally
                    f.Close()
                End Try
@@ -386,6 +388,12 @@ Public Class Frm84Tests
         Ui(Sub()
                Dim f = Form("MODBUS84", 1)
                Try
+                   C(Of CheckBox)(f, "ChkAllBB").Checked = True
+                   C(Of TextBox)(f, "TxtOutBB").Text = "12"
+                   Click(f, "Button1")
+                   Expect(f, "设置出线电流变比成功")
+                   Click(f, "Button2")
+                   Expect(f, "读出线电流变比成功")
                    C(Of CheckBox)(f, "ChkAllI").Checked = True
                    C(Of TextBox)(f, "TxtOutI").Text = "7.5"
                    Click(f, "BtnSetI")
