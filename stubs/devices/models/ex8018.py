@@ -9,7 +9,7 @@ ranges and ratios, supply indication); a measurement block of 47 registers per r
 80 * kind; relay settings at 0x100/0x102, control words at 0x104/0x107/0x10A, alarm limits at
 0x111, alarm words at 0x19. Energy writes come as function 0xF4, laid out as a register write, and
 are stored and echoed. report() gives the frame the module sends by itself (function 0x67) when an
-alarm changes; its answer from the program is taken silently.
+alarm changes (devsim sends it on SIGUSR1); its answer from the program is taken silently.
 """
 import os
 import sys
