@@ -112,7 +112,7 @@ INSERT INTO 产品列表 VALUES ('P049', 'EDAZL-2B 电能数据采集器', 'EDAZ
 INSERT INTO 产品列表 VALUES ('P050', 'EDAZL-4B 电能数据采集器', 'EDAZL4B', 'F0101', '是', '是', '600,1200,2400,4800,9600,19200,38400', '9600,600,1200,2400,4800,19200,38400', 4, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '多表电能数据采集与转发，RS485及网络通讯。');
 INSERT INTO 产品列表 VALUES ('P051', 'EDAZL-5B 电能数据采集器', 'EDAZL5B', 'F0101', '是', '是', '600,1200,2400,4800,9600,19200,38400', '9600,600,1200,2400,4800,19200,38400', 4, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '多表电能数据采集与转发，RS485及网络通讯。');
 INSERT INTO 产品列表 VALUES ('P052', 'EDAZL-6B 电能数据采集器', 'EDAZL6B', 'F0101', '是', '是', '600,1200,2400,4800,9600,19200,38400', '9600,600,1200,2400,4800,19200,38400', 4, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,TCP,UDP', 0, NULL, NULL, NULL, '多表电能数据采集与转发，RS485及网络通讯。');
-INSERT INTO 产品列表 VALUES ('P053', '综合采集终端', 'ZHZJ', 'F0201', '是', '是', '2400,4800,9600,19200,38400,57600', '9600,2400,4800,19200,38400,57600', 2, 'n,8,1;e,8,1;o,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,GPRS_TCP,TCP_Server,TCP_Client,UDP', 0, NULL, NULL, NULL, '多协议数据采集终端，串口、GPRS、TCP及UDP通讯。');
+INSERT INTO 产品列表 VALUES ('P053', '综合采集终端', 'ZHZJ', 'F0201', '是', '是', '2400,4800,9600,19200,38400,57600', '9600,2400,4800,19200,38400,57600', 2, 'n,8,1;o,8,1;e,8,1;n,8,2', 'n,8,1;e,8,1;o,8,1;n,8,2', 0, '串口,GPRS_TCP,TCP_Server,TCP_Client,UDP', 0, NULL, NULL, NULL, '多协议数据采集终端，串口、GPRS、TCP及UDP通讯。');
 
 -- 量程变比: current range, current ratio, voltage and zero mask of each of the 84 channels (Frm84
 -- shows them in grids that hide columns by position, so the order stays).
