@@ -621,6 +621,7 @@ Partial Public Class FrmZhzj
                         CmbDtAddr.Items.Add(mv.Addr)
                         CmbDtAddr.SelectedIndex = 0
                         Lblinf.Text = "设备搜索成功"
+                        TL1.Text = "串口状态: 串口" & LocalData.SerialPort1.PortName.Trim & "已经打开," & LocalData.P_BTL & "," & LocalData.ComSettings.Trim
                     ElseIf RadioButton2.Checked Then
                         Dim lvt As New ListViewItem("")
                         LVAddr.Items.Add(lvt)
