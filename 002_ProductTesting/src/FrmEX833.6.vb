@@ -6,6 +6,7 @@ Partial Public Class FrmEX833
 
     Private Delegate Sub ShowMsgStr(ByVal GPRSID As Long, ByVal ReceBytes As Byte())
     Private Delegate Sub ChangeText(ByVal lv As ListView, ByVal Hsh As Dictionary(Of String, String))
+    Private Delegate Sub AddGPRS(ByVal ID As String)
 
 
     ''' <summary>

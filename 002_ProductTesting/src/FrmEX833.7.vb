@@ -432,6 +432,18 @@ Partial Public Class FrmEX833
             GPRSOnLineList.Add(ID)
             SelectedID = ID
         End SyncLock
+        BeginInvoke(New AddGPRS(AddressOf AddGPRSFun), ID)
+    End Sub
+
+    ''' <summary>
+    ''' 上线的模块列入 TvwGPRS(未注册的连接 ID 为 0)，选中哪个就发给哪个
+    ''' </summary>
+    Private Sub AddGPRSFun(ByVal ID As String)
+        If ID <> "0" AndAlso Not TvwGPRS.Nodes.ContainsKey(ID) Then TvwGPRS.Nodes.Add(ID, ID)
+    End Sub
+
+    Private Sub TvwGPRS_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TvwGPRS.AfterSelect
+        SelectedID = e.Node.Name
     End Sub
 
     Private Sub GPRSOffLineEvent(ByVal ID As Long, ByVal IP As String, ByVal Port As Integer)
@@ -467,6 +479,23 @@ Partial Public Class FrmEX833
 
     Private Sub BtnPort_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked
         frmSetPort.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' 串口 uses the port dialog; TCP and UDP show the server address and port boxes and the module list.
+    ''' </summary>
+    Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
+        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
+        Label51.Visible = IsNet
+        Label51.Enabled = IsNet
+        Label52.Visible = IsNet
+        Label52.Enabled = IsNet
+        TxtServerIP.Visible = IsNet
+        TxtServerIP.Enabled = IsNet
+        TxtPort.Visible = IsNet
+        TxtPort.Enabled = IsNet
+        TvwGPRS.Visible = IsNet
+        BtnPort.Visible = Not IsNet
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

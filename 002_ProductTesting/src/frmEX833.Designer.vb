@@ -3703,9 +3703,9 @@ Partial Class FrmEX833
         '
         'TvwGPRS
         '
-        Me.TvwGPRS.Location = New System.Drawing.Point(13, 151)
+        Me.TvwGPRS.Location = New System.Drawing.Point(13, 182)
         Me.TvwGPRS.Name = "TvwGPRS"
-        Me.TvwGPRS.Size = New System.Drawing.Size(130, 390)
+        Me.TvwGPRS.Size = New System.Drawing.Size(130, 359)
         Me.TvwGPRS.TabIndex = 111
         Me.TvwGPRS.Visible = False
         '
