@@ -228,6 +228,16 @@ Partial Public Class FrmEX8610
     End Sub
 
     Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
+        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
+        Label51.Visible = IsNet
+        Label51.Enabled = IsNet
+        Label52.Visible = IsNet
+        Label52.Enabled = IsNet
+        TxtServerIP.Visible = IsNet
+        TxtServerIP.Enabled = IsNet
+        TxtPort.Visible = IsNet
+        TxtPort.Enabled = IsNet
+        BtnPort.Visible = Not IsNet
         If CmbCommModel.Text = "串口" Then
             ButnStartServe.Text = "打开串口"
             ButnStop.Text = "关闭串口"
@@ -460,7 +470,7 @@ Partial Public Class FrmEX8610
             Dim EXC As New EX8610
             SendCmd(EXC.ReadData(ModAddr(LoopModNum)), "正在采集电参数...")
             Delay(mWaitValue + 1000)
-            If CheckXunHuan.Checked = True Then LoopModNum += 1
+            If CheckXunHuan.Checked = True Then LoopModNum = (LoopModNum + 1) Mod ModAddr.Length
         Catch ex As Exception
         End Try
     End Sub
