@@ -225,15 +225,12 @@ Public Class EX8610
         arrData(4) = &H0
         arrData(5) = 3
         arrData(6) = 6
-        ' Each field's text is read as hex digits, so "25" sends 0x25. The trailing "&" makes Val
-        ' return a Long, so the result is never a negative Integer. Text above "FF" overflows the
-        ' byte.
-        arrData(7) = Val("&H" & Mv.Years & "&")
-        arrData(8) = Val("&H" & Mv.Months & "&")
-        arrData(9) = Val("&H" & Mv.Days & "&")
-        arrData(10) = Val("&H" & Mv.Hours & "&")
-        arrData(11) = Val("&H" & Mv.Minutes & "&")
-        arrData(12) = Val("&H" & Mv.Seconds & "&")
+        arrData(7) = Val(Mv.Years)
+        arrData(8) = Val(Mv.Months)
+        arrData(9) = Val(Mv.Days)
+        arrData(10) = Val(Mv.Hours)
+        arrData(11) = Val(Mv.Minutes)
+        arrData(12) = Val(Mv.Seconds)
 
 
         crcStr = Right("0000" & Hex(LocalData.CRC(arrData)), 4)

@@ -146,7 +146,7 @@ Partial Public Class FrmEX8610
                 TL2.Text = "设置费率时段成功"
             Case EX8610.CommandType.ReadRatePara
                 For i As Integer = 0 To 15
-                    Dim T As Control = FindCtl(Me, If(TabControl3.SelectedTab Is TabPage8, "TxtRateElec", "TxtElec") & i)
+                    Dim T As Control = FindCtl(Me, If(CommandName = "费率时段", "TxtRateElec", "TxtElec") & i)
                     If T IsNot Nothing Then T.Text = Mv.RatePara(i)
                 Next
                 TL2.Text = "读取费率电能成功"
@@ -196,7 +196,7 @@ Partial Public Class FrmEX8610
                 cmbType1.SelectedIndex = Mv.AnRange(1)
                 If Mv.AnRange(2) >= 0 And Mv.AnRange(2) < cmbCyc.Items.Count Then cmbCyc.SelectedIndex = Mv.AnRange(2)
                 For i As Integer = 0 To 5
-                    FindCtl(Me, "txtRange" & i).Text = Mv.AnRange(i + 3)
+                    FindCtl(Me, "txtRange" & i).Text = Mv.AnRange(i + 3) / 100
                 Next
                 TL2.Text = "读取模拟输入模块量程成功"
             Case EX8610.CommandType.SetAnRange

@@ -24,7 +24,7 @@ Partial Public Class FrmEX8610
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim EXC As New EX8610
-        Dim Blocks() As String = {"0300", "0322", "0344", "0366"}
+        Dim Blocks() As String = {"0300", "0324", "0344", "0368"}
         Dim Lens() As Integer = {36, 32, 36, 32}
         For i As Integer = 0 To 3
             CommandName = If(i < 2, "读取最大值", "读取最小值")
@@ -105,7 +105,7 @@ Partial Public Class FrmEX8610
     End Sub
 
     Private Sub TxtVer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtVer.TextChanged
-
+        LblSbLx.Text = LblModType.Text
     End Sub
 
     Private Sub cmbType0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbType0.SelectedIndexChanged, cmbType1.SelectedIndexChanged

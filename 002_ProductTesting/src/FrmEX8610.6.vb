@@ -394,7 +394,7 @@ Partial Public Class FrmEX8610
 
     Private Sub BtnReadRateElec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRWRateElec.Click
         Try
-            CommandName = "读取费率电能"
+            CommandName = "费率时段"
 
             Dim mHyb_Module As New EX8610
             Dim ModCmdString() As Byte

@@ -11,8 +11,9 @@ Modbus RTU (01 02 03 05 06 10) over a register memory, laid out as EX8610.vb rea
   0x40 readings (38): Ua Ub Uc Uab Ubc Uca Ia Ib Ic P Q S PF F Pa Pb Pc Qa Qb Qc Sa Sb Sc PFa PFb
       PFc Uunb Iunb demand P Q S, phase angles; raw / 10000 of the range (F / 100)
   0x80 / 0xA0 upper / lower limits (17), 0xC0 over-limit flags (11), 0x100 THD (6),
-  0x106 + 0x33 k harmonic contents (25 each), 0x300-0x387 max / min, 0x3A0 rate periods (2 each),
-  0x400 rate energy (16 u32), 0x430 analog ranges (8), 0x43A analog inputs (6)
+  0x106 + 0x33 k harmonic contents (25 each), 0x300-0x387 max / min (0x300 x36, 0x324 x32, 0x344
+  x36, 0x368 x32), 0x3A0 rate periods (2 each), 0x400 rate energy (16 u32), 0x430 analog ranges
+  (8; ranges x100), 0x43A analog inputs (6)
   coils 0-1 (switch outputs), inputs 0-7 (switch inputs)
 Custom function codes: 0x57 (set energy, 12 registers at 0x0C) and 0xA4 (set analog ranges at
 0x430) store the values and echo the first six bytes.
@@ -46,13 +47,13 @@ class EX8610(ModbusDevice):
         for k in range(6):
             self.set_regs(0x106 + 0x33 * k, [10000] + [max(0, 300 - 12 * i) for i in range(24)])
         self.set_regs(0x300, [9200, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 9)     # max U/I with time
-        self.set_regs(0x322, [6000, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 8)     # max P..Dmd_S with time
+        self.set_regs(0x324, [6000, 26 << 8 | 12, 15 << 8 | 8, 30 << 8] * 8)     # max P..Dmd_S with time
         self.set_regs(0x344, [8400, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 9)
-        self.set_regs(0x366, [1000, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 8)
+        self.set_regs(0x368, [1000, 26 << 8 | 12, 15 << 8 | 3, 10 << 8] * 8)
         for i in range(14):
             self.set_regs(0x3A0 + 2 * i, [(6 + i) << 8 | 0, (i % 4) + 1])
         self.set_u32(0x400, [1000000 * (i + 1) for i in range(16)])
-        self.set_regs(0x430, [0x0038, 0x0002, 0, 20, 20, 20, 35, 35, 35][:8])
+        self.set_regs(0x430, [0x0038, 0x0002, 2000, 2000, 2000, 3500, 3500, 3500])   # ranges in 0.01 V / mA
         self.set_regs(0x43A, [12000, 12100, 11900, 3300, 3310, 3290])
         self.coils.update({0: True, 1: False})
         self.discrete.update({i: i % 2 == 0 for i in range(8)})
