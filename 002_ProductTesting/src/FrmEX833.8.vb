@@ -264,7 +264,7 @@ Partial Public Class FrmEX833
             End If
             LblDCS.Text = "电参数信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址"
             ReadOnce(ModAddr(LoopModNum))
-            If CheckXunHuan.Checked = True Then LoopModNum += 1
+            If CheckXunHuan.Checked = True Then LoopModNum = (LoopModNum + 1) Mod ModAddr.Length
         Catch ex As Exception
         End Try
     End Sub

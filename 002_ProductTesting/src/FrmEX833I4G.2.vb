@@ -10,6 +10,7 @@ Partial Public Class FrmEX833I4G
         Dim strOrder() As Byte
         Try
             CommandName = "读取基本电参数"
+            LoopModNum = Me.CmbDtAddr.SelectedIndex
             ' Val keeps only the leading number of the text, so an empty or non-numeric address is
             ' shown and sent as 0.
             LblDCS.Text = "电参数信息：" & CStr(Val(CmbDtAddr.Text)).Trim & "号地址"
@@ -165,7 +166,7 @@ Partial Public Class FrmEX833I4G
                         TCP.Send(SelectedID, strOrder)
                 End Select
                 Delay(mWaitValue + 1000)
-                LoopModNum += 1
+                LoopModNum = (LoopModNum + 1) Mod ModAddr.Length
 
             Else
                 ' With nothing selected, SelectedIndex is -1 and ModAddr(-1) throws, so the tick
