@@ -161,7 +161,7 @@ Public Class EX8013Driver
         cmd(3) = &H3
         cmd(4) = &H0 : cmd(5) = &H5
         cmd(6) = &HA
-        cmd(0) = Val(mv.Addr)
+        cmd(7) = Val(mv.Addr)
         Dim s As String = ""
         s = Strings.Right(LocalData.Bin(mv.ParityIndex, ""), 2) & "00"
         s = LocalData.BCDToHex(s)
@@ -170,15 +170,15 @@ Public Class EX8013Driver
         s = s & Trim(Str(mv.BtlIndex + 3))
         ' The trailing & makes Val read the hex as Long, so a high byte is not taken as a negative
         ' value.
-        cmd(1) = Val("&H" & s & "&")
+        cmd(8) = Val("&H" & s & "&")
         ' High and low byte of the ratio. For example, 300 gives 1 and 44.
-        cmd(2) = Val(mv.Ubb) \ 256
-        cmd(3) = Val(mv.Ubb) Mod 256
-        cmd(4) = Val(mv.Ibb) \ 256
-        cmd(5) = Val(mv.Ibb) Mod 256
+        cmd(9) = Val(mv.Ubb) \ 256
+        cmd(10) = Val(mv.Ubb) Mod 256
+        cmd(11) = Val(mv.Ibb) \ 256
+        cmd(12) = Val(mv.Ibb) Mod 256
         ' Sent in units of 10, the inverse of the ×10 in DealData. For example, 500 sends 50.
         ' Values of 2560 or more overflow the byte.
-        cmd(6) = Int(Val(mv.CurDataUpdateCyc) / 10)
+        cmd(13) = Int(Val(mv.CurDataUpdateCyc) / 10)
         s = ""
         If mv.Is_I_Positive_A = True Then
             s = s & "0"
@@ -199,12 +199,12 @@ Public Class EX8013Driver
         ' from 2. A "1" means that channel is not positive.
         s = "0" & s
         s = LocalData.BCDToHex(s)
-        cmd(7) = Val("&H" & s & "&")
+        cmd(14) = Val("&H" & s & "&")
 
         ' BgLightTime must be a whole value from 0 to 255 to fit the byte.
-        cmd(8) = Val(mv.BgLightTime)
+        cmd(15) = Val(mv.BgLightTime)
 
-        cmd(9) = &H0
+        cmd(16) = &H0
         Return LocalData.AddCrc(cmd)
     End Function
 
@@ -569,22 +569,22 @@ Public Class EX8013Driver
                         Dim TH As String = ""
                         TH = Format(X * 1 * (X * Data(3) * 256 + Data(4)) * u / 10000, "#0.0")
                         TH = TH & ",V," & mv.GatherTime
-                        dic.Add("A相电压Ua", TH)
+                        dic.Add("A相电压", TH)
                         TH = Format(X * 1 * (X * Data(5) * 256 + Data(6)) * u / 10000, "#0.0")
                         TH = TH & ",V," & mv.GatherTime
-                        dic.Add("B相电压Ub", TH)
+                        dic.Add("B相电压", TH)
                         TH = Format(X * 1 * (X * Data(7) * 256 + Data(8)) * u / 10000, "#0.0")
                         TH = TH & ",V," & mv.GatherTime
-                        dic.Add("C相电压Uc", TH)
+                        dic.Add("C相电压", TH)
                         TH = Format(X * 1 * (X * Data(15) * 256 + Data(16)) * iv / 10000, "#0.000")
                         TH = TH & ",A," & mv.GatherTime
-                        dic.Add("A相电流Ia", TH)
+                        dic.Add("A相电流", TH)
                         TH = Format(X * 1 * (X * Data(17) * 256 + Data(18)) * iv / 10000, "#0.000")
                         TH = TH & ",A," & mv.GatherTime
-                        dic.Add("B相电流Ib", TH)
+                        dic.Add("B相电流", TH)
                         TH = Format(X * 1 * (X * Data(19) * 256 + Data(20)) * iv / 10000, "#0.000")
                         TH = TH & ",A," & mv.GatherTime
-                        dic.Add("C相电流Ic", TH)
+                        dic.Add("C相电流", TH)
                         ' Total active power is scaled by 3 times the single-channel full scale.
                         TH = Format(X * 1 * LocalData.BMData(Data(21), Data(22)) * 3 * vl / 10000, "#0.000")
                         TH = TH & ",W," & mv.GatherTime
@@ -592,15 +592,15 @@ Public Class EX8013Driver
 
                         TH = Format(X * 1 * LocalData.BMData(Data(31), Data(32)) * vl / 10000, "#0.000")
                         TH = TH & ",W," & mv.GatherTime
-                        dic.Add("第一路有功功率", TH)
+                        dic.Add("第一路有功", TH)
 
                         TH = Format(X * 1 * LocalData.BMData(Data(33), Data(34)) * vl / 10000, "#0.000")
                         TH = TH & ",W," & mv.GatherTime
-                        dic.Add("第二路有功功率", TH)
+                        dic.Add("第二路有功", TH)
 
                         TH = Format(X * 1 * LocalData.BMData(Data(35), Data(36)) * vl / 10000, "#0.000")
                         TH = TH & ",W," & mv.GatherTime
-                        dic.Add("第三路有功功率", TH)
+                        dic.Add("第三路有功", TH)
                         '第一字节为小数点位数，第二字节为数据，计算时要特别注意
                         TH = Format(X * 1 * LocalData.BMData(Data(49), Data(50)) / 10000, "#0.0000")
                         TH = TH & ",," & mv.GatherTime
