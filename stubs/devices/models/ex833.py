@@ -13,7 +13,8 @@ Modbus RTU over a register memory, laid out as the drivers read it:
   0x64 alarm flags (I), 0x28 / 0x34 current limits (I)
   IV and V: coils 0-1 (outputs), inputs 0-3; V: relays 0x66 / 0x69, limits 0x25 / 0x31, 0x6E.
 Custom function codes of V (0x7A direct display, 0x7C / 0x7D password, 0x16 clear alarm) are
-answered with an echo of the first six bytes (0x7D with the stored password).
+answered with an echo of the first six bytes (0x7D with the stored password after them; 0x7C
+stores bytes 6-7 as the password, 0x7A stores its two flags in register 9).
 """
 from devbase import ModbusDevice, crc16
 
@@ -40,8 +41,9 @@ class EX833(ModbusDevice):
         self.set_regs(0x64, [0x0001, 0x0004])        # A upper alarm, C lower alarm
         self.set_regs(0x28, [6000, 6000, 6000])      # upper current limits
         self.set_regs(0x34, [500, 500, 500])         # lower current limits
-        self.set_regs(0x25, [9000] * 7)
-        self.set_regs(0x31, [1000] * 7)
+        if name == "EX833V":                         # V's limits share I's current-limit registers
+            self.set_regs(0x25, [9000] * 7)
+            self.set_regs(0x31, [1000] * 7)
         self.set_regs(0x66, [0x0101, 0x0005, 0x0003, 0x0000, 0x0005, 0x0003])
         self.set_regs(0x6E, [0, 0])
         self.coils.update({0: True, 1: False})
@@ -73,9 +75,11 @@ class EX833(ModbusDevice):
 
     def custom(self, fc, frame):
         if fc == 0x7D:
-            return bytes([self.address, fc, 2, self.password >> 8 & 0xFF, self.password & 0xFF])
-        if fc == 0x7C and len(frame) >= 6:
-            self.password = frame[4] << 8 | frame[5]
+            return bytes([self.address]) + frame[1:6] + bytes([self.password >> 8 & 0xFF, self.password & 0xFF])
+        if fc == 0x7C and len(frame) >= 8:
+            self.password = frame[6] << 8 | frame[7]
+        if fc == 0x7A and len(frame) >= 6:
+            self.holding[9] = frame[4] << 8 | frame[5]
         if fc in (0x7A, 0x7C, 0x16):
             return bytes([self.address]) + frame[1:6]
         return super().custom(fc, frame)
