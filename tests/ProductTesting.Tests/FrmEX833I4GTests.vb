@@ -105,6 +105,9 @@ Public Class FrmEX833I4GTests
                 Next
                 F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of ComboBox)(frm, "CmbDtAddr").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.Equal("3", New WorkLogicTest().DataQuery("select 地址 from EX833I4GReal").Rows(0)(0).ToString)
                 F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
                 F.Fire(F.Ctl(Of Timer)(frm, "TimReadData"), "Tick")
@@ -112,6 +115,8 @@ Public Class FrmEX833I4GTests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
                 Dim t = New WorkLogicTest().DataQuery("select 地址 from EX833I4GReal order by 地址")
                 Assert.Equal({"2", "3"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))
             Finally
                 frm.Close()
             End Try
@@ -126,6 +131,8 @@ Public Class FrmEX833I4GTests
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDND"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND2").Text = "5000.0000"))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.0"))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
                 Assert.False(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
                 F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "PELBEVAN9033"
@@ -138,6 +145,11 @@ Public Class FrmEX833I4GTests
                 F.Fire(F.Ctl(Of Button)(frm, "CmbReadBB"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取量程变比成功"))
                 Assert.Equal("250", F.Ctl(Of TextBox)(frm, "TxtU01").Text)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))
+                F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "6"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设备参数配置成功"))
             Finally
                 frm.Close()
             End Try
@@ -153,6 +165,7 @@ Public Class FrmEX833I4GTests
             frm.Show()
             Try
                 F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "UDP"
+                Assert.True(F.Ctl(Of TextBox)(frm, "TxtServerIP").Visible)
                 F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
                 F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
                 F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")

@@ -191,14 +191,21 @@ Public Class FrmEX833Tests
             frm.Show()
             Try
                 F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "TCP"
+                Assert.True(F.Ctl(Of TextBox)(frm, "TxtServerIP").Visible)
                 F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
                 F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
                 F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
                 Assert.Equal("服务状态: 服务启动成功.", F.Ctl(Of ToolStripStatusLabel)(frm, "TL1").Text)
-                Assert.True(F.WaitFor(Function() frm.GetType().GetField("SelectedID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm) IsNot Nothing, 10000))
-                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
-                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
-                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.000"))
+                Dim tv = F.Ctl(Of TreeView)(frm, "TvwGPRS")
+                Assert.True(F.WaitFor(Function() tv.Nodes.Count = 1, 10000))
+                ' a second module comes online after it (and is the last one registered)
+                Using dev2 As New F("EX833III@2#13800000002", "--tcp", "127.0.0.1:" & port)
+                    Assert.True(F.WaitFor(Function() tv.Nodes.Count = 2, 10000))
+                    tv.SelectedNode = tv.Nodes("13800000001")
+                    F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                    F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                    Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.000"))
+                End Using
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
                 Assert.Contains("TX:01 03 00 40 00 1C", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
                 Assert.Contains("RX:01 03 38 22 60", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
@@ -234,6 +241,9 @@ Public Class FrmEX833Tests
             Dim frm As FrmEX833 = Open("EX833I")
             Try
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "Button2"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarnX0").Text = "0.25"))
+                Assert.Equal("3", F.Ctl(Of TextBox)(frm, "TxtWarn0").Text)
                 F.Ctl(Of TextBox)(frm, "TxtWarn0").Text = "4.5"
                 F.Ctl(Of TextBox)(frm, "TxtWarnX2").Text = "0.5"
                 F.Fire(F.Ctl(Of Button)(frm, "Button1"), "Click")
@@ -255,6 +265,18 @@ Public Class FrmEX833Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadSX"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "读报警下限成功"))
                 Assert.NotEqual("", F.Ctl(Of TextBox)(frm, "TxtWarns50").Text)
+                F.Ctl(Of CheckBox)(frm, "ChkDNBB").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "CmdSetZX"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "设置电能直显成功"))
+                F.Ctl(Of CheckBox)(frm, "ChkDNBB").Checked = False
+                F.Fire(F.Ctl(Of Button)(frm, "CmdReadZX"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of CheckBox)(frm, "ChkDNBB").Checked))
+                F.Ctl(Of TextBox)(frm, "TxtPassWord").Text = "1234"
+                F.Fire(F.Ctl(Of Button)(frm, "Button7"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "设置密码成功"))
+                F.Ctl(Of TextBox)(frm, "TxtPassWord").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "Button8"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtPassWord").Text = "1234"))
             Finally
                 frm.Close()
             End Try

@@ -61,13 +61,22 @@ Public Class FrmEX8610Tests
                 Press(frm, "BtnReadElecQ")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of ListView)(frm, "LVXBI3").Items.Count = 25, 20000))
                 Assert.Equal("02.100%", F.Ctl(Of Label)(frm, "Lblxb0").Text)
+                F.Ctl(Of RadioButton)(frm, "RadioButton4").Checked = True
+                Dim Clock() As String = {"TxtYear", "25", "TxtMonth", "03", "TxtDay", "09", "TxtHour", "07", "TxtMinute", "30", "TxtSecond", "00"}
+                For i As Integer = 0 To 10 Step 2
+                    F.Ctl(Of TextBox)(frm, Clock(i)).Text = Clock(i + 1)
+                Next
+                Press(frm, "BtnSetTime208")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "设置时钟成功"))
+                F.Ctl(Of TextBox)(frm, "TxtYear").Text = ""
                 Press(frm, "BtnReadTime208")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "读取时钟成功"))
-                Assert.Equal(Now.ToString("yy"), F.Ctl(Of TextBox)(frm, "TxtYear").Text)
+                Assert.Equal("25", F.Ctl(Of TextBox)(frm, "TxtYear").Text)
                 Press(frm, "Button5")
                 Dim lmin = F.Ctl(Of ListView)(frm, "LVMin")
                 Assert.True(F.WaitFor(Function() lmin.Items.Count = 17 AndAlso lmin.Items(16).SubItems.Count > 2, 15000))
                 Assert.Equal("U1", F.Ctl(Of ListView)(frm, "LVMax").Items(0).SubItems(1).Text)
+                Assert.Equal("15", F.Ctl(Of ListView)(frm, "LVMax").Items(8).SubItems(5).Text)
             Finally
                 frm.Close()
             End Try
@@ -98,6 +107,8 @@ Public Class FrmEX8610Tests
                 Press(frm, "BtnRWRateElec")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "读取费率电能成功"))
                 Assert.Equal("115.7407", F.Ctl(Of TextBox)(frm, "TxtRateElec0").Text)
+                Press(frm, "BtnReadElec")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtElec0").Text = "115.7407"))
             Finally
                 frm.Close()
             End Try
@@ -149,6 +160,14 @@ Public Class FrmEX8610Tests
                 Press(frm, "cmdAnalog")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟模块输入信号成功"))
                 Assert.Equal("12000", F.Ctl(Of TextBox)(frm, "txtAnalog0").Text)
+                Press(frm, "BtnReadRange")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟输入模块量程成功"))
+                F.Ctl(Of TextBox)(frm, "txtRange0").Text = "10"
+                Press(frm, "BtnSetRange")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "设置模拟输入模块量程成功"))
+                Press(frm, "BtnReadRange")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟输入模块量程成功"))
+                Assert.Equal("10", F.Ctl(Of TextBox)(frm, "txtRange0").Text)
             Finally
                 frm.Close()
             End Try
