@@ -32,6 +32,7 @@ Partial Public Class FrmEX8610
                     TxtUbb.Text = Mv.Ubb
                     TxtIbb.Text = Mv.Ibb
                     LblModType.Text = Mv.ModType
+                    LblSbLx.Text = Mv.ModType
                     LblVersion.Text = Mv.Version
                     CmbDtAddr.Items.Clear()
                     CmbDtAddr.Items.Add(Mv.Addr.ToString.Trim)

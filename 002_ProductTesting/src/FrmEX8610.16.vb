@@ -105,7 +105,7 @@ Partial Public Class FrmEX8610
     End Sub
 
     Private Sub TxtVer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtVer.TextChanged
-        LblSbLx.Text = LblModType.Text
+
     End Sub
 
     Private Sub cmbType0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbType0.SelectedIndexChanged, cmbType1.SelectedIndexChanged
