@@ -488,7 +488,7 @@ Partial Public Class FrmEX8610
         ' Exceptions are swallowed here because one thrown inside the worker's loop would end the
         ' background thread and stop all further processing.
         Try
-            AddArr(data, True)
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             DataDealEX8610(data)
         Catch ex As Exception
         End Try
