@@ -40,6 +40,7 @@ Public Class FrmEX8610Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "9", 30000))
                 Assert.Equal("电力监控仪表", F.Ctl(Of Label)(frm, "LblModType").Text)
+                Assert.Equal("电力监控仪表", F.Ctl(Of Label)(frm, "LblSbLx").Text)
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 Press(frm, "BtnManual")
                 Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
@@ -168,6 +169,29 @@ Public Class FrmEX8610Tests
                 Press(frm, "BtnReadRange")
                 Assert.True(F.WaitFor(Function() TL2(frm) = "读取模拟输入模块量程成功"))
                 Assert.Equal("10", F.Ctl(Of TextBox)(frm, "txtRange0").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OverTcpTheClockIsReadAndTheFrameLogShowsBothWays()
+        Dim port As Integer = F.FreePort()
+        Using dev As New F("EX8610@1", "--tcp", "127.0.0.1:" & port)
+            Dim frm As FrmEX8610 = Open()
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStop"), "Click")
+                F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "TCP"
+                Assert.True(F.Ctl(Of TextBox)(frm, "TxtServerIP").Visible)
+                F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
+                F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+                Assert.True(F.WaitFor(Function() frm.GetType().GetField("SelectedID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm) = "13800000001", 10000))
+                ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text = ""
+                Press(frm, "BtnReadTime208")
+                Assert.True(F.WaitFor(Function() TL2(frm) = "读取时钟成功"))
+                Assert.Matches("^TX:01 03 00 20 00 03 [^\n]*\nRX:01 03 06 [^\n]*\n$", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
             Finally
                 frm.Close()
             End Try
