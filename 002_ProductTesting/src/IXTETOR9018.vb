@@ -125,9 +125,9 @@ Public Class IXTETOR9018
         Else
             Symbol = "+"
         End If
-        ' WarnData is in hundredths, so "2500" becomes "+25.0000". From 1000.00 upward the
+        ' WarnData is in the form's units, so "25" becomes "+25.0000". From 1000 upward the
         ' formatted text exceeds seven characters, and Left drops the trailing decimals.
-        Symbol += Microsoft.VisualBasic.Left(Format(Math.Abs(Val(mv.WarnData)) / 100, "0.0000"), 7)
+        Symbol += Microsoft.VisualBasic.Left(Format(Math.Abs(Val(mv.WarnData)), "0.0000"), 7)
         Setpara = "%" + Microsoft.VisualBasic.Right("0" + Hex(Addr), 2) + _
         "J" + mv.WarnUpOrDown + "0" + Trim(Str(mv.WarnTypeIndex)) + Trim(Symbol) + vbCr
 
@@ -1032,9 +1032,9 @@ Public Class IXTETOR9018
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadWarn
                 CommandName = ""
                 Mv.WarnTypeIndex = Val((Microsoft.VisualBasic.Mid(Data, 7, 1)))
-                ' Kept in hundredths as text: "+25.0000" gives "2500", which SetWarnAsc divides by
-                ' 100 again before sending.
-                Mv.WarnData = Val((Microsoft.VisualBasic.Mid(Data, 8, 7))) * 100
+                ' Kept as text in the form's units: "+25.0000" gives "25", as SetWarnAsc sends it.
+                Mv.WarnUpOrDown = Microsoft.VisualBasic.Mid(Data, 5, 1)
+                Mv.WarnData = Val((Microsoft.VisualBasic.Mid(Data, 8, 7)))
             ElseIf CommandName = "设置报警" Then
                 Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SetWarn
                 CommandName = ""

@@ -135,8 +135,14 @@ Public Class Frm9015Tests
                 yqj.SelectedIndex = -1
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadYQJ"), "Click")
                 Assert.True(F.WaitFor(Function() yqj.Text = "7"))
+                Dim up = F.Ctl(Of TextBox)(frm, "TxtWarnUP")
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadWarnUP"), "Click")
-                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbWarnType").Text = "1"))
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbWarnType").Text = "1" AndAlso up.Text = "50"))
+                up.Text = "45.5"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetWarnUP"), "Click")
+                up.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadWarnUP"), "Click")
+                Assert.True(F.WaitFor(Function() up.Text = "45.5"))
             Finally
                 frm.Close()
             End Try
