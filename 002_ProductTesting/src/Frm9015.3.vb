@@ -181,7 +181,6 @@ Partial Public Class Frm9015
             End Select
             '=============================================================================
             If EquipData.ProtocolType = 0 Then
-                AddArr(Result, True)
                 Select Case CmbCommModel.Text
                     Case "串口"
                         mSendLength = Result.Length + 1
