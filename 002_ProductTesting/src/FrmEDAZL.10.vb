@@ -1296,7 +1296,7 @@ Partial Public Class FrmEDAZL
     End Sub
 
     Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.CheckedChanged, RadioButton6.CheckedChanged
-        Timer3.Enabled = RadioButton5.Checked
+        Timer3.Enabled = RadioButton6.Checked
     End Sub
 #End Region
 

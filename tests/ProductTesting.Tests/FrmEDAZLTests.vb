@@ -195,6 +195,10 @@ Public Class FrmEDAZLTests
                            Assert.True(WaitFor(Function() f.TL2.Text = "读基本参数成功"))
                            Press(f.BtnReadTimeD)
                            Assert.True(WaitFor(Function() f.TxtYearddsd.Text <> ""))
+                           f.RadioButton5.Checked = True ' 自定义时间
+                           f.TxtYearddsd.Text = "20"
+                           WaitFor(Function() False, 1200)
+                           Assert.Equal("20", f.TxtYearddsd.Text)
                            f.TxtAddr645DDSD.Text = "123456789012"
                            Press(f.BtnSet645Addr)
                            Assert.True(WaitFor(Function() f.TL2.Text = "设置645地址成功"))
