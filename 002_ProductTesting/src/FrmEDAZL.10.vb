@@ -229,6 +229,7 @@ Partial Public Class FrmEDAZL
                 BtnSetParaD.Visible = (ModName = "DDSD113")
                 Panel3.Visible = (ModName = "LCDGDDSD114")
                 Panel4.Visible = (ModName = "LCDGDDSD114")
+                ChkHW.Visible = (ModName = "LCDGDDSD114")
                 FieldStr &= "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率,正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能,"
                 AddDCS(LVDCS, "相电压,相电流,有功功率,无功功率,视在功率,功率因数,频率")
                 AddDCS(LvDN, "正向有功电能,反向有功电能,正向无功电能,反向无功电能,总有功电能,总无功电能")

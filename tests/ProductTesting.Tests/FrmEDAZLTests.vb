@@ -27,8 +27,13 @@ Public Class FrmEDAZLTests
     Public Sub LinkOpensAtLoadInfraredModeAndClose()
         Run("LCDGDDSD114", Sub(f)
                                Assert.Contains("已经打开,9600,n,8,1", f.TL1.Text)
+                               LocalData.SerialPort1.BaudRate = 1200 ' the infrared line
+                               LocalData.SerialPort1.Parity = IO.Ports.Parity.Even
                                f.ChkHW.Checked = True
                                Assert.True(LocalData.IsHongWaiDDSD114)
+                               Press(f.BtnReadParaD)
+                               Assert.True(WaitFor(Function() f.TL2.Text = "读基本参数成功"))
+                               Assert.Equal({"9600", "1200"}, {f.CmbSetBtld.Text, f.CmbSetBTLHW.Text})
                                f.ChkHW.Checked = False
                                Press(f.ButnStop)
                                Assert.Contains("已经关闭", f.TL1.Text)
@@ -182,9 +187,11 @@ Public Class FrmEDAZLTests
                            Press(f.BtnReadDN)
                            Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
                            Assert.NotEqual("", f.TxtDN0.Text)
-                           f.TxtDN1.Text = "10"
+                           f.TxtDN1.Text = "20"
                            Press(f.BtnSetDN1)
                            Assert.True(WaitFor(Function() f.TL2.Text = "设置电能成功"))
+                           Press(f.BtnReadDN)
+                           Assert.True(WaitFor(Function() f.TxtDN1.Text = "20.00000"))
                        End Sub, "EDAZL4B@1")
     End Sub
 

@@ -9,9 +9,13 @@ EDAZL (Modbus RTU):
   0001      route count and its step (SetLS writes it with FC 0xF4)
   000C      pulse output (high byte)    000E x3 clock (BCD)   000E+8(g-1) x8 error clock g
   0011 x32 / 0031 x16 live data of routes 1-4 / 5-6 (8 registers a route); 0011 x47 energies
-  Writes: FC10 stores and echoes; FC 0xF4 (routes) and FC 0x57 (one energy) are echoed.
+  Writes: FC10 stores and echoes; FC 0xF4 (routes) and FC 0x57 (one energy: "+" forward / "-"
+  reverse, route digit, 4-byte count) store and echo.
 DDSD113/114, DDSY115: FC03/FC10 over a register memory; each model's identity registers as its
 driver's search decodes them. Registers not set hold a plausible filler (0100 + register mod 50).
+0004 holds address<<8 | parity<<6 | baud code (the line the meter is on; a write moves it there);
+the DDSD114's 0005 low byte is its infrared line (1200 e by default): on that line it answers
+after the echo of the request, as an infrared head sends it back.
 """
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
@@ -64,6 +68,9 @@ class EDAZL(Filled):
         if fc in (0xF4, 0x57):
             if fc == 0xF4 and len(frame) >= 9:
                 self.holding[1] = frame[7] << 8 | frame[8]
+            if fc == 0x57 and len(frame) >= 10:
+                reg = 0x0011 + 8 * (frame[3] - 0x31) + (3 if frame[2] == 0x2B else 5)
+                self.set_regs(reg, [frame[6] << 8 | frame[7], frame[8] << 8 | frame[9]])
             return bytes([self.address]) + frame[1:6]
         return super().custom(fc, frame)
 
@@ -75,11 +82,35 @@ class DDSD(Filled):
 
     def __init__(self, address=1, model=113):
         super().__init__(address, 9600, "n")
+        self.model, self.infrared = model, False
         if model == 113:
             self.set_regs(0x0000, [0x0113, 0x2011, 220, 50, address << 8, 1, 1])
         else:
             self.set_regs(0x0000, [0x4447, (14 if model == 114 else 0x0F) << 8 | 120, 220, 50,
-                                   address << 8, 0, 1, 1])
+                                   address << 8, 0x43 if model == 114 else 0, 1, 1])
+
+    def line(self, code):
+        return ({v: k for k, v in EDAZL.CODES.items()}.get(code & 0x0F),
+                {v: k for k, v in EDAZL.PARITY.items()}.get(code >> 6 & 3))
+
+    def hears(self, baud, parity):
+        wired = super().hears(baud, parity)
+        self.infrared = self.model == 114 and not wired and self.line(self.holding[5]) == (baud, parity.lower()[:1])
+        return wired or self.infrared
+
+    def handle(self, data):
+        reply = super().handle(data)
+        return data + reply if reply and self.infrared else reply
+
+    def function(self, fc, frame):
+        self.holding[4] = self.address << 8 | EDAZL.PARITY.get(self.parity, 0) << 6 | EDAZL.CODES.get(self.baud, 6)
+        reply = super().function(fc, frame)
+        if fc == 0x10 and (frame[2] << 8 | frame[3]) == 4:
+            # a new address and line settings take effect once acknowledged
+            self.address = self.holding[4] >> 8 or self.address
+            baud, parity = self.line(self.holding[4])
+            self.baud, self.parity = baud or self.baud, parity or self.parity
+        return reply
 
 
 DEVICES = {
