@@ -57,6 +57,9 @@ Public Class FrmDMSDTests
                               Assert.Equal("设备搜索成功", f.Lblinf.Text)
                               Assert.Equal({"3", "220", "20", "60"}, {f.TxtAddr.Text, f.TxtU0.Text, f.TxtI06.Text, f.TxtIbb6.Text})
                               Assert.Equal("e,8,1", LocalData.ComSettings)
+                              Press(f.BtnReadBTL208)
+                              Assert.True(WaitFor(Function() f.TL2.Text = "读波特率和校验位通讯成功"))
+                              Assert.Equal({"1200", "e"}, {f.CmbSetBTL.Text, f.CmbSetParity.Text})
                           End Sub, "LCDGDMSD60@3:1200:e")
     End Sub
 

@@ -60,6 +60,10 @@ Public Class FrmHBDMSD60Tests
                 Assert.Equal("40", f.TxtIbb6.Text)
                 Assert.Equal(2400, LocalData.P_BTL)
                 Assert.Equal("o,8,1", LocalData.ComSettings)
+                Press(f.BtnReadBTL208)
+                Assert.True(WaitFor(Function() f.CmbSetBTL.Text = "2400"))
+                Press(f.BtnReadUI208)
+                Assert.True(WaitFor(Function() f.CmbSetVerfy.Text = "o,8,1"))
             End Sub, "HBDMSD60@7:2400:o")
     End Sub
 

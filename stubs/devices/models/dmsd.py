@@ -2,7 +2,9 @@
 meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one register map).
 
   0000      address (low byte)          0001 x3  clock, BCD bytes yy mm dd hh mi ss
-  0004 x2   baud code, data bits, parity<<4 | stop bits
+  0004 x2   baud code (2..6 = 1200..19200), data bits, parity<<4 | stop bits (parity 1/2/4 =
+            n/e/o, on the 4A n/o/e: each product's list order): the line the meter is on; a
+            write there (FC10, FC 0x0A) moves it once acknowledged
   0006 x7   voltage ratio, current ratios 1..6     000D  energy clear (channel+1, 1 = all)
   0010 x7   voltage range, current ranges 1..6     0098  display flags (low byte)
   0000 x23 (x21 on the 4A) the search: all of the above at once
@@ -57,9 +59,18 @@ class DMSD(ModbusDevice):
             self.set_regs(0x5000 + 30 * n, sum((u32(410000 + 1000 * i + n) for i in range(15)), []))
             self.set_regs(0x6000 + 16 * n, [2201, 500 + n, 1100, 1066, 266, 97] + [0] * 10)
 
+    BAUDS = {2: 1200, 3: 2400, 4: 4800, 5: 9600, 6: 19200}
+    PARITIES = {1: "n", 2: "e", 4: "o"}
+
     def function(self, fc, frame):
+        self.holding[4] = {v: k for k, v in self.BAUDS.items()}.get(self.baud, 5)
+        parity = {v: k for k, v in self.PARITIES.items()}.get(self.parity, 1)
+        self.holding[5] = self.holding[5] & 0xFF0F | parity << 4
         reply = super().function(fc, frame)
         reg = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        if fc in (0x10, 0x0A) and reg == 4:
+            self.baud = self.BAUDS.get(self.holding[4], self.baud)
+            self.parity = self.PARITIES.get(self.holding[5] >> 4 & 0x0F, self.parity)
         if fc == 6 and reg == 0x000D:
             which = self.holding[0x000D]
             for n in range(6):
@@ -79,6 +90,7 @@ class DMSD(ModbusDevice):
 class DMSD4A(DMSD):
     name = "MIVOTIX4A"
     channels = 4
+    PARITIES = {1: "n", 2: "o", 4: "e"}
 
 
 DEVICES = {"LCDGDMSD60": lambda address: DMSD(address),

@@ -2,13 +2,14 @@
 
 Modbus RTU register map as the driver reads and writes it:
   0000 x16  address, baud code, voltage ratio (32 bit), six current ratios (32 bit each)
-  0100 x8   parity code (10/20/40 = n/e/o) in the low byte, U0, six I0
+  0100 x8   parity code (10/20/40 = n/o/e, the form's order) in the low byte, U0, six I0
   0108      control word (display flags) in the low byte; 0109 energy clear
   1000 x30  channel 1 data; 3008/5008/7008/9008/B008 x21 channels 2..6 (from the currents on)
   2000+2000*(n-1) x17 forward energies, 2100+2000*(n-1) x16 reverse energies (32 bit, 1/10000)
 Writes: FC10 at 0000 (normal parameters), custom FC 0x56 (one register, like FC10) at 0100
 (parity, U0, I0), 0108 (control word) and 0109 (clear energy: 1 all, n + 1 channel n).
-A new baud code (0000 + 1) takes effect on the line after the write is acknowledged.
+0001 and 0100 report the line the meter is on; a new baud code (0000 + 1) or parity code
+(0100) takes effect on the line after the write is acknowledged.
 """
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
@@ -40,6 +41,7 @@ class HBDMSD60(ModbusDevice):
             self.set_regs(f, sum((u32(2345 * n + k * 100) for k in range(8)), []))
 
     BAUDS = {0: 1200, 1: 2400, 2: 4800, 3: 9600, 5: 19200}
+    PARITIES = {0x10: "n", 0x20: "o", 0x40: "e"}
 
     def custom(self, fc, frame):
         if fc == 0x56 and len(frame) >= 9:
@@ -56,10 +58,14 @@ class HBDMSD60(ModbusDevice):
         return super().custom(fc, frame)
 
     def function(self, fc, frame):
+        self.holding[1] = {v: k for k, v in self.BAUDS.items()}.get(self.baud, 3)
+        self.holding[0x0100] = {v: k for k, v in self.PARITIES.items()}.get(self.parity, 0x10)
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0:
             self.address = self.holding[0] or self.address
             self.baud = self.BAUDS.get(self.holding[1], self.baud)
+        if fc == 0x56 and (frame[2] << 8 | frame[3]) == 0x0100:
+            self.parity = self.PARITIES.get(self.holding[0x0100] & 0xFF, self.parity)
         return reply
 
 
