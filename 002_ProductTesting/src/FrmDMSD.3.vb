@@ -256,6 +256,7 @@ Partial Public Class FrmDMSD
                 ' path, so UDP and TCP reuse the last serial pause, or 0 if none was set.
                 Call LocalData.Delay(mWaitValue + 1000)
                 Me.LoopModNum = Me.LoopModNum + 1
+                If Me.LoopModNum > UBound(LocalData.ModAddr) Then Me.LoopModNum = 0
 
             Else
 

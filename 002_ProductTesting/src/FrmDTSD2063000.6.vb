@@ -475,6 +475,7 @@ Partial Public Class FrmDTSD2063000
             End Select
             If CheckXunHuan.Checked = True Then
                 LoopModNum = LoopModNum + 1
+                If LoopModNum > UBound(LocalData.ModAddr) Then LoopModNum = 0
             End If
         Catch ex As Exception
         End Try

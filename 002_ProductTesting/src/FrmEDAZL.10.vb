@@ -570,6 +570,7 @@ Partial Public Class FrmEDAZL
                 CmbDtAddr.SelectedIndex = LoopModNum
                 ReadOnce()
                 LoopModNum = LoopModNum + 1
+                If LoopModNum > UBound(LocalData.ModAddr) Then LoopModNum = 0
             Else
                 LoopModNum = CmbDtAddr.SelectedIndex
                 ReadOnce()

@@ -97,6 +97,7 @@ Partial Public Class FrmHBDMSD60
                         ' caught below skips this line, so the same address is polled again on the
                         ' next tick.
                         LoopModNum += 1
+                        If LoopModNum > UBound(ModAddr) Then LoopModNum = 0
 
                 End Select
             Else

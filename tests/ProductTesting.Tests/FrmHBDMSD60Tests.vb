@@ -113,6 +113,8 @@ Public Class FrmHBDMSD60Tests
                 Press(f.BtnStartGather)
                 Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
                 Press(f.BtnStopGather)
+                Press(f.BtnReadBTL208)
+                Assert.True(WaitFor(Function() f.TL2.Text = "读取常规参数成功"))
             End Sub, "HBDMSD60@1", "HBDMSD60@2")
     End Sub
 
