@@ -60,6 +60,10 @@ Public Class FrmHBDMSD60Tests
                 Assert.Equal("40", f.TxtIbb6.Text)
                 Assert.Equal(2400, LocalData.P_BTL)
                 Assert.Equal("o,8,1", LocalData.ComSettings)
+                Press(f.BtnReadBTL208)
+                Assert.True(WaitFor(Function() f.CmbSetBTL.Text = "2400"))
+                Press(f.BtnReadUI208)
+                Assert.True(WaitFor(Function() f.CmbSetVerfy.Text = "o,8,1"))
             End Sub, "HBDMSD60@7:2400:o")
     End Sub
 
@@ -109,6 +113,8 @@ Public Class FrmHBDMSD60Tests
                 Press(f.BtnStartGather)
                 Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
                 Press(f.BtnStopGather)
+                Press(f.BtnReadBTL208)
+                Assert.True(WaitFor(Function() f.TL2.Text = "读取常规参数成功"))
             End Sub, "HBDMSD60@1", "HBDMSD60@2")
     End Sub
 
