@@ -38,6 +38,7 @@ Public Class FrmHBDMSD60Tests
         Run(Sub(f)
                 Press(f.ButnStop)
                 f.CmbCommModel.SelectedItem = kind
+                Assert.True(f.TxtServerIP.Visible AndAlso f.TxtPort.Enabled AndAlso Not f.BtnPort.Visible)
                 f.TxtServerIP.Text = "127.0.0.1"
                 f.TxtPort.Text = port.ToString
                 Press(f.ButnStartServe)
