@@ -144,7 +144,7 @@ Public Class FrmEX833Tests
                 F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text = "4800"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbDtAddr").Text = "5"))
-                Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
+                Assert.True(F.WaitFor(Function() LocalData.SerialPort1.BaudRate = 4800))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                 Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "频率") = "50.00"))
             Finally
