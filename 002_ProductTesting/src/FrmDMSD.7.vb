@@ -206,6 +206,7 @@ Partial Public Class FrmDMSD
 
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCDGDMSD60"
                     DataDealDMSD60(data)

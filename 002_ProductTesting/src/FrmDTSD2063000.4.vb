@@ -521,6 +521,7 @@ Partial Public Class FrmDTSD2063000
     ''' </summary>
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             LocalData.AddArr(data, True)
 
             Dim MvID As Double

@@ -302,6 +302,7 @@ Partial Public Class FrmEDAZL
 
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "EDAZL4B", "EDAZL5B", "EDAZL6B", "EDAZL2B"
                     DataDealEDAZL(data)

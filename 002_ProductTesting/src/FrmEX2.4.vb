@@ -202,6 +202,7 @@ Partial Public Class FrmEX2
     ''' </summary>
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             LocalData.AddArr(data, True)
             Dim LastModeNum As Double = 1.0
             Select Case LocalData.EquipData.ModName.Trim

@@ -263,6 +263,7 @@ Partial Public Class FrmEX8
     ''' <remarks></remarks>
     Private Sub DataDeal(ByVal ID As String, ByVal data As Byte())
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             AddArr(data, True)
             Dim Proportion As Double = 1
 

@@ -346,6 +346,7 @@ Partial Public Class FrmEX8015
     ''' </summary>
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)      '确定设备类型函数
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             LocalData.AddArr(data, True)
             Dim LoopValue As Double = 1
             Select Case LocalData.EquipData.ModName.Trim

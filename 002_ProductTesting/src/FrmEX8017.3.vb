@@ -447,6 +447,7 @@ Partial Public Class FrmEX8017
     ''' </summary>
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             LocalData.AddArr(data, True)  '解析前可以申明
 
             Dim BL As Double '倍率

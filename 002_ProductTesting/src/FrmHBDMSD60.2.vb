@@ -279,6 +279,7 @@ Partial Public Class FrmHBDMSD60
         Dim fCoff As Double
         fCoff = 1
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "HBDMSD60"
                     DataDealHBDMSD60(data)

@@ -285,6 +285,7 @@ Partial Public Class FrmJMPD
         Dim LoopData As Double
 
         Try
+            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             AddArr(data, False)
 
             LoopData = 1

@@ -226,8 +226,10 @@ Public Class FrmEX8015Tests
                 Dim selected = GetType(FrmEX8015).GetField("SelectedID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                 Assert.True(F.WaitFor(Function() CStr(selected.GetValue(frm)) <> "", 8000))
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text = ""
                 Click(frm, "BtnManual")
                 Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LVDCS"), "A相电压") = "220"))
+                Assert.Matches("^(TX:[^\n]*\nRX:[^\n]*\n){2}$", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
             Finally
                 frm.Close()
             End Try
