@@ -375,7 +375,7 @@ Partial Public Class FrmEX8017
                     Invoke(mAddWarnAuto, New Object() {Mv.WarnInfo})
                 End If
                 ' The device waits for its report to be answered with the frame DealData built.
-                SendCmd(Mv.AutoWarnData, "应答自动上报")
+                Invoke(New Action(Of Byte(), String)(AddressOf SendCmd), Mv.AutoWarnData, "应答自动上报")
             Case EX8018.CommandType.ReadWarnInfo
                 If Is17 Then
                     Invoke(mAddWarn17, New Object() {Mv.WarnInfoRead})

@@ -191,6 +191,7 @@ Public Class FrmEX8017Tests
                 Dim lbj = C(Of ListView)(frm, "LBJ")
                 Assert.True(F.WaitFor(Function() lbj.Items.Count > 2))
                 Assert.Equal({"SPD失效告警", "变位", "报警"}, {lbj.Items(1).SubItems(1).Text, lbj.Items(1).SubItems(2).Text, lbj.Items(1).SubItems(3).Text})
+                Assert.True(F.WaitFor(Function() Text.RegularExpressions.Regex.IsMatch(ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text, "RX:[^\n]*\nTX:[^\n]*\n$")))
             Finally
                 frm.Close()
             End Try
