@@ -285,7 +285,6 @@ Partial Public Class FrmJMPD
         Dim LoopData As Double
 
         Try
-            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             AddArr(data, False)
 
             LoopData = 1

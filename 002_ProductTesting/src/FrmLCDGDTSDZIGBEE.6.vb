@@ -959,7 +959,6 @@ Partial Public Class FrmLCDGDTSDZIGBEE
 
     Private Sub DataDeal(ByVal ID As String, ByVal data() As Byte)
         Try
-            If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             LocalData.AddArr(data, False)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCDGDTSDZIGBEE"
