@@ -214,16 +214,7 @@ Partial Public Class Frm9011D
 
     '串口用端口设置；TCP、UDP 显示服务器地址和端口
     Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
-        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
-        Label51.Visible = IsNet
-        Label51.Enabled = IsNet
-        Label52.Visible = IsNet
-        Label52.Enabled = IsNet
-        TxtServerIP.Visible = IsNet
-        TxtServerIP.Enabled = IsNet
-        TxtPort.Visible = IsNet
-        TxtPort.Enabled = IsNet
-        BtnPort.Visible = Not IsNet
+        ShowLinkBoxes(CmbCommModel.Text, BtnPort, Label51, Label52, TxtServerIP, TxtPort)
     End Sub
 
     Private Sub GPRSOnLineEvent(ByVal ID As String, ByVal IP As String, ByVal Port As Integer)

@@ -581,16 +581,7 @@ Partial Public Class Frm9033
 
     '串口用端口设置；TCP、UDP 显示服务器地址和端口
     Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
-        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
-        Label51.Visible = IsNet
-        Label51.Enabled = IsNet
-        Label52.Visible = IsNet
-        Label52.Enabled = IsNet
-        TxtServerIP.Visible = IsNet
-        TxtServerIP.Enabled = IsNet
-        TxtPort.Visible = IsNet
-        TxtPort.Enabled = IsNet
-        BtnPort.Visible = Not IsNet
+        ShowLinkBoxes(CmbCommModel.Text, BtnPort, Label51, Label52, TxtServerIP, TxtPort)
     End Sub
 
     Private Sub BtnPort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked

@@ -228,16 +228,7 @@ Partial Public Class FrmEX8610
     End Sub
 
     Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
-        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
-        Label51.Visible = IsNet
-        Label51.Enabled = IsNet
-        Label52.Visible = IsNet
-        Label52.Enabled = IsNet
-        TxtServerIP.Visible = IsNet
-        TxtServerIP.Enabled = IsNet
-        TxtPort.Visible = IsNet
-        TxtPort.Enabled = IsNet
-        BtnPort.Visible = Not IsNet
+        ShowLinkBoxes(CmbCommModel.Text, BtnPort, Label51, Label52, TxtServerIP, TxtPort)
         If CmbCommModel.Text = "串口" Then
             ButnStartServe.Text = "打开串口"
             ButnStop.Text = "关闭串口"

@@ -130,12 +130,7 @@ Partial Public Class FrmTest
     ''' 串口 uses the port dialog; TCP and UDP show the server address and port boxes.
     ''' </summary>
     Private Sub CmbCommModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCommModel.SelectedIndexChanged
-        Dim IsNet As Boolean = CmbCommModel.Text <> "串口"
-        Label51.Visible = IsNet : Label51.Enabled = IsNet
-        Label52.Visible = IsNet : Label52.Enabled = IsNet
-        TxtServerIP.Visible = IsNet : TxtServerIP.Enabled = IsNet
-        TxtPort.Visible = IsNet : TxtPort.Enabled = IsNet
-        BtnPort.Visible = Not IsNet
+        ShowLinkBoxes(CmbCommModel.Text, BtnPort, Label51, Label52, TxtServerIP, TxtPort)
     End Sub
 
     Private Sub BtnPort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked

@@ -631,6 +631,18 @@ Module LocalData
 
 
     End Sub
+    ''' <summary>
+    ''' A test form's link choice: 串口 uses the port dialog (BtnPort); TCP and UDP show the server
+    ''' address and port boxes and their labels (NetCtls).
+    ''' </summary>
+    Public Sub ShowLinkBoxes(ByVal CommModel As String, ByVal BtnPort As Control, ByVal ParamArray NetCtls() As Control)
+        Dim IsNet As Boolean = CommModel <> "串口"
+        For Each Ctl As Control In NetCtls
+            Ctl.Visible = IsNet
+            Ctl.Enabled = IsNet
+        Next
+        BtnPort.Visible = Not IsNet
+    End Sub
 #End Region
 
 #Region "数据转换"
