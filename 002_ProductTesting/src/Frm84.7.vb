@@ -182,8 +182,8 @@ Partial Public Class Frm84
                     Next
                     LogicLL.Edit(dt)
                     Me.DataGridView1.DataSource = dt.Copy
-                    ' The three grids bind the same table but hide different columns. Column 0 is
-                    ' kept read-only in each.
+                    ' The three grids bind copies of the same table and hide different columns.
+                    ' Column 0 is kept read-only in each.
                     Me.DataGridView1.Columns(2).Visible = False
                     Me.DataGridView1.Columns(3).Visible = False
                     Me.DataGridView1.Columns(4).Visible = False
