@@ -21,8 +21,10 @@ Public Class GatherSTests
         f.BtnAdd.PerformClick()
     End Sub
 
-    ''' <summary>Runs act while the file dialog it opens is given the path and confirmed.</summary>
+    ''' <summary>Runs act while the file dialog it opens is given the path and confirmed. The form opens
+    ''' the dialog on the desktop folder, which a new machine may lack (Mono's dialog then never shows).</summary>
     Private Shared Sub WithFile(ByVal dialog As FileDialog, ByVal path As String, ByVal act As Action)
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim Field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog)
         Dim T As New Timer With {.Interval = 50}
         AddHandler T.Tick, Sub()
