@@ -146,8 +146,7 @@ class SerialLine(socketserver.BaseRequestHandler):
         inbuf = b""
         pending = b""
         last = 0.0
-        link = (lambda: [s for s in self.server.sims if s.device.hears(settings[1], settings[2])
-                         and (s.line is None or s.line.lower() == settings[0].lower())], sock.sendall)
+        link = (lambda: self.server.on_line(settings), sock.sendall)
         LINKS.append(link)
         while True:
             timeout = None
@@ -196,14 +195,15 @@ class SerialServer(socketserver.ThreadingTCPServer):
         self.sims = sims
         self.gap = gap
 
+    def on_line(self, settings):
+        """The devices a port opened with these settings reaches."""
+        return [s for s in self.sims if (s.line is None or s.line.lower() == settings[0].lower())
+                and s.device.hears(settings[1], settings[2])]
+
     def answer(self, settings, request):
         name, baud, parity = settings[0], settings[1], settings[2]
         out = b""
-        for sim in self.sims:
-            if sim.line is not None and sim.line.lower() != name.lower():
-                continue
-            if not sim.device.hears(baud, parity):
-                continue
+        for sim in self.on_line(settings):
             reply = sim.handle(request)
             if reply:
                 out += reply
