@@ -14,7 +14,6 @@ Partial Public Class Frm48
     End Sub
 
     Private Sub Frm48_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' DataDeal48 runs on the AnylizeData thread and writes the controls itself.
         Control.CheckForIllegalCrossThreadCalls = False
 
         Dim dt As DataTable
