@@ -118,12 +118,7 @@ Partial Public Class FrmM48A
             InitListViewDCS(ListView1)
             InitListViewDCS(LVXL)
             Dim ColStr As String = ""
-            ColStr = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,AB线电压,BC线电压,CA线电压,频率,"
-            ColStr &= "进线A相电流,进线B相电流,进线C相电流,进线N相电流,"
-            ColStr &= "进线总有功功率,进线总无功功率,进线总视在功率,进线总功率因数,进线A相有功功率,进线B相有功功率,进线C相有功功率,"
-            ColStr &= "进线A相无功功率,进线B相无功功率,进线C相无功功率,进线A相视在功率,进线B相视在功率,进线C相视在功率,"
-            ColStr &= "进线A相功率因数,进线B相功率因数,进线C相功率因数,"
-            ColStr &= "进线总有功电能,进线总无功电能,进线A相有功电能,进线B相有功电能,进线C相有功电能,进线A相无功电能,进线B相无功电能,进线C相无功电能"
+            ColStr = "通讯类型,通讯方式,地址,采集时间,进线电压,进线电流,进线功率,进线电能"
             CreateTestRealTable(ColStr)
 
             ColStr = "进线电压,进线电流,进线功率"
@@ -809,13 +804,10 @@ Partial Public Class FrmM48A
                 '创建测试数据数据表
                 Select Case LocalData.EquipData.ModName.Trim
                     Case "LCPDM48A"
-                        CreatTableStr = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,AB线电压,BC线电压,CA线电压,频率,进线A相电流,进线B相电流,进线C相电流,进线N相电流,"
-                        CreatTableStr &= "进线总有功功率,进线总无功功率,进线总功率因数,进线A相有功功率,进线B相有功功率,进线C相有功功率,进线A相无功功率,进线B相无功功率,"
-                        CreatTableStr &= "进线C相无功功率,进线A相视在功率,进线B相视在功率,进线C相视在功率,进线A相功率因数,进线B相功率因数,进线C相功率因数,"
-                        CreatTableStr &= "进线总有功电能,进线总无功电能,进线A相有功电能,进线B相有功电能,进线C相有功电能,进线A相无功电能,进线B相无功电能,进线C相无功电能"
+                        CreatTableStr = "通讯类型,通讯方式,地址,采集时间,进线电压,进线电流,进线功率,进线电能"
                 End Select
 
-                ' For model names other than MODBUS48 the column list passed here is empty.
+                ' For model names other than LCPDM48A the column list passed here is empty.
                 CreateTestSaveTable(CreatTableStr)
                 ' The timer is only started here. Unchecking just hides the group, and
                 ' TimerSave_Tick checks ChkSave before saving.

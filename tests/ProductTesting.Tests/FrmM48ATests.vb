@@ -67,7 +67,7 @@ Public Class FrmM48ATests
                    Dim row = C(Of ListView)(f, "LVDCS").Items(0)
                    Assert.Equal("进线电压", row.SubItems(1).Text)
                    Assert.True(row.SubItems.Count > 2 AndAlso Val(row.SubItems(2).Text) > 0)
-                   Assert.Equal(1, New WorkLogicTest().DataQuery("select * from LCPDM48AReal where 地址='1'").Rows.Count)
+                   Assert.Equal("220.12", New WorkLogicTest().DataQuery("select * from LCPDM48AReal where 地址='1'").Rows(0)("进线电压").ToString)
                    C(Of CheckBox)(f, "ChkSave").Checked = True
                    C(Of TextBox)(f, "TxtSaveSpan").Text = "1"
                    C(Of RadioButton)(f, "RbtnMinute").Checked = True
@@ -75,6 +75,7 @@ Public Class FrmM48ATests
                    Dim before = New WorkLogicTest().DataQuery("select * from LCPDM48A").Rows.Count
                    DeviceFixture.Fire(timer, "Tick")
                    Assert.True(New WorkLogicTest().DataQuery("select * from LCPDM48A").Rows.Count > before)
+                   Assert.Equal("220.12", New WorkLogicTest().DataQuery("select * from LCPDM48A where 地址='1'").Rows(0)("进线电压").ToString)
                    Assert.Single(Dialogs(Sub() DeviceFixture.Fire(C(Of LinkLabel)(f, "BtnQuery"), "LinkClicked")))
                Finally
                    f.Close()
