@@ -75,7 +75,7 @@ class ModbusDevice(Device):
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
             table = self.holding if fc == 3 or not self.inputs else self.inputs
             regs = [table.get(start + i, self.holding.get(start + i, 0)) for i in range(count)]
-            out = bytes([a, fc, 2 * count])
+            out = bytes([a, fc, 2 * count & 0xFF])
             for r in regs:
                 out += bytes([r >> 8 & 0xFF, r & 0xFF])
             return out
