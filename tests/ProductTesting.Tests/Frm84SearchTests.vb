@@ -27,6 +27,15 @@ Public Class Frm84SearchTests
                    Assert.Equal("20", C(Of TextBox)(f, "TxtIbb").Text)
                    Assert.Equal("e,8,1", LocalData.ComSettings)
                    Assert.Equal(2400, LocalData.P_BTL)
+                   Click(f, "BtnReadPara")
+                   Assert.True(WaitFor(Function() Status(f, "TL2") = "读基本参数配置成功"))
+                   Assert.Equal("2400", C(Of ComboBox)(f, "CmbSetBTL0").Text)
+                   C(Of ComboBox)(f, "CmbSetBTL0").Text = "4800"
+                   Click(f, "BtnSetPara")
+                   Assert.True(WaitFor(Function() Status(f, "TL2") = "基本参数设置成功"))
+                   Click(f, "BtnReadPara")
+                   Assert.True(WaitFor(Function() Status(f, "TL2") = "读基本参数配置成功"))
+                   Assert.Equal("4800", C(Of ComboBox)(f, "CmbSetBTL0").Text)
                Finally
                    f.Close()
                End Try

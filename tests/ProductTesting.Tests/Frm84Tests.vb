@@ -267,6 +267,19 @@ Public Class Frm84Tests
                    Dim lv = C(Of ListView)(f, "LV")
                    Assert.Equal(30, lv.Items.Count)
                    Assert.Equal({"出线第1路电流", "5.000", "A"}, {lv.Items(0).SubItems(1).Text, lv.Items(0).SubItems(2).Text, lv.Items(0).SubItems(3).Text})
+                   C(Of ComboBox)(f, "CmbParaType").SelectedIndex = 0
+                   Click(f, "BtnReadDCSSJ")
+                   Expect(f, "读出线参数成功")
+                   Assert.Equal("220.100", lv.Items(1).SubItems(2).Text)
+               Finally
+                   f.Close()
+               End Try
+               f = Form("MODBUS84", 1)
+               Try
+                   C(Of ComboBox)(f, "CmbParaType").SelectedIndex = 5
+                   Click(f, "BtnReadDCSSJ")
+                   Expect(f, "读出线参数成功")
+                   Assert.Equal(84, C(Of ListView)(f, "LV").Items.Count)
                Finally
                    f.Close()
                End Try
@@ -457,17 +470,25 @@ Public Class Frm84Tests
         Ui(Sub()
                Dim f = Form("MODBUS84", 1)
                Try
-                   C(Of TextBox)(f, "TxtCount").Text = "2"
+                   Dim shown = Function() C(Of ListView)(f, "ListView1").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray()
+                   C(Of TextBox)(f, "TxtCount").Text = "1"
                    Click(f, "BtnReadCold1")
                    Expect(f, "读冻结数据成功")
-                   Assert.Equal(86, C(Of ListView)(f, "ListView1").Items.Count)
-                   C(Of ComboBox)(f, "CmbYear").Text = "25"
-                   C(Of ComboBox)(f, "CmbMonth").Text = "6"
-                   C(Of ComboBox)(f, "CmbDay").Text = "1"
-                   C(Of ComboBox)(f, "CmbHour").Text = "12"
+                   Dim first = shown()
+                   Assert.Equal(86, first.Length)
+                   C(Of TextBox)(f, "TxtCount").Text = "3"
+                   Click(f, "BtnReadCold1")
+                   Expect(f, "读冻结数据成功")
+                   Dim third = shown()
+                   Assert.NotEqual(first(0), third(0))
+                   Assert.NotEqual(first(2), third(2))
+                   C(Of ComboBox)(f, "CmbYear").Text = third(0).Substring(0, 2)
+                   C(Of ComboBox)(f, "CmbMonth").Text = third(0).Substring(3, 2)
+                   C(Of ComboBox)(f, "CmbDay").Text = third(0).Substring(6, 2)
+                   C(Of ComboBox)(f, "CmbHour").Text = third(0).Substring(9, 2)
                    Click(f, "BtnReadCold2")
                    Expect(f, "读冻结数据成功")
-                   Assert.StartsWith("25年06月01日12时", C(Of ListView)(f, "ListView1").Items(0).SubItems(2).Text)
+                   Assert.Equal(third, shown())
                Finally
                    f.Close()
                End Try

@@ -9,12 +9,21 @@ devbase.ModbusDevice), laid out as the drivers read it:
   006F.. out-line CT ratios, 00C3 CT-multiply flags, 00D2.. out-line voltages,
   012B switch-module link state (bit = 0 is OK), 0120.. harmonics (60/30), 012C.. incoming
   electrical values (32-bit, as the 135/159-byte decoders read them), 016D.. switch states
-  (016E relay), 017C.. out-line data blocks, 0640/064E demand (60/30), 0727.. zero masking.
-Other framings: 0x13/0x12 frozen data (time + the stored total and 84 out-line energies),
-0x75 clear energy (incoming and out-line), 0x05 on coil 0 switches the relay register 016E.
+  (016E relay), 017C.. out-line data blocks, 0640/064E demand (60/30), 0727.. zero masking,
+  076C.. out-line voltages x100 (60/30).
+Port 1 (0064 address, 0065/0066) is the line the device runs on; a write there moves it.
+Other framings: 0x13/0x12 frozen data: the device holds one record an hour for the FROZEN hours
+up to its start (time + incoming total and 84 out-line energies), 0x13 answers record n (1 = the
+newest), 0x12 the record of the hour asked; 0x75 clear energy (incoming and out-line), 0x05 on
+coil 0 switches the relay register 016E.
 """
 import time
 from devbase import ModbusDevice
+
+
+BAUDS = [600, 1200, 2400, 4800, 9600]   # the catalogue's list, code = index + 2
+PARITY_CODE = {"n": 0x10, "o": 0x20, "e": 0x40}
+FROZEN = 48
 
 
 def bcd(n):
@@ -49,6 +58,7 @@ class Meter84(ModbusDevice):
         self.reinit_incoming()
         h(0x016D, [0x0001, 1] + [0x5555] * 22)       # switch inputs; 016E = relay on
         self.fill_out_blocks()
+        self.freeze()
 
     def put32(self, reg, values):
         for i, v in enumerate(values):
@@ -88,16 +98,34 @@ class Meter84(ModbusDevice):
         self.put32(0x0640, [5000, 5100, 4900, 3600, 1200, 1200, 1200])   # demand in x1000
         self.set_regs(0x064E, [400 + i for i in range(60)] + [300 + i for i in range(60)] + [0])
         self.set_regs(0x0727, [50] + [20] * 30)               # zero masking, 1/10000 of range
+        self.set_regs(0x076C, [22000 + 10 * i for i in range(84)])   # out-line voltages x100
+
+    def freeze(self):
+        """Hourly records, newest first: (BCD yy mm dd hh, total, out-line energies)."""
+        regs = self.get_regs(0x012C + 28, 2) + self.get_regs(850, 2 * self.lines)
+        now = [regs[2 * i] << 16 | regs[2 * i + 1] for i in range(len(regs) // 2)]
+        hour = time.mktime(time.localtime()[:4] + (0, 0, 0, 0, -1))
+        self.frozen = []
+        for k in range(FROZEN):
+            t = time.localtime(hour - 3600 * k)
+            stamp = bytes([bcd(t.tm_year % 100), bcd(t.tm_mon), bcd(t.tm_mday), bcd(t.tm_hour)])
+            self.frozen.append((stamp, [v - k * (120 + 7 * i) for i, v in enumerate(now)]))
 
     def function(self, fc, frame):
         a = self.address
+        if fc == 3 or fc == 4:
+            self.holding[0x0064] = self.address
+            self.holding[0x0065] = BAUDS.index(self.baud) + 2 if self.baud in BAUDS else 6
+            self.holding[0x0066] = 0x0800 | PARITY_CODE.get(self.parity, 0x10)
         if fc in (0x12, 0x13):
-            t = time.localtime()
-            stamp = bytes([bcd(t.tm_year % 100), bcd(t.tm_mon), bcd(t.tm_mday), bcd(t.tm_hour)])
+            stamps = [stamp for stamp, values in self.frozen]
+            n = frame[2] << 8 | frame[3]
             if fc == 0x12:
-                stamp = bytes(frame[2:6])
-            regs = self.get_regs(0x012C + 28, 2) + self.get_regs(850, 2 * self.lines)
-            body = stamp + b"".join(v.to_bytes(2, "big") for v in regs) + bytes(4 * (84 - self.lines))
+                n = stamps.index(bytes(frame[2:6])) + 1 if bytes(frame[2:6]) in stamps else 0
+            if not 1 <= n <= len(self.frozen):
+                return bytes([a, fc | 0x80, 2])
+            stamp, values = self.frozen[n - 1]
+            body = stamp + b"".join(v.to_bytes(4, "big") for v in values) + bytes(4 * (84 - self.lines))
             return bytes([a, fc, len(body) >> 8, len(body) & 0xFF]) + body
         if fc == 0x75:
             for r in list(range(28, 32)) + list(range(53, 65)):    # Ep, Eq totals and phases
@@ -107,7 +135,15 @@ class Meter84(ModbusDevice):
             return bytes([a]) + frame[1:6]
         if fc == 5 and len(frame) >= 6 and (frame[2] << 8 | frame[3]) == 0:
             self.holding[0x016E] = 1 if frame[4] == 0xFF else 0
-        return super().function(fc, frame)
+        reply = super().function(fc, frame)
+        if fc == 0x10 and len(frame) >= 7:
+            start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            if start <= 0x0066 and start + count > 0x0064:
+                self.address = self.holding[0x0064] or self.address
+                if 2 <= self.holding[0x0065] < 2 + len(BAUDS):
+                    self.baud = BAUDS[self.holding[0x0065] - 2]
+                self.parity = {0x10: "n", 0x20: "o", 0x40: "e"}.get(self.holding[0x0066] & 0xFF, self.parity)
+        return reply
 
 
 class Meter60(Meter84):
