@@ -647,8 +647,8 @@ Partial Public Class FrmTest
         Dim mv As New MIVOTIX_DTSD208Driver.ModuleValue
         mv.Ubb = Val(TxtUBB208.Text)
         mv.Ibb = Val(TxtIBB208.Text)
-        mv.U0 = LocalData.ModU0(LoopModNum)
-        mv.I0 = LocalData.ModI0(LoopModNum)
+        mv.U0 = Val(TxtU0208.Text)
+        mv.I0 = Val(TxtI0208.Text)
         SendCmd(Drv208.SetUI(Val(CmbDtAddr.Text), mv), "设置量程")
     End Sub
 

@@ -144,10 +144,15 @@ Public Class FrmLCDGDTSD209Tests
         Run("LCDGDTSD6000", Sub(f)
                                Press(f.CmdReadHis)
                                Assert.True(WaitFor(Function() f.LVHis.Items.Count > 0))
+                               Assert.Equal("2026-12-15 08:00:00", Value(f.LVHis, "存储时间")) ' 负荷记录 1
                                f.CmbHisType.SelectedIndex = 2 ' 日冻结数据
                                Press(f.CmdReadHis)
                                Assert.True(WaitFor(Function() Value(f.LVHis, "日冻结数据存储时间") IsNot Nothing))
                                Assert.Equal("2026-12-15 08:00:00", Value(f.LVHis, "日冻结数据存储时间"))
+                               f.CmbHisNum_SJ.SelectedIndex = 1
+                               Invoke(f, "CmdReadHisSJ_Click") ' its page (TabPage9) InitControl leaves out
+                               Assert.True(WaitFor(Function() f.LvHis_SJ.Items.Count > 0))
+                               Assert.Equal("2026-12-14 08:00:00", Value(f.LvHis_SJ, "事件时间")) ' event record 2
                            End Sub, "LCDGDTSD6000@1")
     End Sub
 

@@ -78,12 +78,17 @@ Public Class FrmTestTests
     End Sub
 
     <Fact>
-    Public Sub ModelAndVersion208()
+    Public Sub ModelVersionAndLine208()
         Run("LCDGDTSD208", Sub(f)
+                               Press(f.BtnZNJC)
+                               Assert.Equal("设备搜索成功", f.Lblinf.Text)
                                Press(f.BtnReadType)
                                Assert.True(WaitFor(Function() f.LblModType.Text = "DTSD208-3x220V"))
                                Assert.Equal("V1.1", f.LblVersion.Text)
-                           End Sub, "LCDGDTSD208@1")
+                               Press(f.BtnReadBTL208)
+                               Assert.True(WaitFor(Function() f.TL2.Text = "读波特率成功"))
+                               Assert.Equal({"4800", 1}, {f.CmbSetBTL208.Text, f.CmbSetParity208.SelectedIndex})
+                           End Sub, "LCDGDTSD208@1:4800:e")
     End Sub
 
     <Fact>
@@ -202,9 +207,11 @@ Public Class FrmTestTests
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
                                Assert.Equal("220", f.TxtU0208.Text)
                                f.TxtUBB208.Text = "10"
+                               f.TxtU0208.Text = "380"
+                               f.TxtI0208.Text = "100"
                                Assert.True(Done(f.BtnSetUI208, "设置量程成功"))
                                Assert.True(Done(f.BtnReadUI208, "读量程成功"))
-                               Assert.Equal("10", f.TxtUBB208.Text)
+                               Assert.Equal({"10", "380", "100"}, {f.TxtUBB208.Text, f.TxtU0208.Text, f.TxtI0208.Text})
                                Assert.True(Done(f.BtnReadTime208, "读时钟成功"))
                                Assert.Equal({"26", "12", "15", "10", "15", "30"}, {f.TxtYear.Text, f.TxtMonth.Text, f.TxtDay.Text, f.TxtHour.Text, f.TxtMinute.Text, f.TxtSecond.Text})
                                f.TxtHour.Text = "25"

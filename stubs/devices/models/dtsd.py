@@ -11,14 +11,18 @@ Modbus RTU register map as these drivers read it (raw values scaled by the drive
   000C.. energies, 0040.. live data, 006C/00A0.. raw values, 00D2/00DA/00DE/00EA energy bases,
   0020 x11 alarm limits, 001A/001D x3 relay settings (ZIGBEE), 0200 x34 storage interval, 14
   tariff periods (hour, minute | rate) and settlement days, 0230 slave types, 0300/0340/0350
-  slave data (6000), 2000..2600 + n-1 freeze and event records (where the forms read them)
+  slave data (6000)
+  1000+n-1 x54 load records, 1500+n-1 x126 harmonic load records, 2000/2100/2200/2300/2400 + n-1
+  x101 the five freeze kinds, 2600+n-1 x11 event records (209/6000, where the form reads them):
+  a record read (its block's length, from base+n-1) returns record n, a block of its own: its
+  time (yyyy mm dd hh mi, BCD; record n is n-1 days before 2026-12-15 08:00), then its values.
 A tariff period written at 03A0 + 2i (SetTimeRate) lands in period i of the 0200 block.
 Coils 0000/0001: the two relays (ZIGBEE, function 01 reads, 05 switches).
 Writes: FC10/FC06/FC05 store and echo; a parameter write moves the address and line settings.
 Energy base values come framed "DLS" addr 10 reg count bytes data CRC and are acknowledged
 "dls" addr 10 reg count CRC. Registers not set hold a plausible filler (1000 + register mod 100).
 """
-import sys, os
+import sys, os, datetime
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
 from devbase import ModbusDevice, crc16
 
@@ -47,14 +51,24 @@ class DTSD(ModbusDevice):
         # 0200: storage interval, then 14 tariff periods (hour, minute BCD | rate), settlement days
         self.set_regs(0x0200, [15] + sum([[bcd((6 + 2 * i) % 24) << 8 | 0x30, 1 + i % 4] for i in range(14)], [])
                       + [5, 0x0100, 0x1500, 0x2500, 0x0101])
-        for kind in range(7):
-            self.set_regs(0x2000 + kind * 0x100, [bcd(20) << 8 | bcd(26), bcd(12) << 8 | bcd(15), bcd(8) << 8 | 0])
+
+    RECORDS = {0x1000: 54, 0x1500: 126, 0x2000: 101, 0x2100: 101, 0x2200: 101, 0x2300: 101,
+               0x2400: 101, 0x2600: 11}
+
+    def record(self, base, n, count):
+        t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
+        regs = [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
+        return regs + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
 
     def function(self, fc, frame):
         # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings
         self.holding[3] = self.holding[3] & 0xFF00 | self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
         if fc == 3 and len(frame) >= 6:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            base = next((b for b, c in self.RECORDS.items() if c == count and 0 <= start - b < 0x100), None)
+            if base is not None:
+                regs = self.record(base, start - base + 1, count)
+                return bytes([self.address, 3, 2 * count]) + b"".join(bytes([r >> 8, r & 0xFF]) for r in regs)
             for r in range(start, start + count):
                 self.holding.setdefault(r, 1000 + r % 100)
         reply = super().function(fc, frame)
