@@ -68,7 +68,6 @@ Public Class EX8015
         Dim btH, btL As Byte
         Dim CMD As String
         Dim strCMD As String = ""
-        Dim strBtlIndex As String = ""
         btBZ(0) = Addr
         btBZ(1) = &H10
         btBZ(2) = &H0
@@ -77,8 +76,8 @@ Public Class EX8015
         btBZ(5) = &H5
         btBZ(6) = &HA
         btBZ(7) = Int(mv.Addr)
-        strBtlIndex = "&h" & mv.ParityIndex.ToString().Trim() + mv.BtlIndex.ToString().Trim()
-        btBZ(8) = Val(strBtlIndex)
+        ' Parity in bits 7-6 and the baud code BtlIndex + 3 below them, as DealData reads it back.
+        btBZ(8) = mv.ParityIndex * 64 + mv.BtlIndex + 3
         ' Right(..., 4) keeps only the low 16 bits, so Ubb 100 gives "0064", sent as 0x00, 0x64.
         ' CMD and strCRCL serve here as scratch strings.
         CMD = Right("0000" & Hex(mv.Ubb).Trim(), 4)

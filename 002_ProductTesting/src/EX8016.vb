@@ -160,11 +160,9 @@ Public Class EX8016
         ' The first register holds the device address in its high byte and the parity and baud
         ' byte in its low byte.
         g(7) = Int(mv.Addr)
-        ' The two indexes are joined as hex digits into one byte, so ParityIndex 2 and BtlIndex 3
-        ' give &H23. Each must be a single digit 0-9, because a two-digit index makes a value over
-        ' 255 and the Byte assignment throws.
-        v = "&h" & mv.ParityIndex.ToString().Trim() & mv.BtlIndex.ToString().Trim()
-        g(8) = Val(v)
+        ' Parity in bits 7-6 and the baud code BtlIndex + 3 below them, as DealData reads it back:
+        ' ParityIndex 1 and BtlIndex 3 give &H46.
+        g(8) = mv.ParityIndex * 64 + mv.BtlIndex + 3
         str = Right$("0000" & Hex(mv.Ubb).Trim(), 4)
         v = Right$("0000" & Hex(mv.Ibb).Trim(), 4)
         g(9) = Val("&H" & str.Substring(0, 2))
@@ -225,11 +223,9 @@ Public Class EX8016
         g(10) = 254   '数据内容
         g(11) = 2   '数据内容
         g(12) = 253   '数据内容
-        ' DNArr(ElecType) must convert to a number, and the entries DealData stores carry
-        ' ",kWh,<time>" after the value. Example with U0 250, I0 5 and both ratios 1: a value of
-        ' 0.001 gives 9,000,000 = &H895440, sent as 00 89 54 40. Only the last 8 hex digits are
-        ' kept, so with those settings anything from about 0.4773 up loses its high bits.
-        Dim nn As Double = 7200000 * mv.SetDn(ElecType) * mv.U0 * mv.I0 * mv.Ubb * mv.Ibb
+        ' The value goes out in tenths of a kWh, the count DealData reads back: 55.5 gives 555 =
+        ' &H22B, sent as 00 00 02 2B.
+        Dim nn As Double = mv.SetDn(ElecType) * 10
         str = Right$("0000000000" & Hex(nn), 8)
         g(13) = Val("&h" & Mid(str, 1, 2))
         g(14) = Val("&h" & Mid(str, 3, 2))

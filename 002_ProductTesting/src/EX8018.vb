@@ -210,11 +210,9 @@ Public Class EX8018
         ' The address goes in the high byte of register 4, where DealData reads it back as
         ' Data(3).
         dataByte(7) = Int(Mv.Addr)
-        ' & binds looser than +, so this is ParityIndex & (BtlIndex + 3). Parity 1 with baud index
-        ' 2 gives "&H15" = 0x15: parity in the high digit, BtlIndex + 3 in the low one. BtlIndex +
-        ' 3 must stay a single digit (BtlIndex 0..6), or the text grows to three digits and the
-        ' Byte assignment overflows.
-        dataByte(8) = Val("&H" & Mv.ParityIndex & Mv.BtlIndex + 3)
+        ' Parity in bits 7-6 and BtlIndex + 3 in the low digit, as DealData reads it back: parity 1
+        ' with baud index 2 gives &H45.
+        dataByte(8) = Mv.ParityIndex * 64 + Mv.BtlIndex + 3
 
         parmLong1 = LocalData.CRC(dataByte)
         getCRC_String = Right("0000" & Hex(parmLong1), 4)

@@ -28,6 +28,14 @@ Public Class FrmEX8015Tests
         Return C(Of ToolStripStatusLabel)(frm, "TL2").Text
     End Function
 
+    ''' <summary>The port closed and opened again at the line a user picks for it.</summary>
+    Private Shared Sub Reopen(frm As Form, baud As Integer, settings As String)
+        Click(frm, "ButnStop")
+        LocalData.P_BTL = baud
+        LocalData.ComSettings = settings
+        Click(frm, "ButnStartServe")
+    End Sub
+
     Private Shared Function Value(lv As ListView, name As String) As String
         For Each it As ListViewItem In lv.Items
             If it.SubItems.Count > 2 AndAlso it.SubItems(1).Text = name Then Return it.SubItems(2).Text
@@ -159,33 +167,40 @@ Public Class FrmEX8015Tests
 
     <Fact>
     Public Sub ParametersAreReadAndSetAndAnOutOfRangeRatioIsRefused()
-        Using dev As New F("EX8015@1")
+        Using dev As New F("EX8015@1:2400:e")
             Dim frm = Open("EX8015")
             Try
+                Reopen(frm, 2400, "e,8,1")
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读基本参数配置成功"))
                 Assert.Equal("1", C(Of TextBox)(frm, "TxtSetAddr").Text)
-                Assert.Equal("9600", C(Of ComboBox)(frm, "CmbSetBTL").Text)
+                Assert.Equal("2400 e,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
                 C(Of TextBox)(frm, "TxtSetUbb").Text = "0"
                 Click(frm, "BtnSetPara")
                 Assert.Contains("电压变比超出1～1000范围", F.Messages)
                 C(Of TextBox)(frm, "TxtSetUbb").Text = "10"
+                C(Of ComboBox)(frm, "CmbSetBTL").SelectedItem = "9600"
+                C(Of ComboBox)(frm, "CmbSetVerfy").SelectedItem = "o,8,1"
                 Click(frm, "BtnSetPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
                 C(Of TextBox)(frm, "TxtSetUbb").Text = ""
+                Reopen(frm, 9600, "o,8,1")
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetUbb").Text = "10"))
+                Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
             Finally
                 frm.Close()
             End Try
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EnergyIsReadAndSetPerRouteBehindThePassword()
-        Using dev As New F("EX8015@1")
-            Dim frm = Open("EX8015")
+    <Theory>
+    <InlineData("EX8015", "1236.5000")>
+    <InlineData("EX8016", "1236.6234")>
+    Public Sub EnergyIsReadAndSetPerRouteBehindThePassword(model As String, before As String)
+        Using dev As New F(model & "@1")
+            Dim frm = Open(model)
             Try
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Dim panel = C(Of Panel)(frm, "Panel1")
@@ -197,12 +212,13 @@ Public Class FrmEX8015Tests
                 Assert.True(panel.Enabled)
                 C(Of ComboBox)(frm, "CmbDNLS").SelectedIndex = 2
                 Click(frm, "BtnReadDND")
-                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "1236.5000"))
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = before))
                 C(Of TextBox)(frm, "TxtSetDND0").Text = "100"
                 Click(frm, "BtnSetElec0")
                 Assert.True(F.WaitFor(Function() Status(frm) = "电能设置成功"))
                 Click(frm, "BtnReadDND")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "100.0000"))
+                Assert.Equal("112.3000", C(Of TextBox)(frm, "TxtSetDND4").Text)
             Finally
                 frm.Close()
             End Try

@@ -28,6 +28,14 @@ Public Class FrmEX8017Tests
         Return C(Of ToolStripStatusLabel)(frm, "TL2").Text
     End Function
 
+    ''' <summary>The port closed and opened again at the line a user picks for it.</summary>
+    Private Shared Sub Reopen(frm As Form, baud As Integer, settings As String)
+        Click(frm, "ButnStop")
+        LocalData.P_BTL = baud
+        LocalData.ComSettings = settings
+        Click(frm, "ButnStartServe")
+    End Sub
+
     Private Shared Function Value(lv As ListView, name As String) As String
         For Each it As ListViewItem In lv.Items
             If it.SubItems.Count > 2 AndAlso it.SubItems(1).Text = name Then Return it.SubItems(2).Text
@@ -111,9 +119,10 @@ Public Class FrmEX8017Tests
 
     <Fact>
     Public Sub ParametersAreReadAndAWrongAddressIsRefused()
-        Using dev As New F("EX8018@1")
+        Using dev As New F("EX8018@1:4800:e")
             Dim frm = Open("EX8018")
             Try
+                Reopen(frm, 4800, "e,8,1")
                 ToConfig(frm, "TabPage8")
                 Click(frm, "BtnReadAll")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取所有配置成功"))
@@ -125,9 +134,19 @@ Public Class FrmEX8017Tests
                 C(Of TextBox)(frm, "TxtDYBB").Text = ""
                 Click(frm, "CmdReadBB")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtDYBB").Text = "20"))
+                Assert.Equal("4800 e,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
                 C(Of TextBox)(frm, "TxtSetAddr").Text = "300"
                 Click(frm, "BtnSetBtl208")
                 Assert.Contains("地址设定值超出1～247", F.Messages)
+                C(Of TextBox)(frm, "TxtSetAddr").Text = "1"
+                C(Of ComboBox)(frm, "CmbSetBTL").SelectedItem = "9600"
+                C(Of ComboBox)(frm, "CmbSetVerfy").SelectedItem = "o,8,1"
+                Click(frm, "BtnSetBtl208")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置地址波特率成功"))
+                Reopen(frm, 9600, "o,8,1")
+                Click(frm, "BtnReadBTL208")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读地址波特率成功"))
+                Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
             Finally
                 frm.Close()
             End Try
@@ -191,6 +210,9 @@ Public Class FrmEX8017Tests
                 Dim lbj = C(Of ListView)(frm, "LBJ")
                 Assert.True(F.WaitFor(Function() lbj.Items.Count > 2))
                 Assert.Equal({"SPD失效告警", "变位", "报警"}, {lbj.Items(1).SubItems(1).Text, lbj.Items(1).SubItems(2).Text, lbj.Items(1).SubItems(3).Text})
+                dev.Report()
+                Assert.True(F.WaitFor(Function() lbj.Items.Count > 2 AndAlso lbj.Items(1).SubItems(2).Text = ""))
+                Assert.Equal("报警", lbj.Items(1).SubItems(3).Text)
                 Assert.True(F.WaitFor(Function() Text.RegularExpressions.Regex.IsMatch(ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text, "RX:[^\n]*\nTX:[^\n]*\n$")))
             Finally
                 frm.Close()

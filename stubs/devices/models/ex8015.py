@@ -5,8 +5,9 @@ Stands for the real module on the RS485 line or behind the program's TCP/UDP ser
 register memory laid out as the drivers read and write it, with a measurement block of 48
 registers per route from register 32 (energies from register 57 of each block). Energy presets
 come as function 0xF4, are stored in the route's energy words and are answered as a register
-write (function 0x10 echo), the reply the drivers decode. Identity: "EX8-015"/"EX8-016", version
-1.2, 250 V / 5 A, ratios 1, 9600 n,8,1.
+write (function 0x10 echo), the reply the drivers decode; a preset clears the energy's fraction
+word and the totals (words 4 and 10) follow forward + reverse. Identity: "EX8-015"/"EX8-016",
+version 1.2, 250 V / 5 A, ratios 1; register 4 holds the address and the line it runs on.
 """
 from devbase import ModbusDevice
 
@@ -32,23 +33,45 @@ def route_block(r, frac):
     return words
 
 
-class EX8015Device(ModbusDevice):
+class LineRegister:
+    """Register 4: address << 8 | parity << 6 | baud code, set from the line the module runs on
+    when a request comes; a register write there moves it once answered."""
+    CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
+    PARITY = {"n": 0, "e": 1, "o": 2}
+
+    def function(self, fc, frame):
+        line = self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
+        self.holding[4] = self.address << 8 | line
+        reply = super().function(fc, frame)
+        if fc == 0x10 and frame[2] << 8 | frame[3] == 4:
+            self.address = self.holding[4] >> 8 or self.address
+            self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[4] & 0x0F, self.baud)
+            self.parity = {v: k for k, v in self.PARITY.items()}.get(self.holding[4] >> 6 & 3,
+                                                                   self.parity)
+        return reply
+
+
+class EX8015Device(LineRegister, ModbusDevice):
     name = "EX8015"
 
     def __init__(self, address=1, baud=9600, parity="n", model=0x8015, routes=3, frac=10):
         super().__init__(address, baud, parity)
-        code = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}.get(baud, 6)
-        par = {"n": 0, "e": 1, "o": 2}.get(parity, 0)
-        self.set_regs(0, [model, 0x0012, 250, 50, address << 8 | par << 6 | code, 1, 1, 5, 60])
+        self.set_regs(0, [model, 0x0012, 250, 50, 0, 1, 1, 5, 60])
         for r in range(routes):
             self.set_regs(32 + 48 * r, route_block(r, frac))
 
     def custom(self, fc, frame):
         if fc == 0xF4 and len(frame) >= 17:
-            # identifier 126 + 20 * route + 4 * kind; kinds 0-3 are words 0, 2, 6, 8 of the energies
+            # identifier 126 + 20 * route + 4 * kind; kinds 0-3 are energies 0, 1, 3, 4 (forward
+            # and reverse active, forward and reverse reactive), two words each from register 57
             route, kind = divmod(frame[3] - 126, 20)
-            self.set_regs(57 + 48 * route + (0, 2, 6, 8)[kind // 4],
-                          [frame[13] << 8 | frame[14], frame[15] << 8 | frame[16]])
+            base, n = 57 + 48 * route, (0, 1, 3, 4)[kind // 4]
+            self.set_regs(base + 2 * n, [frame[13] << 8 | frame[14], frame[15] << 8 | frame[16]])
+            self.holding[base + 15 + n] = 0
+            for total in (2, 5):
+                pair = [self.get_regs(base + 2 * k, 2) for k in (total - 2, total - 1)]
+                self.set_regs(base + 2 * total, u32(sum(w[0] << 16 | w[1] for w in pair)))
+                self.holding[base + 15 + total] = sum(self.get_regs(base + 13 + total, 2))
             return bytes([self.address, 0x10]) + frame[2:6]
         return super().custom(fc, frame)
 

@@ -2,21 +2,22 @@
 drivers EX8017 and EX8018).
 
 Stands for the real module on the RS485 line or behind the program's TCP/UDP server: a Modbus RTU
-register memory laid out as EX8018.vb reads and writes it. Identity block at 0 (model, version
-1.2, 250 V, address/baud, ratios, display times, wiring, current directions, four routes' current
-ranges and ratios, supply indication); a measurement block of 47 registers per route from 0x20
-(stride 0x30); consumption blocks of 24 values (3 registers each) per route at (3 + route) << 8 +
-80 * kind; relay settings at 0x100/0x102, control words at 0x104/0x107/0x10A, alarm limits at
-0x111, alarm words at 0x19. Energy writes come as function 0xF4, laid out as a register write, and
-are stored and echoed. report() gives the frame the module sends by itself (function 0x67) when an
-alarm changes (devsim sends it on SIGUSR1); its answer from the program is taken silently.
+register memory laid out as EX8018.vb reads and writes it. Identity block at 0 (model, version 1.2,
+250 V, address and the line it runs on at register 4, ratios, display times, wiring, current
+directions, four routes' current ranges and ratios, supply indication); a measurement block of 47
+registers per route from 0x20 (stride 0x30); consumption blocks of 24 values (3 registers each) per
+route at (3 + route) << 8 + 80 * kind; relay settings at 0x100/0x102, control words at
+0x104/0x107/0x10A, alarm limits at 0x111, alarm words at 0x19. Energy writes come as function 0xF4,
+laid out as a register write, and are stored and echoed. report() gives the frame the module sends
+by itself (function 0x67) when an alarm changes (devsim sends it on SIGUSR1), marking the alarms
+that differ from those it held; its answer from the program is taken silently.
 """
 import os
 import sys
 
 sys.path.insert(0, os.path.dirname(os.path.abspath(__file__)))
 from devbase import ModbusDevice, crc16  # noqa: E402
-from ex8015 import route_block  # noqa: E402
+from ex8015 import LineRegister, route_block  # noqa: E402
 
 
 def u32(v):
@@ -24,14 +25,12 @@ def u32(v):
     return [v >> 16, v & 0xFFFF]
 
 
-class EX8018Device(ModbusDevice):
+class EX8018Device(LineRegister, ModbusDevice):
     name = "EX8018"
 
     def __init__(self, address=1, baud=9600, parity="n", model=0x8018):
         super().__init__(address, baud, parity)
-        code = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}.get(baud, 6)
-        par = {"n": 0, "e": 1, "o": 2}.get(parity, 0)
-        ident = [model, 0x0012, 250, 5, address << 8 | par << 6 | code, 1, 1, 1, 60, 0, 0x0FFF]
+        ident = [model, 0x0012, 250, 5, 0, 1, 1, 1, 60, 0, 0x0FFF]
         ident += [1000, 1, 1000, 1, 1000, 1, 1000, 1]        # routes 1-4: 100 A, ratio 1
         ident += [0] * (31 - len(ident)) + [1]               # 0x1F: supply indication, mains
         self.set_regs(0, ident)
@@ -60,9 +59,11 @@ class EX8018Device(ModbusDevice):
             return None                                       # the program's answer to report()
         return super().custom(fc, frame)
 
-    def report(self, changed=(0x0002, 0, 0), state=(0x0007, 0, 0)):
-        """The frame the module sends by itself: address, 0x67, three words of changed alarms,
-        three words of alarm states, CRC. The states are also what a later read returns."""
+    def report(self, state=(0x0007, 0, 0)):
+        """The frame the module sends by itself when its alarms take these states: address, 0x67,
+        three words of the alarms that differ from those it held, three words of alarm states,
+        CRC. The states are also what a later read returns."""
+        changed = [a ^ b for a, b in zip(self.get_regs(0x19, 3), state)]
         self.set_regs(0x19, list(state))
         body = bytes([self.address, 0x67])
         for w in list(changed) + list(state):
