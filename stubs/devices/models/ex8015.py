@@ -28,7 +28,7 @@ def route_block(r, frac):
     for k in kwh:
         words += u32(k * frac)
     words += [2 << 8 | 0, 0 << 8 | 0, 0 << 8 | 0]          # exponents U,I,P,Q,S; sign flags 0
-    words += [1234, 0, 5678, 0, 0, 4321]                   # energy fractions, 1/10000
+    words += [1234, 0, 1234, 0, 0, 0]                      # energy fractions, 1/10000
     words += [5000]                                        # 50.00 Hz
     return words
 
