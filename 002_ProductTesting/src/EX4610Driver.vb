@@ -574,7 +574,7 @@ Public Class EX4610Driver
                                 If mv.Pfh = 1 Then
                                     value = -1 * value
                                 End If
-                                str = Format(value, "#0.000") & ",kW," & Now.ToString("yyyy-MM-dd hh:mm:ss")
+                                str = Format(value, "#0.000") & ",kW," & Now.ToString("yyyy-MM-dd HH:mm:ss")
                                 ValueHsh.Add("有功功率", str)
                                 '-- QA --
                                 value = num * Data(17) * 256 + Data(18)
@@ -582,12 +582,12 @@ Public Class EX4610Driver
                                 If mv.Qfh = 1 Then
                                     value = -1 * value
                                 End If
-                                str = Format(value, "#0.000") & ",kvar," & Now.ToString("yyyy-MM-dd hh:mm:ss")
+                                str = Format(value, "#0.000") & ",kvar," & Now.ToString("yyyy-MM-dd HH:mm:ss")
                                 ValueHsh.Add("无功功率", str)
                                 '-- COSA --
                                 value = BMData(num * Data(19), Data(20))
                                 str = value / 10000
-                                str = str & ",," & Now.ToString("yyyy-MM-dd hh:mm:ss")
+                                str = str & ",," & Now.ToString("yyyy-MM-dd HH:mm:ss")
                                 ValueHsh.Add("功率因数", str)
                                 '----频率-----
                                 value = num * Data(21) * 256 + Data(22)
@@ -595,7 +595,7 @@ Public Class EX4610Driver
                                 ' 50.00 Hz.
                                 value = value / 100
                                 str = Format(value, "0.00")
-                                str = str & ",Hz," & Now.ToString("yyyy-MM-dd hh:mm:ss")
+                                str = str & ",Hz," & Now.ToString("yyyy-MM-dd HH:mm:ss")
                                 ValueHsh.Add("频率", str)
                                 mv.ValueHsh = ValueHsh
                             ElseIf CommandName = "读取LC格式基本电参数" Then

@@ -23,6 +23,13 @@ Public Class FrmEX833Tests
         Return ""
     End Function
 
+    Private Shared Function Time(lv As ListView, Name As String) As String
+        For Each it As ListViewItem In lv.Items
+            If it.SubItems(1).Text = Name AndAlso it.SubItems.Count > 4 Then Return it.SubItems(4).Text
+        Next
+        Return ""
+    End Function
+
     ''' <summary>Brings the control's tab pages to the front, as the user does before looking.</summary>
     Friend Shared Sub ShowPage(c As Control)
         Dim p As Control = c
@@ -93,6 +100,10 @@ Public Class FrmEX833Tests
             Dim frm As FrmEX833 = Open("EX4610")
             Try
                 F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                ' 实际值: the frequency's time is on the 24-hour clock
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Time(F.Ctl(Of ListView)(frm, "LVDCS"), "频率") <> ""))
+                Assert.StartsWith(Now.ToString("yyyy-MM-dd HH"), Time(F.Ctl(Of ListView)(frm, "LVDCS"), "频率"))
                 F.Ctl(Of ComboBox)(frm, "CmbGatherType").SelectedIndex = 1   ' LC格式
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
                 Dim dn = F.Ctl(Of ListView)(frm, "LvDN")
