@@ -207,6 +207,9 @@ Public Class TCPServer
 
             ServerSocket = Nothing
             SyncLock GPRSList.SyncRoot
+                For Each info As GPRSTCPClient In GPRSList
+                    info.ClientSocket.Close()
+                Next
                 GPRSList.Clear()
             End SyncLock
             Return True
@@ -263,7 +266,8 @@ Public Class TCPServer
 
                 End SyncLock
 
-                gprsclient1.ClientSocket.BeginReceive(Buffer, 0, Buffer.Length, SocketFlags.None, New AsyncCallback(AddressOf ReceiveCallBack), gprsclient1.ClientSocket)
+                Dim ReceiveBuffer(Buffer.Length - 1) As Byte
+                gprsclient1.ClientSocket.BeginReceive(ReceiveBuffer, 0, ReceiveBuffer.Length, SocketFlags.None, New AsyncCallback(AddressOf ReceiveCallBack), New Object() {gprsclient1.ClientSocket, ReceiveBuffer})
             End If
         Catch ex As Exception
         Finally
@@ -285,7 +289,8 @@ Public Class TCPServer
 
         Try
 
-            Dim worksocket As Socket = CType(ASynResult.AsyncState, Socket)
+            Dim worksocket As Socket = CType(ASynResult.AsyncState(0), Socket)
+            Dim ReceiveBuffer() As Byte = ASynResult.AsyncState(1)
             Dim iReceiveNum As Integer
             '-------结束接收
             Try
@@ -340,7 +345,7 @@ Public Class TCPServer
                 Dim cdData(iReceiveNum - 1) As Byte
                 Dim nin As Integer
                 For nin = 0 To iReceiveNum - 1
-                    cdData(nin) = Buffer(nin)
+                    cdData(nin) = ReceiveBuffer(nin)
                 Next
 
                 Select Case cdData.Length
@@ -393,7 +398,6 @@ Public Class TCPServer
                                         For Each sCLient As GPRSTCPClient In GPRSList
                                             If sCLient.ClientIP = ip And sCLient.ClientPort = Port Then
                                                 sCLient.ClientID = CLng(strMsg)
-                                                sCLient.ClientSocket.BeginReceive(Buffer, 0, Buffer.Length, SocketFlags.None, New AsyncCallback(AddressOf ReceiveCallBack), sCLient.ClientSocket)
                                                 RaiseEvent GPRSOnline(sCLient.ClientID, sCLient.ClientIP, sCLient.ClientPort)
                                             End If
 
@@ -458,7 +462,7 @@ Public Class TCPServer
 
                 RaiseEvent GPRSOnline(ID, ip, Port)
 
-                worksocket.BeginReceive(Buffer, 0, Buffer.Length, SocketFlags.None, New AsyncCallback(AddressOf ReceiveCallBack), worksocket)
+                worksocket.BeginReceive(ReceiveBuffer, 0, ReceiveBuffer.Length, SocketFlags.None, New AsyncCallback(AddressOf ReceiveCallBack), ASynResult.AsyncState)
             End If
 
         Catch ex As Exception
