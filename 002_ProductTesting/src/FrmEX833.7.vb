@@ -430,15 +430,15 @@ Partial Public Class FrmEX833
     Private Sub GPRSOnLineEvent(ByVal ID As String, ByVal IP As String, ByVal Port As Integer)
         SyncLock GPRSOnLineList
             GPRSOnLineList.Add(ID)
-            SelectedID = ID
         End SyncLock
         BeginInvoke(New AddGPRS(AddressOf AddGPRSFun), ID)
     End Sub
 
     ''' <summary>
-    ''' 上线的模块列入 TvwGPRS(未注册的连接 ID 为 0)，选中哪个就发给哪个
+    ''' 上线的模块列入 TvwGPRS(未注册的连接 ID 为 0)，选中哪个就发给哪个；未选中时发给刚上线的模块
     ''' </summary>
     Private Sub AddGPRSFun(ByVal ID As String)
+        If TvwGPRS.SelectedNode Is Nothing Then SelectedID = ID
         If ID <> "0" AndAlso Not TvwGPRS.Nodes.ContainsKey(ID) Then TvwGPRS.Nodes.Add(ID, ID)
     End Sub
 
@@ -471,6 +471,7 @@ Partial Public Class FrmEX833
                     TL1.Text = "服务状态: 服务已经关闭."
                 End If
         End Select
+        TvwGPRS.Nodes.Clear()
         CmbCommModel.Enabled = True
         ButnStartServe.Enabled = True
         BtnPort.Enabled = True

@@ -226,6 +226,57 @@ Public Class FrmEX833Tests
         End Using
     End Sub
 
+    Private Shared Function StartServer(Link As String, Port As Integer) As FrmEX833
+        F.OpenProduct("EX833III")
+        Dim frm As New FrmEX833
+        frm.Show()
+        F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = Link
+        F.Ctl(Of TextBox)(frm, "TxtServerIP").Text = "127.0.0.1"
+        F.Ctl(Of TextBox)(frm, "TxtPort").Text = Port
+        F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub TcpModulesStartingTogetherAreAllListedAndRegisterWithTheNextFormsServer()
+        Dim port As Integer = F.FreePort()
+        Using dev As New F("EX833III@1", "EX833III@2", "EX833III@3", "--tcp", "127.0.0.1:" & port)
+            For round As Integer = 1 To 2
+                Dim frm As FrmEX833 = StartServer("TCP", port)
+                Try
+                    Assert.True(F.WaitFor(Function() F.Ctl(Of TreeView)(frm, "TvwGPRS").Nodes.Count = 3, 10000))
+                Finally
+                    frm.Close()
+                End Try
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PickedUdpModuleStaysPickedAndTheStoppedTcpModulesAreNotListed()
+        Dim port As Integer = F.FreePort()
+        Using dev As New F("EX833III@1", "EX833III@2", "--tcp", "127.0.0.1:" & port, "--udp", "127.0.0.1:" & port)
+            Dim frm As FrmEX833 = StartServer("TCP", port)
+            Try
+                Dim tv = F.Ctl(Of TreeView)(frm, "TvwGPRS")
+                Assert.True(F.WaitFor(Function() tv.Nodes.Count = 2, 10000))
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStop"), "Click")
+                F.Ctl(Of ComboBox)(frm, "CmbCommModel").Text = "UDP"
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
+                Assert.True(F.WaitFor(Function() tv.Nodes.ContainsKey("3800000002"), 10000))
+                Assert.Equal(2, tv.Nodes.Count)
+                tv.SelectedNode = tv.Nodes("3800000001")
+                ' the other module's heartbeats (every 5 s) come and go; address 1 is still reached
+                F.WaitFor(Function() False, 6000)
+                F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.000"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub HistoryIsStoredFromTheRealTimeTable()
         Using dev As New F("EX833V@1")
