@@ -86,6 +86,11 @@ Public Class FrmEX833I4GTests
                 Assert.Equal("10000.0000", Cell(lv, "正向有功总电能"))
                 Dim t = New WorkLogicTest().DataQuery("select * from EX833I4GReal where 地址='1'")
                 Assert.Equal("220.0", t.Rows(0)("A相电压").ToString)
+                ' 查询: the extended block, scaled by the exponents the module sends with it
+                F.Ctl(Of ComboBox)(frm, "CmbWorkType").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(lv, "功率因数") = "0.950"))
+                Assert.Equal({"220.0", "3.000", "1980.000"}, {Cell(lv, "A相电压"), Cell(lv, "A相电流"), Cell(lv, "有功功率")})
             Finally
                 frm.Close()
             End Try
@@ -133,6 +138,10 @@ Public Class FrmEX833I4GTests
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetDND2").Text = "5000.0000"))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                 Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.0"))
+                F.Ctl(Of ComboBox)(frm, "CmbWorkType").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "第三路功率因数") = "0.950"))
+                Assert.Equal("219.9", Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "C相电压"))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
                 Assert.False(F.Ctl(Of Panel)(frm, "Panel1").Enabled)
                 F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "PELBEVAN9033"

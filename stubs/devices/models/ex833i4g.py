@@ -31,9 +31,18 @@ class EX833I4G(ModbusDevice):
         self.set_regs(0x40, READINGS)
         self.set_u32(0x0C, [86400000, 1000000, 43200000])   # about 10000, 115.7, 5000 kWh
         self.set_regs(0x64, [0x0001, 0x0004])
-        # extended readings (query mode): Ua Ub Uc Ia Ib Ic P Q PF F, exponents, signs, energy
-        ext = [22000, 22010, 21990, 30000, 30100, 29900, 19800, 6500, 9500, 5000,
-               0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0]
+        # extended readings (query mode), raw / 10000 * 10 ^ exponent, PF / 1000, F / 100, energy
+        # u32 / 1000 kWh. EX833I4G: Ua Ub Uc Ia Ib Ic P Q PF F, U|I exponents, P exponent|signs,
+        # 2 energies; EX8013: Ua Ub Uc Ia Ib Ic P1-3 PF1-3 F, U|I1 exponents, I2|I3, signs|P1,
+        # P2|P3, 0, 3 energies. 220.0 V, 3.000 A, 1980 W / 650 var (627 W a channel), 0.950, 50 Hz
+        if code == 0xE013:
+            ext = [22000, 22010, 21990, 30000, 30100, 29900, 6270, 6290, 6250, 950, 950, 950, 5000,
+                   2 << 8, 0, 3, 3 << 8 | 3, 0]
+            energy = [10000000, 115700, 5000000]
+        else:
+            ext = [22000, 22010, 21990, 30000, 30100, 29900, 19800, 6500, 950, 5000, 2 << 8, 3 << 8]
+            energy = [10000000, 115700]
+        ext += [w for v in energy for w in (v >> 16, v & 0xFFFF)]
         self.set_regs(0x00, ext, self.inputs)
 
     def set_u32(self, start, values):
