@@ -825,7 +825,7 @@ Partial Public Class Frm9011D
             mv.I0 = LocalData.ModI0(k)
             mv.Ubb = LocalData.Modubb(k)
             mv.Ibb = LocalData.ModIbb(k)
-            For i As Integer = 0 To 5
+            For i As Integer = 0 To 6
                 mv.SwitchParaWarnUpperLimit(i) = Val(GroupBox5.Controls("TxtWarns5" & i).Text)
                 mv.SwitchParaWarnLowerLimit(i) = Val(GroupBox5.Controls("TxtWarnx5" & i).Text)
             Next

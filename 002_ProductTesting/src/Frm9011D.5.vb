@@ -243,9 +243,9 @@ Partial Public Class Frm9011D
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.SetSwitchState0 Or mModuleValue.DataType = IXTETOR9011D.CommandType.SetSwitchState1 Then
                 TL2.Text = "设置开关量输出控制标志成功"
             ElseIf mModuleValue.DataType = IXTETOR9011D.CommandType.ReadSwitchLimit Then
-                ' Six alarm pairs: TxtWarns50 to TxtWarns55 hold upper limits and TxtWarnx50 to
-                ' TxtWarnx55 hold lower ones.
-                For i = 0 To 5
+                ' Seven alarm pairs: TxtWarns50 to TxtWarns56 hold upper limits and TxtWarnx50 to
+                ' TxtWarnx56 hold lower ones.
+                For i = 0 To 6
                     Dim T1 As TextBox = GroupBox5.Controls.Item("TxtWarns5" & i.ToString.Trim)                  '上限
                     Dim T2 As TextBox = GroupBox5.Controls.Item("TxtWarnx5" & i.ToString.Trim)                  '下限
                     T1.Text = mModuleValue.SwitchParaWarnUpperLimit(i)
