@@ -297,11 +297,9 @@ Partial Public Class Frm9015
                     If LocalData.EquipData.ProtocolType = 0 Then
                         Str = mIXTETOR9018.ReadDSAsc(Val(CmbDtAddr.Text), mValue)
                     ElseIf (LocalData.EquipData.ProtocolType = 1) Then
-                        ' Only the ASCII read is passed mValue; the hex and checksum reads take
-                        ' just the address, so the chosen channel does not enter them.
-                        Hex_DataArr = mIXTETOR9018.ReadTDDSHex(Val(CmbDtAddr.Text))
+                        Hex_DataArr = mIXTETOR9018.ReadTDDSHex(Val(CmbDtAddr.Text), mValue)
                     Else
-                        Hex_DataArr = mIXTETOR9018.ReadTDDS(Val(CmbDtAddr.Text))
+                        Hex_DataArr = mIXTETOR9018.ReadTDDS(Val(CmbDtAddr.Text), mValue)
                     End If
 
             End Select

@@ -41,6 +41,11 @@ Public Class IXTETOR9018
         Public WarnData As String
     End Class
 
+    ' The channel and the limit ("H" or "L") the last hex or Modbus read asked for: their replies
+    ' do not carry them, and DealData gives them back in TDIndex and WarnUpOrDown.
+    Private Shared ReadTDIndex As Integer
+    Private Shared ReadWarnUpOrDown As String
+
 #Region "ASC模式命令"
 
 
@@ -207,9 +212,10 @@ Public Class IXTETOR9018
         Return ReadData
     End Function
 
-    Public Function ReadTDDSHex(ByVal Addr As Integer) As Byte()
+    Public Function ReadTDDSHex(ByVal Addr As Integer, ByVal MV As ProductTesting.IXTETOR9018.ModuleValue) As Byte()
         Dim ReadTDDS(9) As Byte
         Dim Check As Long
+        ReadTDIndex = MV.TDIndex
         ReadTDDS(0) = &H4C
         ReadTDDS(1) = &H57
         ReadTDDS(2) = Addr
@@ -326,8 +332,10 @@ Public Class IXTETOR9018
         ReadParas(5) = &H0
         If index = 0 Then
             ReadParas(6) = &H10 '某通道第一路或第二路的地址码（待定）
+            ReadWarnUpOrDown = "H"
         Else
             ReadParas(6) = &H12
+            ReadWarnUpOrDown = "L"
         End If
 
         ReadParas(7) = &H2
@@ -488,11 +496,12 @@ Public Class IXTETOR9018
         Return ReadBytes
     End Function
     '读通道底数
-    Public Function ReadTDDS(ByVal Addr As Integer) As Byte()
+    Public Function ReadTDDS(ByVal Addr As Integer, ByVal MV As ProductTesting.IXTETOR9018.ModuleValue) As Byte()
         Dim ReadTDDSBytes(5) As Byte
         Dim crc As Long
         Dim crcHex As String
         Dim crcHexgao, crcHexdi As Byte
+        ReadTDIndex = MV.TDIndex
         ReadTDDSBytes(0) = Addr
         ReadTDDSBytes(1) = &H3
         ReadTDDSBytes(2) = &H0
@@ -654,8 +663,10 @@ Public Class IXTETOR9018
         ' each.
         If index = 0 Then
             ReadParas(3) = &HA
+            ReadWarnUpOrDown = "H"
         Else
             ReadParas(3) = &HC
+            ReadWarnUpOrDown = "L"
         End If
 
         ReadParas(4) = &H0
@@ -798,6 +809,7 @@ Public Class IXTETOR9018
                 ElseIf CommandName = "读通道底数" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadTDDS
                     CommandName = ""
+                    Mv.TDIndex = ReadTDIndex
                     For i As Integer = 0 To 5
                         ' TDDataAll holds Integers, so the quotient is rounded to a whole number.
                         ' VB rounds halves to even, so 12.5 becomes 12.
@@ -822,6 +834,7 @@ Public Class IXTETOR9018
                     ' with two decimals.
                     Mv.WarnTypeIndex = Data(6)
                     Mv.WarnData = Format(HexToNum(Data(7), Data(8)) / 100, "#0.00")
+                    Mv.WarnUpOrDown = ReadWarnUpOrDown
                 ElseIf CommandName = "设置报警" Then
                     Mv.DataType = ProductTesting.IXTETOR9018.CommandType.SetWarn
                     CommandName = ""
@@ -914,6 +927,7 @@ Public Class IXTETOR9018
                         If CommandName = "读通道底数" Then
                             Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadTDDS
                             CommandName = ""
+                            Mv.TDIndex = ReadTDIndex
                             For i As Integer = 0 To 5
                                 Mv.TDDataAll(i) = HexToNum(Data(3 + i * 2), Data(4 + i * 2)) / 100
                             Next i
@@ -952,6 +966,7 @@ Public Class IXTETOR9018
                         Mv.DataType = ProductTesting.IXTETOR9018.CommandType.ReadWarn
                         Mv.WarnTypeIndex = Data(4)
                         Mv.WarnData = Format(HexToNum(Data(5), Data(6)) / 100, "#0.00")
+                        Mv.WarnUpOrDown = ReadWarnUpOrDown
                 End Select
             ElseIf Data(1) = &H10 Then
                 If CommandName.Trim = "设置通道底数" Then
