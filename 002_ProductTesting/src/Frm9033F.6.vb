@@ -216,6 +216,7 @@ Partial Public Class Frm9033F
                     Invoke(mChangeText, LvDN, mv.ValueHsh)
                     LocalData.UpdateRealP(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mv.ValueHsh, CmbCommModel.Text.Trim, LocalData.UserName.Trim = "CheckTest", CmbProtocol.Text.Trim)
                 End If
+                mDnArr = mv.DnArr
                 For i As Integer = 0 To mv.DnArr.Count - 1
                     If Panel1.Controls.ContainsKey("TxtDN" & i) Then Panel1.Controls("TxtDN" & i).Text = Format(mv.DnArr(i), "0.000")
                 Next
@@ -491,7 +492,7 @@ Partial Public Class Frm9033F
             '只清除所选通道(4 为全部)，其余通道保持读到的值
             BtnReadDN_Click(sender, e)
             For i As Integer = 0 To 3
-                If i <> ChtNum And ChtNum <> 4 And Panel1.Controls.ContainsKey("TxtDN" & i) Then mv.SetElecArr(i) = Val(Panel1.Controls("TxtDN" & i).Text)
+                If i <> ChtNum And ChtNum <> 4 Then mv.SetElecArr(i) = mDnArr(i)
             Next
             LocalData.CommandName = "清除电能"
             If LocalData.EquipData.ProtocolType = Protocol.ASCII Then

@@ -142,6 +142,8 @@ Partial Public Class Frm9033F
     Private mChangeText As ChangeText
     '首次选中tab页时，初始化UI
     Dim IsFirstSelectTab As Boolean = True
+    '最近一次读到的四路电能(未经显示取整)，单路清零时写回其余通道
+    Dim mDnArr As New ArrayList
 #End Region
 
     ''' <summary>

@@ -285,7 +285,7 @@ Public Class IXTETOR9033F
         '最大输入电量为9999.90，设定电量不能大于9999.90否则超差
         '
         For i = 1 To 4
-            ElecData(i - 1) = TD * MV.SetElecArr(i - 1) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ubb * MV.Ibb) * 1111.111111111111
+            ElecData(i - 1) = Math.Round(TD * MV.SetElecArr(i - 1) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ubb * MV.Ibb) * 1111.111111111111)
         Next
         ReturnStr = "&" & Right("0" & Hex(Addr), 2)
         ReturnStr = ReturnStr & Right("000000000000" & LocalData.Qhex(ElecData(0)), 12) & Right("000000000000" & LocalData.Qhex(ElecData(1)), 12) & Right("000000000000" & LocalData.Qhex(ElecData(2)), 12) & Right("000000000000" & LocalData.Qhex(ElecData(3)), 12)
@@ -713,10 +713,10 @@ Public Class IXTETOR9033F
         ReturnBtls(7) = &HC      '0x0c
 
 
-        ElecData(0) = MV.SetElecArr(0) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111
-        ElecData(1) = MV.SetElecArr(1) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111
-        ElecData(2) = MV.SetElecArr(2) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111
-        ElecData(3) = MV.SetElecArr(3) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111
+        ElecData(0) = Math.Round(MV.SetElecArr(0) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111)
+        ElecData(1) = Math.Round(MV.SetElecArr(1) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111)
+        ElecData(2) = Math.Round(MV.SetElecArr(2) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111)
+        ElecData(3) = Math.Round(MV.SetElecArr(3) * 3 * 1000 * 3600 / (MV.U0 * MV.I0) / (MV.Ibb * MV.Ubb) * 1111.111111111111)
 
         HexArr(0) = LocalData.Qhex(ElecData(0))
         For i = 0 To 5
@@ -1027,7 +1027,7 @@ Public Class IXTETOR9033F
         ReturnStr = ":" & Right("0" & Hex(Addr), 2) & "100000000C18"
         For i As Integer = 0 To 3
             ElecStr = ReadData(i)
-            ElecStr = ElecStr * 3600 * 3000 * 10000 / 9 / mv.U0 / mv.I0 / mv.Ubb / mv.Ibb
+            ElecStr = Math.Round(ElecStr * 3600 * 3000 * 10000 / 9 / mv.U0 / mv.I0 / mv.Ubb / mv.Ibb)
             ReadStr = LocalData.Qhex(ElecStr)
             ReturnStr = ReturnStr & ReadStr
 
@@ -1462,7 +1462,7 @@ Public Class IXTETOR9033F
         For i As Integer = 0 To 3
             ElecStr = ReadData(i)
 
-            ElecStr = ElecStr * 3600 * 3000 * 10000 / 9 / mv.U0 / mv.I0 / mv.Ubb / mv.Ibb
+            ElecStr = Math.Round(ElecStr * 3600 * 3000 * 10000 / 9 / mv.U0 / mv.I0 / mv.Ubb / mv.Ibb)
             ReadStr = LocalData.Qhex(ElecStr)
             For j As Integer = 0 To 5
                 HexArr(j + (i + 1) * 6 + 1) = "&H" + Mid(ReadStr, j * 2 + 1, 2)
@@ -2216,7 +2216,7 @@ Public Class IXTETOR9033F
                             tempDouble += value * Data(6 * i + 6) * &H10000
                             tempDouble += value * Data(6 * i + 7) * &H100
                             tempDouble += value * Data(6 * i + 8)
-                            tempDouble = tempDouble / &H2710 * 9 * U0 * I0 / 3000 / 3600
+                            tempDouble = tempDouble / &H2710 * 9 * U0 * I0 * Ubb * Ibb / 3000 / 3600
 
                             dbArr(i) = tempDouble
 
@@ -2776,7 +2776,7 @@ Public Class IXTETOR9033F
                             tempByteE = Val("&H" & Mid(Data, 18 + i * 12, 2))
 
                             tempFloat = tempByte + tempByteA + tempByteB + tempByteC + tempByteD + tempByteE
-                            tempFloat = tempFloat / &H2710 * 9 * U0 * I0 / 3000 / 3600
+                            tempFloat = tempFloat / &H2710 * 9 * U0 * I0 * Ubb * Ibb / 3000 / 3600
                             tempByteArr(i) = tempFloat
                         Next
                         '正向有功总电能
