@@ -12,9 +12,28 @@ IXTETOR9133AT1.vb, IXTETOR9133ADP.vb).  All Modbus RTU.
          0x001D x3 current extremes
   0x0018 AOO mode, 0x0019 / 0x001C 遥调 initial / output value, 0x001A x2 AOO set values,
   0x0020 / 0x0023 x3 relay 0 / 1 flags and delays, 0x0028.. alarm limits; coils/inputs 0-1.
-9133A / 9133AT1 / 9133DP: the register map written at the top of IXTETOR9133A.vb / IXTETOR9133ADP.vb.
+9133A / 9133AT1 / 9133DP: the register map written at the top of IXTETOR9133A.vb / IXTETOR9133ADP.vb;
+  0x0006 (baud index << 8 | parity index, the search) and 0x0011 / 0x0012 (baud / parity index).
+The line settings report the line the meter runs on; a parameter write moves it to the address,
+baud and parity written.
 """
 from devbase import ModbusDevice
+
+BAUDS = [1200, 2400, 4800, 9600, 19200]   # baud index 0..4 (9011D / 9033D: baud code 3..7)
+PARITIES = "neon"                         # parity index 0..3: n,8,1 e,8,1 o,8,1 n,8,2
+
+
+def parity_index(dev, held):
+    """The parity index of dev's line; the held one while it names the same parity."""
+    if PARITIES[held & 3] == dev.parity:
+        return held & 3
+    return PARITIES.find(dev.parity) % 4
+
+
+def move(dev, baud_index, parity_index):
+    if 0 <= baud_index < len(BAUDS):
+        dev.baud = BAUDS[baud_index]
+    dev.parity = PARITIES[parity_index & 3]
 
 
 class Meter(ModbusDevice):
@@ -31,9 +50,14 @@ class Meter(ModbusDevice):
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        line = self.holding[0x0004]
+        code = BAUDS.index(self.baud) + 3 if self.baud in BAUDS else line & 0x0F
+        self.holding[0x0004] = line & 0xFF00 | parity_index(self, line >> 6) << 6 | code
         reply = super().function(fc, frame)
-        if fc == 0x10 and start == 0x0004:   # parameter block: the device moves to its new address
-            self.address = self.holding[0x0004] >> 8
+        if fc == 0x10 and start == 0x0004:   # parameter block: the device moves to its new address and line
+            line = self.holding[0x0004]
+            self.address = line >> 8
+            move(self, (line & 0x0F) - 3, line >> 6)
         if fc == 0x10 and start == 0x0026:   # alarm clear (0xFFFF to 0x0026 x2): the flags drop
             self.set_regs(self.flags, [0] * 4)
         return reply
@@ -87,9 +111,14 @@ class IXTETOR9133(ModbusDevice):
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
+        baud = BAUDS.index(self.baud) if self.baud in BAUDS else self.holding[0x0011]
+        parity = parity_index(self, self.holding[0x0012])
+        self.set_regs(0x0011, [baud, parity])
+        self.holding[0x0006] = baud << 8 | parity
         reply = super().function(fc, frame)
         if fc == 0x10 and start == 0x0010:
             self.address = self.holding[0x0010] & 0xFF
+            move(self, self.holding[0x0011], self.holding[0x0012])
             self.set_regs(0x0002, [self.holding[0x0013], self.holding[0x0014]])
             self.set_regs(0x0005, [self.address])
         if fc == 0x10 and start == 0x0800:   # clear energy channel (4 = all)

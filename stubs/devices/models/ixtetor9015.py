@@ -17,9 +17,32 @@ answered 6C 63 addr ... sum 0D (the sum over the bytes from the address on): sea
 sum 0D, set 6C 63 addr sum 0D.
 IXTETOR9015 also answers Modbus RTU: 0x0000 x3 address/line byte (parity bits 7-6, baud code 3..7),
 update time/6.667 / unit (0 V), range x100; 0x0003 x12 channels in 1/10000 of the range;
-FC10 0x0000 x2 sets address, line byte and update time.
+FC10 0x0000 x2 sets address, line byte and update time. The Modbus registers and the ASCII/LW
+answers are views of one state. Baud codes and line bytes report the line the module runs on;
+a set moves it there.
 """
 from devbase import Device, ModbusDevice, crc16
+
+BAUDS = {3: 1200, 4: 2400, 5: 4800, 6: 9600, 7: 19200}   # baud code (low nibble of a line byte)
+PARITIES = "neon"                                          # parity code, line byte bits 7-6
+
+
+def baud_code(dev):
+    return {b: c for c, b in BAUDS.items()}.get(dev.baud, 6)
+
+
+def line_byte(dev, held):
+    """dev's line as a line byte; a held parity code naming the same parity stays (n,8,2)."""
+    code = held >> 6 & 3
+    if PARITIES[code] != dev.parity:
+        code = PARITIES.find(dev.parity) % 4
+    return code << 6 | baud_code(dev)
+
+
+def move(dev, line):
+    """dev moves to the baud and parity of a line byte written to it."""
+    dev.baud = BAUDS.get(line & 0x0F, dev.baud)
+    dev.parity = PARITIES[line >> 6 & 3]
 
 
 class AsciiModule(Device):
@@ -27,7 +50,7 @@ class AsciiModule(Device):
         super().__init__(address, baud, parity)
         self.model = model
         self.channels = [0.1 * (i + 1) for i in range(12)]
-        self.code, self.upd, self.unit, self.range = 6, 15, 0, 500
+        self.upd, self.unit, self.range = 15, 0, 500
 
     def handle(self, data):
         if data[:2] == b"LW":
@@ -46,7 +69,7 @@ class AsciiModule(Device):
         if cmd == "$" and rest == "M":
             out = "!" + aa + self.model
         elif cmd == "$" and rest == "2":
-            out = "!" + aa + "00" + "%02d%02X" % (self.code, self.upd)
+            out = "!" + aa + "00" + "%02d%02X" % (baud_code(self), self.upd)
         elif cmd == "$" and rest == "3":
             out = "!" + aa + "%02d%04X" % (self.unit, self.range)
         elif cmd == "#" and rest == "":
@@ -69,7 +92,7 @@ class AsciiModule(Device):
             return None
         cmd, a = data[3], self.address
         if cmd == 1:
-            body = [a, self.code, 0, 0, self.upd]
+            body = [a, baud_code(self), 0, 0, self.upd]
         elif cmd == 2 and len(data) >= 9:
             self.address = data[4]
             self.line(data[5], data[6])
@@ -88,8 +111,7 @@ class AsciiModule(Device):
 
     def line(self, code, upd):
         """A set's baud code (3..7 = 1200..19200) moves the line; the update-time count is kept."""
-        if 3 <= code <= 7:
-            self.code, self.baud = code, 1200 << (code - 3)
+        self.baud = BAUDS.get(code, self.baud)
         self.upd = upd
 
 
@@ -101,26 +123,36 @@ DEVICES = {
 
 
 class Module9015(ModbusDevice):
-    """IXTETOR9015: the ASCII framing above, and Modbus RTU over the same values."""
+    """IXTETOR9015: the ASCII framing above, and Modbus RTU over the same state (the text
+    module's address, line, update time, unit, range and channels)."""
+    model, scale = "9015", 10000
 
     def __init__(self, address=1):
         super().__init__(address, 9600, "n")
-        self.text = AsciiModule(address, "9015")
-        self.set_regs(0x0000, [address << 8 | 0x06, 15 << 8 | 0, 500])
-        self.set_regs(0x0003, [int(round(v * 10000)) for v in self.text.channels])
+        self.text = AsciiModule(address, self.model)
 
     def handle(self, data):
+        t = self.text
+        t.address, t.baud, t.parity = self.address, self.baud, self.parity
         if data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW":
-            reply = self.text.handle(data)
-            self.address, self.baud = self.text.address, self.text.baud
-            return reply
-        return super().handle(data)
+            reply = t.handle(data)
+        else:
+            self.set_regs(0x0000, [t.address << 8 | line_byte(t, self.holding.get(0, 0)), t.upd << 8 | t.unit, t.range])
+            self.set_regs(0x0003, [int(round(v * self.scale)) for v in t.channels])
+            reply = super().handle(data)
+        self.address, self.baud, self.parity = t.address, t.baud, t.parity
+        return reply
+
+    def store(self, word, upd):
+        """A Modbus write of address << 8 | line byte and the update time."""
+        self.text.address, self.text.upd = word >> 8, upd
+        move(self.text, word & 0xFF)
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
         reply = super().function(fc, frame)
         if fc == 0x10 and start == 0x0000:
-            self.address = self.text.address = self.holding[0x0000] >> 8
+            self.store(self.holding[0x0000], self.holding[0x0001] >> 8)
         return reply
 
 
@@ -132,20 +164,16 @@ class Module9017(Module9015):
     (parity bits 7-6, baud code 3..7); 0x0001 update-time byte (high); 0x0003 x12 channels in
     1/1000 of the range. Writes are FC06 with a count and byte count (the driver's long form):
     0x0000 address and line byte (moves the device), 0x0001 the update time."""
-
-    def __init__(self, address=1):
-        ModbusDevice.__init__(self, address, 9600, "n")
-        self.text = AsciiModule(address, "9017")
-        self.set_regs(0x0000, [address << 8 | 0x06, 15 << 8])
-        self.set_regs(0x0003, [int(round(v * 1000)) for v in self.text.channels])
+    model, scale = "9017", 1000
 
     def function(self, fc, frame):
         if fc == 6 and len(frame) >= 9:
             start = frame[2] << 8 | frame[3]
-            self.holding[start] = frame[7] << 8 | frame[8]
             reply = bytes([self.address]) + frame[1:6]
             if start == 0x0000:
-                self.address = self.text.address = frame[7]
+                self.store(frame[7] << 8 | frame[8], self.text.upd)
+            elif start == 0x0001:
+                self.text.upd = frame[7]
             return reply
         return super().function(fc, frame)
 
@@ -185,11 +213,15 @@ class Module9018(Device):
         self.warn = [[1, 5000], [1, 1000]]
 
     def handle(self, data):
+        self.line = line_byte(self, self.line)
         if data[:2] == b"LW":
-            return self.lw(data)
-        if data[:1] in (b"$", b"#", b"%"):
-            return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
-        return self.rtu(data)
+            reply = self.lw(data)
+        elif data[:1] in (b"$", b"#", b"%"):
+            reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))
+        else:
+            reply = self.rtu(data)
+        move(self, self.line)
+        return reply
 
     def view(self, modbus):
         regs = {0: self.line << 8 | self.address}

@@ -15,8 +15,13 @@ Ua Ia Ub Ib Uc Ic P Q PF Pa Pb Pc (2 bytes each), 6 spare bytes, forward and rev
 (4 bytes each) after 4C 57 addr 30 0E, others 4C 57 addr command sum 0D.
 Writes: FC10 0x0004 x4 (address/line settings, Ubb, Ibb, update time) moves the device to its
 new address; FC10 zeros at 0x000C / 0x000E clear the energy.
+The line-settings byte reports the line the meter runs on; a baud code or line byte written in
+any framing moves it there.
 """
 from devbase import ModbusDevice
+
+BAUDS = {3: 1200, 4: 2400, 5: 4800, 6: 9600, 7: 19200}   # baud code, bits 3-0
+PARITIES = "neon"                                          # parity code, bits 7-6
 
 
 class IXTETOR9033A(ModbusDevice):
@@ -30,11 +35,21 @@ class IXTETOR9033A(ModbusDevice):
         self.set_regs(0x000C, [0x0010, 0x46A0, 0x0000, 0x2A30])
 
     def handle(self, data):
+        r = self.holding
+        parity = r[0x0004] >> 6 & 3
+        if PARITIES[parity] != self.parity:
+            parity = PARITIES.find(self.parity) % 4
+        code = {b: c for c, b in BAUDS.items()}.get(self.baud, r[0x0004] & 0x0F)
+        r[0x0004] = r[0x0004] & 0xFF30 | parity << 6 | code
         if data[:2] == b"LW":
-            return self.lw(data)
-        if data[:1] in (b"$", b"#", b"%", b"&"):
-            return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
-        return super().handle(data)
+            reply = self.lw(data)
+        elif data[:1] in (b"$", b"#", b"%", b"&"):
+            reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))
+        else:
+            reply = super().handle(data)
+        self.baud = BAUDS.get(r[0x0004] & 0x0F, self.baud)
+        self.parity = PARITIES[r[0x0004] >> 6 & 3]
+        return reply
 
     def ascii(self, text):
         try:

@@ -12,6 +12,8 @@ sum 0D sets address, baud code and protocol; both answer 6C 63 addr baud flags s
 Writes: FC06 0x0000 address/baud, 0x0001 ratios, 0x0002 relay, 0x0003 algorithm (the long FC06
 frames carry a count and a byte count like FC10); FC10 0x0000 x12 sets the energies,
 FC10 0x000C x3 sets the alarm item and limits.
+The baud code (3..7 = 300..9600) and flag bit 7 (e parity) report the line the meter runs on;
+a write of them moves it there.
 The same meter in the form's other three framings (CmbProtocol):
   ASCII (CR-terminated): $AAM -> !AA9033F, $AA2 -> !AA00<baud code><flags> (9 characters),
     $AA3 -> !AA<U0/2><I0><Ubb><Ibb> (2 hex each), #AAA -> > + Ua Ia Ub Ib Uc Ic P Q PF as
@@ -29,6 +31,7 @@ The same meter in the form's other three framings (CmbProtocol):
 from devbase import ModbusDevice
 
 FULL = 9.6e6  # raw counts per kWh at U0 250 V, I0 5 A
+BAUDS = [300, 1200, 2400, 4800, 9600]   # baud code 3..7
 
 
 class IXTETOR9033F(ModbusDevice):
@@ -52,6 +55,18 @@ class IXTETOR9033F(ModbusDevice):
         self.set_regs(0x0012, regs)
 
     def handle(self, data):
+        if self.baud in BAUDS:
+            self.baud_code = BAUDS.index(self.baud) + 3
+        self.flags = self.flags & 0x7F | (0x80 if self.parity == "e" else 0)
+        line = (self.baud_code, self.flags & 0x80)
+        reply = self.answer(data)
+        if (self.baud_code, self.flags & 0x80) != line:
+            if 3 <= self.baud_code <= 7:
+                self.baud = BAUDS[self.baud_code - 3]
+            self.parity = "e" if self.flags & 0x80 else "n"
+        return reply
+
+    def answer(self, data):
         if data[:6] == bytes([0xF9, 0xCA, 0xA5, 0x4C, 0x57, 0xFF]) and len(data) >= 8:
             if data[6] == 0x02 and len(data) >= 12:
                 self.address, self.baud_code, self.flags = data[7], data[8], data[9]
@@ -126,7 +141,7 @@ class IXTETOR9033F(ModbusDevice):
         elif text[0] == "%" and len(rest) == 4:
             self.set_ratios(int(rest[0:2], 16), int(rest[2:4], 16))
             out = "!" + aa
-        elif text[0] == "%" and len(rest) == 9:
+        elif text[0] == "%" and len(rest) == 8:
             self.address, self.baud_code = int(rest[0:2], 16), int(rest[5])
             out = "!" + aa
         elif text[0] == "%" and len(rest) == 10:
@@ -160,7 +175,7 @@ class IXTETOR9033F(ModbusDevice):
             return bytes([a]) + frame[1:6]
         if fc == 6 and start == 0x0000:          # new address and baud code
             reply = bytes([a]) + frame[1:6]
-            self.address = frame[4]
+            self.address, self.baud_code = frame[4], frame[5]
             return reply
         if fc == 0x10 and start == 0x0000:       # energies, six bytes each from byte 7
             data = frame[7:]
