@@ -44,7 +44,7 @@ class IXTETOR9033F(ModbusDevice):
         self.set_regs(0x0000, [125 << 8 | 5, 1 << 8 | 1])
         self.set_regs(0x0002, [8800, 5000, 8808, 5010, 8792, 4990, 4180, 1373, 9500])
         self.set_regs(0x000B, [4180, 4185, 4175, 1373, 1372, 1374, 5000])
-        self.set_energies([123.45, 1.20, 45.60, 0.30])
+        self.set_energies([123.45, 1.20, 45.6789, 0.3012])
         self.set_regs(0x001E, [4400, 0x8001, 9000, 1000, 0])
 
     def set_energies(self, kwh):
