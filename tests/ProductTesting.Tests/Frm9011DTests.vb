@@ -112,12 +112,19 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
-    Public Sub AlarmLimitsOf9011DAreRead()
+    Public Sub AlarmLimitsOf9011DAreReadAndSetWithTheFrequencyRow()
         Using dev As New F("IXTETOR9011D@1")
             Dim frm = Open("IXTETOR9011D")
             Try
+                Dim freq = F.Ctl(Of TextBox)(frm, "TxtWarns56")
                 Click(frm, "BtnReadSX")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtWarns50").Text = "242"))
+                Assert.Equal("55", freq.Text)
+                freq.Text = "52.5"
+                Click(frm, "BtnSetSX")
+                freq.Text = ""
+                Click(frm, "BtnReadSX")
+                Assert.True(F.WaitFor(Function() freq.Text = "52.5"))
             Finally
                 frm.Close()
             End Try

@@ -65,6 +65,10 @@ Public Class Frm9015Tests
                 upd.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() upd.Text = "200"))
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 2
+                upd.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() upd.Text = "200"))
             Finally
                 frm.Close()
             End Try
@@ -102,19 +106,27 @@ Public Class Frm9015Tests
     <InlineData(0)>
     <InlineData(1)>
     <InlineData(2)>
-    Public Sub Module9018ChannelBaseValueIsSetAndRead(protocol As Integer)
+    Public Sub Module9018ChannelBaseValueAndAlarmLimitLandWhereAsked(protocol As Integer)
         Using dev As New F("IXTETOR9018@1")
             Dim frm = Open("IXTETOR9018")
             Try
                 F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = protocol
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
-                F.Ctl(Of ComboBox)(frm, "CmbTD").SelectedIndex = 2
+                Dim td = F.Ctl(Of ComboBox)(frm, "CmbTD")
+                td.SelectedIndex = 2
                 Dim ds = F.Ctl(Of TextBox)(frm, "TxtTDDS2")
                 ds.Text = "12"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetDS"), "Click")
                 ds.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDS"), "Click")
                 Assert.True(F.WaitFor(Function() ds.Text = "12"))
+                Assert.Equal(2, td.SelectedIndex)
+                Dim up = F.Ctl(Of TextBox)(frm, "TxtWarnUP"), down = F.Ctl(Of TextBox)(frm, "TxtWarnDown")
+                up.Text = ""
+                down.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadWarnUP"), "Click")
+                Assert.True(F.WaitFor(Function() Val(up.Text) = 50))
+                Assert.Equal("", down.Text)
             Finally
                 frm.Close()
             End Try

@@ -185,4 +185,31 @@ Public Class Frm9033FTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OneChannelEnergyClearWritesTheOtherChannelsBackAsRead()
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtUbb").Text = "4"
+                F.Ctl(Of TextBox)(frm, "TxtIbb").Text = "7"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Ctl(Of TextBox)(frm, "TxtPWD").Text = "sdlc9033"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
+                Dim log = ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1
+                log.Text = ""
+                F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN1"), "LinkClicked")
+                Dim read = log.Lines.First(Function(l) l.StartsWith("RX:01 03 18")).Split(" "c)
+                Dim clear = log.Lines.First(Function(l) l.StartsWith("TX:01 10 00 00")).Split(" "c)
+                For Each i In {0, 2, 3}
+                    Assert.Equal(String.Join(" ", read, 3 + 6 * i, 6), String.Join(" ", clear, 7 + 6 * i, 6))
+                Next
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtDN1").Text = "0.000"))
+                Assert.Equal("3456.600", F.Ctl(Of TextBox)(frm, "TxtDN0").Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -129,6 +129,12 @@ Public Class Frm9033Tests
                 btl.Text = "4800"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
                 F.WaitFor(Function() False, 1500)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
+                F.Ctl(Of Label)(frm, "LabelModeName").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033A", 20000))
+                Assert.Equal(4800, LocalData.P_BTL)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 btl.SelectedIndex = -1
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() btl.Text = "4800"))
