@@ -137,7 +137,8 @@ class Module9015(ModbusDevice):
         if data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW":
             reply = t.handle(data)
         else:
-            self.set_regs(0x0000, [t.address << 8 | line_byte(t, self.holding.get(0, 0)), t.upd << 8 | t.unit, t.range])
+            line = line_byte(t, self.holding.get(0, 0))
+            self.set_regs(0x0000, [t.address << 8 | line, t.upd << 8 | t.unit, t.range])
             self.set_regs(0x0003, [int(round(v * self.scale)) for v in t.channels])
             reply = super().handle(data)
         self.address, self.baud, self.parity = t.address, t.baud, t.parity
