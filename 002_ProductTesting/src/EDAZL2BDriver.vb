@@ -520,7 +520,8 @@ Public Class EDAZL2BDriver
                             Next
                         Else
                             ' Callers get the four energies through Dnarr, in this order: channel
-                            ' 1 forward, channel 2 forward, channel 1 reverse, channel 2 reverse.
+                            ' 1 forward, channel 2 forward, channel 1 reverse, channel 2 reverse,
+                            ' and by name through ValueHsh.
                             MV.DataType = CommandType.ReadElec
                             MV.DataType = CommandType.ReadElec
                             CommandName = ""
@@ -552,6 +553,7 @@ Public Class EDAZL2BDriver
                             TempValue = TempValue & ",kWh," & MV.GatherTime
                             ValueHsh.Add("2路反向有功电能", TempValue)
                             MV.Dnarr = DNArr
+                            MV.ValueHsh = ValueHsh
                         End If
 
                     Case 22

@@ -371,10 +371,16 @@ Partial Public Class FrmEDAZL
                 Me.Invoke(mChangeText, New Object() {LV, MV.ValueHsh})
                 LocalData.UpdateReal(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, MV.ValueHsh, CmbCommModel.Text.Trim, LocalData.UserName.Trim = "CheckTest")
                 If CInt(MV.DataType) = EDAZL4BDriver.CommandType.ReadElec Then
-                    ' The same values on the password-protected energy panels.
+                    ' The same values on the password-protected energy panels, whose boxes go route
+                    ' by route (forward, reverse) as SetElec numbers them; the 2B lists both forward
+                    ' energies before both reverse ones.
                     For i As Integer = 0 To MV.Dnarr.Count - 1
-                        If i < 4 Then Panel1.Controls.Find("TxtDN" & i.ToString, True)(0).Text = MV.Dnarr(i)
-                        If i < 12 Then TabPage9.Controls.Find("TxtSetDN" & i.ToString, True)(0).Text = MV.Dnarr(i)
+                        Dim Box As Integer = i
+                        If LocalData.EquipData.ModName.Trim = "EDAZL2B" Then
+                            Box = (i Mod 2) * 2 + i \ 2
+                        End If
+                        If Box < 4 Then Panel1.Controls.Find("TxtDN" & Box.ToString, True)(0).Text = MV.Dnarr(i)
+                        If Box < 12 Then TabPage9.Controls.Find("TxtSetDN" & Box.ToString, True)(0).Text = MV.Dnarr(i)
                     Next
                     TL2.Text = "读电能成功"
                 Else
@@ -1193,9 +1199,15 @@ Partial Public Class FrmEDAZL
         SendCmd(EDAZL.SetI0(Val(CmbDtAddr.Text), MV), "设置量程")
     End Sub
 
+    ''' <summary>
+    ''' Only EDAZL4B has a pulse output read, as BtnSetMC sets it only there.
+    ''' </summary>
     Private Sub BtnReadMC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadMC.Click
-        LocalData.CommandName = "读脉冲"
-        SendCmd(New EDAZL4BDriver().ReadMCData(Val(CmbDtAddr.Text)), "读取脉冲输出")
+        Select Case LocalData.EquipData.ModName.Trim
+            Case "EDAZL4B"
+                LocalData.CommandName = "读脉冲"
+                SendCmd(New EDAZL4BDriver().ReadMCData(Val(CmbDtAddr.Text)), "读取脉冲输出")
+        End Select
     End Sub
 
     Private Sub BtnReadTime208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadTime208.Click

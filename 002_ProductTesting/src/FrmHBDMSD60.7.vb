@@ -206,21 +206,29 @@ Partial Public Class FrmHBDMSD60
     ''' <summary>
     ''' Shows the picked row in the single-device boxes and keeps it as SelLItem, the row the
     ''' range read (SearchBasicPara) writes into. Columns: 1 address, 2 U0, 3-8 I0, 9 Ubb, 10-15 Ibb.
+    ''' The search leaves U0 and I0 empty until the range read fills them; a box keeps its value
+    ''' where the row's cell is empty.
     ''' </summary>
     Private Sub LVAddr_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles LVAddr.SelectedIndexChanged
         Try
             For i As Integer = 0 To LVAddr.SelectedItems.Count - 1
                 SelLItem = LVAddr.SelectedItems.Item(i)
-                TxtAddr.Text = SelLItem.SubItems.Item(1).Text.Trim
-                TxtU0.Text = SelLItem.SubItems.Item(2).Text.Trim
-                TxtUbb.Text = SelLItem.SubItems.Item(9).Text.Trim
+                ShowCell(TxtAddr, 1)
+                ShowCell(TxtU0, 2)
+                ShowCell(TxtUbb, 9)
                 For j As Integer = 1 To 6
-                    PUI.Controls("TxtI0" & j.ToString).Text = SelLItem.SubItems.Item(2 + j).Text.Trim
-                    PUI.Controls("TxtIbb" & j.ToString).Text = SelLItem.SubItems.Item(9 + j).Text.Trim
+                    ShowCell(PUI.Controls("TxtI0" & j.ToString), 2 + j)
+                    ShowCell(PUI.Controls("TxtIbb" & j.ToString), 9 + j)
                 Next
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub ShowCell(ByVal Box As Control, ByVal Col As Integer)
+        If SelLItem.SubItems.Item(Col).Text.Trim <> "" Then
+            Box.Text = SelLItem.SubItems.Item(Col).Text.Trim
+        End If
     End Sub
 
     Private Sub BtnPort_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles BtnPort.LinkClicked

@@ -129,10 +129,12 @@ Public Class FrmDMSDTests
                               f.CmbDay.SelectedIndex = 2
                               Press(f.BtnReadCold)
                               Assert.True(WaitFor(Function() f.TL2.Text = "读日冻结数据成功"))
-                              Assert.Equal("26年11月", f.TxtColdday.Text)
+                              Assert.Equal("26年12月", f.TxtColdday.Text)
                               Assert.Equal("1000.02", Value(f.LVDay0, "第1路组合有功总电能"))
+                              f.CmbMonth.SelectedIndex = 4
                               Press(f.BtnReadColdMonth)
                               Assert.True(WaitFor(Function() f.TL2.Text = "读月冻结数据成功"))
+                              Assert.Equal("26年05月", f.TxtColdMonth.Text)
                           End Sub, "LCDGDMSD60@1")
     End Sub
 
@@ -180,6 +182,24 @@ Public Class FrmDMSDTests
                               Press(f.BtnSetAddr208) ' a mistake the code checks
                               Assert.Contains("地址超出允许范围", Messages)
                           End Sub, "LCDGDMSD60@1")
+    End Sub
+
+    <Fact>
+    Public Sub FourChannelMeterLineReadAndMoved()
+        Run("MIVOTIX4A", Sub(f)
+                             Press(f.BtnZNJC)
+                             Assert.Equal(19200, LocalData.P_BTL)
+                             f.TabControl1.SelectedIndex = 2
+                             Press(f.BtnReadBTL208)
+                             Assert.True(WaitFor(Function() f.TL2.Text = "读波特率和校验位通讯成功"))
+                             Assert.Equal({"19200", "e"}, {f.CmbSetBTL.Text, f.CmbSetParity.Text})
+                             f.CmbSetBTL.Text = "4800"
+                             Press(f.BtnSetBtl208)
+                             Assert.True(WaitFor(Function() f.TL2.Text = "设置基本波特率及通讯方式成功"))
+                             Press(f.BtnReadBTL208)
+                             Assert.True(WaitFor(Function() f.TL2.Text = "读波特率和校验位通讯成功"))
+                             Assert.Equal({"4800", "e"}, {f.CmbSetBTL.Text, f.CmbSetParity.Text})
+                         End Sub, "MIVOTIX4A@1:19200:e")
     End Sub
 
     <Fact>

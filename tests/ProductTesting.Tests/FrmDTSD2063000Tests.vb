@@ -146,6 +146,7 @@ Public Class FrmDTSD2063000Tests
                 Press(f.CmdReadHis)
                 Assert.True(WaitFor(Function() Value(f.LVHis, "日冻结数据存储时间") IsNot Nothing))
                 Assert.Equal("2026-12-15 08:00:00", Value(f.LVHis, "日冻结数据存储时间"))
+                Assert.Equal("2026-12-15 05:45:00", Value(f.LVHis, "正向有功总最大需量发生时间"))
                 f.CmbHisNum.SelectedIndex = 1
                 Press(f.CmdReadHis)
                 Assert.True(WaitFor(Function() Value(f.LVHis, "日冻结数据存储时间") = "2026-12-14 08:00:00"))

@@ -176,6 +176,38 @@ Public Class FrmEDAZLTests
     End Sub
 
     <Fact>
+    Public Sub TwoRouteCollectorReadsAndWritesItsOwnRegisters()
+        Run("EDAZL2B", Sub(f)
+                           Press(f.BtnZNJC)
+                           f.TabControl1.SelectedIndex = 1
+                           Press(f.BtnManual)
+                           Assert.True(WaitFor(Function() Value(f.LvDN, "1路正向有功电能") <> ""))
+                           Assert.Equal({"220.0000", "1000.0000"}, {Value(f.LVDCS, "1路电压"), Value(f.LvDN, "1路正向有功电能")})
+                           Press(f.Button2)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "读量程成功"))
+                           f.TxtSetI0.Text = "150"
+                           Press(f.Button1)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "设置量程成功"))
+                           Press(f.Button2)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "读量程成功"))
+                           Assert.Equal("150", f.TxtSetI0.Text)
+                           Press(f.BtnReadLS)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "读路数成功"))
+                           Assert.Equal("2", f.CmbLS.Text)
+                           f.TxtPWD.Text = "pelbevan9033"
+                           Press(f.BtnSetPWD)
+                           f.TxtDN1.Text = "12.5"
+                           Press(f.BtnSetDN1)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "设置电能成功"))
+                           Press(f.BtnReadDN)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
+                           Assert.Equal("12.5000", f.TxtDN1.Text)
+                           Press(f.BtnReadMC) ' the pulse output is the 4B's
+                           Assert.Equal("读电能成功", f.TL2.Text)
+                       End Sub, "EDAZL2B@1")
+    End Sub
+
+    <Fact>
     Public Sub CollectorEnergySetBehindThePassword()
         Run("EDAZL4B", Sub(f)
                            f.TxtPWD.Text = "123"
@@ -200,9 +232,10 @@ Public Class FrmEDAZLTests
         Run("DDSD113", Sub(f)
                            Press(f.BtnReadParaD)
                            Assert.True(WaitFor(Function() f.TL2.Text = "读基本参数成功"))
-                           Press(f.BtnReadTimeD)
-                           Assert.True(WaitFor(Function() f.TxtYearddsd.Text <> ""))
                            f.RadioButton5.Checked = True ' 自定义时间
+                           Press(f.BtnReadTimeD)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "时钟读取成功"))
+                           Assert.Equal({"12", "08"}, {f.TxtMonthDDSD.Text, f.TxtHourDDSD.Text})
                            f.TxtYearddsd.Text = "20"
                            WaitFor(Function() False, 1200)
                            Assert.Equal("20", f.TxtYearddsd.Text)
@@ -214,8 +247,11 @@ Public Class FrmEDAZLTests
                            Assert.Equal("123456789012", f.TxtAddr645DDSD.Text)
                            f.TxtDNPWD.Text = "PELBEVAN9033"
                            Press(f.Button12)
+                           Press(f.BtnClearDND)
+                           Assert.True(WaitFor(Function() f.TL2.Text = "电能设置成功"))
                            Press(f.BtnReadDND)
                            Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
+                           Assert.Equal({"0.0000", "0.0000"}, {f.TxtSetDND4.Text, f.TxtSetDND5.Text})
                        End Sub, "DDSD113@1")
     End Sub
 

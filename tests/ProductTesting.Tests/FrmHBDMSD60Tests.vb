@@ -87,6 +87,23 @@ Public Class FrmHBDMSD60Tests
     End Sub
 
     <Fact>
+    Public Sub APickedRowWithoutRangesKeepsTheRangeBoxes()
+        Run(Sub(f)
+                f.RadioButton2.Checked = True
+                f.TxtStartAddr.Text = "1"
+                f.TxtStopAddr.Text = "1"
+                Press(f.BtnStartSearch)
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 1, 15000))
+                f.LVAddr.Items(0).Selected = True
+                Assert.Equal({"250", "5"}, {f.TxtU0.Text, f.TxtI01.Text})
+                f.RadioButton1.Checked = True
+                Press(f.BtnZNJC)
+                f.TabControl1.SelectedIndex = 1
+                Assert.Equal({250, 5}, {LocalData.ModU0(0), LocalData.ModI0(0)})
+            End Sub, "HBDMSD60@1")
+    End Sub
+
+    <Fact>
     Public Sub ManualReadShowsAndStoresTheChannel()
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 1

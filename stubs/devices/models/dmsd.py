@@ -2,16 +2,17 @@
 meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one register map).
 
   0000      address (low byte)          0001 x3  clock, BCD bytes yy mm dd hh mi ss
-  0004 x2   baud code (2..6 = 1200..19200), data bits, parity<<4 | stop bits (parity 1/2/4 =
-            n/e/o, on the 4A n/o/e: each product's list order): the line the meter is on; a
-            write there (FC10, FC 0x0A) moves it once acknowledged
+  0004 x2   baud code (2..6 = 1200..19200, on the 4A 1..5), data bits, parity<<4 | stop bits
+            (parity 1/2/4 = n/e/o): the line the meter is on; a write there (FC10, FC 0x0A, the
+            4A's FC06) moves it once acknowledged
   0006 x7   voltage ratio, current ratios 1..6     000D  energy clear (channel+1, 1 = all)
   0010 x7   voltage range, current ranges 1..6     0098  display flags (low byte)
   0000 x23 (x21 on the 4A) the search: all of the above at once
   1000 x37  state, time, frequency, voltages and channel 1; 1008+29n x29 channel n+1
             (currents, S, P, Q, five energies at +15 (32 bit, 1/100), power factors)
   1100 x50 / 1106+44n x44 extended data; 120E+10n x10 extended energies
-  2000+61n / 3000+61n x61 day / month frozen records (yy mm, then 30 energies)
+  2000+61n / 3000+61n x61 (+41n x41 on the 4A) frozen records of day n+1 / month n+1: yy mm
+            (the last such day / month before the clock's 26-12-15), then five energies a channel
   4000 x2   power-loss count, alarm bits;   5000+30n x30 per-phase energies;
   6000+16n x16 single-phase data (4A)
 Writes: FC06/FC10 store and echo; FC 0x0A (SetBTL06, one register at 0004) stores and echoes.
@@ -51,9 +52,12 @@ class DMSD(ModbusDevice):
         self.set_regs(0x1100, sum((u32(v) for v in [220100, 220300, 219900] + [5010, 5020, 4990] + [1100 + i for i in range(19)]), []))
         for n in range(6):
             self.set_regs(0x120E + 10 * n, sum((u32(v) for v in (1234500, 1200000, 34500, 98700, 1200)), []))
-        for base in (0x2000, 0x3000):
-            for r in range(31):
-                self.set_regs(base + 61 * r, [bcd(26) << 8 | bcd(11)] + sum((u32(100000 + 1000 * i + r) for i in range(30)), []))
+        size = 1 + 10 * self.channels
+        for r in range(31):
+            energies = sum((u32(100000 + 1000 * i + r) for i in range(5 * self.channels)), [])
+            self.set_regs(0x2000 + size * r, [bcd(26) << 8 | bcd(12 if r < 15 else 11)] + energies)
+            if r < 12:
+                self.set_regs(0x3000 + size * r, [bcd(26 if r < 11 else 25) << 8 | bcd(r + 1)] + energies)
         self.set_regs(0x4000, [3, 0x0105])
         for n in range(6):
             self.set_regs(0x5000 + 30 * n, sum((u32(410000 + 1000 * i + n) for i in range(15)), []))
@@ -68,7 +72,7 @@ class DMSD(ModbusDevice):
         self.holding[5] = self.holding[5] & 0xFF0F | parity << 4
         reply = super().function(fc, frame)
         reg = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
-        if fc in (0x10, 0x0A) and reg == 4:
+        if fc in (6, 0x10, 0x0A) and reg == 4:
             self.baud = self.BAUDS.get(self.holding[4], self.baud)
             self.parity = self.PARITIES.get(self.holding[5] >> 4 & 0x0F, self.parity)
         if fc == 6 and reg == 0x000D:
@@ -90,7 +94,7 @@ class DMSD(ModbusDevice):
 class DMSD4A(DMSD):
     name = "MIVOTIX4A"
     channels = 4
-    PARITIES = {1: "n", 2: "o", 4: "e"}
+    BAUDS = {1: 1200, 2: 2400, 3: 4800, 4: 9600, 5: 19200}
 
 
 DEVICES = {"LCDGDMSD60": lambda address: DMSD(address),

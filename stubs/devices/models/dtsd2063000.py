@@ -10,7 +10,9 @@ Modbus RTU register map as the driver reads it (raw values scaled by the driver)
   2000/2100/2200/2300/2400 + n-1 x101 the five freeze kinds; 2600+n-1 x7 event records
   (the freeze and event blocks are named nowhere in the code: the form reads them there)
   A record read (its block's length, from base+n-1) returns record n, a block of its own: its
-  time (yyyy mm dd hh mi, BCD; record n is n-1 days before 2026-12-15 08:00), then its values.
+  time (yyyy mm dd hh mi, BCD; record n is n-1 days before 2026-12-15 08:00), then its values;
+  a freeze record's four maximum demands (from its register 77, 4 each) carry the times they
+  occurred, within the hours before the record's time.
 Writes: FC10 stores and echoes; energy base values come framed "DLS" addr 10 reg count bytes
 data CRC and are acknowledged "dls" addr 10 reg count CRC. Registers not set hold a plausible
 filler (1000 + register mod 100).
@@ -46,8 +48,15 @@ class DTSD2063000(ModbusDevice):
 
     def record(self, base, n, count):
         t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
-        regs = [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
-        return regs + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
+        regs = self.stamp(t) + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
+        if count == 101:
+            for k in range(4):
+                regs[78 + 4 * k:81 + 4 * k] = self.stamp(t - datetime.timedelta(hours=3 * k + 2, minutes=15))
+        return regs
+
+    @staticmethod
+    def stamp(t):
+        return [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
 
     def function(self, fc, frame):
         # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings

@@ -8,8 +8,8 @@ Modbus RTU register map as the driver reads and writes it:
   2000+2000*(n-1) x17 forward energies, 2100+2000*(n-1) x16 reverse energies (32 bit, 1/10000)
 Writes: FC10 at 0000 (normal parameters), custom FC 0x56 (one register, like FC10) at 0100
 (parity, U0, I0), 0108 (control word) and 0109 (clear energy: 1 all, n + 1 channel n).
-0001 and 0100 report the line the meter is on; a new baud code (0000 + 1) or parity code
-(0100) takes effect on the line after the write is acknowledged.
+The low bytes of 0001 and 0100 report the line the meter is on; a new baud code (0001) or
+parity code (0100) takes effect on the line after the write is acknowledged.
 """
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
@@ -58,12 +58,12 @@ class HBDMSD60(ModbusDevice):
         return super().custom(fc, frame)
 
     def function(self, fc, frame):
-        self.holding[1] = {v: k for k, v in self.BAUDS.items()}.get(self.baud, 3)
-        self.holding[0x0100] = {v: k for k, v in self.PARITIES.items()}.get(self.parity, 0x10)
+        self.holding[1] = self.holding[1] & 0xFF00 | {v: k for k, v in self.BAUDS.items()}.get(self.baud, 3)
+        self.holding[0x0100] = self.holding[0x0100] & 0xFF00 | {v: k for k, v in self.PARITIES.items()}.get(self.parity, 0x10)
         reply = super().function(fc, frame)
         if fc == 0x10 and (frame[2] << 8 | frame[3]) == 0:
             self.address = self.holding[0] or self.address
-            self.baud = self.BAUDS.get(self.holding[1], self.baud)
+            self.baud = self.BAUDS.get(self.holding[1] & 0xFF, self.baud)
         if fc == 0x56 and (frame[2] << 8 | frame[3]) == 0x0100:
             self.parity = self.PARITIES.get(self.holding[0x0100] & 0xFF, self.parity)
         return reply
