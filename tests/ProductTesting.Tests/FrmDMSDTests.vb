@@ -134,7 +134,7 @@ Public Class FrmDMSDTests
                               f.CmbMonth.SelectedIndex = 4
                               Press(f.BtnReadColdMonth)
                               Assert.True(WaitFor(Function() f.TL2.Text = "读月冻结数据成功"))
-                              Assert.Equal("26年05月", f.TxtColdMonth.Text)
+                              Assert.Equal("26年07月", f.TxtColdMonth.Text)
                           End Sub, "LCDGDMSD60@1")
     End Sub
 

@@ -11,8 +11,8 @@ meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one re
   1000 x37  state, time, frequency, voltages and channel 1; 1008+29n x29 channel n+1
             (currents, S, P, Q, five energies at +15 (32 bit, 1/100), power factors)
   1100 x50 / 1106+44n x44 extended data; 120E+10n x10 extended energies
-  2000+61n / 3000+61n x61 (+41n x41 on the 4A) frozen records of day n+1 / month n+1: yy mm
-            (the last such day / month before the clock's 26-12-15), then five energies a channel
+  2000+61n / 3000+61n x61 (+41n x41 on the 4A) frozen records of n+1 days / months before
+            the clock's 26-12-15: the yy mm they fall in, then five energies a channel
   4000 x2   power-loss count, alarm bits;   5000+30n x30 per-phase energies;
   6000+16n x16 single-phase data (4A)
 Writes: FC06/FC10 store and echo; FC 0x0A (SetBTL06, one register at 0004) stores and echoes.
@@ -55,9 +55,9 @@ class DMSD(ModbusDevice):
         size = 1 + 10 * self.channels
         for r in range(31):
             energies = sum((u32(100000 + 1000 * i + r) for i in range(5 * self.channels)), [])
-            self.set_regs(0x2000 + size * r, [bcd(26) << 8 | bcd(12 if r < 15 else 11)] + energies)
+            self.set_regs(0x2000 + size * r, [bcd(26) << 8 | bcd(12 if r < 14 else 11)] + energies)
             if r < 12:
-                self.set_regs(0x3000 + size * r, [bcd(26 if r < 11 else 25) << 8 | bcd(r + 1)] + energies)
+                self.set_regs(0x3000 + size * r, [bcd(26) << 8 | bcd(11 - r) if r < 11 else bcd(25) << 8 | bcd(12)] + energies)
         self.set_regs(0x4000, [3, 0x0105])
         for n in range(6):
             self.set_regs(0x5000 + 30 * n, sum((u32(410000 + 1000 * i + n) for i in range(15)), []))

@@ -10,7 +10,8 @@ EDAZL (Modbus RTU):
   4B/5B/6B: 000C pulse output (high byte)    000E x3 clock (BCD)   000E+8(g-1) x8 error clock g
   0011 x32 / 0031 x16 live data of routes 1-4 / 5-6 (8 registers a route); 0011 x47 energies
   2B: 000C data check, 000D clock error count, 000E+8(g-1) x8 error clock g (count, flags, then
-  the outer and inner clock, BCD ss mi hh dd weekday mm yy); 0028 x3 clock (BCD);
+  the outer and inner clock, 7 BCD bytes each: yy mm weekday dd hh mi ss as FrmEDAZL's rows
+  read them); 0028 x3 clock (BCD);
   002B x14 voltages, currents, powers of routes 1-2, then 0031 x8 forward 1, forward 2,
   reverse 1, reverse 2 energies (32-bit counts); I0 (0009) is set with FC 0xF4
   Writes: FC10 stores and echoes; FC 0xF4 (one register) and FC 0x57 (one energy: "+" forward
@@ -93,7 +94,7 @@ class EDAZL2B(EDAZL):
     def layout(self):
         self.set_regs(0x000C, [0x5A3C, 1])
         # error clock groups 1-3: one clock error in group 1; the outer and inner clocks
-        clock = [0x00, 0x30, 0x08, 0x15, 0x02, 0x12, 0x26]
+        clock = [0x26, 0x12, 0x02, 0x15, 0x05, 0x12, 0x30]
         for g in range(3):
             data = [1 if g == 0 else 0, 0x01 if g == 0 else 0] + clock + clock
             self.set_regs(0x000E + 8 * g, [data[i] << 8 | data[i + 1] for i in range(0, 16, 2)])
