@@ -7,7 +7,7 @@ Modbus RTU slave.  Registers as the driver reads them:
   0x01F4 x7  clock year..second (the 7-register read and FC10 write carry BCD; the single-field
              FC06 writes and reads use the registers as they come)
   0x01FB     address (also the search register), 0x0226 baud code (0x08 1200 .. 0x40 9600, 0x80
-             19200; a write moves the line)
+             19200): the line the meter is on; a write moves it there
   0x0227     write clears the energy registers
 """
 import datetime
@@ -32,14 +32,17 @@ class DDSD11380(ModbusDevice):
         self.set_regs(0x01FB, [address])
         self.set_regs(0x0226, [0x40])
 
+    BAUDS = {0x08: 1200, 0x10: 2400, 0x20: 4800, 0x40: 9600, 0x80: 19200}
+
     def function(self, fc, frame):
+        self.holding[0x0226] = {v: k for k, v in self.BAUDS.items()}.get(self.baud, 0x40)
         reply = super().function(fc, frame)
         if fc in (6, 0x10) and (frame[2] << 8 | frame[3]) == 0x0227:
             self.set_regs(0x0000, [0] * 6)
         if fc in (6, 0x10) and (frame[2] << 8 | frame[3]) == 0x01FB:
             self.address = self.holding[0x01FB] & 0xFF
         if fc in (6, 0x10) and (frame[2] << 8 | frame[3]) == 0x0226:
-            self.baud = {0x08: 1200, 0x10: 2400, 0x20: 4800, 0x40: 9600, 0x80: 19200}.get(self.holding[0x0226], self.baud)
+            self.baud = self.BAUDS.get(self.holding[0x0226], self.baud)
         return reply
 
 
