@@ -17,12 +17,15 @@ Public Class FrmDDSD113Tests
 
     <Fact>
     Public Sub SearchFindsTheMeter()
-        Using dev As New F("DDSD11380@1")
+        Using dev As New F("DDSD11380@1:2400")
             Dim frm = Open()
             Try
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
-                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "DDSD-113-80"))
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "DDSD-113-80", 30000))
                 Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text = "2400"))
             Finally
                 frm.Close()
             End Try
