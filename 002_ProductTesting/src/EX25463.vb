@@ -605,7 +605,7 @@ Public Class EX25463
 
             ' The sign is dropped here, so only the magnitude is sent. CLng rounds the result to a
             ' whole count.
-            vkab = CLng(vk * Math.Abs(Val(Mv.WarnDataUp(4))) / 3 / Mv.U0 / Mv.Ubb / Mv.I0 / Mv.Ibb * 10000)
+            vkab = CLng(vk * Math.Abs(Val(Mv.WarnDataUp(4))) / Mv.U0 / Mv.Ubb / Mv.I0 / Mv.Ibb * 10000)
             DataUp(8) = Val("&H" & Left(Right("0000" & Hex(vkab), 4), 2) & "&")
             DataUp(9) = Val("&H" & Right(Right("0000" & Hex(vkab), 4), 2) & "&")
 
@@ -1090,7 +1090,7 @@ Public Class EX25463
 
                         Case 22
                             mv.DataType = CommandType.ReadElec
-                            mv.GatherTime = Now.ToString("yyyy-MM-dd hh:mm:ss")
+                            mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                             Dim dn As Double
                             ' Each counter is a 32-bit big-endian count divided by 10800000 after
                             ' scaling. With U0 250 and Ubb 1, raw 43200000 gives 4 × 250 = 1000
@@ -1166,7 +1166,7 @@ Public Class EX25463
                             mv.DNArr = arr
                         Case 12
                             mv.DataType = CommandType.ReadData
-                            mv.GatherTime = Now.ToString("yyyy-MM-dd hh:mm:ss")
+                            mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                             Dim va As Double = zx * U0 * I0 * Ubb * Ibb
                             ' Voltage is raw × U0 × Ubb / 10000: raw 8800 with U0 250 and Ubb 1
                             ' gives 220.000 V.

@@ -45,7 +45,7 @@ Partial Public Class EX8SwitchIn4Driver
         JiaoYan(0) = Addr
         JiaoYan(1) = 16
         JiaoYan(2) = 0
-        JiaoYan(3) = 100
+        JiaoYan(3) = 100 + Index * 2
         JiaoYan(4) = 0
         JiaoYan(5) = 2
         ' Byte count: 2 registers × 2 bytes.
