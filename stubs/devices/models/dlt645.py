@@ -10,7 +10,9 @@ them out), and answers the frames WatchDriver builds:
   15h write address (AA x6)         -> 95h from the new address
   08h broadcast time (99 x6)        -> sets the clock, no reply
   16h freeze (mm hh DD MM, 99 = any)-> 96h; an instant freeze copies the energies to 0501xxxx
-  17h baud (one bit per rate)       -> 97h, then the meter listens at the new rate
+  17h baud (one bit per rate)       -> 97h, then the meter listens at the new rate; 04000703
+                                       (通信口1 速率特征字) reports the rate it runs at, and a 14h
+                                       write there moves it too
   18h password (04000C0N, old, new) -> 98h new password
   19h demand clear, 1Ah meter clear, 1Bh event clear (PA P0P1P2, C0-C3[, DI]) -> 99h/9Ah/9Bh
 Unknown items get the error reply (D1h/D4h, error word 02h 无请求数据), a wrong password 04h.
@@ -245,6 +247,9 @@ class DLT645Meter(Device):
         return self.frame(fe, control | 0xC0, bytes([word]))
 
     def handle(self, data):
+        bits = {v: k for k, v in BAUD_BITS.items()}
+        if self.baud in bits:                          # 通信口1: the line the meter runs on
+            self.mem[(0x04, 0x00, 0x07, 0x03)] = bytes([bits[self.baud]])
         fe = 0
         while fe < len(data) and data[fe] == 0xFE:
             fe += 1
@@ -286,6 +291,8 @@ class DLT645Meter(Device):
             if not self.write(di, d[12:]):
                 return self.error(fe, c, ERR_NODATA)
             self.count(0)
+            if di == (0x04, 0x00, 0x07, 0x03) and d[12] in BAUD_BITS:
+                self.baud = BAUD_BITS[d[12]]
             return self.frame(fe, 0x94)
         if c == 0x16 and n == 4:
             self.freeze_cmd(d)

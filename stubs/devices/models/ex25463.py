@@ -2,7 +2,9 @@
 
 Stands for the real module on the RS485 line or behind the program's TCP/UDP server: a Modbus RTU
 register memory laid out as EX25463.vb reads and writes it. Identity: EX2 marker E2, type 00
-("EX2-Z"), version 1.2, 250 V / 5 A ranges, ratios 1, 9600 n,8,1.
+("EX2-Z"), version 1.2, 250 V / 5 A ranges, ratios 1. Register 0004 is address << 8 | parity << 6
+| baud code (3..7 = 1200..19200; parity 0/1/2/3 = n/e/o/n,8,2): the line the module runs on; a
+parameter write there moves it once acknowledged.
 """
 from devbase import ModbusDevice
 
@@ -17,10 +19,8 @@ class EX25463Device(ModbusDevice):
 
     def __init__(self, address=1, baud=9600, parity="n"):
         super().__init__(address, baud, parity)
-        code = {1200: 3, 2400: 4, 4800: 5, 9600: 6}.get(baud, 6)
-        par = {"n": 0, "e": 1, "o": 2}.get(parity, 0)
         # 0x00-0x0A: what the single search reads
-        self.set_regs(0x00, [0xE200, 0x0012, 250, 50, address << 8 | par << 6 | code, 1, 1,
+        self.set_regs(0x00, [0xE200, 0x0012, 250, 50, address << 8 | 0x06, 1, 1,
                              50 << 8 | 60, 0x0103, 0x0001, 0x0003, 0x0000])
         # 0x0C-0x17: six energy counters, kWh = count * U0 * Ubb / 10800000 (U0 250, Ubb 1)
         kwh = [1234.5, 12.3, 456.7, 7.8, 1246.8, 464.5]
@@ -41,8 +41,21 @@ class EX25463Device(ModbusDevice):
         self.coils.update({0: True, 1: False})
         self.discrete.update({0: True, 1: True})
 
+    CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
+    PARITY = {0: "n", 1: "e", 2: "o", 3: "n"}
+
     def function(self, fc, frame):
+        # register 0004, low byte: parity << 6 | baud code, the line the module runs on
+        reg = self.holding[4]
+        par = reg >> 6 & 3
+        if self.PARITY[par] != self.parity:
+            par = "neo".index(self.parity)
+        self.holding[4] = reg & 0xFF30 | par << 6 | self.CODES.get(self.baud, reg & 0x0F)
         reply = super().function(fc, frame)
+        if fc == 0x10 and frame[2] << 8 | frame[3] == 4:
+            self.address = self.holding[4] >> 8 or self.address
+            self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[4] & 0x0F, self.baud)
+            self.parity = self.PARITY[self.holding[4] >> 6 & 3]
         # writing FF FF FF FF to 0x26 clears the alarm display
         if fc == 0x10 and frame[2] << 8 | frame[3] == 0x26:
             self.set_regs(0x54, [0, 0, 0, 0])
