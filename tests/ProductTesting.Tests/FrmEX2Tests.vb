@@ -45,6 +45,18 @@ Public Class FrmEX2Tests
                 Assert.Equal("7", C(Of TextBox)(frm, "TxtAddr").Text)
                 Assert.Equal("EX2-Z", C(Of Label)(frm, "LabelModeName").Text)
                 Assert.Equal("o,8,1", LocalData.ComSettings)
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读基本参数配置成功"))
+                Assert.Equal({"2400", "o,8,1"}, {C(Of ComboBox)(frm, "CmbSetBTL").Text, C(Of ComboBox)(frm, "CmbSetVerfy").Text})
+                C(Of TextBox)(frm, "TxtSetAddr").Text = "8"
+                C(Of ComboBox)(frm, "CmbSetBTL").SelectedItem = "4800"
+                C(Of ComboBox)(frm, "CmbSetVerfy").SelectedItem = "e,8,1"
+                Click(frm, "BtnSetPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
+                Click(frm, "BtnZNJC")
+                Assert.True(F.WaitFor(Function() C(Of Label)(frm, "Lblinf").Text = "设备搜索成功", 30000))
+                Assert.Equal({"8", "4800", "e,8,1"}, {C(Of TextBox)(frm, "TxtAddr").Text, CStr(LocalData.P_BTL), LocalData.ComSettings})
             Finally
                 frm.Close()
             End Try
@@ -64,6 +76,7 @@ Public Class FrmEX2Tests
                 Assert.Equal("1234.500", Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能"))
                 Dim row = New WorkLogicTest().DataQuery("select * from EX25463Real where 地址='1'").Rows(0)
                 Assert.Equal("220.000", row("电压").ToString)
+                Assert.StartsWith(Now.ToString("yyyy-MM-dd HH:"), row("采集时间").ToString)
             Finally
                 frm.Close()
             End Try
@@ -129,11 +142,13 @@ Public Class FrmEX2Tests
                 Click(frm, "BtnReadSX")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读电量限值成功"))
                 C(Of TextBox)(frm, "TxtWarnx50").Text = "190"
+                C(Of TextBox)(frm, "TxtWarns54").Text = "1375"
                 Click(frm, "BtnSetSX")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置电量限值成功"))
                 C(Of TextBox)(frm, "TxtWarnx50").Text = ""
                 Click(frm, "BtnReadSX")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtWarnx50").Text = "190"))
+                Assert.Equal("1375.0000", C(Of TextBox)(frm, "TxtWarns54").Text)
                 C(Of TabControl)(frm, "TabControl3").SelectedTab = C(Of TabPage)(frm, "TabPage7")
                 Click(frm, "Button3")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量输入状态成功"))

@@ -48,6 +48,9 @@ Public Class FrmEX8Tests
                 Assert.Equal("EX8增强型", C(Of Label)(frm, "LblModType").Text)
                 Assert.Equal(19200, LocalData.P_BTL)
                 Assert.Equal(5, C(Of TabControl)(frm, "TabControl3").TabPages.Count)
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读配置参数成功"))
+                Assert.Equal("19200", C(Of ComboBox)(frm, "CmbSetBTL").Text)
             Finally
                 frm.Close()
             End Try
@@ -98,6 +101,14 @@ Public Class FrmEX8Tests
                 C(Of ComboBox)(frm, "CmbDNType").SelectedIndex = 1
                 Click(frm, "BtnReadDND")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "100.1000"))
+                C(Of TextBox)(frm, "TxtSetAddr").Text = "8"
+                C(Of ComboBox)(frm, "CmbSetBTL").SelectedItem = "4800"
+                Click(frm, "BtnSetPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "配置参数成功"))
+                C(Of TextBox)(frm, "TxtSetAddr").Text = ""
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetAddr").Text = "8"))
+                Assert.Equal("4800", C(Of ComboBox)(frm, "CmbSetBTL").Text)
             Finally
                 frm.Close()
             End Try
@@ -118,6 +129,58 @@ Public Class FrmEX8Tests
                 Assert.True(C(Of ListView)(frm, "LVMax").Items.Count >= 17)
                 Click(frm, "BtnReadRateTime")
                 Assert.True(F.WaitFor(Function() Status(frm).StartsWith("读费率时段")))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TariffPeriodIsSetAndReadInBcd()
+        Using dev As New F("EX84@1")
+            Dim frm = Open("EX84")
+            Try
+                Dim period = C(Of ComboBox)(frm, "CmbTime")
+                Dim hour = C(Of ComboBox)(frm, "CmbRateHour")
+                period.SelectedIndex = 3
+                hour.SelectedIndex = 21
+                Click(frm, "BtnSetRateTime")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置费率时段成功"))
+                Dim hours As New List(Of Integer)
+                For Each p In {0, 2, 3}
+                    period.SelectedIndex = p
+                    Click(frm, "BtnReadRateTime")
+                    Assert.True(F.WaitFor(Function() Status(frm) = "读费率时段成功"))
+                    hours.Add(hour.SelectedIndex)
+                Next
+                Assert.Equal({6, 10, 21}, hours)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HarmonicsStatisticsAndAlarmLogAreTheModules()
+        Using dev As New F("EX82@1")
+            Dim frm = Open("EX82")
+            Try
+                Click(frm, "BtnReadElecQ")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读电流谐波成功"))
+                Assert.Equal("02.000%", C(Of ListView)(frm, "LVXBU").Items(0).SubItems(3).Text) ' V1, 3rd
+                Dim u1 = Function() C(Of ListView)(frm, "LVMax").Items(0).SubItems
+                Click(frm, "Button5")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读最小值成功"))
+                Assert.Equal({"224.4", "2026", "14"}, {u1()(2).Text, u1()(3).Text, u1()(6).Text})
+                Click(frm, "Button6")
+                Assert.True(F.WaitFor(Function() Status(frm) = "清除最大值最小值成功"))
+                Click(frm, "Button5")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读最小值成功"))
+                Assert.Equal({"220", "8"}, {u1()(2).Text, u1()(6).Text})
+                Click(frm, "Button7")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读报警记录成功"))
+                Dim rec = C(Of ListView)(frm, "LVBJ").Items(0).SubItems
+                Assert.Equal({"260", "9", "建立"}, {rec(3).Text, rec(7).Text, rec(10).Text})
             Finally
                 frm.Close()
             End Try

@@ -41,7 +41,9 @@ class EX8SwitchDevice(ModbusDevice):
         super().__init__(address, baud, parity)
         # 0x00-0x08 search block; 0x04-0x1B parameter block (address, baud codes, ratios...)
         self.set_regs(0x00, [0xE801, 0x0100, 250, 50, address, 6, 6, 1, 1])
-        self.set_regs(0x09, [0x00FF, 0x0000, 5, 10, 60, 0, 0, 15 * 60 // 60])
+        # 0x0B-0x15: update 0.5 s, no pulse outputs, relays 1-2 level (1000 ms pulse), cycle 10 s,
+        # backlight 30 min, password 0, demand period 15 min
+        self.set_regs(0x09, [0x0000, 0x0000, 5, 0, 0, 0, 1000, 0, 1000, 10, 30, 0, 15])
         self.set_regs(0x18, [0, 1000, 0, 1000])               # relays 2-3 pulse settings
         # 0x20-0x2F energies, kWh = count * U0 * Ubb * I0 * Ibb / 6000000 (1250)
         regs = []
