@@ -35,7 +35,7 @@ class EX8SwitchDevice(ModbusDevice):
     name = "EX8"
     set_up = False
     CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
-    LIVE = [1, 2, 3, 5, 6, 7, 9, 10, 11, 17, 21, 25, 29, 0, 33, 34, 35]   # max/min quantities at 0x100
+    LIVE = [1, 2, 3, 5, 6, 7, 9, 10, 11, 17, 21, 25, 29, 0, 33, 34, 35]  # max/min: live at 0x100+
 
     def __init__(self, address=1, baud=9600, parity="n", inputs=2):
         super().__init__(address, baud, parity)
@@ -92,7 +92,8 @@ class EX8SwitchDevice(ModbusDevice):
         for k in range(9):
             if k < len(records):
                 state, code, value, t = records[k]
-                self.set_regs(0x2EF + 8 * k, [state << 8 | code, value, 20 << 8 | t[0]] + list(t[1:]))
+                self.set_regs(0x2EF + 8 * k, [state << 8 | code, value, 20 << 8 | t[0]]
+                              + list(t[1:]))
             else:
                 self.set_regs(0x2EF + 8 * k, [0x00FF] + [0] * 7)
         self.coils.update({0: True, 1: False})
