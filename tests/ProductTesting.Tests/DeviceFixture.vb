@@ -169,4 +169,12 @@ Public Class DeviceFixture
         Target.GetType().GetMethod("On" & EventName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, New Object() {e})
     End Sub
 
+    ''' <summary>The port closed and opened again at the line a user picks for it.</summary>
+    Public Shared Sub Reopen(frm As Form, baud As Integer, settings As String)
+        Fire(Ctl(Of Object)(frm, "ButnStop"), "Click")
+        LocalData.P_BTL = baud
+        LocalData.ComSettings = settings
+        Fire(Ctl(Of Object)(frm, "ButnStartServe"), "Click")
+    End Sub
+
 End Class

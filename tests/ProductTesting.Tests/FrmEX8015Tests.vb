@@ -28,14 +28,6 @@ Public Class FrmEX8015Tests
         Return C(Of ToolStripStatusLabel)(frm, "TL2").Text
     End Function
 
-    ''' <summary>The port closed and opened again at the line a user picks for it.</summary>
-    Private Shared Sub Reopen(frm As Form, baud As Integer, settings As String)
-        Click(frm, "ButnStop")
-        LocalData.P_BTL = baud
-        LocalData.ComSettings = settings
-        Click(frm, "ButnStartServe")
-    End Sub
-
     Private Shared Function Value(lv As ListView, name As String) As String
         For Each it As ListViewItem In lv.Items
             If it.SubItems.Count > 2 AndAlso it.SubItems(1).Text = name Then Return it.SubItems(2).Text
@@ -170,7 +162,7 @@ Public Class FrmEX8015Tests
         Using dev As New F("EX8015@1:2400:e")
             Dim frm = Open("EX8015")
             Try
-                Reopen(frm, 2400, "e,8,1")
+                F.Reopen(frm, 2400, "e,8,1")
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读基本参数配置成功"))
@@ -185,7 +177,7 @@ Public Class FrmEX8015Tests
                 Click(frm, "BtnSetPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
                 C(Of TextBox)(frm, "TxtSetUbb").Text = ""
-                Reopen(frm, 9600, "o,8,1")
+                F.Reopen(frm, 9600, "o,8,1")
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetUbb").Text = "10"))
                 Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)

@@ -28,14 +28,6 @@ Public Class FrmEX8017Tests
         Return C(Of ToolStripStatusLabel)(frm, "TL2").Text
     End Function
 
-    ''' <summary>The port closed and opened again at the line a user picks for it.</summary>
-    Private Shared Sub Reopen(frm As Form, baud As Integer, settings As String)
-        Click(frm, "ButnStop")
-        LocalData.P_BTL = baud
-        LocalData.ComSettings = settings
-        Click(frm, "ButnStartServe")
-    End Sub
-
     Private Shared Function Value(lv As ListView, name As String) As String
         For Each it As ListViewItem In lv.Items
             If it.SubItems.Count > 2 AndAlso it.SubItems(1).Text = name Then Return it.SubItems(2).Text
@@ -122,7 +114,7 @@ Public Class FrmEX8017Tests
         Using dev As New F("EX8018@1:4800:e")
             Dim frm = Open("EX8018")
             Try
-                Reopen(frm, 4800, "e,8,1")
+                F.Reopen(frm, 4800, "e,8,1")
                 ToConfig(frm, "TabPage8")
                 Click(frm, "BtnReadAll")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取所有配置成功"))
@@ -143,7 +135,7 @@ Public Class FrmEX8017Tests
                 C(Of ComboBox)(frm, "CmbSetVerfy").SelectedItem = "o,8,1"
                 Click(frm, "BtnSetBtl208")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置地址波特率成功"))
-                Reopen(frm, 9600, "o,8,1")
+                F.Reopen(frm, 9600, "o,8,1")
                 Click(frm, "BtnReadBTL208")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读地址波特率成功"))
                 Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
