@@ -17,6 +17,29 @@ def crc16(data):
     return bytes([crc & 0xFF, crc >> 8])
 
 
+LINE_BAUDS = {3: 1200, 4: 2400, 5: 4800, 6: 9600, 7: 19200}   # baud code, low nibble of a line byte
+LINE_PARITIES = "neon"                                          # parity code, line byte bits 7-6
+
+
+def baud_code(dev):
+    return {b: c for c, b in LINE_BAUDS.items()}.get(dev.baud, 6)
+
+
+def line_byte(dev, held):
+    """dev's line as a line byte (parity code << 6 | baud code, as many modules hold it); a held
+    parity code naming the same parity stays (n,8,2)."""
+    code = held >> 6 & 3
+    if LINE_PARITIES[code] != dev.parity:
+        code = LINE_PARITIES.find(dev.parity) % 4
+    return code << 6 | baud_code(dev)
+
+
+def move_line(dev, line):
+    """dev moves to the baud and parity of a line byte written to it."""
+    dev.baud = LINE_BAUDS.get(line & 0x0F, dev.baud)
+    dev.parity = LINE_PARITIES[line >> 6 & 3]
+
+
 class Device:
     """One device on a line: it answers only at its own line settings."""
     name = "device"
@@ -31,6 +54,21 @@ class Device:
 
     def handle(self, data):
         return None
+
+
+class LineRegister:
+    """Mixin before ModbusDevice: register 4 holds address << 8 | line byte, set from the line the
+    module runs on when a request comes (other bits as written); a register write there moves
+    it once answered."""
+
+    def function(self, fc, frame):
+        held = self.holding.get(4, 0)
+        self.holding[4] = self.address << 8 | held & 0x30 | line_byte(self, held)
+        reply = super().function(fc, frame)
+        if fc == 0x10 and frame[2] << 8 | frame[3] == 4:
+            self.address = self.holding[4] >> 8 or self.address
+            move_line(self, self.holding[4])
+        return reply
 
 
 class ModbusDevice(Device):

@@ -6,7 +6,7 @@ register memory laid out as EX25463.vb reads and writes it. Identity: EX2 marker
 | baud code (3..7 = 1200..19200; parity 0/1/2/3 = n/e/o/n,8,2): the line the module runs on; a
 parameter write there moves it once acknowledged.
 """
-from devbase import ModbusDevice
+from devbase import LineRegister, ModbusDevice
 
 
 def u32(v):
@@ -14,7 +14,7 @@ def u32(v):
     return [v >> 16, v & 0xFFFF]
 
 
-class EX25463Device(ModbusDevice):
+class EX25463Device(LineRegister, ModbusDevice):
     name = "EX25463"
 
     def __init__(self, address=1, baud=9600, parity="n"):
@@ -41,21 +41,8 @@ class EX25463Device(ModbusDevice):
         self.coils.update({0: True, 1: False})
         self.discrete.update({0: True, 1: True})
 
-    CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
-    PARITY = {0: "n", 1: "e", 2: "o", 3: "n"}
-
     def function(self, fc, frame):
-        # register 0004, low byte: parity << 6 | baud code, the line the module runs on
-        reg = self.holding[4]
-        par = reg >> 6 & 3
-        if self.PARITY[par] != self.parity:
-            par = "neo".index(self.parity)
-        self.holding[4] = reg & 0xFF30 | par << 6 | self.CODES.get(self.baud, reg & 0x0F)
         reply = super().function(fc, frame)
-        if fc == 0x10 and frame[2] << 8 | frame[3] == 4:
-            self.address = self.holding[4] >> 8 or self.address
-            self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[4] & 0x0F, self.baud)
-            self.parity = self.PARITY[self.holding[4] >> 6 & 3]
         # writing FF FF FF FF to 0x26 clears the alarm display
         if fc == 0x10 and frame[2] << 8 | frame[3] == 0x26:
             self.set_regs(0x54, [0, 0, 0, 0])

@@ -9,7 +9,7 @@ write (function 0x10 echo), the reply the drivers decode; a preset clears the en
 word and the totals (words 4 and 10) follow forward + reverse. Identity: "EX8-015"/"EX8-016",
 version 1.2, 250 V / 5 A, ratios 1; register 4 holds the address and the line it runs on.
 """
-from devbase import ModbusDevice
+from devbase import LineRegister, ModbusDevice
 
 
 def u32(v):
@@ -31,24 +31,6 @@ def route_block(r, frac):
     words += [1234, 0, 1234, 0, 0, 0]                      # energy fractions, 1/10000
     words += [5000]                                        # 50.00 Hz
     return words
-
-
-class LineRegister:
-    """Register 4: address << 8 | parity << 6 | baud code, set from the line the module runs on
-    when a request comes; a register write there moves it once answered."""
-    CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
-    PARITY = {"n": 0, "e": 1, "o": 2}
-
-    def function(self, fc, frame):
-        line = self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
-        self.holding[4] = self.address << 8 | line
-        reply = super().function(fc, frame)
-        if fc == 0x10 and frame[2] << 8 | frame[3] == 4:
-            self.address = self.holding[4] >> 8 or self.address
-            self.baud = {v: k for k, v in self.CODES.items()}.get(self.holding[4] & 0x0F, self.baud)
-            self.parity = {v: k for k, v in self.PARITY.items()}.get(self.holding[4] >> 6 & 3,
-                                                                   self.parity)
-        return reply
 
 
 class EX8015Device(LineRegister, ModbusDevice):

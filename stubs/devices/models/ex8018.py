@@ -16,8 +16,8 @@ import os
 import sys
 
 sys.path.insert(0, os.path.dirname(os.path.abspath(__file__)))
-from devbase import ModbusDevice, crc16  # noqa: E402
-from ex8015 import LineRegister, route_block  # noqa: E402
+from devbase import LineRegister, ModbusDevice, crc16  # noqa: E402
+from ex8015 import route_block  # noqa: E402
 
 
 def u32(v):

@@ -17,10 +17,10 @@ IXTETOR9133AT1.vb, IXTETOR9133ADP.vb).  All Modbus RTU.
 The line settings report the line the meter runs on; a parameter write moves it to the address,
 baud and parity written.
 """
-from devbase import ModbusDevice
+from devbase import ModbusDevice, line_byte, move_line
 
-BAUDS = [1200, 2400, 4800, 9600, 19200]   # baud index 0..4 (9011D / 9033D: baud code 3..7)
-PARITIES = "neon"                         # parity index 0..3: n,8,1 e,8,1 o,8,1 n,8,2
+BAUDS = [1200, 2400, 4800, 9600, 19200]   # 9133 baud index 0..4
+PARITIES = "neon"                         # 9133 parity index 0..3: n,8,1 e,8,1 o,8,1 n,8,2
 
 
 def parity_index(dev, held):
@@ -50,14 +50,11 @@ class Meter(ModbusDevice):
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
-        line = self.holding[0x0004]
-        code = BAUDS.index(self.baud) + 3 if self.baud in BAUDS else line & 0x0F
-        self.holding[0x0004] = line & 0xFF00 | parity_index(self, line >> 6) << 6 | code
+        self.holding[0x0004] = self.holding[0x0004] & 0xFF00 | line_byte(self, self.holding[0x0004])
         reply = super().function(fc, frame)
         if fc == 0x10 and start == 0x0004:   # parameter block: the device moves to its new address and line
-            line = self.holding[0x0004]
-            self.address = line >> 8
-            move(self, (line & 0x0F) - 3, line >> 6)
+            self.address = self.holding[0x0004] >> 8
+            move_line(self, self.holding[0x0004])
         if fc == 0x10 and start == 0x0026:   # alarm clear (0xFFFF to 0x0026 x2): the flags drop
             self.set_regs(self.flags, [0] * 4)
         return reply

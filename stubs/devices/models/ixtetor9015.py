@@ -21,28 +21,7 @@ FC10 0x0000 x2 sets address, line byte and update time. The Modbus registers and
 answers are views of one state. Baud codes and line bytes report the line the module runs on;
 a set moves it there.
 """
-from devbase import Device, ModbusDevice, crc16
-
-BAUDS = {3: 1200, 4: 2400, 5: 4800, 6: 9600, 7: 19200}   # baud code (low nibble of a line byte)
-PARITIES = "neon"                                          # parity code, line byte bits 7-6
-
-
-def baud_code(dev):
-    return {b: c for c, b in BAUDS.items()}.get(dev.baud, 6)
-
-
-def line_byte(dev, held):
-    """dev's line as a line byte; a held parity code naming the same parity stays (n,8,2)."""
-    code = held >> 6 & 3
-    if PARITIES[code] != dev.parity:
-        code = PARITIES.find(dev.parity) % 4
-    return code << 6 | baud_code(dev)
-
-
-def move(dev, line):
-    """dev moves to the baud and parity of a line byte written to it."""
-    dev.baud = BAUDS.get(line & 0x0F, dev.baud)
-    dev.parity = PARITIES[line >> 6 & 3]
+from devbase import LINE_BAUDS, Device, ModbusDevice, baud_code, crc16, line_byte, move_line
 
 
 class AsciiModule(Device):
@@ -111,7 +90,7 @@ class AsciiModule(Device):
 
     def line(self, code, upd):
         """A set's baud code (3..7 = 1200..19200) moves the line; the update-time count is kept."""
-        self.baud = BAUDS.get(code, self.baud)
+        self.baud = LINE_BAUDS.get(code, self.baud)
         self.upd = upd
 
 
@@ -147,7 +126,7 @@ class Module9015(ModbusDevice):
     def store(self, word, upd):
         """A Modbus write of address << 8 | line byte and the update time."""
         self.text.address, self.text.upd = word >> 8, upd
-        move(self.text, word & 0xFF)
+        move_line(self.text, word & 0xFF)
 
     def function(self, fc, frame):
         start = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
@@ -221,7 +200,7 @@ class Module9018(Device):
             reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))
         else:
             reply = self.rtu(data)
-        move(self, self.line)
+        move_line(self, self.line)
         return reply
 
     def view(self, modbus):

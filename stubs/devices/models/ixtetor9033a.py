@@ -18,10 +18,7 @@ new address; FC10 zeros at 0x000C / 0x000E clear the energy.
 The line-settings byte reports the line the meter runs on; a baud code or line byte written in
 any framing moves it there.
 """
-from devbase import ModbusDevice
-
-BAUDS = {3: 1200, 4: 2400, 5: 4800, 6: 9600, 7: 19200}   # baud code, bits 3-0
-PARITIES = "neon"                                          # parity code, bits 7-6
+from devbase import ModbusDevice, line_byte, move_line
 
 
 class IXTETOR9033A(ModbusDevice):
@@ -36,19 +33,14 @@ class IXTETOR9033A(ModbusDevice):
 
     def handle(self, data):
         r = self.holding
-        parity = r[0x0004] >> 6 & 3
-        if PARITIES[parity] != self.parity:
-            parity = PARITIES.find(self.parity) % 4
-        code = {b: c for c, b in BAUDS.items()}.get(self.baud, r[0x0004] & 0x0F)
-        r[0x0004] = r[0x0004] & 0xFF30 | parity << 6 | code
+        r[0x0004] = r[0x0004] & 0xFF30 | line_byte(self, r[0x0004])
         if data[:2] == b"LW":
             reply = self.lw(data)
         elif data[:1] in (b"$", b"#", b"%", b"&"):
             reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))
         else:
             reply = super().handle(data)
-        self.baud = BAUDS.get(r[0x0004] & 0x0F, self.baud)
-        self.parity = PARITIES[r[0x0004] >> 6 & 3]
+        move_line(self, r[0x0004])
         return reply
 
     def ascii(self, text):
