@@ -22,16 +22,18 @@ Writes: FC10/FC06/FC05 store and echo; a parameter write moves the address and l
 Energy base values come framed "DLS" addr 10 reg count bytes data CRC and are acknowledged
 "dls" addr 10 reg count CRC. Registers not set hold a plausible filler (1000 + register mod 100).
 """
-import sys, os, datetime
+import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
+sys.path.insert(0, os.path.dirname(os.path.abspath(__file__)))
 from devbase import ModbusDevice, crc16
+from dtsd2063000 import Records
 
 
 def bcd(n):
     return (n // 10) << 4 | n % 10
 
 
-class DTSD(ModbusDevice):
+class DTSD(Records, ModbusDevice):
     CODES = {1200: 3, 2400: 4, 4800: 5, 9600: 6, 19200: 7}
     PARITY = {"n": 0, "e": 1, "o": 2}
 
@@ -55,20 +57,11 @@ class DTSD(ModbusDevice):
     RECORDS = {0x1000: 54, 0x1500: 126, 0x2000: 101, 0x2100: 101, 0x2200: 101, 0x2300: 101,
                0x2400: 101, 0x2600: 11}
 
-    def record(self, base, n, count):
-        t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
-        regs = [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
-        return regs + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
-
     def function(self, fc, frame):
         # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings
         self.holding[3] = self.holding[3] & 0xFF00 | self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
         if fc == 3 and len(frame) >= 6:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
-            base = next((b for b, c in self.RECORDS.items() if c == count and 0 <= start - b < 0x100), None)
-            if base is not None:
-                regs = self.record(base, start - base + 1, count)
-                return bytes([self.address, 3, 2 * count]) + b"".join(bytes([r >> 8, r & 0xFF]) for r in regs)
             for r in range(start, start + count):
                 self.holding.setdefault(r, 1000 + r % 100)
         reply = super().function(fc, frame)

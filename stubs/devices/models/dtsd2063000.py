@@ -26,7 +26,30 @@ def bcd(n):
     return (n // 10) << 4 | n % 10
 
 
-class DTSD2063000(ModbusDevice):
+class Records:
+    """Mixin before ModbusDevice: a read of a RECORDS block's length, from base+n-1, returns
+    record n, a block of its own: its time (record n is n-1 days before 2026-12-15 08:00), then
+    its values."""
+
+    def record(self, base, n, count):
+        t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
+        return self.stamp(t) + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
+
+    @staticmethod
+    def stamp(t):
+        return [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
+
+    def function(self, fc, frame):
+        if fc == 3 and len(frame) >= 6:
+            start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
+            base = next((b for b, c in self.RECORDS.items() if c == count and 0 <= start - b < 0x100), None)
+            if base is not None:
+                regs = self.record(base, start - base + 1, count)
+                return bytes([self.address, 3, 2 * count]) + b"".join(bytes([r >> 8, r & 0xFF]) for r in regs)
+        return super().function(fc, frame)
+
+
+class DTSD2063000(Records, ModbusDevice):
     name = "LCDGDTSD206_3000"
 
     def __init__(self, address=1, baud=9600, parity="n"):
@@ -47,26 +70,18 @@ class DTSD2063000(ModbusDevice):
                0x2400: 101, 0x2600: 7}
 
     def record(self, base, n, count):
-        t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
-        regs = self.stamp(t) + [1000 + (base + 3 + i) % 100 + 10 * (n - 1) for i in range(count - 3)]
+        regs = super().record(base, n, count)
         if count == 101:
+            t = datetime.datetime(2026, 12, 15, 8) - datetime.timedelta(days=n - 1)
             for k in range(4):
                 regs[78 + 4 * k:81 + 4 * k] = self.stamp(t - datetime.timedelta(hours=3 * k + 2, minutes=15))
         return regs
-
-    @staticmethod
-    def stamp(t):
-        return [0x2000 | bcd(t.year % 100), bcd(t.month) << 8 | bcd(t.day), bcd(t.hour) << 8 | bcd(t.minute)]
 
     def function(self, fc, frame):
         # register 0003, low byte: parity<<6 | baud code, the stand-in's own line settings
         self.holding[3] = self.holding[3] & 0xFF00 | self.PARITY.get(self.parity, 0) << 6 | self.CODES.get(self.baud, 6)
         if fc == 3 and len(frame) >= 6:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
-            base = next((b for b, c in self.RECORDS.items() if c == count and 0 <= start - b < 0x100), None)
-            if base is not None:
-                regs = self.record(base, start - base + 1, count)
-                return bytes([self.address, 3, 2 * count]) + b"".join(bytes([r >> 8, r & 0xFF]) for r in regs)
             for r in range(start, start + count):
                 self.holding.setdefault(r, 1000 + r % 100)
         reply = super().function(fc, frame)
