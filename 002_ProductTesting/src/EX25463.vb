@@ -755,7 +755,7 @@ Public Class EX25463
         If Mv.IsYfh Then
             BS = "01"
         Else
-            BS = "01"
+            BS = "00"
         End If
         If Mv.ISkglWarn Then
             BS &= "1"

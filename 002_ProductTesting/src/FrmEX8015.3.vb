@@ -160,6 +160,10 @@ Partial Public Class FrmEX8015
                 Case "EX8015"
                     Dim Ex8015Obj As New EX8015
                     Dim EX8015Dn As New EX8015.ModuleValue
+                    EX8015Dn.U0 = LocalData.ModU0(LoopModNum)
+                    EX8015Dn.I0 = LocalData.ModI0(LoopModNum)
+                    EX8015Dn.Ubb = LocalData.Modubb(LoopModNum)
+                    EX8015Dn.Ibb = LocalData.ModIbb(LoopModNum)
                     For j As Integer = 0 To 3
                         Dim SetDnTxt As TextBox = Panel1.Controls("TxtSetDND" & j.ToString.Trim())
                         EX8015Dn.SetDn(j) = SetDnTxt.Text.Trim()

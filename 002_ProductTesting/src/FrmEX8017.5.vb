@@ -229,6 +229,7 @@ Partial Public Class FrmEX8017
                     CmbDtAddr.Items.Add(Mv.Addr.ToString.Trim)
                     CmbDtAddr.SelectedIndex = 0
                     Lblinf.Text = "设备搜索成功"
+                    TL1.Text = "串口" & LocalData.PortName.Trim & "打开，" & LocalData.P_BTL & "," & LocalData.ComSettings.Trim
                 ElseIf RadioButton2.Checked = True Then
                     LVAddr.BeginUpdate()
                     Dim lNode As New ListViewItem("")

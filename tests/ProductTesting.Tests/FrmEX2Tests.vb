@@ -100,6 +100,9 @@ Public Class FrmEX2Tests
                 C(Of TextBox)(frm, "TxtBGLight").Text = "30"
                 Click(frm, "BtnSetPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
+                Click(frm, "BtnReadPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读基本参数配置成功"))
+                Assert.False(C(Of CheckBox)(frm, "ChkWarnData").Checked)
                 Click(frm, "BtnRead645Addr115")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "Txt645Addr").Text = "000012345678"))
                 C(Of RadioButton)(frm, "RadioButton4").Checked = True ' 自定义时间: the boxes keep what is read

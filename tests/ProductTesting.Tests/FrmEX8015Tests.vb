@@ -188,12 +188,13 @@ Public Class FrmEX8015Tests
     End Sub
 
     <Theory>
-    <InlineData("EX8015", "1236.5000")>
-    <InlineData("EX8016", "1236.6234")>
-    Public Sub EnergyIsReadAndSetPerRouteBehindThePassword(model As String, before As String)
+    <InlineData("EX8015", "18547.5000", "284.5000")>
+    <InlineData("EX8016", "1236.6234", "112.3000")>
+    Public Sub EnergyIsReadAndSetPerRouteBehindThePassword(model As String, before As String, total As String)
         Using dev As New F(model & "@1")
             Dim frm = Open(model)
             Try
+                C(Of TextBox)(frm, "TxtUbb").Text = "15" ' EX8015 scales its energies by the ratios
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Dim panel = C(Of Panel)(frm, "Panel1")
                 C(Of TextBox)(frm, "TxtPWD").Text = "wrong"
@@ -210,7 +211,7 @@ Public Class FrmEX8015Tests
                 Assert.True(F.WaitFor(Function() Status(frm) = "电能设置成功"))
                 Click(frm, "BtnReadDND")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetDND0").Text = "100.0000"))
-                Assert.Equal("112.3000", C(Of TextBox)(frm, "TxtSetDND4").Text)
+                Assert.Equal(total, C(Of TextBox)(frm, "TxtSetDND4").Text)
             Finally
                 frm.Close()
             End Try

@@ -51,6 +51,7 @@ Public Class FrmEX8017Tests
                 Assert.Equal("EX8-018", C(Of Label)(frm, "LabelModeName").Text)
                 Assert.Equal("100", C(Of TextBox)(frm, "TxtI01").Text)
                 Assert.Equal("e,8,1", LocalData.ComSettings)
+                Assert.EndsWith("打开，4800,e,8,1", C(Of ToolStripStatusLabel)(frm, "TL1").Text)
             Finally
                 frm.Close()
             End Try
