@@ -153,6 +153,7 @@ Partial Public Class FrmEX833
         ' 各型号的功能页
         Dim M As String = EquipData.ModName.Trim
         G4610.Visible = (M = "EX4610")
+        GroupBox1.Visible = (M <> "EX4610")
         LblGatherType.Visible = (M = "EX4610")
         CmbGatherType.Visible = (M = "EX4610")
         BtnClearElec.Visible = (M = "EX4610")

@@ -78,6 +78,7 @@ Partial Public Class FrmEX833
                 TL2.Text = "设备参数配置成功"
             Case EX4610Driver.CommandType.ReadModelBasicPara
                 If mv.McIndex < CmbMC.Items.Count Then CmbMC.SelectedIndex = mv.McIndex
+                TxtMcPwd.Text = mv.pwd
                 TL2.Text = "读取脉冲输出选择成功"
             Case EX4610Driver.CommandType.SetModelBasicPara
                 TL2.Text = "设置脉冲输出选择成功"

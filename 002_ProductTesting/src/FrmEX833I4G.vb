@@ -21,9 +21,6 @@ Partial Public Class FrmEX833I4G
             BtnZNJC.Enabled = False
             RadioButton1.Enabled = False
             RadioButton2.Enabled = False
-            If SerialPort1.IsOpen = False Then
-                SerialPort1.Open()
-            End If
 
             Dim P_CMD() As Byte
             Dim x As Integer
@@ -45,6 +42,9 @@ Partial Public Class FrmEX833I4G
 
             Select Case CmbCommModel.Text
                 Case "串口"
+                    If SerialPort1.IsOpen = False Then
+                        SerialPort1.Open()
+                    End If
                     mSendLength = UBound(P_CMD) + 1
                     mWaitValue = Val(TxtPause.Text.Trim) * 1000
 

@@ -133,7 +133,7 @@ class ModbusDevice(Device):
             return bytes([a]) + frame[1:6]
         if fc == 0x10 and len(frame) >= 7:
             start, count = frame[2] << 8 | frame[3], frame[4] << 8 | frame[5]
-            for i in range(count):
+            for i in range(min(count, (len(frame) - 7) // 2)):
                 self.holding[start + i] = frame[7 + 2 * i] << 8 | frame[8 + 2 * i]
             return bytes([a]) + frame[1:6]
         if fc == 0x0F and len(frame) >= 7:

@@ -170,6 +170,7 @@ Public Class FrmEX833I4GTests
         Dim port As Integer = F.FreePort()
         Using dev As New F("EX833I4G@1", "--udp", "127.0.0.1:" & port)
             F.OpenProduct("EX833I4G")
+            LocalData.SerialPort1 = Nothing   ' no 串口 start before, as at the program's start
             Dim frm As New FrmEX833I4G
             frm.Show()
             Try
@@ -179,6 +180,8 @@ Public Class FrmEX833I4GTests
                 F.Ctl(Of TextBox)(frm, "TxtPort").Text = port
                 F.Fire(F.Ctl(Of Button)(frm, "ButnStartServe"), "Click")
                 Assert.True(F.WaitFor(Function() frm.GetType().GetField("SelectedID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm) IsNot Nothing, 10000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设备搜索成功"))
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))

@@ -118,6 +118,31 @@ Public Class FrmEX833Tests
     End Sub
 
     <Fact>
+    Public Sub Ex4610PulsePasswordIsReadBackAndParametersAreSet()
+        Using dev As New F("EX4610@1")
+            Dim frm As FrmEX833 = Open("EX4610")
+            Try
+                Dim tl2 = F.Ctl(Of ToolStripStatusLabel)(frm, "TL2")
+                F.Ctl(Of TextBox)(frm, "TxtMcPwd").Text = "4321"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetMC"), "Click")
+                Assert.True(F.WaitFor(Function() tl2.Text = "设置脉冲输出选择成功"))
+                F.Ctl(Of TextBox)(frm, "TxtMcPwd").Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadMC"), "Click")
+                Assert.True(F.WaitFor(Function() tl2.Text = "读取脉冲输出选择成功"))
+                Assert.Equal("4321", F.Ctl(Of TextBox)(frm, "TxtMcPwd").Text)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
+                F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text = "4800"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                Assert.True(F.WaitFor(Function() tl2.Text = "设备参数配置成功"))
+                Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EnergyIsReadAndClearedOnlyBehindThePassword()
         Using dev As New F("EX833II@1")
             Dim frm As FrmEX833 = Open("EX833II")
