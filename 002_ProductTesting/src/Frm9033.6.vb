@@ -93,6 +93,8 @@ Partial Public Class Frm9033
     Private Sub InitControl()
         InitSearchListView(False)
         InitListViewDCS(LVDCS)
+        InitListViewDCS(LvDN)
+        AddDCS(LvDN, "正向有功总电能,反向有功总电能,总电能")
         Dim SqlCreateTable As String
         SqlCreateTable = "通讯类型,通讯方式,地址,采集时间,协议类型,A相电压,B相电压,C相电压,A相电流,B相电流,C相电流,有功功率,无功功率,视在功率,功率因数,"
         SqlCreateTable &= "A相有功功率,B相有功功率,C相有功功率"
@@ -353,6 +355,7 @@ Partial Public Class Frm9033
             Case IXTETOR9033A.CommandType.ReadDatahex, IXTETOR9033A.CommandType.ReadPhex, IXTETOR9033A.CommandType.ReadWasc, IXTETOR9033A.CommandType.readZasc, IXTETOR9033A.CommandType.ReadWhex, IXTETOR9033A.CommandType.ReadElec
                 If mv.ValueHsh IsNot Nothing AndAlso mv.ValueHsh.Count > 0 Then
                     Invoke(mChangeText, LVDCS, mv.ValueHsh)
+                    Invoke(mChangeText, LvDN, mv.ValueHsh)
                     LocalData.UpdateRealP(LocalData.ModAddr(LoopModNum), LocalData.EquipData.ModName.Trim, mv.ValueHsh, CmbCommModel.Text.Trim, LocalData.UserName.Trim = "CheckTest", CmbProtocol.Text.Trim)
                 End If
                 If mv.DnArr.Count > 0 Then TxtDN0.Text = mv.DnArr(0)

@@ -157,8 +157,13 @@ Partial Public Class Frm9033F
         Select Case mv.DataType
             Case IXTETOR9033F.CommandType.SearchData
                 If TabControl1.SelectedIndex <> 0 Then
-                    '配置页读参数
+                    '配置页读参数: 设备在应答的串口线路和协议上
                     TxtSetAddr.Text = mv.Addr
+                    If CmbCommModel.Text = "串口" Then
+                        CmbSetBTL.Text = LocalData.P_BTL
+                        CmbSetVerfy.Text = LocalData.ComSettings.Trim
+                    End If
+                    CmbSetProtocol.SelectedIndex = LocalData.EquipData.ProtocolType
                     TL2.Text = "读配置成功"
                 ElseIf RadioButton1.Checked Then
                     IsStopSingleSearch = True

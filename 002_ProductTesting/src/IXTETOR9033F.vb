@@ -2602,7 +2602,7 @@ Public Class IXTETOR9033F
 
         ElseIf Left(Data, 1) = ":" Then
 
-            If LocalData.CommandName.Trim = "搜索设备" Then
+            If LocalData.CommandName.Trim = "搜索设备" Or LocalData.CommandName.Trim = "读配置" Then
                 LocalData.CommandName = ""
                 mv.DataType = CommandType.SearchData
                 mv.Addr = Val("&H" & Mid(Data, 2, 2) & "&")

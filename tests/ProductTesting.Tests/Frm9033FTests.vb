@@ -141,6 +141,32 @@ Public Class Frm9033FTests
     End Sub
 
     <Fact>
+    Public Sub AddressedParameterReadShowsTheLineAndProtocolTheMeterAnswersOn()
+        Using dev As New F("IXTETOR9033F@1:4800:e")
+            Dim frm = Open()
+            Try
+                F.Reopen(frm, 4800, "e,8,1")
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 2
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Ctl(Of CheckBox)(frm, "ChkGB").Checked = False
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Dim proto = F.Ctl(Of ComboBox)(frm, "CmbSetProtocol")
+                Assert.True(F.WaitFor(Function() proto.Text = "MODBUS-ASCII协议"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
+                Assert.Equal("4800", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
+                Assert.Equal("e,8,1", F.Ctl(Of ComboBox)(frm, "CmbSetVerfy").Text)
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 3
+                F.Ctl(Of CheckBox)(frm, "ChkGB").Checked = True
+                proto.SelectedIndex = 0
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() proto.Text = "MODBUS-ASCII协议"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AlarmLimitsAndReactiveAlgorithmAreRead()
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()

@@ -181,6 +181,7 @@ Public Class Frm9033Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Dim dn0 = F.Ctl(Of TextBox)(frm, "TxtDN0")
                 Assert.True(F.WaitFor(Function() dn0.Text = "123.46"))
+                Assert.Equal("123.460", F.Ctl(Of ListView)(frm, "LvDN").Items(0).SubItems(2).Text)
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LblClearDN0"), "LinkClicked")
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadDN"), "Click")
                 Assert.True(F.WaitFor(Function() dn0.Text = "0"))

@@ -13,7 +13,8 @@ Writes: FC06 0x0000 address/baud, 0x0001 ratios, 0x0002 relay, 0x0003 algorithm 
 frames carry a count and a byte count like FC10); FC10 0x0000 x12 sets the energies,
 FC10 0x000C x3 sets the alarm item and limits.
 The baud code (3..7 = 300..9600) and flag bit 7 (e parity) report the line the meter runs on;
-a write of them moves it there.
+a write of them moves it there. Flag bits 0-1 report the framing it is spoken to in (0 ASCII,
+1 LW hex, 2 Modbus-ASCII, 3 Modbus-RTU).
 The same meter in the form's other three framings (CmbProtocol):
   ASCII (CR-terminated): $AAM -> !AA9033F, $AA2 -> !AA00<baud code><flags> (9 characters),
     $AA3 -> !AA<U0/2><I0><Ubb><Ibb> (2 hex each), #AAA -> > + Ua Ia Ub Ib Uc Ic P Q PF as
@@ -73,11 +74,15 @@ class IXTETOR9033F(ModbusDevice):
             body = bytes([self.address, self.baud_code, self.flags])
             return bytes([0x6C, 0x63]) + body + bytes([sum(body) % 256, 0x0D])
         if data[:2] == b"LW" and len(data) >= 10:
+            self.flags = self.flags & 0xFC | 1
             return self.lw(data)
         if data[:1] == b":":
+            self.flags = self.flags & 0xFC | 2
             return self.modascii(data.decode("ascii", "replace").strip("\r\n"))
         if data[:1] in (b"$", b"#", b"%", b"&"):
+            self.flags = self.flags & 0xFC
             return self.ascii(data.decode("ascii", "replace").strip("\r\n"))
+        self.flags = self.flags | 3
         return super().handle(data)
 
     def set_ratios(self, ubb, ibb):
