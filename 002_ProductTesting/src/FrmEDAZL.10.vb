@@ -410,7 +410,9 @@ Partial Public Class FrmEDAZL
                 TL2.Text = "读量程成功"
             Case EDAZL4BDriver.CommandType.SetI0
                 LocalData.ModI0(LoopModNum) = Val(TxtSetI0.Text)
-                LocalData.ModIbb(LoopModNum) = Val(TxtSetIBB.Text)
+                If LocalData.EquipData.ModName.Trim <> "EDAZL2B" Then
+                    LocalData.ModIbb(LoopModNum) = Val(TxtSetIBB.Text)
+                End If
                 TL2.Text = "设置量程成功"
             Case EDAZL4BDriver.CommandType.ReadTime
                 TxtYear.Text = MV.Years

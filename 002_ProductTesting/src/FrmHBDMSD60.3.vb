@@ -46,6 +46,7 @@ Partial Public Class FrmHBDMSD60
             ' here, so later tab changes keep the current list.
             If IsFirstSelectTab = True Then
                 IsFirstSelectTab = False
+                LoopModNum = 0
                 If RadioButton1.Checked = True Then
                     '1. 单个设置
                     ReDim LocalData.ModAddr(0)

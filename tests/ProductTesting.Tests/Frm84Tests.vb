@@ -312,14 +312,18 @@ Public Class Frm84Tests
                    Expect(f, "读基本参数配置成功")
                    Assert.Equal("2", C(Of TextBox)(f, "TxtSetAddr").Text)
                    Assert.Equal("9600", C(Of ComboBox)(f, "CmbSetBTL3").Text)
-                   C(Of ComboBox)(f, "CmbSetVerfy3").SelectedIndex = 1
+                   C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "e,8,1"
                    Click(f, "BtnSetPara")
                    Expect(f, "基本参数设置成功")
-                   C(Of ComboBox)(f, "CmbSetVerfy3").SelectedIndex = 0
+                   DeviceFixture.Reopen(f, 9600, "e,8,1") ' port 1 is the line the device runs on
+                   C(Of ComboBox)(f, "CmbSetVerfy0").SelectedIndex = 0
                    Click(f, "BtnReadPara")
                    Expect(f, "读基本参数配置成功")
-                   Assert.Equal("e,8,1", C(Of ComboBox)(f, "CmbSetVerfy3").Text)
+                   Assert.Equal("e,8,1", C(Of ComboBox)(f, "CmbSetVerfy0").Text)
                    Assert.Equal(9600, LocalData.SerialPort1.BaudRate)
+                   C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "n,8,1"
+                   Click(f, "BtnSetPara")
+                   Expect(f, "基本参数设置成功")
                Finally
                    f.Close()
                End Try

@@ -186,6 +186,7 @@ Public Class FrmEDAZLTests
                            Press(f.Button2)
                            Assert.True(WaitFor(Function() f.TL2.Text = "读量程成功"))
                            f.TxtSetI0.Text = "150"
+                           f.TxtSetIBB.Text = "3" ' the 2B sends no ratio
                            Press(f.Button1)
                            Assert.True(WaitFor(Function() f.TL2.Text = "设置量程成功"))
                            Press(f.Button2)
@@ -202,6 +203,7 @@ Public Class FrmEDAZLTests
                            Press(f.BtnReadDN)
                            Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
                            Assert.Equal("12.5000", f.TxtDN1.Text)
+                           Assert.Equal("1500.0000", f.TxtDN0.Text)
                            Press(f.BtnReadMC) ' the pulse output is the 4B's
                            Assert.Equal("读电能成功", f.TL2.Text)
                        End Sub, "EDAZL2B@1")

@@ -130,9 +130,17 @@ Public Class FrmHBDMSD60Tests
                 f.TimReadData.Interval = 100
                 Press(f.BtnStartGather)
                 Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
+                Assert.True(WaitFor(Function() CInt(Field(f, "LoopModNum")) = 1, 20000)) ' stopped before the second meter
                 Press(f.BtnStopGather)
                 Press(f.BtnReadBTL208)
                 Assert.True(WaitFor(Function() f.TL2.Text = "读取常规参数成功"))
+                f.TxtStopAddr.Text = "1" ' the list now holds one meter
+                Press(f.BtnStartSearch)
+                Assert.True(WaitFor(Function() f.BtnStartSearch.Enabled AndAlso f.LVAddr.Items.Count = 1, 15000))
+                f.TabControl1.SelectedIndex = 1
+                f.CmbReadDatals.SelectedIndex = 1
+                Press(f.BtnManual)
+                Assert.Equal("电参数信息：1号地址2路", f.LblDCS.Text)
             End Sub, "HBDMSD60@1", "HBDMSD60@2")
     End Sub
 

@@ -112,8 +112,10 @@ Public Class FrmM48ATests
                    Click(f, "BtnReadPara")
                    Expect(f, "读基本参数配置成功")
                    Assert.Equal("1", C(Of TextBox)(f, "TxtSetAddr").Text)
+                   C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "e,8,1"
                    Click(f, "BtnSetPara")
                    Expect(f, "基本参数设置成功")
+                   DeviceFixture.Reopen(f, 9600, "e,8,1") ' port 1 is the line the device runs on
                    C(Of TextBox)(f, "TxtU0_Set").Text = "400"
                    C(Of TextBox)(f, "TxtI0_Set").Text = "6"
                    Click(f, "CmdSetU0_Set")
@@ -137,6 +139,9 @@ Public Class FrmM48ATests
                    Click(f, "CmdReadMC")
                    Expect(f, "读脉冲参数配置成功")
                    Assert.Equal(1, C(Of ComboBox)(f, "CmbMC").SelectedIndex)
+                   C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "n,8,1"
+                   Click(f, "BtnSetPara")
+                   Expect(f, "基本参数设置成功")
                Finally
                    f.Close()
                End Try
