@@ -107,7 +107,7 @@ Public Class MainWindowTests
     ''' the next answer, else closed. Returns the message (or title) of each.
     ''' </summary>
     Private Shared Function Dialogs(act As Action, ParamArray answers() As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String), handled As New HashSet(Of Form)
+        Dim seen As New List(Of String), handled As New HashSet(Of Form), closed As New Dictionary(Of Form, Integer)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
@@ -115,7 +115,12 @@ Public Class MainWindowTests
                                        Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                        seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
                                        Dim answer As Action(Of Form) = If(seen.Count <= answers.Length, answers(seen.Count - 1), Sub(x) x.Close())
+                                       If seen.Count > answers.Length Then closed(f) = 0
                                        f.BeginInvoke(Sub() answer(f))
+                                   ElseIf f.Modal AndAlso closed.ContainsKey(f) Then
+                                       ' A box still up a second after it was closed is closed again (one hung a run under Mono).
+                                       closed(f) += 1
+                                       If closed(f) Mod 20 = 0 Then f.BeginInvoke(Sub() f.Close())
                                    End If
                                Next
                            End Sub
