@@ -331,6 +331,29 @@ Public Class Frm84Tests
     End Sub
 
     <Fact>
+    Public Sub EachOfferedParityOfAPortIsSetAndReadBack()
+        Ui(Sub()
+               Dim f = Form("MODBUS60", 2)
+               Try
+                   Click(f, "BtnReadPara")
+                   Expect(f, "读基本参数配置成功")
+                   Dim cmb = C(Of ComboBox)(f, "CmbSetVerfy3")
+                   For Each parity As String In cmb.Items.Cast(Of String).ToList()
+                       cmb.SelectedItem = parity
+                       Click(f, "BtnSetPara")
+                       Expect(f, "基本参数设置成功")
+                       cmb.SelectedIndex = -1
+                       Click(f, "BtnReadPara")
+                       Expect(f, "读基本参数配置成功")
+                       Assert.Equal(parity, cmb.Text)
+                   Next
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub InputRangesRatiosPulseTypeAndSwitchModuleState()
         Ui(Sub()
                Dim f = Form("MODBUS84", 1)
