@@ -444,6 +444,7 @@ Partial Public Class FrmEX8015
                 TxtBGLight.Text = Ex8015MoudleValue.BGlightTime
                 TL2.Text = "读基本参数配置成功"
             ElseIf Ex8015MoudleValue.DataType = EX8015.CommandType.SetPara Then
+                SetParaDeal()
                 TL2.Text = "设置基本电参数成功"
             ElseIf Ex8015MoudleValue.DataType = EX8015.CommandType.setElec Then
                 TL2.Text = "电能设置成功"

@@ -7,7 +7,7 @@ Partial Public Class FrmEX8015
 
     ''' <summary>
     ''' Writes the edited address into ModAddr at the selected slot, rebuilds the address list, then
-    ''' closes, reconfigures and reopens the serial port with the chosen settings.
+    ''' on 串口 closes, reconfigures and reopens the serial port with the chosen settings.
     ''' </summary>
     Private Sub SetParaDeal()
         Dim Index As Double
@@ -19,6 +19,7 @@ Partial Public Class FrmEX8015
         Next
         ' Items.Clear drops the selection, so the saved index is restored.
         CmbDtAddr.SelectedIndex = Index
+        If CmbCommModel.Text <> "串口" Then Exit Sub
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()
         End If

@@ -371,6 +371,7 @@ Partial Public Class FrmEX8015
                 TxtBGLight.Text = Ex8016MoudleValue.BGlightTime
                 TL2.Text = "读基本参数配置成功"
             ElseIf Ex8016MoudleValue.DataType = EX8016.CommandType.SetPara Then
+                SetParaDeal()
                 TL2.Text = "设置基本电参数成功"
             ElseIf Ex8016MoudleValue.DataType = EX8016.CommandType.setElec Then
                 TL2.Text = "电能设置成功"

@@ -233,6 +233,7 @@ Partial Public Class FrmM48A
             CmbDtAddr.Items.Add(ModAddr(j))
         Next
         CmbDtAddr.SelectedIndex = i
+        If CmbCommModel.Text <> "串口" Then Exit Sub
         '设置串口
         If SerialPort1.IsOpen Then SerialPort1.Close()
         With SerialPort1

@@ -227,6 +227,7 @@ Partial Public Class FrmM48A
                     TL2.Text = "设置零点屏蔽值成功"
                 ElseIf v.DataType = Modbus48.CommandType.SetPara Then
 
+                    SetParaDeal()
                     TL2.Text = "基本参数设置成功"
 
                 ElseIf v.DataType = Modbus48.CommandType.SetInU0 Then

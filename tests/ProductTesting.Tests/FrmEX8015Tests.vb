@@ -172,12 +172,14 @@ Public Class FrmEX8015Tests
                 Click(frm, "BtnSetPara")
                 Assert.Contains("电压变比超出1～1000范围", F.Messages)
                 C(Of TextBox)(frm, "TxtSetUbb").Text = "10"
+                C(Of TextBox)(frm, "TxtSetAddr").Text = "5"
                 C(Of ComboBox)(frm, "CmbSetBTL").SelectedItem = "9600"
                 C(Of ComboBox)(frm, "CmbSetVerfy").SelectedItem = "o,8,1"
                 Click(frm, "BtnSetPara")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
+                ' the device moves to 5, 9600 o,8,1 and the port and the address follow it
+                Assert.Equal("5", C(Of ComboBox)(frm, "CmbDtAddr").Text)
                 C(Of TextBox)(frm, "TxtSetUbb").Text = ""
-                F.Reopen(frm, 9600, "o,8,1")
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetUbb").Text = "10"))
                 Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
@@ -239,6 +241,14 @@ Public Class FrmEX8015Tests
                 Click(frm, "BtnManual")
                 Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LVDCS"), "A相电压") = "220"))
                 Assert.Matches("^(TX:[^\n]*\nRX:[^\n]*\n){2}$", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
+                ' a set over the server ends in its message and moves the address, also where this
+                ' machine has no serial line
+                Environment.SetEnvironmentVariable("SerialDeviceHost", Nothing)
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                C(Of TextBox)(frm, "TxtSetAddr").Text = "7"
+                Click(frm, "BtnSetPara")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置基本电参数成功"))
+                Assert.Equal("7", C(Of ComboBox)(frm, "CmbDtAddr").Text)
             Finally
                 frm.Close()
             End Try

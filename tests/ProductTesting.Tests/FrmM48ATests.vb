@@ -112,10 +112,12 @@ Public Class FrmM48ATests
                    Click(f, "BtnReadPara")
                    Expect(f, "读基本参数配置成功")
                    Assert.Equal("1", C(Of TextBox)(f, "TxtSetAddr").Text)
+                   C(Of TextBox)(f, "TxtSetAddr").Text = "27"
                    C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "e,8,1"
                    Click(f, "BtnSetPara")
                    Expect(f, "基本参数设置成功")
-                   DeviceFixture.Reopen(f, 9600, "e,8,1") ' port 1 is the line the device runs on
+                   ' port 1 is the line the device runs on: the port and the address follow it
+                   Assert.Equal("27", C(Of ComboBox)(f, "CmbDtAddr").Text)
                    C(Of TextBox)(f, "TxtU0_Set").Text = "400"
                    C(Of TextBox)(f, "TxtI0_Set").Text = "6"
                    Click(f, "CmdSetU0_Set")
@@ -139,6 +141,7 @@ Public Class FrmM48ATests
                    Click(f, "CmdReadMC")
                    Expect(f, "读脉冲参数配置成功")
                    Assert.Equal(1, C(Of ComboBox)(f, "CmbMC").SelectedIndex)
+                   C(Of TextBox)(f, "TxtSetAddr").Text = "1"
                    C(Of ComboBox)(f, "CmbSetVerfy0").SelectedItem = "n,8,1"
                    Click(f, "BtnSetPara")
                    Expect(f, "基本参数设置成功")
@@ -146,6 +149,38 @@ Public Class FrmM48ATests
                    f.Close()
                End Try
            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SetOverTcpEndsInItsMessageAndTheAddressFollows()
+        Dim line = Environment.GetEnvironmentVariable("SerialDeviceHost")
+        Dim port = DeviceFixture.FreePort()
+        Using dev As New DeviceFixture("LCPDM48A@3", "--tcp", "127.0.0.1:" & port)
+            Ui(Sub()
+                   Dim f = Open(Of FrmM48A)("LCPDM48A")
+                   Try
+                       Click(f, "ButnStop")
+                       C(Of ComboBox)(f, "CmbCommModel").SelectedItem = "TCP"
+                       C(Of TextBox)(f, "TxtServerIP").Text = "127.0.0.1"
+                       C(Of TextBox)(f, "TxtPort").Text = port.ToString
+                       Click(f, "ButnStartServe")
+                       Dim selected = GetType(FrmM48A).GetField("SelectedID", BindingFlags.Instance Or BindingFlags.NonPublic)
+                       Assert.True(WaitFor(Function() CStr(selected.GetValue(f)) <> ""))
+                       Environment.SetEnvironmentVariable("SerialDeviceHost", Nothing) ' no serial line here
+                       C(Of TextBox)(f, "TxtAddr").Text = "3"
+                       C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+                       C(Of TextBox)(f, "TxtSetAddr").Text = "9"
+                       Click(f, "BtnSetPara")
+                       Expect(f, "基本参数设置成功")
+                       Assert.Equal("9", C(Of ComboBox)(f, "CmbDtAddr").Text)
+                       Click(f, "BtnManual")
+                       Expect(f, "读电参数成功")
+                   Finally
+                       f.Close()
+                   End Try
+               End Sub)
+        End Using
+        Environment.SetEnvironmentVariable("SerialDeviceHost", line)
     End Sub
 
     <Fact>
