@@ -393,6 +393,7 @@ Partial Public Class Frm9033F
                 ' upper bound -1, which makes them empty, and the combo is left without a
                 ' selection.
                 Dim MaxIndex As Integer = LVAddr.Items.Count
+                Dim PickAddr As String = CmbDtAddr.Text
                 ReDim ModAddr(MaxIndex - 1)
                 ReDim ModU0(MaxIndex - 1)
                 ReDim ModI0(MaxIndex - 1)
@@ -407,7 +408,9 @@ Partial Public Class Frm9033F
                     ModIbb(i) = LVAddr.Items.Item(i).SubItems(6).Text.Trim
                     CmbDtAddr.Items.Add(LVAddr.Items.Item(i).SubItems(1).Text.Trim)
                 Next
-                If CmbDtAddr.Items.Count > 0 Then
+                If CmbDtAddr.Items.Contains(PickAddr) Then
+                    CmbDtAddr.SelectedItem = PickAddr
+                ElseIf CmbDtAddr.Items.Count > 0 Then
                     CmbDtAddr.SelectedIndex = 0
                 End If
             End If

@@ -320,11 +320,6 @@ Partial Public Class Frm9033F
         ComPortThread.Start() '开始线程
     End Sub
 
-    Private Sub ChkGB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkGB.CheckedChanged
-        '广播指令不按当前设备地址发送
-        CmbDtAddr.Enabled = Not ChkGB.Checked
-    End Sub
-
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
             GSingle.Visible = True

@@ -1720,6 +1720,7 @@ Public Class IXTETOR9033F
                         mv.AlarmUP = CStr((value * Data(7 + StartIndex) * &H100 + Data(8 + StartIndex)) * HexValue)
                         mv.AlarmDown = CStr((value * Data(9 + StartIndex) * &H100 + Data(10 + StartIndex)) * HexValue)
                     Else
+                        LocalData.CommandName = ""
                         mv.DataType = CommandType.SearchData
                         mv.Addr = Data(2)
                         mv.ModType = "IXTETOR9033F"
@@ -2096,6 +2097,7 @@ Public Class IXTETOR9033F
                         Else
                             '读无功算法，有很多地方和老的协议搜索设备混淆，这里用字符串搜索命令规避混淆问题
 
+                            LocalData.CommandName = ""
                             mv.DataType = CommandType.SearchData
                             mv.Addr = Data(0)
                             mv.U0 = 2 * Data(3)
@@ -2563,6 +2565,7 @@ Public Class IXTETOR9033F
             '设备搜索命令',123E4A312E353401,123E为名称（同前），4A31345401 为地址。4A31345401 的后3个字节为设备条形码（须与外壳条形码吻合），34 54 01 其中 3 为表示单相表（1 为三相表）T 为类型，01 为年份（16ascil码）
             'DL/T645       :4C 57 ADDR(4)	3E3D 4632 3738 4B01 5478 0C3C 33A5
             If Data.Length = 9 Then
+                LocalData.CommandName = ""
                 mv.DataType = CommandType.SearchData
                 mv.Addr = Val("&H" & Mid(Data, 2, 2) & "&")
                 mv.ModType = "IXTETOR" & Mid(Data, 4, 5)

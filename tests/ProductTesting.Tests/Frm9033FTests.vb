@@ -86,6 +86,10 @@ Public Class Frm9033FTests
                 Dim lv = F.Ctl(Of ListView)(frm, "LVAddr")
                 Assert.True(F.WaitFor(Function() lv.Items.Count = 2, 15000))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStopSearch"), "Click")
+                tabs.SelectedIndex = 1
+                Dim meter = F.Ctl(Of ComboBox)(frm, "CmbDtAddr")
+                Assert.True(meter.Enabled)
+                meter.SelectedIndex = 1
                 tabs.SelectedIndex = 2
                 F.Ctl(Of TextBox)(frm, "TxtSetUbb").Text = "3"
                 F.Ctl(Of TextBox)(frm, "TxtSetIbb").Text = "2"
@@ -93,8 +97,8 @@ Public Class Frm9033FTests
                 F.WaitFor(Function() False, 1500)
                 tabs.SelectedIndex = 0
                 F.Fire(F.Ctl(Of Button)(frm, "Button9"), "Click")
-                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems(5).Text = "3" AndAlso lv.Items(1).SubItems(5).Text = "1"))
-                Assert.Equal("2", lv.Items(0).SubItems(6).Text)
+                Assert.True(F.WaitFor(Function() lv.Items(1).SubItems(5).Text = "3" AndAlso lv.Items(0).SubItems(5).Text = "1"))
+                Assert.Equal("2", lv.Items(1).SubItems(6).Text)
                 Assert.Equal(2, lv.Items.Count)
             Finally
                 frm.Close()
@@ -160,6 +164,34 @@ Public Class Frm9033FTests
                 proto.SelectedIndex = 0
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() proto.Text = "MODBUS-ASCII协议"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    <InlineData(3)>
+    Public Sub ModbusAsciiReadAfterAParameterReadInAnotherFramingIsTakenAsWhatItIs(protocol As Integer)
+        Using dev As New F("IXTETOR9033F@1")
+            Dim frm = Open()
+            Try
+                Dim proto = F.Ctl(Of ComboBox)(frm, "CmbProtocol")
+                Dim addr = F.Ctl(Of TextBox)(frm, "TxtSetAddr")
+                proto.SelectedIndex = protocol
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                F.Ctl(Of CheckBox)(frm, "ChkGB").Checked = False
+                addr.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() addr.Text = "1"))
+                proto.SelectedIndex = 2
+                addr.Text = "77"
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
+                Assert.Equal("77", addr.Text)
             Finally
                 frm.Close()
             End Try
