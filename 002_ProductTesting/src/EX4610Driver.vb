@@ -184,7 +184,7 @@ Public Class EX4610Driver
     ''' </summary>
     ''' <param name="Addr">表地址</param>
     Public Function SetPara(ByVal Addr As Integer, ByVal mv As ModuleValue) As Byte()
-        Dim Arr(20) As Byte
+        Dim Arr(22) As Byte
         Arr(0) = Addr
         Arr(1) = &H10
         Arr(2) = &H0
@@ -234,11 +234,11 @@ Public Class EX4610Driver
         Arr(18) = Val(mv.ScreenLockTime) Mod 256
 
         If mv.IsWarn = True Then
-            Arr(19) = 1 '开启保护
+            Arr(20) = 1 '开启保护
         Else
-            Arr(19) = 0 '关闭保护
+            Arr(20) = 0 '关闭保护
         End If
-        Arr(20) = mv.ElecMeasureIndex
+        Arr(22) = mv.ElecMeasureIndex
         SetPara = AddCrc(Arr)
     End Function
 

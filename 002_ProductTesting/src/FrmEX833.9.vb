@@ -74,6 +74,7 @@ Partial Public Class FrmEX833
                 If mv.ElecMeasureIndex < CmbDNJL.Items.Count Then CmbDNJL.SelectedIndex = mv.ElecMeasureIndex
                 TL2.Text = "读取设备基本参数配置成功"
             Case EX4610Driver.CommandType.SetPara
+                TxtSetAddr.Text = CmbDtAddr.Text
                 SetParaDeal()
                 TL2.Text = "设备参数配置成功"
             Case EX4610Driver.CommandType.ReadModelBasicPara

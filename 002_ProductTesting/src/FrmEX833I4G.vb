@@ -527,9 +527,12 @@ Partial Public Class FrmEX833I4G
     End Sub
 
     Private Sub BtnStartSearch_Click(sender As Object, e As EventArgs) Handles BtnStartSearch.Click  ' 启动搜索
-        If SerialPort1.IsOpen = False Then
-            SerialPort1.Open()
-        End If
+        Select Case CmbCommModel.Text
+            Case "串口"
+                If SerialPort1.IsOpen = False Then
+                    SerialPort1.Open()
+                End If
+        End Select
         ' The valid range is 0 to 247, with start not above stop. Val turns non-numeric text into
         ' 0.
         If Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text) Or Val(TxtStartAddr.Text) < 0 Or Val(TxtStopAddr.Text) > 247 Then

@@ -133,9 +133,15 @@ Public Class FrmEX833Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
                 F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text = "4800"
+                F.Ctl(Of ComboBox)(frm, "CmbDNJL").SelectedIndex = 1
+                F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "11"   ' the EX4610 set keeps its address
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
                 Assert.True(F.WaitFor(Function() tl2.Text = "设备参数配置成功"))
                 Assert.Equal(4800, LocalData.SerialPort1.BaudRate)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                Assert.True(F.WaitFor(Function() tl2.Text = "读取设备基本参数配置成功"))
+                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
+                Assert.Equal(1, F.Ctl(Of ComboBox)(frm, "CmbDNJL").SelectedIndex)
             Finally
                 frm.Close()
             End Try
