@@ -248,8 +248,12 @@ def tcp_module(sims, host, port, gap):
                     chunk = sock.recv(4096)
                     if not chunk:
                         break
-                    if chunk == b"\x00\x00\x00" and not pending:
-                        continue  # the server's answer to the registration / heartbeat
+                    if chunk[:3] == b"\x00\x00\x00" and not pending:
+                        # the server's answer to the registration / heartbeat, alone or with
+                        # the first request sent right after it
+                        chunk = chunk[3:]
+                        if not chunk:
+                            continue
                     pending += chunk
                     continue
                 except socket.timeout:
