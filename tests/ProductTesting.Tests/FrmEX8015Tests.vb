@@ -235,7 +235,7 @@ Public Class FrmEX8015Tests
                 Click(frm, "ButnStartServe")
                 Assert.Equal("服务状态: 服务启动成功.", C(Of ToolStripStatusLabel)(frm, "TL1").Text)
                 Dim selected = GetType(FrmEX8015).GetField("SelectedID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                Assert.True(F.WaitFor(Function() CStr(selected.GetValue(frm)) <> "", 8000))
+                Assert.True(F.WaitFor(Function() Val(CStr(selected.GetValue(frm))) <> 0, 8000))
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text = ""
                 Click(frm, "BtnManual")

@@ -165,7 +165,7 @@ Public Class FrmM48ATests
                        C(Of TextBox)(f, "TxtPort").Text = port.ToString
                        Click(f, "ButnStartServe")
                        Dim selected = GetType(FrmM48A).GetField("SelectedID", BindingFlags.Instance Or BindingFlags.NonPublic)
-                       Assert.True(WaitFor(Function() CStr(selected.GetValue(f)) <> ""))
+                       Assert.True(WaitFor(Function() Val(CStr(selected.GetValue(f))) <> 0))
                        Environment.SetEnvironmentVariable("SerialDeviceHost", Nothing) ' no serial line here
                        C(Of TextBox)(f, "TxtAddr").Text = "3"
                        C(Of TabControl)(f, "TabControl1").SelectedIndex = 2
