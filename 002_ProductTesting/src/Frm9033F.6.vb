@@ -320,6 +320,12 @@ Partial Public Class Frm9033F
         ComPortThread.Start() '开始线程
     End Sub
 
+    Private Sub ChkGB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkGB.CheckedChanged
+        '校验位和协议只有广播指令才发送
+        CmbSetVerfy.Enabled = ChkGB.Checked
+        CmbSetProtocol.Enabled = ChkGB.Checked
+    End Sub
+
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True And RadioButton2.Checked = False Then
             GSingle.Visible = True

@@ -155,12 +155,14 @@ Public Class Frm9033FTests
                 F.Ctl(Of CheckBox)(frm, "ChkGB").Checked = False
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Dim proto = F.Ctl(Of ComboBox)(frm, "CmbSetProtocol")
+                Assert.False(proto.Enabled Or F.Ctl(Of ComboBox)(frm, "CmbSetVerfy").Enabled)
                 Assert.True(F.WaitFor(Function() proto.Text = "MODBUS-ASCII协议"))
                 Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
                 Assert.Equal("4800", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
                 Assert.Equal("e,8,1", F.Ctl(Of ComboBox)(frm, "CmbSetVerfy").Text)
                 F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 3
                 F.Ctl(Of CheckBox)(frm, "ChkGB").Checked = True
+                Assert.True(proto.Enabled And F.Ctl(Of ComboBox)(frm, "CmbSetVerfy").Enabled)
                 proto.SelectedIndex = 0
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() proto.Text = "MODBUS-ASCII协议"))
