@@ -15,6 +15,7 @@ Partial Public Class FrmEX833
             CmbDtAddr.Items.Add(ModAddr(i))
         Next
         CmbDtAddr.SelectedIndex = Index
+        If CmbCommModel.Text <> "串口" Then Exit Sub
         '模块确认，开始设置串口
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()

@@ -247,6 +247,9 @@ Public Class FrmEX833Tests
                     F.Fire(F.Ctl(Of TabControl)(frm, "TabControl1"), "SelectedIndexChanged")
                     F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                     Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "A相电压") = "220.000"))
+                    F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"
+                    F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                    Assert.True(F.WaitFor(Function() F.Ctl(Of ToolStripStatusLabel)(frm, "TL2").Text = "设备参数配置成功"))
                 End Using
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
                 Assert.Contains("TX:01 03 00 40 00 1C", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
