@@ -298,9 +298,9 @@ Partial Public Class FrmEX833I4G
 #Region "工作模式"
 
     ''' <summary>
-    ''' Stores the new address for the selected entry, rebuilds the address list, and reopens
-    ''' SerialPort1 with the baud rate and line settings from the setup combos. It has no Try, so a
-    ''' non-numeric baud rate or a port that fails to open throws to the caller.
+    ''' Stores the new address for the selected entry, rebuilds the address list, and on 串口
+    ''' reopens SerialPort1 with the baud rate and line settings from the setup combos. It has no
+    ''' Try, so a non-numeric baud rate or a port that fails to open throws to the caller.
     ''' </summary>
     Private Sub SetParaDeal()
         ' Saved before Items.Clear, which resets SelectedIndex to -1.
@@ -313,6 +313,7 @@ Partial Public Class FrmEX833I4G
             CmbDtAddr.Items.Add(ModAddr(i))
         Next
         CmbDtAddr.SelectedIndex = Index
+        If CmbCommModel.Text <> "串口" Then Exit Sub
         '模块确认，开始设置串口
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()

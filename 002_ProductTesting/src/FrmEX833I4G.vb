@@ -517,7 +517,8 @@ Partial Public Class FrmEX833I4G
             End If
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If SerialPort1 Is Nothing OrElse SerialPort1.IsOpen = False Then
+                BtnStopSearch_Click(sender, e)
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If

@@ -187,12 +187,18 @@ Public Class FrmEX833I4GTests
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))
                 Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text)
                 Assert.Equal("1000", F.Ctl(Of TextBox)(frm, "TxtUpdateTime").Text)
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetPara"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设备参数配置成功"))
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
                 F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
                 F.Ctl(Of TextBox)(frm, "TxtStopAddr").Text = "2"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
                 Assert.True(F.WaitFor(Function() F.Messages.Contains("搜索完毕"), 30000))
                 Assert.Equal(1, F.Ctl(Of ListView)(frm, "LVAddr").Items.Count)
+                ' 关闭 while a range search runs: the next send fails and the search stops
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                F.Fire(F.Ctl(Of Button)(frm, "ButnStop"), "Click")
+                F.Fire(F.Ctl(Of Timer)(frm, "TimSearchData"), "Tick")
             Finally
                 frm.Close()
             End Try
