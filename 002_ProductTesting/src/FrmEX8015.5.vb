@@ -6,13 +6,16 @@ Partial Public Class FrmEX8015
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Writes the edited address into ModAddr at the selected slot, rebuilds the address list, then
-    ''' on 串口 closes, reconfigures and reopens the serial port with the chosen settings.
+    ''' Writes the edited address and ratios into ModAddr, Modubb and ModIbb at the selected slot,
+    ''' rebuilds the address list, then on 串口 closes, reconfigures and reopens the serial port
+    ''' with the chosen settings.
     ''' </summary>
     Private Sub SetParaDeal()
         Dim Index As Double
         Index = CmbDtAddr.SelectedIndex
         ModAddr(Index) = Val(TxtSetAddr.Text)
+        Modubb(Index) = Val(TxtSetUbb.Text)
+        ModIbb(Index) = Val(TxtSetIbb.Text)
         CmbDtAddr.Items.Clear()
         For I As Integer = 0 To UBound(ModAddr)
             CmbDtAddr.Items.Add(ModAddr(I))

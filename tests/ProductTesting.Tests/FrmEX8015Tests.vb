@@ -183,6 +183,11 @@ Public Class FrmEX8015Tests
                 Click(frm, "BtnReadPara")
                 Assert.True(F.WaitFor(Function() C(Of TextBox)(frm, "TxtSetUbb").Text = "10"))
                 Assert.Equal("9600 o,8,1", C(Of ComboBox)(frm, "CmbSetBTL").Text & " " & C(Of ComboBox)(frm, "CmbSetVerfy").Text)
+                ' and a reading is scaled by the new ratio
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Click(frm, "BtnManual")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能") IsNot Nothing))
+                Assert.Equal("12345.0000", Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能"))
             Finally
                 frm.Close()
             End Try
