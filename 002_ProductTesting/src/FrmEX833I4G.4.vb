@@ -76,6 +76,7 @@ Partial Public Class FrmEX833I4G
         Dim mTitle As String = ""
         Select Case EquipData.ModName.Trim
             Case "EX833I4G"
+                GBJ.Visible = False
                 mTitle = "通讯类型,通讯方式,地址,采集时间,A相电压,B相电压,C相电压,AB线电压,BC线电压,AC线电压,有功功率,A相电流,B相电流,C相电流,"
                 mTitle = mTitle + "正向有功总电能"
             Case "EX8013"

@@ -120,6 +120,8 @@ Public Class FrmEX833I4GTests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
                 Dim t = New WorkLogicTest().DataQuery("select 地址 from EX833I4GReal order by 地址")
                 Assert.Equal({"2", "3"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                F.Ctl(Of TabControl)(frm, "TabControl2").SelectedIndex = 1
+                Assert.False(F.Ctl(Of GroupBox)(frm, "GBJ").Visible)
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取设备基本参数配置成功"))
             Finally
