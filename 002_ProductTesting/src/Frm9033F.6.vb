@@ -88,7 +88,7 @@ Partial Public Class Frm9033F
             If mIsUpLoad = True Then
                 If e.EventType = SerialData.Chars Then
                     Delay(mWaitValue)
-                    If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
+                    If (LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII) And LocalData.CommandName <> "读广播" And LocalData.CommandName <> "设置广播" Then
                         mDStr = CType(Com, SerialPort).ReadExisting()
                         RaiseEvent ReceiveStr(0, mDStr)
                     Else
@@ -105,8 +105,12 @@ Partial Public Class Frm9033F
 
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
-            ' The network servers hand every frame over as bytes; ASCII protocols parse text.
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text, broadcast answers stay bytes.
             If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
+                If LocalData.CommandName = "读广播" Or LocalData.CommandName = "设置广播" Then
+                    Me.Invoke(New ReceiveDEventHandler(AddressOf DataDeal), ID, Data)
+                    Exit Sub
+                End If
                 DataReceiveEventASC(ID, System.Text.Encoding.ASCII.GetString(Data))
                 Exit Sub
             End If

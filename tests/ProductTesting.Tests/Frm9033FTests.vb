@@ -132,6 +132,7 @@ Public Class Frm9033FTests
         Using dev As New F("IXTETOR9033F@1")
             Dim frm = Open()
             Try
+                F.Ctl(Of ComboBox)(frm, "CmbProtocol").SelectedIndex = 0
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
                 Assert.True(F.Ctl(Of CheckBox)(frm, "ChkGB").Checked)
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
