@@ -156,6 +156,7 @@ Partial Public Class FrmEX8015
         Dim index As Integer = Microsoft.VisualBasic.Right(strName.Trim, 1)
         Dim BuffInit() As Byte
         Try
+            LoopModNum = Math.Max(CmbDtAddr.SelectedIndex, 0)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "EX8015"
                     Dim Ex8015Obj As New EX8015

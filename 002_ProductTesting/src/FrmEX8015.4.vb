@@ -302,6 +302,7 @@ Partial Public Class FrmEX8015
         Try
 
             Dim SendData() As Byte
+            LoopModNum = Math.Max(CmbDtAddr.SelectedIndex, 0)
             LocalData.CommandName = "读取基本电参数"
             ' Val gives 0 for a blank or non-numeric address, so the request then goes to address
             ' 0.

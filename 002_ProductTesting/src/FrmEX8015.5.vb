@@ -202,6 +202,7 @@ Partial Public Class FrmEX8015
     Private Sub BtnReadDND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadDND.Click
         Dim ReceBytes() As Byte
         Try
+            LoopModNum = Math.Max(CmbDtAddr.SelectedIndex, 0)
             Select Case EquipData.ModName.Trim
                 Case "EX8015"
                     Dim Mod8015 As New EX8015

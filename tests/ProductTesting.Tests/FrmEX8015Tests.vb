@@ -77,9 +77,12 @@ Public Class FrmEX8015Tests
 
     <Fact>
     Public Sub ManualReadByRouteShowsAndStoresTheValues()
-        Using dev As New F("EX8015@1")
+        Using dev As New F("EX8015@1", "EX8015@2")
             Dim frm = Open("EX8015")
             Try
+                C(Of RadioButton)(frm, "RadioButton2").Checked = True
+                C(Of ListView)(frm, "LVAddr").Items.Add(New ListViewItem({"", "1", "EX8-015", "250", "5", "1", "1"}))
+                C(Of ListView)(frm, "LVAddr").Items.Add(New ListViewItem({"", "2", "EX8-015", "250", "5", "2", "3"}))
                 C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 C(Of ComboBox)(frm, "CmbReadLS").SelectedIndex = 1
                 Click(frm, "BtnManual")
@@ -91,6 +94,10 @@ Public Class FrmEX8015Tests
                 Dim row = New WorkLogicTest().DataQuery("select * from EX8015Real where 地址='1'").Rows(0)
                 Assert.Equal("221", row("A相电压").ToString)
                 Assert.Equal("1235.5000", row("正向有功总电能").ToString)
+                ' the second listed device is scaled by its own ratios (2 × 3)
+                C(Of ComboBox)(frm, "CmbDtAddr").SelectedIndex = 1
+                Click(frm, "BtnManual")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LvDN"), "正向有功总电能") = "7413.0000"))
             Finally
                 frm.Close()
             End Try
