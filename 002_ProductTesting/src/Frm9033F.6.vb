@@ -105,9 +105,9 @@ Partial Public Class Frm9033F
 
     Private Sub DataReceiveEvent(ByVal ID As Long, ByVal Data() As Byte)
         Try
-            ' The network servers hand every frame over as bytes; ASCII protocols parse text, broadcast answers stay bytes.
+            ' The network servers hand every frame over as bytes; ASCII protocols parse text, a broadcast answer (head 6C 63) stays bytes.
             If LocalData.EquipData.ProtocolType = Protocol.ASCII Or LocalData.EquipData.ProtocolType = Protocol.MOdBusASCII Then
-                If LocalData.CommandName = "读广播" Or LocalData.CommandName = "设置广播" Then
+                If Data.Length > 1 AndAlso Data(0) = &H6C AndAlso Data(1) = &H63 Then
                     Me.Invoke(New ReceiveDEventHandler(AddressOf DataDeal), ID, Data)
                     Exit Sub
                 End If

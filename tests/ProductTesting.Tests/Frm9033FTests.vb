@@ -17,16 +17,20 @@ Public Class Frm9033FTests
 
     <Fact>
     Public Sub SearchFindsTheMeterAndLogsItsFrames()
-        Using dev As New F("IXTETOR9033F@1")
+        Using dev As New F("IXTETOR9033F@35")
             Dim frm = Open()
             Try
                 Dim log = ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1
                 log.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
                 Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LabelModeName").Text = "IXTETOR9033F"))
-                Assert.Equal("1", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
+                Assert.Equal("35", F.Ctl(Of TextBox)(frm, "TxtAddr").Text)
                 F.Fire(F.Ctl(Of LinkLabel)(frm, "LinkLabel1"), "LinkClicked")
-                Assert.Single(Split(log.Text, "RX:01 03 04 7D 05 01 01").Skip(1))
+                Assert.Single(Split(log.Text, "RX:23 03 04 7D 05 01 01").Skip(1))
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
             Finally
                 frm.Close()
             End Try
@@ -139,6 +143,13 @@ Public Class Frm9033FTests
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtSetAddr").Text = "1"))
                 Assert.Equal("9600", F.Ctl(Of ComboBox)(frm, "CmbSetBTL").Text)
                 Assert.Equal("MODBUS-RTU协议", F.Ctl(Of ComboBox)(frm, "CmbSetProtocol").Text)
+                F.Reopen(frm, 4800, "n,8,1")
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadPara"), "Click")
+                F.Reopen(frm, 9600, "n,8,1")
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() lv.Items(0).SubItems.Count > 2 AndAlso lv.Items(0).SubItems(2).Text = "220.000"))
             Finally
                 frm.Close()
             End Try

@@ -113,7 +113,7 @@ class Module9015(ModbusDevice):
     def handle(self, data):
         t = self.text
         t.address, t.baud, t.parity = self.address, self.baud, self.parity
-        if data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW":
+        if crc16(data[:-2]) != data[-2:] and (data[:1] in (b"$", b"#", b"%") or data[:2] == b"LW"):
             reply = t.handle(data)
         else:
             line = line_byte(t, self.holding.get(0, 0))
@@ -194,7 +194,9 @@ class Module9018(Device):
 
     def handle(self, data):
         self.line = line_byte(self, self.line)
-        if data[:2] == b"LW":
+        if len(data) >= 4 and crc16(data[:-2]) == data[-2:]:   # RTU at any address, also 35-37
+            reply = self.rtu(data)
+        elif data[:2] == b"LW":
             reply = self.lw(data)
         elif data[:1] in (b"$", b"#", b"%"):
             reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))

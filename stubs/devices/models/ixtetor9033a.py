@@ -18,7 +18,7 @@ new address; FC10 zeros at 0x000C / 0x000E clear the energy.
 The line-settings byte reports the line the meter runs on; a baud code or line byte written in
 any framing moves it there.
 """
-from devbase import ModbusDevice, line_byte, move_line
+from devbase import ModbusDevice, crc16, line_byte, move_line
 
 
 class IXTETOR9033A(ModbusDevice):
@@ -34,7 +34,9 @@ class IXTETOR9033A(ModbusDevice):
     def handle(self, data):
         r = self.holding
         r[0x0004] = r[0x0004] & 0xFF30 | line_byte(self, r[0x0004])
-        if data[:2] == b"LW":
+        if len(data) >= 4 and crc16(data[:-2]) == data[-2:]:   # RTU at any address, also 35-38
+            reply = super().handle(data)
+        elif data[:2] == b"LW":
             reply = self.lw(data)
         elif data[:1] in (b"$", b"#", b"%", b"&"):
             reply = self.ascii(data.decode("ascii", "replace").strip("\r\n"))

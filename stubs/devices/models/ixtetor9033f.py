@@ -29,7 +29,7 @@ The same meter in the form's other three framings (CmbProtocol):
   Modbus-ASCII: ":" + the Modbus frame in hex + 2 check digits (ASCII sum, as the driver makes
     it) + CR LF, answered the same way.
 """
-from devbase import ModbusDevice
+from devbase import ModbusDevice, crc16
 
 FULL = 9.6e6  # raw counts per kWh at U0 250 V, I0 5 A
 BAUDS = [300, 1200, 2400, 4800, 9600]   # baud code 3..7
@@ -73,6 +73,9 @@ class IXTETOR9033F(ModbusDevice):
                 self.address, self.baud_code, self.flags = data[7], data[8], data[9]
             body = bytes([self.address, self.baud_code, self.flags])
             return bytes([0x6C, 0x63]) + body + bytes([sum(body) % 256, 0x0D])
+        if len(data) >= 4 and crc16(data[:-2]) == data[-2:]:   # RTU at any address, also 35-38 or 58
+            self.flags = self.flags | 3
+            return super().handle(data)
         if data[:2] == b"LW" and len(data) >= 10:
             self.flags = self.flags & 0xFC | 1
             return self.lw(data)
