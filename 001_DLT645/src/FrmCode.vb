@@ -126,8 +126,8 @@ Public Class FrmCode
                 ' Rows whose ID is DBNull are skipped, and CodeID keeps its previous value.
                 If Not IsDBNull(DataGridView1.SelectedRows(0).Cells("厂家编号").Value) Then
                     CodeID = Trim(DataGridView1.SelectedRows(0).Cells("厂家编号").Value)
-                    TxtName.Text = Trim(DataGridView1.SelectedRows(0).Cells("厂家名称").Value)
-                    TxtCode.Text = Trim(DataGridView1.SelectedRows(0).Cells("厂家代码").Value)
+                    TxtName.Text = Trim(Convert.ToString(DataGridView1.SelectedRows(0).Cells("厂家名称").Value))
+                    TxtCode.Text = Trim(Convert.ToString(DataGridView1.SelectedRows(0).Cells("厂家代码").Value))
                 End If
             End If
 
