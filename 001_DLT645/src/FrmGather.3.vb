@@ -170,7 +170,7 @@ ErrorHand:
                     For i = 0 To Val(rowsOrder(0).Item("数据长度")) * 2 - 1
                         odata = odata + "0"
                     Next
-                    If Not IsDBNull(rowsData(0).Item("设置数据")) Then
+                    If rowsData.Length > 0 AndAlso Not IsDBNull(rowsData(0).Item("设置数据")) Then
 
                         d = Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数")))
 
@@ -260,7 +260,7 @@ ErrorHand:
         End If
     End Sub
     Private Sub FrmGather_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' An exception in any step skips the remaining steps without notice.
+        ' An exception in any step skips the remaining steps and its message is shown.
         Try
 
             StartSerial()                       '启动串口
@@ -271,6 +271,7 @@ ErrorHand:
             InitTree()                          '初始化树
             ClearRealOrder()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
         End Try
     End Sub
     Public Sub Delay(ByRef Interval As Double)
