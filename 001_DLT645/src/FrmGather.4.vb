@@ -145,7 +145,7 @@ Partial Public Class FrmGather
 
     '----结束发送
     Private Sub ClearRealOrder()
-        ' Any failure while clearing is swallowed, and either table may be left uncleared.
+        ' Any failure while clearing is passed on to the caller, and either table may be left uncleared.
         Try
             Dim wherestr As String = "select * from RealData "
             ' This local table shadows the form field, so the grid's bound table is left as it is.
@@ -170,7 +170,7 @@ Partial Public Class FrmGather
                 Logic_RealOrder.Delete(RealOrderTable)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -265,8 +265,11 @@ Partial Public Class FrmGather
             End If
 
             '填充实时数据，显示表格
-            Call AddRealDataTable(Tempstr)
+            If Not AddRealDataTable(Tempstr) Then
+                MsgBox("实时数据添加失败", MsgBoxStyle.OkOnly, "系统提示")
+            End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
 
@@ -293,6 +296,10 @@ Partial Public Class FrmGather
             If Tempstr.Length > 0 Then
                 For tempint = 0 To Tempstr.Length - 1
                     DataType1 = False
+                    DI0 = ""
+                    DI1 = ""
+                    DI2 = ""
+                    DI3 = ""
                     '将选取的命令添加到实时数据表中
                     '先判断能不能查到，能查到不管，查不到就新加
                     selAddr = RealDataTable.Select("命令序号='" & Tempstr(tempint).Trim & "' and 数据块标识编码='无'")
