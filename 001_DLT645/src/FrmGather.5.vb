@@ -73,7 +73,9 @@ Partial Public Class FrmGather
                 Logic_RealOrder.Delete(RealOrderTable)
             End If
         Catch ex As Exception
-
+            If Not RealDataTable Is Nothing Then RealDataTable.RejectChanges()
+            If Not RealOrderTable Is Nothing Then RealOrderTable.RejectChanges()
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
@@ -312,7 +314,7 @@ Partial Public Class FrmGather
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
 
     End Sub
@@ -353,7 +355,7 @@ Partial Public Class FrmGather
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
 
     End Sub
@@ -401,7 +403,7 @@ Partial Public Class FrmGather
             IsReadNext = True
             Timer1.Enabled = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     Private Sub BtnOdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOdata.Click
@@ -441,7 +443,7 @@ Partial Public Class FrmGather
             End If
             Logic_RealData.Edit(RealDataTable)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
 
