@@ -441,6 +441,7 @@ Partial Public Class FrmGather
             RealDataTable.Rows(SelectRowIndex)("设置数据") = DataValue
             Me.GrpDataIn0.Visible = False
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
 
