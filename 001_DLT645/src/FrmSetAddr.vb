@@ -32,7 +32,7 @@ Public Class FrmSetAddr
             Me.CmbPort.Items.Add(PortName.Item(i))
         Next
         ' Index 0 needs at least one serial port in the list.
-        Me.CmbPort.SelectedIndex = 0
+        If Me.CmbPort.Items.Count > 0 Then Me.CmbPort.SelectedIndex = 0
 
         Dim Btl As String
         CmbBtl.Items.Add("600")
@@ -75,7 +75,12 @@ Public Class FrmSetAddr
         ' The port keeps whatever rate, parity and name it was last given; CmbBtl and CmbGS are
         ' not applied here.
         If Not (SerialPortHandle.IsOpen) Then
-            SerialPortHandle.Open()
+            Try
+                SerialPortHandle.Open()
+            Catch ex As Exception
+                LblInf.Text = "设置地址失败"
+                Exit Sub
+            End Try
         End If
         SerialPortHandle.DiscardInBuffer()
         SerialPortHandle.DiscardOutBuffer()
@@ -220,7 +225,12 @@ Public Class FrmSetAddr
                 ' meter's rate and format.
                 Me.CmbBtl.Text = i
                 Me.CmbGS.Text = dcolor
-                SerialPortHandle.Open()
+                Try
+                    SerialPortHandle.Open()
+                Catch ex As Exception
+                    LblInf.Text = "读地址失败"
+                    Exit Sub
+                End Try
                 ' Bytes left over from an earlier setting would shift the frame start and break
                 ' the length check.
                 SerialPortHandle.DiscardInBuffer()
@@ -248,9 +258,8 @@ Public Class FrmSetAddr
                                 Exit For
                             End If
                         Next
-                        ' With no frame start found, the other parities at this rate are skipped
-                        ' and the next rate is tried.
-                        If k = -1 Then Exit For
+                        ' With no frame start found, the next setting is tried.
+                        If k = -1 Then Continue For
                         ' A read-address reply must end exactly at the buffer end: 68, six address
                         ' bytes, 68, control, length, six data bytes, checksum, 16. Bytes before k
                         ' are allowed; with 4 leading bytes, bytesread is 22 and k is 4.
@@ -326,7 +335,12 @@ Public Class FrmSetAddr
 
 
         If Not (SerialPortHandle.IsOpen) Then
-            SerialPortHandle.Open()
+            Try
+                SerialPortHandle.Open()
+            Catch ex As Exception
+                LblInf.Text = "设置波特率失败"
+                Exit Sub
+            End Try
         End If
         SerialPortHandle.DiscardInBuffer()
         SerialPortHandle.DiscardOutBuffer()
