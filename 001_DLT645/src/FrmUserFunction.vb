@@ -108,29 +108,30 @@ Public Class FrmUserFunction
     End Function
 
     ''' <summary>
-    ''' Replaces the user's saved set with the checked features. When nothing is checked, no rows
-    ''' are deleted or added.
+    ''' Replaces the user's saved set with the checked features. When nothing is checked, all of
+    ''' the user's rows are deleted and none are added.
     ''' </summary>
     Private Sub BtnOK_Click(sender As System.Object, e As System.EventArgs) Handles BtnOK.Click
         Dim MyValue As String = ""
+        If CmbUser.SelectedValue Is Nothing Then Exit Sub
         For Each fnode As TreeNode In TreeView1.Nodes
             For Each node As TreeNode In fnode.Nodes
                 If node.Checked = True Then
                     MyValue = MyValue & node.Name.Trim & ","
                 End If
             Next
+            Dim sql As String = "select * from UserFunction where UserID='" & CmbUser.SelectedValue.ToString.Trim & "'"
+            Dim dt As DataTable = Logic.GetDataTable(sql)
+            If dt.Rows.Count > 0 Then
+                For i As Integer = dt.Rows.Count - 1 To 0 Step -1
+                    dt.Rows(i).Delete()
+                Next
+                Logic.Delete(dt)
+            End If
             If MyValue <> "" Then
                 ' Drops the trailing comma, e.g. "1,3," becomes "1,3".
                 MyValue = Mid(MyValue, 1, MyValue.Length - 1)
                 Dim array() As String = MyValue.Split(",")
-                Dim sql As String = "select * from UserFunction where UserID='" & CmbUser.SelectedValue.ToString.Trim & "'"
-                Dim dt As DataTable = Logic.GetDataTable(sql)
-                If dt.Rows.Count > 0 Then
-                    For i As Integer = dt.Rows.Count - 1 To 0 Step -1
-                        dt.Rows(i).Delete()
-                    Next
-                    Logic.Delete(dt)
-                End If
                 If array.Length > 0 Then
                     For Each mvalue As String In array
                         Dim dr As DataRow = dt.NewRow
