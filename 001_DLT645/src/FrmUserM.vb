@@ -61,6 +61,7 @@ Public Class FrmUserM
         dt = Logic.DataQuery(strsql)
         Me.DataGridView1.DataSource = dt
         Me.DataGridView1.Columns(0).Visible = False
+        Me.DataGridView1.Columns("密码").Visible = False
         Me.DataGridView1.Columns(1).Width = 300
 
     End Sub
@@ -140,10 +141,10 @@ Public Class FrmUserM
             If p > 0 Then
                 If IsDBNull(Me.DataGridView1.SelectedRows(0).Cells("ID").Value) = False Then
                     ID = Trim(Me.DataGridView1.SelectedRows(0).Cells("ID").Value)
-                    Me.TxtName.Text = Trim(Me.DataGridView1.SelectedRows(0).Cells("用户名").Value)
-                    Me.TxtPwd.Text = Trim(Me.DataGridView1.SelectedRows(0).Cells("密码").Value)
+                    Me.TxtName.Text = Trim(Convert.ToString(Me.DataGridView1.SelectedRows(0).Cells("用户名").Value))
+                    Me.TxtPwd.Text = Trim(Convert.ToString(Me.DataGridView1.SelectedRows(0).Cells("密码").Value))
                     Me.TxtPwd1.Text = Me.TxtPwd.Text
-                    Me.TxtRealName.Text = Trim(Me.DataGridView1.SelectedRows(0).Cells("真实姓名").Value)
+                    Me.TxtRealName.Text = Trim(Convert.ToString(Me.DataGridView1.SelectedRows(0).Cells("真实姓名").Value))
                 End If
             End If
 
