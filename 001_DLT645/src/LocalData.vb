@@ -674,8 +674,8 @@ Module LocalData
     ''' <param name="IsTx"></param>
     ''' <remarks></remarks>
     Public Sub AddArr(ByRef AddData() As Byte, ByVal IsTx As Boolean)
-        ' BWa is cleared on every call, so it holds only this call's frame.
-        BWa = ""
+        ' BWa is cleared when a sent frame is logged, so a received frame is appended after it.
+        If IsTx = True Then BWa = ""
         Dim i As Long
         Dim S As String = ""
         ' Any exception, including a Nothing array, is swallowed, and the caller gets no signal.
