@@ -42,7 +42,7 @@ Public Class SerialData
     End Sub
 
     ''' <summary>
-    ''' An exception from any observer ends the loop silently, so later observers miss that update.
+    ''' An exception from one observer is caught and written to debug output, and later observers still get that update.
     ''' Every observer gets this same instance, and the next receive overwrites its fields, so copy
     ''' Data if it is needed after the call.
     ''' </summary>
@@ -51,7 +51,11 @@ Public Class SerialData
             If Not (ObserverList Is Nothing) Then
                 SyncLock ObserverList
                     For Each ob As ISerialObserver In ObserverList
-                        ob.DataUpdate(Me)
+                        Try
+                            ob.DataUpdate(Me)
+                        Catch obEx As Exception
+                            System.Diagnostics.Debug.WriteLine(obEx.ToString())
+                        End Try
                     Next
                 End SyncLock
             End If
