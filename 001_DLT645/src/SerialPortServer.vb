@@ -14,6 +14,7 @@ Public Class SerialPortServer
     Private mTimeOutMode As TimeOutMode
     Private thdEstimate As System.Threading.Thread
     Private mIsUpLoad As Boolean = True
+    Private mPortLock As New Object
     ''' <summary>
     ''' Reply wait in milliseconds, used by Send and ComReceive.
     ''' </summary>
@@ -161,21 +162,23 @@ Public Class SerialPortServer
                     Delay(WaitValue)
                     mTimeOutCount = -1
                     mTimeOutMode = TimeOutMode.Normal
-                    Dim l As Integer = ComHandle.BytesToRead
-                    If l > 0 Then
-                        Dim TempData((l - 1)) As Byte
-                        ComHandle.Read(TempData, 0, TempData.Length)
-                        ReceiveBytes = ReceiveBytes + TempData.Length
-                        SerialDatas.Data = TempData
-                        SerialDatas.COMID = COMID
-                        SerialDatas.TimeOut = TimeOutMode.Normal
-                        SerialDatas.DataUpdate()
-                    Else
-                        SerialDatas.Data = Nothing
-                        SerialDatas.COMID = COMID
-                        SerialDatas.TimeOut = TimeOutMode.ReceiveTimeOut
-                        SerialDatas.DataUpdate()
-                    End If
+                    SyncLock mPortLock
+                        Dim l As Integer = ComHandle.BytesToRead
+                        If l > 0 Then
+                            Dim TempData((l - 1)) As Byte
+                            ComHandle.Read(TempData, 0, TempData.Length)
+                            ReceiveBytes = ReceiveBytes + TempData.Length
+                            SerialDatas.Data = TempData
+                            SerialDatas.COMID = COMID
+                            SerialDatas.TimeOut = TimeOutMode.Normal
+                            SerialDatas.DataUpdate()
+                        Else
+                            SerialDatas.Data = Nothing
+                            SerialDatas.COMID = COMID
+                            SerialDatas.TimeOut = TimeOutMode.ReceiveTimeOut
+                            SerialDatas.DataUpdate()
+                        End If
+                    End SyncLock
                 End If
             End If
         End If
@@ -207,15 +210,19 @@ Public Class SerialPortServer
                     Delay(WaitValue)
                     mTimeOutCount = -1
                     mTimeOutMode = TimeOutMode.Normal
-                    Dim TempDataReceive() As Byte
-                    Dim l As Integer = CType(Com, IO.Ports.SerialPort).BytesToRead
-                    ReDim TempDataReceive(l - 1)
-                    CType(Com, IO.Ports.SerialPort).Read(TempDataReceive, 0, TempDataReceive.Length)
-                    ReceiveBytes = ReceiveBytes + TempDataReceive.Length
-                    SerialDatas.Data = TempDataReceive
-                    SerialDatas.COMID = COMID
-                    SerialDatas.TimeOut = TimeOutMode.Normal
-                    SerialDatas.DataUpdate()
+                    SyncLock mPortLock
+                        If mIsUpLoad = True Then
+                            Dim TempDataReceive() As Byte
+                            Dim l As Integer = CType(Com, IO.Ports.SerialPort).BytesToRead
+                            ReDim TempDataReceive(l - 1)
+                            CType(Com, IO.Ports.SerialPort).Read(TempDataReceive, 0, TempDataReceive.Length)
+                            ReceiveBytes = ReceiveBytes + TempDataReceive.Length
+                            SerialDatas.Data = TempDataReceive
+                            SerialDatas.COMID = COMID
+                            SerialDatas.TimeOut = TimeOutMode.Normal
+                            SerialDatas.DataUpdate()
+                        End If
+                    End SyncLock
                 End If
             End If
         Catch ex As Exception
