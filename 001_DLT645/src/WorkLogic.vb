@@ -32,7 +32,7 @@ Public Class WorkLogic
     ''' </summary>
     Public Overridable Function GetDataTable(ByVal SelectCmd As String) As DataTable
         Try
-            Ds.Clear()
+            Ds.Reset()
             Da = New OleDbDataAdapter(SelectCmd, ConStr)
             Da.Fill(Ds)
             If Ds.Tables.Count <> 0 Then
@@ -275,17 +275,17 @@ Public Class WorkLogic
             ' Only the first row supplies values; a table with columns but no rows fails on
             ' Rows(0). With no columns nothing is executed and False is returned.
             If mytable.Columns.Count > 0 Then
+                Dim errpar As OleDbParameter
+                ' This is placed before the inputs; any non-zero return value from the procedure is
+                ' reported as False.
+                errpar = cm.Parameters.Add("interror", OleDbType.Integer)
+                errpar.Direction = ParameterDirection.ReturnValue
                 For i = 0 To mytable.Columns.Count - 1
                     Dim str As String
                     ' Each parameter is named "@" plus the column name, in column order.
                     str = "@" + mytable.Columns(i).ColumnName()
                     cm.Parameters.Add(str, mytable.Rows(0)(i))
                 Next
-                Dim errpar As OleDbParameter
-                ' This is added after the inputs; any non-zero return value from the procedure is
-                ' reported as False.
-                errpar = cm.Parameters.Add("interror", SqlDbType.Int)
-                errpar.Direction = ParameterDirection.ReturnValue
                 cm.ExecuteNonQuery()
                 If errpar.Value <> 0 Then
                     Return False
