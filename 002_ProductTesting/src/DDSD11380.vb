@@ -232,21 +232,22 @@ Public Class DDSD11380
         Dim tempstr As String
         temp(0) = Addr
         temp(1) = &H6
-        ' Index 2 to 8 selects registers 500 to 506 (&H1F4 to &H1FA). For example, Index 4 gives
-        ' "01F6", sent as &H01, &HF6. An Index outside that range leaves the value byte at 0.
-        tempstr = Right("0000" & Hex(500 + Index - 2), 4)
+        ' Index 2 to 8 (second to year) selects registers 506 down to 500 (&H1FA to &H1F4), the
+        ' order SetTime uses. For example, Index 4 gives "01F8", sent as &H01, &HF8. An Index
+        ' outside that range leaves the value byte at 0.
+        tempstr = Right("0000" & Hex(500 + 8 - Index), 4)
         temp(2) = "&H" & Left(tempstr, 2)
         temp(3) = "&H" & Right(tempstr, 2)
         temp(4) = &H0
         Select Case Index - 2
-            ' CByte sends the field as its plain decimal value, so "59" is sent as 59.
-            Case 0 : temp(5) = CByte(MV.Seconds)
-            Case 1 : temp(5) = CByte(MV.Minutes)
-            Case 2 : temp(5) = CByte(MV.Hours)
-            Case 3 : temp(5) = CByte(MV.Weeks)
-            Case 4 : temp(5) = CByte(MV.Days)
-            Case 5 : temp(5) = CByte(MV.Months)
-            Case 6 : temp(5) = CByte(MV.Years)
+            ' Prefixing the decimal digits with "&H" sends the field as BCD, as SetTime does.
+            Case 0 : temp(5) = Val("&H" & MV.Seconds & "&")
+            Case 1 : temp(5) = Val("&H" & MV.Minutes & "&")
+            Case 2 : temp(5) = Val("&H" & MV.Hours & "&")
+            Case 3 : temp(5) = Val("&H" & MV.Weeks & "&")
+            Case 4 : temp(5) = Val("&H" & MV.Days & "&")
+            Case 5 : temp(5) = Val("&H" & MV.Months & "&")
+            Case 6 : temp(5) = Val("&H" & MV.Years & "&")
         End Select
         Return AddCrc(temp)
     End Function
@@ -259,7 +260,7 @@ Public Class DDSD11380
         '功能码
         Temp(1) = &H3
         '起始寄存器地址
-        tempstr = Right("0000" & Hex(500 + Index), 4)
+        tempstr = Right("0000" & Hex(506 - Index), 4)
         Temp(2) = "&H" & Left(tempstr, 2)
         Temp(3) = "&H" & Right(tempstr, 2)
         '寄存器长度
@@ -333,31 +334,31 @@ Public Class DDSD11380
                     ElseIf LocalData.CommandName = "读秒" Then
                         ReValue.DataType = CommandType.ReadSecond
                         LocalData.CommandName = ""
-                        ReValue.Seconds = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Seconds = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读分" Then
                         ReValue.DataType = CommandType.ReadMinute
                         LocalData.CommandName = ""
-                        ReValue.Minutes = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Minutes = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读时" Then
                         ReValue.DataType = CommandType.ReadHour
                         LocalData.CommandName = ""
-                        ReValue.Hours = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Hours = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读周" Then
                         ReValue.DataType = CommandType.ReadWeek
                         LocalData.CommandName = ""
-                        ReValue.Weeks = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Weeks = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读日" Then
                         ReValue.DataType = CommandType.ReadDay
                         LocalData.CommandName = ""
-                        ReValue.Days = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Days = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读月" Then
                         ReValue.DataType = CommandType.ReadMonth
                         LocalData.CommandName = ""
-                        ReValue.Months = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Months = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     ElseIf LocalData.CommandName = "读年" Then
                         ReValue.DataType = CommandType.ReadYear
                         LocalData.CommandName = ""
-                        ReValue.Years = Microsoft.VisualBasic.Right("00" & Data(4), 2)
+                        ReValue.Years = Microsoft.VisualBasic.Right("00" & Hex(Data(4)), 2)
                     Else
                         '搜索单个设备
                         ReValue.DataType = CommandType.SearchSingle
