@@ -258,10 +258,10 @@ Public Class EX833_I_4G
         Dim stdV As Double = 1 '标准电表倍数
 
         Dim arr As New ArrayList
-        ' Or evaluates both sides and either match is enough. So any frame whose first byte is
-        ' &H6A also takes this summed-byte branch instead of JudgeCheck. Data must hold at least 8
+        ' Both header bytes must match for the summed-byte branch; any other frame goes to
+        ' JudgeCheck. Data must hold at least 8
         ' bytes here.
-        If (Data(0) = &H6A Or Data(1) = &H4F) Then '6A 4F 5161==== a1
+        If (Data(0) = &H6A AndAlso Data(1) = &H4F) Then '6A 4F 5161==== a1
             Dim Sum As Double = 0
             For i As Integer = 0 To 6
                 Sum += Data(i)
