@@ -160,7 +160,7 @@ Public Class EX836Driver
 	Public Function ClearWarnInfo(Addr As Integer) As Byte()
 		Dim buffer(10) As Byte
 		buffer(0) = Addr
-		buffer(1) = &H16
+		buffer(1) = &H10
 		buffer(2) = &H0
 		buffer(3) = &H6C
 		buffer(4) = &H0
