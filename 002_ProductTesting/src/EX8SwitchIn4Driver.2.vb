@@ -107,12 +107,12 @@ Partial Public Class EX8SwitchIn4Driver
                     ' The value is scaled by 10000 and divided by U0*Ubb. The \ and Mod split
                     ' holds only for results from 0 to 65535.
                     FSendData(13 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb \ 256
-                    FSendData(14 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb Mod 256
+                    FSendData(14 + i1 * 6 + 6) = CLng(Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb) Mod 256
                 Case 5, 6, 7, 8 '线电压SBVCOS
                     ssx = Format(Un * 1.5 * 1.41 * MV.U0 * MV.Ubb, "0.00")
                     If MV.WarnData(i1) < 0 Or MV.WarnData(i1) > 750 Then MsgBox("线电压值不对，必须在0～750之间", MsgBoxStyle.Information, "错误提示") : Exit Function
                     FSendData(13 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb \ 256
-                    FSendData(14 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb Mod 256
+                    FSendData(14 + i1 * 6 + 6) = CLng(Un * MV.WarnData(i1) * 10000 / MV.U0 / MV.Ubb) Mod 256
                 Case 9, 10, 11, 12, 13 '电流
                     ssx = Format(Un * 1.5 * MV.I0 * MV.Ibb, "0.00")
                     If MV.WarnData(i1) < 0 Or MV.WarnData(i1) > 15 Then MsgBox("电流值不对，必须在0～15之间", MsgBoxStyle.Information, "错误提示") : Exit Function
@@ -126,7 +126,7 @@ Partial Public Class EX8SwitchIn4Driver
                     FSendData(14 + i1 * 6 + 6) = Val("&H" & Right(Right("0000" & Hex(Un * MV.WarnData(i1) / MV.Ibb / MV.I0 / MV.U0 / MV.Ubb * 10000), 4), 2) & "&")
                 Case 22, 23, 24 '分相视在功率
                     ssx = Format(Un * 3 * 1.5 * 1.5 * MV.U0 * MV.Ubb * MV.I0 * MV.Ibb, "0.00")
-                    If MV.WarnData(i1) > 3750 Then MsgBox("分相视在功率值不对，必须在0～3750之间", MsgBoxStyle.Information, "错误提示") : Exit Function
+                    If MV.WarnData(i1) < 0 Or MV.WarnData(i1) > 3750 Then MsgBox("分相视在功率值不对，必须在0～3750之间", MsgBoxStyle.Information, "错误提示") : Exit Function
                     FSendData(13 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.Ibb / MV.I0 / MV.U0 / MV.Ubb \ 256
                     FSendData(14 + i1 * 6 + 6) = Un * MV.WarnData(i1) * 10000 / MV.Ibb / MV.I0 / MV.U0 / MV.Ubb Mod 256
                 Case 17, 21  '总功率PW-R
