@@ -147,8 +147,8 @@ Partial Public Class EX8SwitchIn4Driver
 
         jishu = UBound(Data) + 1
         If jishu < datai Then
+            Return Nothing
         End If
-        ' Data must hold at least four bytes or this index throws.
         str88 = Right("0" + Hex((Data(3))), 2)
         str8 = LocalData.ZHuanHuan(Left(str88, 1)) + LocalData.ZHuanHuan(Right(str88, 1))
         i = Len(str8)
