@@ -90,7 +90,7 @@ Partial Public Class EX8SwitchOut2Driver
                     ' 10000, sent as 0x27 and 0x10. The bytes come from \ 256 and Mod 256, so the
                     ' scaled result must stay within 0 to 65535.
                     iData(13 + (j) * 6 + 6) = CLng(qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) \ 256
-                    iData(14 + (j) * 6 + 6) = (qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) Mod 256
+                    iData(14 + (j) * 6 + 6) = CLng(qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) Mod 256
                 Case 5, 6, 7, 8
                     Polarity = 1.5 * 1.41
                     Polarity = Format(qvalue * Polarity * MV.U0 * MV.Ubb, "0.00")
@@ -99,7 +99,7 @@ Partial Public Class EX8SwitchOut2Driver
                         Exit Function
                     End If
                     iData(13 + (j) * 6 + 6) = CLng(qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) \ 256
-                    iData(14 + (j) * 6 + 6) = (qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) Mod 256
+                    iData(14 + (j) * 6 + 6) = CLng(qvalue * CDbl(MV.WarnData(j)) * 10000 / MV.U0 / MV.Ubb) Mod 256
                 Case 9, 10, 11, 12, 13
                     '电流上限
                     Polarity = 1.5
@@ -126,7 +126,7 @@ Partial Public Class EX8SwitchOut2Driver
                     '分相视在功率，只能是正的上限
                     Polarity = 3 * 1.5 * 1.5
                     Polarity = Format(qvalue * Polarity * MV.U0 * MV.Ubb * MV.I0 * MV.Ibb, "0.00")
-                    If CDbl(MV.WarnData(j)) > 3750 Then
+                    If CDbl(MV.WarnData(j)) < 0 Or CDbl(MV.WarnData(j)) > 3750 Then
                         MsgBox("分相视在功率值不对，必须在0～3750之间", MsgBoxStyle.Information, "错误提示")
                         Exit Function
                     End If
