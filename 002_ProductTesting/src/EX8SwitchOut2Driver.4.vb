@@ -1031,7 +1031,7 @@ Partial Public Class EX8SwitchOut2Driver
                             Dim n As Integer = 0
                             For j As Integer = 0 To 128 Step 16
                                 n = n + 1
-                                RetModuleValue.Warn(n, 3) = Right(("0" + Data(j + 9)), 2) + Right(("0" + Data(j + 10)), 2)
+                                RetModuleValue.Warn(n, 3) = Right(("0" & Data(j + 9)), 2) + Right(("0" & Data(j + 10)), 2)
                             Next
 
                             ' Scaling runs after column 9 is set because code 35 reads it: an
