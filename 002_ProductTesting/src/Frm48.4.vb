@@ -38,6 +38,7 @@ Partial Public Class Frm48
         While True
             '得到数据
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim ListData As New ArrayList
             ' Drains the whole queue under the same SyncRoot lock that DataReceiveEvent enqueues
             ' under, then decodes outside the lock so the receive side is not held up while frames
@@ -64,7 +65,6 @@ Partial Public Class Frm48
             End If
             '此处为队列操作
 
-            ManualReset.Reset()
         End While
     End Sub
 
