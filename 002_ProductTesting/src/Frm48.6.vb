@@ -36,9 +36,9 @@ Partial Public Class Frm48
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            ' Any exception is shown as a closed-port message while SerialPort1 is closed,
-            ' whatever the comm mode. Otherwise it is logged with the module name and time.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode, any exception is shown as a closed-port message while SerialPort1 is
+            ' closed. Otherwise it is logged with the module name and time.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim + "手动读取参数 报错:" + ex.Message + "时间:" + Now.ToString)
@@ -48,8 +48,9 @@ Partial Public Class Frm48
     Private Sub Interval(ByVal count As Integer)
         Try
             ' With AcqInterval at 5, reads go out only when count is 0, 5, 10 and so on. An
-            ' AcqInterval of 0 raises DivideByZeroException, which the empty Catch below swallows.
+            ' AcqInterval of 0 raises DivideByZeroException, which the Catch below logs.
             If count Mod AcqInterval = 0 Then
+                If CheckXunHuan.Checked = True AndAlso LoopModNum > UBound(ModAddr) Then LoopModNum = 0
                 LblDCS.Text = "电参数信息：" + CStr(LocalData.ModAddr(LoopModNum)).Trim + "号地址"
                 LblDN.Text = "电能信息：" + CStr(LocalData.ModAddr(LoopModNum)).Trim + "号地址"
                 Dim Buf() As Byte
@@ -57,7 +58,7 @@ Partial Public Class Frm48
                     If LoopModNum > UBound(ModAddr) Then LoopModNum = 0
                     CmbDtAddr.SelectedIndex = LoopModNum
                     ' Model is late-bound. If ModName is neither driver, it stays Nothing, the
-                    ' ReadData call throws and the whole tick is dropped silently.
+                    ' ReadData call throws and the whole tick is dropped and logged.
                     Dim Model As Object = Nothing
                     Select Case LocalData.EquipData.ModName.Trim
                         Case "LCDGDTSD206"
@@ -153,7 +154,7 @@ Partial Public Class Frm48
                 End If
             End If
         Catch ex As Exception
-
+            RecordError(EquipData.ModName.Trim + "循环读取参数 报错:" + ex.Message + "时间:" + Now.ToString)
         End Try
     End Sub
     Private Sub TimReadData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimReadData.Tick
@@ -222,7 +223,7 @@ Partial Public Class Frm48
                 End Select
             End If
         Catch ex As Exception
-
+            RecordError(EquipData.ModName.Trim + "定时采集参数 报错:" + ex.Message + "时间:" + Now.ToString)
         End Try
     End Sub
     Private Sub BtnStartGather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartGather.Click
@@ -381,7 +382,7 @@ Partial Public Class Frm48
 
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim + "读出线参数" + CmbParaType.Text.Trim + " 报错:" + ex.Message + "时间:" + Now.ToString)
@@ -413,7 +414,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim + "读取基本配置参数 报错:" + ex.Message + "时间:" + Now.ToString)
