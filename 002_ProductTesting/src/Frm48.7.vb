@@ -82,9 +82,9 @@ Partial Public Class Frm48
       End Select
 
     Catch ex As Exception
-      ' When the port is closed, any exception shows the open-port prompt and is not logged, even
-      ' on the UDP and TCP paths.
-      If Not LocalData.SerialPort1.IsOpen Then
+      ' On the serial path with the port closed, any exception shows the open-port prompt and is
+      ' not logged.
+      If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
         MessageBox.Show("请先打开串口")
         Exit Sub
       End If
@@ -488,7 +488,7 @@ Partial Public Class Frm48
       End Select
 
     Catch ex As Exception
-      If Not LocalData.SerialPort1.IsOpen Then
+      If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
         MessageBox.Show("请先打开串口")
         Exit Sub
       End If
