@@ -58,9 +58,8 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            ' If the serial port is closed, any error shows this prompt and is not logged,
-            ' whichever transport failed.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, any error shows this prompt and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -145,7 +144,7 @@ Partial Public Class Frm48
             End Select
 
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -369,7 +368,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -427,7 +426,7 @@ Partial Public Class Frm48
             End Select
 
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -473,7 +472,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -515,7 +514,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -570,7 +569,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
