@@ -15,7 +15,7 @@ Partial Public Class Frm48
     '设置屏蔽值
     Private Sub CmdSetAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSetAll.Click
         Try
-            If Not IsNumeric(Me.TxtSetAddr.Text) Then
+            If Not IsNumeric(Me.CmbDtAddr.Text) Then
                 MessageBox.Show("地址设定值必须为数字")
                 Exit Sub
             End If
@@ -52,12 +52,13 @@ Partial Public Class Frm48
                     TCP.Send(CLng(SelectedID), SendByte)
             End Select
         Catch ex As Exception
-            ' The open-port prompt depends only on the serial port state, whatever the
-            ' communication mode.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode with the serial port closed the operator is prompted and nothing is logged.
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "设置屏蔽值" & _
+                                   " 报错:" & ex.Message & "时间:" & Now.ToString())
         End Try
     End Sub
 
@@ -95,8 +96,8 @@ Partial Public Class Frm48
 
             End Select
         Catch ex As Exception
-            ' With the serial port closed the operator is prompted and nothing is logged.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode with the serial port closed the operator is prompted and nothing is logged.
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
