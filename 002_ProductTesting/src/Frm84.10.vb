@@ -85,9 +85,9 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            ' While the serial port is closed, any failure shows this prompt and leaves without
-            ' logging, whichever transport is selected.
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            ' On the serial transport with the port closed, any failure shows this prompt and
+            ' leaves without logging.
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "设置出线电压 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
         ' Runs after a logged failure too, but not after the serial-port prompt, which exits
@@ -156,7 +156,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "设置出线电流变比 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
         If OutBBhsh IsNot Nothing Then OutBBhsh.Clear()
@@ -197,7 +197,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取出线电流变比 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -235,7 +235,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取出线电流对应的电压 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -279,7 +279,7 @@ Partial Public Class Frm84
                 End Select
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "控制继电器输出 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -313,7 +313,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取继电器输出状态 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -348,7 +348,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, CtValue)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "进行电能清零 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
