@@ -44,9 +44,9 @@ Partial Public Class Frm84
             End If
 
         Catch exp As Exception
-            ' While SerialPort1 is closed, any failure shows this prompt and is not logged, even
-            ' one raised on the UDP or TCP path.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' On the serial path, while SerialPort1 is closed, any failure shows this prompt and
+            ' is not logged.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -101,7 +101,7 @@ Partial Public Class Frm84
             End Select
 
         Catch exp As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -165,7 +165,7 @@ Partial Public Class Frm84
             LocalData.Delay(mWaitValue + 1000)
 
         Catch exp As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -215,8 +215,8 @@ Partial Public Class Frm84
                 MsgBox("设备时钟时超出范围(0-23)", MsgBoxStyle.Information, "警告")
                 Exit Sub
             End If
-            If Val(TxtMonth.Text) < 0 Or Val(TxtMonth.Text.Trim) > 12 Then
-                MsgBox("设备时钟月超出范围(0-12)", MsgBoxStyle.Information, "警告")
+            If Val(TxtMonth.Text) < 1 Or Val(TxtMonth.Text.Trim) > 12 Then
+                MsgBox("设备时钟月超出范围(1-12)", MsgBoxStyle.Information, "警告")
                 Exit Sub
             End If
             ' The two-digit range matches what Timer2 writes into TxtYear.
@@ -225,8 +225,7 @@ Partial Public Class Frm84
                 Exit Sub
             End If
             ' The day check comes last because its limit depends on the month and year checked
-            ' above. Months 4, 6, 9 and 11 fall to the 1-30 branch, and so does month 0, which the
-            ' range check above lets through.
+            ' above. Months 4, 6, 9 and 11 fall to the 1-30 branch.
             If Val(TxtMonth.Text) = 1 Or Val(TxtMonth.Text) = 3 Or Val(TxtMonth.Text) = 5 Or Val(TxtMonth.Text) = 7 Or Val(TxtMonth.Text) = 8 Or Val(TxtMonth.Text) = 10 Or Val(TxtMonth.Text) = 12 Then
                 If Val(TxtDay.Text) < 1 Or Val(TxtDay.Text) > 31 Then
                     MsgBox("设备时钟日超出范围(1-31)", MsgBoxStyle.Information, "警告")
@@ -300,7 +299,7 @@ Partial Public Class Frm84
             LocalData.Delay(mWaitValue + 1000)
 
         Catch exp As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -339,7 +338,7 @@ Partial Public Class Frm84
             End Select
 
         Catch exp As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -375,7 +374,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, bt)
             End Select
         Catch exp As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
