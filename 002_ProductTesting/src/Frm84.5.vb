@@ -104,9 +104,9 @@ Partial Public Class Frm84
             End Select
 
         Catch ex As Exception
-            ' Any failure, including one on UDP or TCP, shows this prompt when the serial port is
-            ' closed, and in that case nothing is logged.
-            If Not SerialPort1.IsOpen Then
+            ' On the serial link, any failure shows this prompt when the serial port is closed, and
+            ' in that case nothing is logged.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -117,17 +117,18 @@ Partial Public Class Frm84
         Try
             Dim b_array() As Byte = Nothing
             ' lhg is late-bound so that either driver can be called through ReadData and ReadElec.
-            ' Any other module name leaves it Nothing, so the call throws and the empty Catch ends
+            ' Any other module name leaves it Nothing, so the call throws and the Catch ends
             ' this pass without sending.
             Dim lhg
             ' Reads run only on every AcqInterval-th count, so AcqInterval must be non-zero. With
             ' AcqInterval = 5, counts 5, 10 and 15 read, and 1 to 4 do nothing.
             If count Mod AcqInterval = 0 Then
+                If CheckXunHuan.Checked AndAlso LoopModNum > UBound(ModAddr) Then LoopModNum = 0
                 LblDCS.Text = "电参数信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址"
                 LblDN.Text = "电能信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址"
                 If CheckXunHuan.Checked Then
                     ' LoopModNum is increased after each pass and can run one past the end. With
-                    ' three addresses (0..2), it reaches 3 after index 2 and is reset to 0 here
+                    ' three addresses (0..2), it reaches 3 after index 2 and is reset to 0
                     ' before ModAddr is indexed.
                     If LoopModNum > UBound(ModAddr) Then LoopModNum = 0
                     CmbDtAddr.SelectedIndex = LoopModNum
@@ -225,7 +226,8 @@ Partial Public Class Frm84
                 End If
             End If
         Catch ex As Exception
-
+            TL2.Text = "通讯状态: " & ex.Message
+            RecordError(EquipData.ModName.Trim & "循环读取参数 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #Region "电参数信息"
@@ -303,7 +305,8 @@ Partial Public Class Frm84
                 Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-
+            TL2.Text = "通讯状态: " & ex.Message
+            RecordError(EquipData.ModName.Trim & "定时读取参数 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
 
     End Sub
