@@ -251,9 +251,9 @@ Partial Public Class Frm84
             End Select
 
         Catch ex As Exception
-            ' This check runs for any exception, including one from the UDP or TCP path. While the
-            ' serial port is closed, the message is shown and nothing is logged.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' This check runs only when the serial link is chosen. While the serial port is
+            ' closed there, the message is shown and nothing is logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -297,7 +297,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, Buffer)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -401,7 +401,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, Buffer)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
