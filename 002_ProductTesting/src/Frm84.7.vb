@@ -3,7 +3,7 @@ Partial Public Class Frm84
 
     Private Sub DataDeal84(ByVal data() As Byte)
 
-        ' Any exception ends handling of this reply with nothing shown. Controls already updated
+        ' Any exception ends handling of this reply and is shown in Lblinf. Controls already updated
         ' keep their new values.
         Try
             Dim mDeal As New Modbus84
@@ -285,8 +285,8 @@ Partial Public Class Frm84
                 Lblinf.Text = "通讯失败"
             End If
 
-        Catch
-
+        Catch ex As Exception
+            Lblinf.Text = "通讯失败：" & ex.Message
         End Try
     End Sub
 
