@@ -367,7 +367,9 @@ Partial Public Class Frm84
             Else
                 Lblinf.Text = "通讯失败"
             End If
-        Catch
+        Catch ex As Exception
+            Lblinf.Text = "通讯失败"
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "数据处理 报错:" & ex.Message & "时间:" & Now.ToString())
         End Try
     End Sub
     ''' <summary>
@@ -413,9 +415,9 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, tmp)
             End Select
         Catch ex As Exception
-            ' Any exception while the serial port is closed shows this message and is not logged,
-            ' even in UDP or TCP mode.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' On the serial link, any exception while the serial port is closed shows this message
+            ' and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -465,7 +467,7 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, tmp)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
