@@ -91,8 +91,8 @@ Partial Public Class Frm84
             End Select
 
         Catch ex As Exception
-            ' When the serial port is closed, only the prompt is shown and nothing is logged.
-            If Not SerialPort1.IsOpen Then
+            ' When the serial link is selected and its port is closed, only the prompt is shown and nothing is logged.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口") : Exit Sub
             End If
             RecordError(LocalData.EquipData.ModName.Trim() & "设置出线电流量程 报错:" & ex.Message & "时间:" & Now.ToString())
@@ -356,7 +356,7 @@ Partial Public Class Frm84
             End Select
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口") : Exit Sub
             End If
             RecordError(LocalData.EquipData.ModName.Trim() & "读取是否乘变比参数 报错:" & ex.Message & "时间:" & Now.ToString())
@@ -409,7 +409,7 @@ Partial Public Class Frm84
 
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口") : Exit Sub
             End If
             RecordError(LocalData.EquipData.ModName.Trim() & "设置乘变比参数 报错:" & ex.Message & "时间:" & Now.ToString())
@@ -450,7 +450,7 @@ Partial Public Class Frm84
 
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口") : Exit Sub
             End If
             RecordError(LocalData.EquipData.ModName.Trim() & "读取电能参数 报错:" & ex.Message & "时间:" & Now.ToString())
