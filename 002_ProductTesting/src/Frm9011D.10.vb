@@ -273,7 +273,11 @@ Partial Public Class Frm9011D
                                 ' For example, the value "220.1,OK" sets columns 2 and 3.
                                 If item.SubItems.Count > 2 Then
                                     For m = 0 To TwoValue.Length - 1
-                                        item.SubItems(m + 2).Text = TwoValue(m)
+                                        If m + 2 < item.SubItems.Count Then
+                                            item.SubItems(m + 2).Text = TwoValue(m)
+                                        Else
+                                            item.SubItems.Add(TwoValue(m))
+                                        End If
                                     Next
                                 Else
                                     For m = 0 To TwoValue.Length - 1
@@ -364,8 +368,6 @@ Partial Public Class Frm9011D
         Me.BtnZNJC.Enabled = False
         Me.RadioButton1.Enabled = False
         Me.RadioButton2.Enabled = False
-        ' The port is opened here whatever mode is selected in CmbCommModel.
-        If Not SerialPort1.IsOpen Then SerialPort1.Open()
         Dim ED29033D As IXTETOR9011D
         Dim ED2903D As IXTETOR9033D
         Dim ED2913A As IXTETOR9133A
@@ -397,6 +399,8 @@ Partial Public Class Frm9011D
             AddArr(myData, True)
             Select Case Me.CmbCommModel.Text
                 Case "串口"
+                    ' The port is opened only when serial mode is selected in CmbCommModel.
+                    If Not SerialPort1.IsOpen Then SerialPort1.Open()
                     ' This is the number of bytes in the request, UBound + 1.
                     mSendLength = UBound(myData, 1) + 1
                     ' Val reads the leading number of the text, and non-numeric text gives 0. For
@@ -432,7 +436,7 @@ Partial Public Class Frm9011D
                                 SerialPort1.Close()
                                 ' Under Option Strict Off the string is converted to a number. A
                                 ' non-numeric entry throws, and the outer Catch ends the search
-                                ' without a status message.
+                                ' with a status message.
                                 SerialPort1.BaudRate = BTL(btlIndex).Trim
                                 Me.Lblinf.Text = "正在检测:" & BTL(btlIndex).Trim & "," & Verfy(vfyIndex).Trim
                                 '串口通讯参数配置
@@ -503,6 +507,11 @@ Partial Public Class Frm9011D
                     TCP.Send(SelectedID, myData)
             End Select
         Catch ex As Exception
+            Me.Lblinf.Text = "通讯状态: " & ex.Message
+            Me.BtnStopZNJC.Enabled = False
+            Me.BtnZNJC.Enabled = True
+            Me.RadioButton1.Enabled = True
+            Me.RadioButton2.Enabled = True
         End Try
     End Sub
 
