@@ -90,7 +90,7 @@ Partial Public Class Frm9011D
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen = True Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen = True Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -179,6 +179,7 @@ Partial Public Class Frm9011D
                     End If
                     Dim IXTETOR9033D As New IXTETOR9033D
                     Dim Value As New IXTETOR9033D.ModuleValue
+                    Value.AOOModeIndex = CmbAOO.SelectedIndex
                     Value.AMax = CDbl(TxtAMAX.Text.Trim)
                     Value.AMin = CDbl(TxtAMIN.Text.Trim)
                     cmd = IXTETOR9033D.SetAOOValue(Val(CmbDtAddr.Text), Value)
@@ -212,7 +213,7 @@ Partial Public Class Frm9011D
                     TCP.Send((SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen = True Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen = True Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -263,7 +264,7 @@ Partial Public Class Frm9011D
             LocalData.Delay(mWaitValue + 1000)
 
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen = True Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen = True Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -272,18 +273,19 @@ Partial Public Class Frm9011D
         End Try
     End Sub
     ''' <summary>
-    ''' Common send path. On serial it records the length and wait, clears the buffers and shows
-    ''' StateStr in the status bar. On UDP and TCP it only sends, leaving mWaitValue unchanged.
+    ''' Common send path. It sets the wait from the pause box on every transport. On serial it also
+    ''' records the length, clears the buffers and shows StateStr in the status bar. On UDP and TCP
+    ''' it only sends.
     ''' </summary>
     Private Sub SendCmd(ByVal cmd() As Byte, ByVal StateStr As String)
         LocalData.AddArr(cmd, True)
+        mWaitValue = Val(TxtPause.Text.Trim) * 1000
         Select Case CmbCommModel.Text
             Case "串口"
                 If LocalData.IsHongWai Then
                     mSendLength = UBound(cmd) + 1
                 End If
                 mSendLength = UBound(cmd) + 1
-                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                 LocalData.SerialPort1.DiscardInBuffer()
                 LocalData.SerialPort1.DiscardOutBuffer()
                 LocalData.SerialPort1.Write(cmd, 0, cmd.Length)
@@ -304,11 +306,10 @@ Partial Public Class Frm9011D
             Dim cmd As Byte()
             cmd = IXTETOR9033D.ReadSwitchLimit(Val(CmbDtAddr.Text))
             SendCmd(cmd, "正在读取报警上下限值")
-            ' The wait uses mWaitValue as just set by SendCmd on serial. On UDP or TCP it uses the
-            ' last stored value.
+            ' The wait uses mWaitValue as just set by SendCmd.
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen = True Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen = True Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
