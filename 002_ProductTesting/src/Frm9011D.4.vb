@@ -31,11 +31,24 @@ Partial Public Class Frm9011D
                     Exit Function
                 End If
                 Dim sendbytes() As Byte = mEDAZL2B.SetElec(Val(CmbDtAddr.Text), sendValue, TmpID)
+                LocalData.AddArr(sendbytes, True)
+                Select Case CmbCommModel.Text
+                    Case "串口"
+                        mSendLength = UBound(sendbytes) + 1
+                        mWaitValue = Val(TxtPause.Text.Trim()) * 1000
+                        LocalData.SerialPort1.DiscardInBuffer()
+                        LocalData.SerialPort1.DiscardOutBuffer()
+                        LocalData.SerialPort1.Write(sendbytes, 0, sendbytes.Length)
+                    Case "UDP"
+                        UDP.Send(Val(SelectedID), sendbytes)
+                    Case "TCP"
+                        TCP.Send(SelectedID, sendbytes)
+                End Select
             End If
         Catch ex As Exception
-            ' While the serial port is closed, any failure is reported as a closed port and not
-            ' logged, whatever the comm mode.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode, while the serial port is closed, any failure is reported as a closed
+            ' port and not logged.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
@@ -86,8 +99,8 @@ Partial Public Class Frm9011D
                     TCP.Send(SelectedID, sendbytes)
             End Select
         Catch ex As Exception
-            ' As in SetDN, a closed serial port takes priority over logging the error.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode, a closed serial port takes priority over logging the error.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
@@ -164,6 +177,7 @@ Partial Public Class Frm9011D
                     DataDeal9133ADP(data)
             End Select
         Catch ex As Exception
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "解析数据 报错:" & ex.Message & "时间:" & Now.ToString())
         End Try
     End Sub
 End Class
