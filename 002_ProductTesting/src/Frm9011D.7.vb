@@ -397,7 +397,7 @@ Partial Public Class Frm9011D
 
 
         Catch ex As Exception
-
+            Lblinf.Text = "通讯失败"
         End Try
     End Function
 
