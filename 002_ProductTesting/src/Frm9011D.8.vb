@@ -9,8 +9,8 @@ Partial Public Class Frm9011D
     ''' </summary>
     Public Function DataDeal9133AT1(ByVal Data() As Byte)
         ' Any exception, such as a missing control, a bad index or an out-of-range SelectedIndex,
-        ' is swallowed. Controls updated before the failing line keep their new values, the rest
-        ' keep their old ones, and no status text is shown.
+        ' is caught and its message is shown in Lblinf. Controls updated before the failing line
+        ' keep their new values, and the rest keep their old ones.
         Try
             Dim mModReadData1 As New IXTETOR9133AT1
             Dim mModReadData As New IXTETOR9133AT1.ModuleValue
@@ -261,7 +261,7 @@ Partial Public Class Frm9011D
                             LblDCSdw.Visible = True
                             ' The module index comes from the selected address, not from
                             ' LoopModNum. If nothing is selected the index is -1, the array read
-                            ' throws, and the exception is swallowed.
+                            ' throws, and the error is shown in Lblinf.
                             Dim ModNum = CmbDtAddr.SelectedIndex
                             ' Every value from 1 to 40 matches one case, so DcsMaxV is always
                             ' reassigned before it is used below.
@@ -358,7 +358,7 @@ Partial Public Class Frm9011D
                 Lblinf.Text = "通讯失败"
             End If
         Catch ex As Exception
-
+            Lblinf.Text = "数据处理失败：" & ex.Message
         End Try
     End Function
 
