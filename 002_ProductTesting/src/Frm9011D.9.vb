@@ -8,8 +8,8 @@ Partial Public Class Frm9011D
     Private Function DataDeal9133ADP(Data() As Byte)
         ' Decodes one reply from an IXTETOR9133ADP module and routes it by command type to the
         ' controls that show it. A Nothing result from DealData is reported as a communication
-        ' failure. Any exception ends the handling with nothing reported, and controls already
-        ' updated keep their new values.
+        ' failure. Any exception ends the handling and its message is shown in Lblinf, and controls
+        ' already updated keep their new values.
         Try
             Dim myTmp As Double = 1
             Dim myIXTETOR9133ADP As New IXTETOR9133ADP
@@ -54,6 +54,7 @@ Partial Public Class Frm9011D
                         ' listed twice. Column order: 0 blank, 1 address, 2 model, 3 U0, 4 I0, 5
                         ' and 6 blank, 7 BBH, 8 model name.
                         LVAddr.BeginUpdate()
+                        Try
                         Dim Litems As ListViewItem
                         Litems = New ListViewItem("")
                         LVAddr.Items.Add(Litems)
@@ -68,7 +69,9 @@ Partial Public Class Frm9011D
                         Litems.SubItems.Add("")
                         Litems.SubItems.Add(myModValue.BBH)
                         Litems.SubItems.Add(myModValue.ModelName)
+                        Finally
                         LVAddr.EndUpdate()
+                        End Try
                     End If
                 ElseIf myModValue.DataType = IXTETOR9133ADP.CommandType.ReadBB Then
                     '读标定参数
@@ -151,6 +154,7 @@ Partial Public Class Frm9011D
             End If
 
         Catch ex As Exception
+            Lblinf.Text = ex.Message
         End Try
     End Function
     '处理报警的信息
