@@ -73,10 +73,9 @@ Partial Public Class Frm9015
                 Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            ' Any exception with the serial port closed only shows the prompt and is not logged,
-            ' even when UDP or TCP was selected. Only errors raised while the port is open reach
-            ' RecordError.
-            If Not SerialPort1.IsOpen Then
+            ' An exception with the serial link selected and the port closed only shows the prompt
+            ' and is not logged. All other errors reach RecordError.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -153,7 +152,7 @@ Partial Public Class Frm9015
             End If
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -219,7 +218,7 @@ Partial Public Class Frm9015
 
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -282,7 +281,7 @@ Partial Public Class Frm9015
                 Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
 
                 MessageBox.Show("请先打开串口")
                 Exit Sub
@@ -352,7 +351,7 @@ Partial Public Class Frm9015
                 Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -421,7 +420,7 @@ Partial Public Class Frm9015
             End If
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -437,10 +436,10 @@ Partial Public Class Frm9015
     End Sub
 
     ''' <summary>
-    ''' Calls the stop-gather handler whenever the tab selection changes while TabIndex is nonzero.
+    ''' Calls the stop-gather handler whenever the tab selection changes to a page other than the first.
     ''' </summary>
     Private Sub TabControl2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl2.SelectedIndexChanged
-        If TabControl2.TabIndex <> 0 Then
+        If TabControl2.SelectedIndex <> 0 Then
             BtnStopGather_Click(sender, e)
         End If
     End Sub
