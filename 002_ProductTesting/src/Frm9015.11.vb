@@ -254,9 +254,9 @@ Partial Public Class Frm9015
                     End If
             End Select
         Catch ex As Exception
-            ' Any exception raised while the serial port is closed shows this prompt and is not
-            ' logged. That includes a failed UDP or TCP send.
-            If Not SerialPort1.IsOpen Then
+            ' In serial mode, any exception raised while the serial port is closed shows this
+            ' prompt and is not logged. UDP and TCP errors are logged.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口") : Exit Sub
             End If
             RecordError(EquipData.ModName.Trim + "设置设备配置 报错:" + ex.Message + "时间:" + Now.ToString)
