@@ -110,11 +110,26 @@ Partial Public Class Frm9015
     ''''''''''''''''''''''''''''''''''''''''''搜索数据轮询操作''''''''''''''''''''''
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                ' Restores the same controls as BtnStopSearch_Click, so keep both in step.
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             ' Shows the address being probed before it is sent.
             LblSearchAddr.Text = SearchAddr
             CommandName = "搜索设备"
             Dim AscStr As String = "" '十进制数
             Dim HexArr() As Byte '十六进制数
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             ' Branches differ only in the handler class. ProtocolType 0 sends an ASCII string, 1
             ' uses SearchDataHex, and any other value uses SearchData. An unlisted module name
             ' sends nothing but still waits and advances.
@@ -128,7 +143,6 @@ Partial Public Class Frm9015
                             Case "串口"
                                 ' ASCII frames count characters, not bytes.
                                 mSendLength = AscStr.Length
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 ' Cleared before each probe so leftover bytes from the previous
                                 ' address are not read as this reply.
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
@@ -149,7 +163,6 @@ Partial Public Class Frm9015
                             Case "串口"
                                 ' Byte count of the frame. An array with UBound 7 gives 8.
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -165,7 +178,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -184,7 +196,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = AscStr.Length
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(AscStr, 0, AscStr.Length)
@@ -200,7 +211,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -216,7 +226,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -235,7 +244,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = AscStr.Length
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(AscStr, 0, AscStr.Length)
@@ -251,7 +259,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -267,7 +274,6 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(HexArr) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer() '清空线程，准备通讯
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexArr, 0, HexArr.Length)
@@ -281,37 +287,24 @@ Partial Public Class Frm9015
             End Select
              
             ' TxtPause is in seconds, so "0.5" waits 500 + 300 = 800 ms before the next address.
-            ' This tick sets mWaitValue only in the serial branch, so UDP and TCP reuse the last
-            ' serial value, or 0 if none was set. The wait runs on the UI thread, so the form
-            ' takes no input until it ends.
-            Threading.Thread.Sleep(mWaitValue + 300)
-            ' Range is inclusive. Start 1, stop 3 probes 1, 2 and 3, and then the timer stops.
-            If SearchAddr < StopAddr Then
-                SearchAddr += 1
-            Else
-                ' Restores the same controls as BtnStopSearch_Click, so keep both in step.
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-            End If
+            ' The pause is read in every mode. The wait sets the timer interval, so the next
+            ' address is probed after it without blocking the UI thread.
+            TimSearchData.Interval = mWaitValue + 300
+            SearchAddr += 1
         Catch ex As Exception
-            ' Timer stays enabled and SearchAddr is not advanced, so the next tick resends the
-            ' same address. Errors with the port open show no message.
-            If SerialPort1.IsOpen = False Then
+            ' Any error stops the search, so the timer sends no more and shows one message.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        ' Opens the serial port whatever CmbCommModel says, and before the range check, so a
-        ' rejected range still leaves it open.
-        If SerialPort1.IsOpen = False Then SerialPort1.Open()
+        ' Opens the serial port in serial mode only, and before the range check, so a rejected
+        ' range still leaves it open.
+        If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then SerialPort1.Open()
         ' Start must not exceed stop, and both must lie in 0..247. Val reads up to the first
         ' non-digit, so "12a" counts as 12 and "abc" as 0.
         If Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text) Or Val(TxtStartAddr.Text) < 0 Or Val(TxtStopAddr.Text) > 247 Then
@@ -337,8 +330,8 @@ Partial Public Class Frm9015
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then '不是页面一则没有执行该页面的代码
-            ' Val of empty text is 0, so an empty address passes this check.
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            ' Val of empty text is 0, so an empty address fails this check.
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
