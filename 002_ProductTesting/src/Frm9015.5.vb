@@ -13,6 +13,7 @@ Partial Public Class Frm9015
         Try
             LocalData.CommandName = "读取数据"
             StrRecData = ""
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
 
             ' Val reads only the leading number, so "12abc" shows as 12 and non-numeric text as 0.
             LblDCS.Text = "参数信息：" + CStr(Val(CmbDtAddr.Text)).Trim + "号地址"
@@ -31,9 +32,8 @@ Partial Public Class Frm9015
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = StrRecData.Length
-                                ' mWaitValue is set only on the serial path. Over UDP or TCP it
-                                ' keeps its last value (0 before any serial read), so the delay
-                                ' falls back to 1000.
+                                ' mWaitValue is also set at the start of each read, so UDP and
+                                ' TCP follow the same pause setting.
                                 mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 ' Clearing both buffers first keeps leftover bytes from an earlier
                                 ' exchange from being taken as this reply.
@@ -130,9 +130,9 @@ Partial Public Class Frm9015
 
             End If
         Catch ex As Exception
-            ' Any exception raised while the serial port is closed, even on UDP or TCP, only shows
+            ' On the serial path, any exception raised while the serial port is closed only shows
             ' this prompt and is not recorded.
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Return
             End If
