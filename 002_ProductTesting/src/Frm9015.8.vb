@@ -306,9 +306,9 @@ Partial Public Class Frm9015
             End Select
 
         Catch ex As Exception
-            ' If the port is closed, any exception only shows a prompt to open it and is not
-            ' recorded. Otherwise it is logged with the module name and time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, any exception only shows a prompt to open it and
+            ' is not recorded. Otherwise it is logged with the module name and time.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
