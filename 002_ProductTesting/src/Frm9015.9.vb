@@ -210,9 +210,9 @@ Partial Public Class Frm9015
 
         Catch ex As Exception
 
-            ' This check runs for every transport, so while the serial port is closed any
-            ' exception here, including one from UDP or TCP, shows this message and is not logged.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' This check runs only for the serial transport, so while the serial port is closed a
+            ' serial exception here shows this message and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -339,7 +339,7 @@ Partial Public Class Frm9015
             End If
         Catch ex As Exception
 
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -412,7 +412,7 @@ Partial Public Class Frm9015
             End If
 
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
