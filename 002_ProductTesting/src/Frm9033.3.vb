@@ -11,13 +11,29 @@ Partial Public Class Frm9033
         Dim SendStr As String
         Dim IXTETOR9033A As IXTETOR9033A
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                ' This restores the same control states as BtnStopSearch_Click.
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.text = SearchAddr
             ' The stop button clears Enabled, so a tick that arrives after a stop exits without
             ' sending.
             If Not TimSearchData.Enabled Then Exit Sub
             SendStr = ""
-            ' Only model IXTETOR9033A sends anything. Any other model still sleeps and moves on to the
+            ' Only model IXTETOR9033A sends anything. Any other model still waits and moves on to the
             ' next address, so the scan runs through the range sending nothing.
+            ' The pause box is in seconds and is read in every mode. "0.5" becomes 500 ms.
+            mWaitValue = Val(TxtPause.Text.Trim()) * 1000
             Select Case LocalData.EquipData.ModName.Trim
                 Case "IXTETOR9033A"
                     IXTETOR9033A = New IXTETOR9033A
@@ -28,7 +44,6 @@ Partial Public Class Frm9033
                             Select Case CmbCommModel.Text
                                 Case "串口"
                                     mSendLength = SendStr.Length
-                                    mWaitValue = Val(TxtPause.Text.Trim()) * 1000
                                     ' Bytes still waiting from an earlier address are dropped
                                     ' before this probe is written.
                                     LocalData.SerialPort1.DiscardInBuffer()
@@ -49,7 +64,6 @@ Partial Public Class Frm9033
                                     ' UBound + 1 is the array length, the same value as
                                     ' SendByt.Length.
                                     mSendLength = UBound(SendByt) + 1
-                                    mWaitValue = Val(TxtPause.Text.Trim()) * 1000
                                     LocalData.SerialPort1.DiscardInBuffer()
                                     LocalData.SerialPort1.DiscardOutBuffer()
                                     LocalData.SerialPort1.Write(SendByt, 0, SendByt.Length)
@@ -65,7 +79,6 @@ Partial Public Class Frm9033
                             Select Case CmbCommModel.Text
                                 Case "串口"
                                     mSendLength = UBound(SendByt) + 1
-                                    mWaitValue = Val(TxtPause.Text.Trim()) * 1000
                                     LocalData.SerialPort1.DiscardInBuffer()
                                     LocalData.SerialPort1.DiscardOutBuffer()
                                     LocalData.SerialPort1.Write(SendByt, 0, SendByt.Length)
@@ -77,42 +90,38 @@ Partial Public Class Frm9033
                             End Select
                     End Select
             End Select
-            ' This sleeps on the UI thread, so the form stays frozen for mWaitValue + 300 ms on
-            ' every address. For example, a pause of "0.5" blocks for 800 ms. UDP and TCP never
-            ' set mWaitValue, so they reuse the last serial value, or 0 before any serial send.
-            Threading.Thread.Sleep(mWaitValue + 300)
-            ' StopAddr is inclusive. With 1 to 3, addresses 1, 2 and 3 are probed, and the tick
-            ' that sends to 3 ends the scan.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                ' This restores the same control states as BtnStopSearch_Click.
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-                Exit Sub
-            End If
+            ' The wait sets the timer interval, so the next address is probed after it without
+            ' blocking the UI thread. A pause of "0.5" gives 800 ms per address.
+            TimSearchData.Interval = mWaitValue + 300
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            ' Any exception skips the increment below, so the next tick probes the same address
-            ' again. Errors other than a closed port are dropped without a message or log.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode a closed port stops the scan. Other errors are logged and the scan
+            ' moves on to the next address, or ends after StopAddr.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
+                BtnStopSearch_Click(sender, e)
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
-
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now().ToString)
+            If SearchAddr < StopAddr Then
+                SearchAddr = SearchAddr + 1
+            Else
+                BtnStopSearch_Click(sender, e)
+            End If
         End Try
     End Sub
 
     '开始搜索设备
     Private Sub BtnStartSearch_Click(sender As Object, e As EventArgs) Handles BtnStartSearch.Click
-        ' The serial port is opened whatever CmbCommModel says. An exception from Open is not
-        ' caught here.
-        If Not LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Open()
+        ' The serial port is opened only in serial mode. If Open fails, the search does not start.
+        If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
+            Try
+                LocalData.SerialPort1.Open()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
+        End If
         ' The address limits follow CmbProtocol.SelectedIndex, but the send format follows
         ' LocalData.EquipData.ProtocolType. Both must name the same protocol. Indexes 0 and 1
         ' allow 0-255; all others allow 0-247.
@@ -144,9 +153,9 @@ Partial Public Class Frm9033
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
-            ' Leaving tab 0 needs an address from 0 to 247. Setting SelectedIndex back to 0 raises
+            ' Leaving tab 0 needs an address from 1 to 247. Setting SelectedIndex back to 0 raises
             ' this event again, and index 0 does nothing.
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
@@ -338,9 +347,8 @@ Partial Public Class Frm9033
                     End Select
             End Select
         Catch ex As Exception
-            ' With the port closed, only a message is shown. Errors are logged only while the port
-            ' is open.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode with the port closed, only a message is shown. Other errors are logged.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
