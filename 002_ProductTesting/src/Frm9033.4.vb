@@ -51,9 +51,9 @@ Partial Public Class Frm9033
                     TCP.Send(SelectedID, mCmd) '发送数据
             End Select
         Catch ex As Exception
-            ' Checked for every failure, whatever CmbCommModel says: with SerialPort1 closed, even
-            ' a UDP or TCP error shows the open-port prompt and is not logged.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' Checked only in serial mode: with SerialPort1 closed there, the open-port prompt is
+            ' shown and nothing is logged; UDP and TCP errors are always logged.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -181,7 +181,7 @@ Partial Public Class Frm9033
             LocalData.Delay(mWaitValue + 1000)
 
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -297,7 +297,7 @@ Partial Public Class Frm9033
             End Select
 
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -397,7 +397,7 @@ Partial Public Class Frm9033
             End Select
 
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -428,12 +428,12 @@ Partial Public Class Frm9033
             End If
             ' The limit follows the protocol index: 255 for ASCII and hex, 247 for Modbus.
             If CmbProtocol.SelectedIndex = 0 Or CmbProtocol.SelectedIndex = 1 Then
-                If Val(TxtSetAddr.Text) < 0.0 Or Val(TxtSetAddr.Text.Trim) > 255.0 Then
+                If Val(TxtSetAddr.Text) < 1.0 Or Val(TxtSetAddr.Text.Trim) > 255.0 Then
                     MsgBox("地址范围错误，应该为1-255", MsgBoxStyle.OkOnly, "系统提示")
                     Exit Sub
                 End If
             Else
-                If Val(TxtSetAddr.Text) < 0.0 Or Val(TxtSetAddr.Text.Trim) > 247.0 Then
+                If Val(TxtSetAddr.Text) < 1.0 Or Val(TxtSetAddr.Text.Trim) > 247.0 Then
                     MsgBox("地址范围错误，应该为1-247", MsgBoxStyle.OkOnly, "系统提示")
                     Exit Sub
                 End If
@@ -478,7 +478,7 @@ Partial Public Class Frm9033
 
 
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
