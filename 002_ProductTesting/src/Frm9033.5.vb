@@ -50,9 +50,9 @@ Partial Public Class Frm9033
 
             End Select
         Catch ex As Exception
-            ' While the serial port is closed, any exception shows the open-port prompt, even for
-            ' UDP or TCP. Otherwise it is logged with the model name.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, any exception shows the open-port prompt.
+            ' Otherwise it is logged with the model name.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(LocalData.EquipData.ModName.Trim & "设置设备波特率 报错:" & ex.Message & "时间:" & Now.ToString())
@@ -122,7 +122,7 @@ Partial Public Class Frm9033
             ' (0 before any) plus 1000.
             Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(LocalData.EquipData.ModName.Trim & "读取设备电量 报错:" & ex.Message & "时间:" & Now.ToString())
