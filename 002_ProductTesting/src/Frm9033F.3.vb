@@ -25,7 +25,7 @@ Partial Public Class Frm9033F
                             ' and is reported as the port being occupied.
                             SerialPort1.BaudRate = P_BTL '设置波特率(也可以自己选择)
                             ' ComSettings is read by position: character 1 is the parity letter, 3
-                            ' is the data bits and 5 is the stop bits. For example, "e,7,2" gives
+                            ' is the data bits and 5 onward is the stop bits. For example, "e,7,2" gives
                             ' even parity, 7 data bits and two stop bits. Any other parity letter
                             ' leaves the port's parity as it is.
                             mParityBit = Mid(ComSettings, 1, 1)
@@ -37,7 +37,7 @@ Partial Public Class Frm9033F
                                 SerialPort1.Parity = Parity.Odd
                             End If
                             SerialPort1.DataBits = CInt(Mid(ComSettings, 3, 1)) '设置数据位
-                            mStopBit = Mid(ComSettings, 5, 1)
+                            mStopBit = Mid(ComSettings, 5).Trim
                             '设置停止位
                             If mStopBit = CStr(1) Then
                                 SerialPort1.StopBits = StopBits.One
@@ -47,6 +47,9 @@ Partial Public Class Frm9033F
                                 SerialPort1.StopBits = StopBits.OnePointFive
                             End If
                         Catch ex As Exception
+                            If SerialPort1.IsOpen Then
+                                SerialPort1.Close()
+                            End If
                             MessageBox.Show("串口已经被占用,请重新选择串口!")
                             Exit Sub
                         End Try
@@ -217,15 +220,18 @@ Partial Public Class Frm9033F
     End Sub
 
     ''' <summary>
-    ''' Each tick sends one search frame to SearchAddr and then blocks the UI thread twice: Delay
-    ''' for the pause plus 1000 ms, then Thread.Sleep for the pause plus 200 ms. For example, a
-    ''' pause of 2 gives a 3000 ms delay and a 2200 ms sleep.
+    ''' Each tick sends one search frame to SearchAddr, waits in Delay for the pause plus 1000 ms,
+    ''' then sets the timer interval to the pause plus 200 ms, so the next address is probed after
+    ''' it without blocking the UI thread. For example, a pause of 2 gives a 3000 ms delay and a
+    ''' 2200 ms interval.
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
             LblSearchAddr.Text = SearchAddr
             CommandName = "搜索设备"
             Dim SCmd As String = ""
+            ' The pause box is in seconds and is read in every mode.
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case EquipData.ModName.Trim
                 Case "IXTETOR9033F"
                     Dim IXTETOR9033F As New IXTETOR9033F
@@ -235,10 +241,6 @@ Partial Public Class Frm9033F
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = SCmd.Length
-                                ' mWaitValue is only refreshed in the serial branch. For UDP and
-                                ' TCP, the wait reuses whatever value was last set, which starts
-                                ' at 0.
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 ' Both buffers are cleared before writing, so any bytes left from
                                 ' the previous address are not taken as the reply to this one.
                                 SerialPort1.DiscardInBuffer()
@@ -261,7 +263,6 @@ Partial Public Class Frm9033F
                             Case "串口"
                                 ' UBound plus 1 is the byte count of the frame.
                                 mSendLength = UBound(HexCMD) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer()
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(HexCMD, 0, HexCMD.Length)
@@ -278,7 +279,6 @@ Partial Public Class Frm9033F
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = SCmd.Length
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer()
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(SCmd, 0, SCmd.Length)
@@ -296,7 +296,6 @@ Partial Public Class Frm9033F
                         Select Case CmbCommModel.Text
                             Case "串口"
                                 mSendLength = UBound(ModHexCMD) + 1
-                                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                                 SerialPort1.DiscardInBuffer()
                                 SerialPort1.DiscardOutBuffer()
                                 SerialPort1.Write(ModHexCMD, 0, ModHexCMD.Length)
@@ -309,7 +308,7 @@ Partial Public Class Frm9033F
                         Delay(mWaitValue + 1000)
                     End If
             End Select
-            Thread.Sleep(mWaitValue + 200)
+            TimSearchData.Interval = mWaitValue + 200
 
             ' StopAddr is inclusive. After the frame for StopAddr is sent, the timer stops and the
             ' search controls are restored.
@@ -326,18 +325,21 @@ Partial Public Class Frm9033F
                 MessageBox.Show("搜索完毕")
             End If
         Catch ex As Exception
-            ' Any failure before the increment leaves SearchAddr unchanged, so the next tick
-            ' retries the same address. The error is only reported when the serial port is closed;
-            ' otherwise it is dropped.
-            If SerialPort1.IsOpen = False Then
+            ' Any failure stops the search. In serial mode with the port closed the user is asked
+            ' to open it; otherwise the error is shown.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
+                BtnStopSearch_Click(sender, e)
                 MessageBox.Show("请先打开串口")
                 Exit Sub
+            Else
+                BtnStopSearch_Click(sender, e)
+                MessageBox.Show("搜索设备出错:" & ex.Message)
             End If
         End Try
     End Sub
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        If SerialPort1.IsOpen = False Then
+        If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
             SerialPort1.Open()
         End If
         ' The accepted range is 0 to 247, with the start no greater than the stop. Val turns
@@ -363,8 +365,8 @@ Partial Public Class Frm9033F
 
     Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
-            ' The check accepts 0 to 247.
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            ' The check accepts 1 to 247.
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
