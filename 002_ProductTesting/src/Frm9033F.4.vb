@@ -11,9 +11,9 @@ Partial Public Class Frm9033F
     ''' </summary>
     Private Sub TimReadData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimReadData.Tick
 
-        ' Any exception ends the tick silently. TimReadData stays enabled, so the next tick starts
-        ' the whole sequence again. A failed send skips the rest of that tick's requests, and in
-        ' loop mode LoopModNum is not advanced.
+        ' Any exception ends the tick and shows its message in TL2. TimReadData stays enabled, so
+        ' the next tick starts the whole sequence again. A failed send skips the rest of that
+        ' tick's requests, and in loop mode LoopModNum moves on to the next address.
         Try
 
             ' This is checked only at the start of a tick. A stop requested during the Delay calls
@@ -589,6 +589,8 @@ Partial Public Class Frm9033F
             End If
 
         Catch ex As Exception
+            TL2.Text = "通讯状态: " & ex.Message
+            If CheckXunHuan.Checked = True Then LoopModNum = LoopModNum + 1
         End Try
     End Sub
 
