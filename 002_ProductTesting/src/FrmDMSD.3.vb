@@ -7,9 +7,9 @@ Partial Public Class FrmDMSD
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
 
-        ' The port is opened before the range is checked, so it stays open even when the range is
-        ' rejected.
-        If LocalData.SerialPort1.IsOpen = False Then LocalData.SerialPort1.Open()
+        ' In serial mode the port is opened before the range is checked, so it stays open even when
+        ' the range is rejected.
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then LocalData.SerialPort1.Open()
 
         ' Val gives 0 for empty or non-numeric text, so a blank start address passes as 0. The
         ' accepted range is 0 to 247, with start not above stop.
@@ -46,7 +46,7 @@ Partial Public Class FrmDMSD
 
         If Me.TabControl1.SelectedIndex = 0 Then
         Else
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 Me.TabControl1.SelectedIndex = 0
                 Exit Sub
@@ -141,6 +141,8 @@ Partial Public Class FrmDMSD
 
         Try
 
+            ' The meter is the one selected in CmbDtAddr, as in the timer's manual branch.
+            Me.LoopModNum = Me.CmbDtAddr.SelectedIndex
             Dim ModuName As String
             ModuName = LocalData.EquipData.ModName.Trim()
             If ModuName = "LCDGDMSD60" Then
@@ -181,9 +183,9 @@ Partial Public Class FrmDMSD
             Call LocalData.Delay(mWaitValue + 1000)
 
         Catch ex As Exception
-            ' A closed port is reported to the user and not logged. Other failures are logged with
-            ' the device name and the time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' A closed port in serial mode is reported to the user and not logged. Other failures
+            ' are logged with the device name and the time.
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 '没打开串口就采集肯定会报错
                 MessageBox.Show("请先打开串口")
                 Exit Sub
@@ -300,7 +302,7 @@ Partial Public Class FrmDMSD
             End If
 
         Catch ex As Exception
-
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim() & "定时采集电参数 报错:" & ex.Message & "时间:" & Now().ToString)
         End Try
 
 
@@ -419,7 +421,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 '没打开串口就采集肯定会报错
                 MessageBox.Show("请先打开串口")
                 Exit Sub
@@ -480,7 +482,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If Me.CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 '没打开串口就采集肯定会报错
                 MessageBox.Show("请先打开串口")
                 Exit Sub
