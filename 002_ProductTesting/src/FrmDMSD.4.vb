@@ -308,9 +308,9 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, Insend)
             End Select
         Catch ex As Exception
-            ' With the serial port closed, every failure only prompts the user to open the port,
-            ' even in UDP or TCP mode. Errors are logged only while the port is open.
-            If Not SerialPort1.IsOpen Then
+            ' In serial mode with the port closed, a failure only prompts the user to open the
+            ' port. All other failures are logged.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -354,7 +354,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, Insend)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
