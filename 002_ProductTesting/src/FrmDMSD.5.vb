@@ -61,9 +61,9 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            ' Any exception raised while the serial port is closed shows this prompt and is not
-            ' logged, whichever transport was chosen.
-            If SerialPort1.IsOpen = False Then
+            ' An exception raised on the serial path while the port is closed shows this prompt
+            ' and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -113,7 +113,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -149,6 +149,11 @@ Partial Public Class FrmDMSD
 
             If Not IsNumeric(TxtMonth.Text) Then
                 MsgBox("月份设定值必须为数字", , "警告")
+                Exit Sub
+            End If
+
+            If Not IsNumeric(TxtDay.Text) Then
+                MsgBox("日期设定值必须为数字", , "警告")
                 Exit Sub
             End If
 
@@ -251,7 +256,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -294,7 +299,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -377,7 +382,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -422,7 +427,7 @@ Partial Public Class FrmDMSD
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
