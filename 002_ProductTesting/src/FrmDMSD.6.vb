@@ -47,9 +47,9 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            ' With the port closed, any failure, whichever transport is chosen, shows this prompt
+            ' With the serial transport chosen and the port closed, any failure shows this prompt
             ' and is not written to the error log.
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -87,7 +87,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -134,7 +134,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -182,7 +182,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -244,7 +244,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -300,7 +300,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -344,7 +344,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, strSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
