@@ -188,6 +188,7 @@ Partial Public Class FrmDTSD2063000
         Dim Dealbytes() As Byte
         While (True)
             ManualReset.WaitOne()
+            ManualReset.Reset()
 
             TaskList = New ArrayList
 
@@ -206,7 +207,6 @@ Partial Public Class FrmDTSD2063000
                 Next
             End If
 
-            ManualReset.Reset()
         End While
     End Sub
 
@@ -440,7 +440,7 @@ Partial Public Class FrmDTSD2063000
             End Select
         Catch ex As Exception
             ' A closed port is reported to the user instead of being logged.
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
