@@ -2,11 +2,24 @@ Partial Public Class FrmDTSD2063000
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Each tick probes one address and then blocks the UI thread. The wait is the pause in seconds
-    ''' * 1000 + 1000 ms, so a pause of 0.5 gives 1500 ms.
+    ''' Each tick probes one address and then sets the timer interval to the wait before the next
+    ''' probe. The wait is the pause in seconds * 1000 + 1000 ms, so a pause of 0.5 gives 1500 ms.
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
 
             Dim str() As Byte
             Dim dtinfo As MIVOTIX_DTSD206_3000Driver
@@ -22,11 +35,9 @@ Partial Public Class FrmDTSD2063000
 
             AddArr(str, 1)
 
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
-                    ' mWaitValue is only refreshed on the serial path. UDP and TCP reuse whatever
-                    ' value was last set.
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
                     SerialPort1.DiscardInBuffer()
                     SerialPort1.DiscardOutBuffer()
                     SerialPort1.Write(str, 0, str.Length)
@@ -41,36 +52,26 @@ Partial Public Class FrmDTSD2063000
                     TCP.Send(SelectedID, str)
             End Select
             If LocalData.EquipData.ModName = "LCDGDTSD208" Then
-                Threading.Thread.Sleep(mWaitValue + 1800)
+                TimSearchData.Interval = mWaitValue + 1800
             Else
-                Threading.Thread.Sleep(mWaitValue + 1000)
+                TimSearchData.Interval = mWaitValue + 1000
             End If
-            ' StopAddr is inclusive. The last probe disables the timer and gives the range
-            ' controls back.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-            End If
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            ' Only a closed port is reported. Any other error skips the increment, so the next
-            ' tick retries the same address.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' Any error ends the search. A closed port and other errors are reported.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
+            Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索地址 报错:" & ex.Message & "时间:" & Now.ToString)
+                MessageBox.Show(ex.Message)
             End If
         End Try
     End Sub
 
     Private Sub BtnStartSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        If LocalData.SerialPort1.IsOpen = False Then
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()
         End If
         ' Val returns 0 for non-numeric text, so an empty box passes as address 0.
@@ -238,12 +239,12 @@ Partial Public Class FrmDTSD2063000
                 Case Else
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
 
-                ' Errors are logged with the model name and time only while the port is open.
+                ' Other errors are logged with the model name and time.
                 LocalData.RecordError(EquipData.ModName.Trim & "手动读取电参数 报错:" & ex.Message & "时间:" & Now.ToString)
             End If
 
@@ -255,13 +256,13 @@ Partial Public Class FrmDTSD2063000
     ''' <summary>
     ''' Sends a data request and then an energy request for one meter, but only on calls where count
     ''' is a multiple of AcqInterval. For example, with AcqInterval 3 it acts on counts 0, 3 and 6.
-    ''' If AcqInterval is 0, Mod throws and the empty Catch swallows it, so nothing is read.
+    ''' If AcqInterval is 0, Mod throws and the Catch logs it, so nothing is read.
     ''' </summary>
     Private Sub Interval(ByVal count As Integer)
         Try
             Dim bytArr() As Byte
             ' dtinfo is late bound. Any ModName other than LCDGDTSD206_3000 leaves it Nothing, so
-            ' the ReadData call throws and the call ends silently.
+            ' the ReadData call throws and the call ends with the error logged.
             Dim dtinfo
             If count Mod AcqInterval = 0 Then '判断采集间隔
                 ' The wrap must happen before the labels index ModAddr. Otherwise the index one
@@ -384,7 +385,7 @@ Partial Public Class FrmDTSD2063000
             End If
 
         Catch ex As Exception
-
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "定时读取电参数 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
