@@ -62,10 +62,9 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            ' Any exception, from any transport, is shown as the open-port prompt while the serial
-            ' port is closed, and is then not logged. It reaches RecordError only when the port is
-            ' open.
-            If Not SerialPort1.IsOpen Then
+            ' In serial mode with the port closed, the exception is shown as the open-port prompt
+            ' and is then not logged. Every other exception reaches RecordError.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -110,7 +109,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -156,7 +155,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -200,7 +199,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -261,7 +260,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -306,7 +305,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -356,7 +355,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -404,7 +403,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), cmd)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
