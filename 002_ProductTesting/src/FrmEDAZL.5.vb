@@ -53,8 +53,8 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), CMDBytes)
             End Select
         Catch ex As Exception
-            ' When the port is closed, only the prompt is shown and nothing is logged.
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            ' In serial mode with the port closed, only the prompt is shown and nothing is logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取脉冲输出 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -95,7 +95,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(CLng(SelectedID), CMDBytes)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取电能 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
