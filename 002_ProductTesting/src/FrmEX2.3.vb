@@ -46,9 +46,9 @@ Partial Public Class FrmEX2
 
         Control.CheckForIllegalCrossThreadCalls = False
 
-        TabControl1.TabIndex = 0
-        TabControl2.TabIndex = 0
-        TabControl3.TabIndex = 0
+        TabControl1.SelectedIndex = 0
+        TabControl2.SelectedIndex = 0
+        TabControl3.SelectedIndex = 0
 
         Dim Protrols() As String
         Dim SqlStr As String
@@ -200,6 +200,8 @@ Partial Public Class FrmEX2
         Do
             ' 等待发送事件激发			
             ManualReset.WaitOne()
+            ''将事件状态设置为非终止状态，导致线程受阻	
+            ManualReset.Reset()
             dataAl = New ArrayList
             'RealDataQueue.SyncRoot 获取可用于同步对 ICollection 的访问的对象。
             SyncLock RealDataQueue.SyncRoot
@@ -219,8 +221,6 @@ Partial Public Class FrmEX2
                     DataDeal("", tmpByte)
                 Next
             End If
-            ''将事件状态设置为非终止状态，导致线程受阻	
-            ManualReset.Reset()
         Loop
     End Sub
 
@@ -297,7 +297,7 @@ Partial Public Class FrmEX2
                     Send = EDAZL2BDriver1.SetElec(Val(CmbDtAddr.Text), Value, Index)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
@@ -348,9 +348,9 @@ Partial Public Class FrmEX2
                     TCP.Send(SelectedID, Send)
             End Select
         Catch ex As Exception
-            ' When the serial port is closed the user is prompted and nothing is logged; otherwise
+            ' In serial mode with the port closed the user is prompted and nothing is logged; otherwise
             ' the error goes to the log.
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
