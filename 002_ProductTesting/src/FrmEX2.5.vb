@@ -44,10 +44,9 @@ Partial Public Class FrmEX2
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            ' Any exception while the serial port is closed, whatever the mode, only prompts the
-            ' user and is not recorded. Otherwise the error is logged with the model name and the
-            ' time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode, any exception while the serial port is closed only prompts the user and
+            ' is not recorded. Otherwise the error is logged with the model name and the time.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -83,7 +82,7 @@ Partial Public Class FrmEX2
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -121,7 +120,7 @@ Partial Public Class FrmEX2
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -189,7 +188,7 @@ Partial Public Class FrmEX2
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -225,7 +224,7 @@ Partial Public Class FrmEX2
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
