@@ -11,6 +11,7 @@ Partial Public Class FrmEX8
             ' Processing happens only after this event is set by DataReceiveEvent, so the loop
             ' sleeps while no reply is queued.
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim LogArray As New ArrayList
             ' The queue is only drained under the lock, and decoding happens outside it, so the
             ' receive handlers are blocked just for the dequeue, not for the decode.
@@ -30,8 +31,6 @@ Partial Public Class FrmEX8
                     DataDeal("", ComData)
                 Next
             End If
-
-            ManualReset.Reset()
         Loop
     End Sub
 
@@ -41,8 +40,8 @@ Partial Public Class FrmEX8
         Dim ModName As String = LocalData.EquipData.ModName.Trim
 
         If ModName = "EX82" Then '只有这两个版本下，才有寄存器地址
-            TabControl2.TabIndex = 0
-            TabControl3.TabIndex = 0
+            TabControl2.SelectedIndex = 0
+            TabControl3.SelectedIndex = 0
 
             LblDNType.Visible = True
             CmbDNType.Visible = True
@@ -86,8 +85,8 @@ Partial Public Class FrmEX8
 
             AddDCS(LvDN, AddDCSField)
         ElseIf ModName = "EX84" Then '只有这两个版本下，才有寄存器地址
-            TabControl2.TabIndex = 0
-            TabControl3.TabIndex = 0
+            TabControl2.SelectedIndex = 0
+            TabControl3.SelectedIndex = 0
 
             ' On EX84 the group box shows switch-input states DI2 and DI3, so the picture boxes
             ' get the plain arrow cursor.
@@ -183,8 +182,8 @@ Partial Public Class FrmEX8
                     TCP.Send(CLng(SelectedID), CmdCLearDN)
             End Select
         Catch ex As Exception
-            ' A closed serial port is reported to the user instead of being logged.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode, a closed serial port is reported to the user instead of being logged.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
