@@ -56,9 +56,9 @@ Partial Public Class FrmEX8
 
             End Select
         Catch ex As Exception
-            ' Any exception while the serial port is closed only shows this prompt and is not
-            ' logged. This applies in UDP and TCP mode too.
-            If Not (LocalData.SerialPort1.IsOpen) Then
+            ' In serial mode, any exception while the serial port is closed only shows this
+            ' prompt and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso Not (LocalData.SerialPort1.IsOpen) Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -403,7 +403,7 @@ Partial Public Class FrmEX8
 
             End Select
         Catch ex As Exception
-            If Not (LocalData.SerialPort1.IsOpen) Then
+            If CmbCommModel.Text = "串口" AndAlso Not (LocalData.SerialPort1.IsOpen) Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -434,7 +434,6 @@ Partial Public Class FrmEX8
         ' Restoring the same index makes CmbDtAddr.Text show the new address for later sends.
         CmbDtAddr.SelectedIndex = idx
         '如果串口没开，先给串口塞个波特率 防止值类型为空
-        If LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Close()
         If Chk232.Checked = True Then   '如果选择了232
             sPort = CmbSetVerfy.Text.Trim
         End If
@@ -446,9 +445,10 @@ Partial Public Class FrmEX8
         ' The text converts implicitly to Integer, so non-numeric combo text throws. There is no
         ' Try here, so the exception reaches the caller.
         LocalData.SerialPort1.BaudRate = sPort
+        If LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Close()
         LocalData.SerialPort1.Open()                        '打开串口
-        ' P_BTL is always taken from the RS485 combo, even when RS232 was chosen above.
-        LocalData.P_BTL = Val(CmbSetBTL.Text)     '获取波特率 保护波特率 当接收串口的时候 恢复波特率，一个ARM软件用 避免冲突
+        ' P_BTL is taken from the rate chosen above.
+        LocalData.P_BTL = Val(sPort)     '获取波特率 保护波特率 当接收串口的时候 恢复波特率，一个ARM软件用 避免冲突
         TL1.Text = "串口状态: 串口" & LocalData.SerialPort1.PortName.Trim & "已经打开," & LocalData.P_BTL & "," & LocalData.ComSettings.Trim
     End Sub
 
