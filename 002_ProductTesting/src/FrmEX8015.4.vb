@@ -94,9 +94,22 @@ Partial Public Class FrmEX8015
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
 
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
 
             Dim SendData() As Byte
-            ' Shown before sending, so during the blocking wait the label names the address being
+            ' Shown before sending, so until the next tick the label names the address being
             ' probed.
             LblSearchAddr.Text = SearchAddr
 
@@ -112,11 +125,11 @@ Partial Public Class FrmEX8015
             '合并数组，加入帧头
             LocalData.AddArr(SendData, True)
 
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
                     ' Byte count of the frame actually written, header included.
                     mSendLength = UBound(SendData) + 1
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
                     ' Clearing both buffers first keeps bytes left from an earlier reply or
                     ' request from being taken as the answer to this frame.
                     LocalData.SerialPort1.DiscardInBuffer()
@@ -130,41 +143,31 @@ Partial Public Class FrmEX8015
                     TCP.Send(SelectedID, SendData)
             End Select
 
-            ' Blocks the UI thread for the reply window plus 200 ms so the module can answer
-            ' before the next address is probed. No other tick can start meanwhile. For UDP and
-            ' TCP, mWaitValue keeps whatever the last serial send set, which is 0 if none has run
-            ' yet.
-            Thread.Sleep(mWaitValue + 200)
+            ' The next tick comes after the reply window plus 200 ms, so the module can answer
+            ' before the next address is probed, without blocking the UI thread. The pause is
+            ' read in every mode.
+            TimSearchData.Interval = mWaitValue + 200
 
-            ' The range is inclusive. StopAddr is probed too, and the search ends on the tick
-            ' after that probe.
-            If (SearchAddr < StopAddr) Then
-                SearchAddr += 1
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-            End If
+            SearchAddr += 1
 
         Catch ex As Exception
-            ' Only a closed port is reported. Other errors skip the increment below, so the next
-            ' tick probes the same address again.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' Any error ends the search. A closed serial port is reported as such; other errors
+            ' are logged and shown.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
+
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
 
-        If LocalData.SerialPort1.IsOpen = False Then
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()
         End If
 
@@ -200,7 +203,7 @@ Partial Public Class FrmEX8015
 
             ' The address is checked only when leaving tab 0. Forcing the selection back to tab 0
             ' raises this event again with index 0, which does nothing.
-            If (Val(TxtAddr.Text) < 0) Or (Val(TxtAddr.Text) > 247) Then
+            If (Val(TxtAddr.Text) < 1) Or (Val(TxtAddr.Text) > 247) Then
 
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
@@ -393,9 +396,9 @@ Partial Public Class FrmEX8015
             End Select
 
         Catch ex As Exception
-            ' With the port closed only a message is shown. Otherwise the error is logged with the
-            ' module name and time.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode with the port closed only a message is shown. Otherwise the error is
+            ' logged with the module name and time.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -433,7 +436,7 @@ Partial Public Class FrmEX8015
 
             Else
                 ' SelectedIndex is -1 when nothing is selected. The ModAddr lookup below then
-                ' throws, and the empty Catch ends the tick silently.
+                ' throws, and the Catch stops gathering and reports the error.
                 LoopModNum = CmbDtAddr.SelectedIndex
 
             End If
@@ -525,6 +528,9 @@ Partial Public Class FrmEX8015
                 LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
             End If
         Catch ex As Exception
+            BtnStopGather_Click(sender, e)
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "定时读取电参数和电能 报错:" & ex.Message & "时间:" & Now.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
