@@ -100,9 +100,9 @@ Partial Public Class FrmEX8015
             ' command.
             Call LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            ' Whenever the port is closed, every failure is reported as "open the port first",
-            ' whichever channel was used.
-            If SerialPort1.IsOpen = False Then
+            ' On the serial channel with the port closed, the failure is reported as "open the
+            ' port first"; other failures are recorded.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取设备配置 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -181,7 +181,7 @@ Partial Public Class FrmEX8015
             End Select
             Call LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "设置设备的配置参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -228,7 +228,7 @@ Partial Public Class FrmEX8015
             End Select
             Call LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取设备电量 报错:" & ex.Message & "时间:" & Now.ToString)
