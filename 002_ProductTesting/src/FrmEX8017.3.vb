@@ -35,9 +35,9 @@ Partial Public Class FrmEX8017
         CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
         '初始化TAB
-        TabControl1.TabIndex = 0
-        TabControl2.TabIndex = 0
-        TabControl3.TabIndex = 0
+        TabControl1.SelectedIndex = 0
+        TabControl2.SelectedIndex = 0
+        TabControl3.SelectedIndex = 0
         Dim str As String = LocalData.EquipData.ModProtrolstr.Trim
         Dim Splitstr() As String = str.Split(New Char() {","c})
         Dim StrSql As String
@@ -379,6 +379,7 @@ Partial Public Class FrmEX8017
     Private Sub AnylizeData() '解析实时数据
         While (True)
             ManualReset.WaitOne() '线程阻塞 无数据时阻塞 有数据时开始工作
+            ManualReset.Reset() '取数据前复位 之后到达的数据会重新触发
             Dim pRealDataInfo As New ArrayList
             ' Same lock object as DataReceiveEvent, so enqueue and dequeue never run at the same
             ' time.
@@ -396,7 +397,6 @@ Partial Public Class FrmEX8017
                     DataDeal("", pData)
                 Next
             End If
-            ManualReset.Reset() '数据解析完成 线程阻塞
         End While
     End Sub
     ''' <summary>
