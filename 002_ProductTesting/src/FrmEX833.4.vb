@@ -107,9 +107,11 @@ Partial Public Class FrmEX833
 
                 ' Later replies for this index are scaled with these stored values, so they must
                 ' follow the device's new settings. ModU0 and ModI0 are left as they were.
-                LocalData.ModAddr(LBI) = Val(Me.TxtSetAddr.Text)
-                LocalData.Modubb(LBI) = Val(Me.TxtSetUbb.Text)
-                LocalData.ModIbb(LBI) = Val(Me.TxtSetIbb.Text)
+                If LBI >= 0 Then
+                    LocalData.ModAddr(LBI) = Val(Me.TxtSetAddr.Text)
+                    LocalData.Modubb(LBI) = Val(Me.TxtSetUbb.Text)
+                    LocalData.ModIbb(LBI) = Val(Me.TxtSetIbb.Text)
+                End If
                 Me.CmbDtAddr.Items.Clear()
                 ' The list is rebuilt from ModAddr so the changed address appears, and the saved
                 ' index is then selected again.
