@@ -45,10 +45,9 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, btArr)
             End Select
         Catch ex As Exception
-            ' Any failure, on any transport, is only shown as a prompt to open the serial port
-            ' while that port is closed. It is written to the error log only when the port is
-            ' open.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' A failure on the serial transport while that port is closed is only shown as a
+            ' prompt to open the serial port. Any other failure is written to the error log.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -107,7 +106,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, btArr)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -206,7 +205,7 @@ Partial Public Class FrmEX833
                     LocalData.Delay(Delay)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -258,7 +257,7 @@ Partial Public Class FrmEX833
                 Button3_Click(sender, e)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -305,7 +304,7 @@ Partial Public Class FrmEX833
                 Button3_Click(sender, e)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -350,7 +349,7 @@ Partial Public Class FrmEX833
                 Button3_Click(sender, e)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -395,7 +394,7 @@ Partial Public Class FrmEX833
                 Button3_Click(sender, e)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
