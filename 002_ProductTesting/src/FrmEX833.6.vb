@@ -51,9 +51,9 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, Order)
             End Select
         Catch ex As Exception
-            ' While the serial port is closed, this prompt is shown instead of the error log
-            ' entry, whichever transport actually failed.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' When the serial transport is chosen and the port is closed, this prompt is shown
+            ' instead of the error log entry.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -96,7 +96,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, Order)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -148,7 +148,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, curOrder)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -194,7 +194,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, Order)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -227,7 +227,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, curOrder)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -262,7 +262,7 @@ Partial Public Class FrmEX833
                     TCP.Send(SelectedID, Order)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
