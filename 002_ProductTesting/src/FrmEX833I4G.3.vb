@@ -102,7 +102,7 @@ Partial Public Class FrmEX833I4G
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Partial Public Class FrmEX833I4G
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -182,7 +182,7 @@ Partial Public Class FrmEX833I4G
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -261,7 +261,7 @@ Partial Public Class FrmEX833I4G
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -291,7 +291,7 @@ Partial Public Class FrmEX833I4G
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
