@@ -216,7 +216,7 @@ Partial Public Class FrmEX8610
         LVMin.Items.Clear()
         LVMin.Columns.Add("", 0, HorizontalAlignment.Center)
         LVMin.Columns.Add("参数名称", 80, HorizontalAlignment.Center)
-        LVMin.Columns.Add("最大值", 100, HorizontalAlignment.Center)
+        LVMin.Columns.Add("最小值", 100, HorizontalAlignment.Center)
         LVMin.Columns.Add("年", 30, HorizontalAlignment.Center)
         LVMin.Columns.Add("月", 30, HorizontalAlignment.Center)
         LVMin.Columns.Add("日", 30, HorizontalAlignment.Center)
@@ -304,14 +304,15 @@ Partial Public Class FrmEX8610
     End Sub
 
     ''' <summary>
-    ''' Worker loop started from Load. It waits for DataReceiveEvent to signal, drains the queue,
-    ''' processes the frames and then resets the event to block again.
+    ''' Worker loop started from Load. It waits for DataReceiveEvent to signal, resets the event,
+    ''' drains the queue and then processes the frames.
     ''' </summary>
     Private Sub AnylizeData()
         Dim DDATA(), DATA() As Byte
         Dim RealArr As ArrayList
         While (True)
             ManualReset.WaitOne()          '如果线程内关于时钟触发模拟的内容执行完,则转入阻塞状态,直至下一个时钟脉冲到来则被激活
+            ManualReset.Reset()
             RealArr = New ArrayList
             ' The queue is copied into a local list under the lock, so DataDeal runs outside it
             ' and DataReceiveEvent is never held up while frames are parsed.
@@ -329,9 +330,8 @@ Partial Public Class FrmEX8610
                     DataDeal("", DATA)
                 Next
             End If
-            ' Any frame queued while the batch was being processed stays in the queue until the
-            ' next Set.
-            ManualReset.Reset()
+            ' Any frame queued while the batch was being processed sets the event again, so the
+            ' loop runs once more for it.
         End While
     End Sub
     Private Function InitControl()
@@ -416,9 +416,9 @@ Partial Public Class FrmEX8610
                 TCP.Send(SelectedID, Arr)
             End If
         Catch ex As Exception
-            ' Writing to a closed port throws, so a closed port leads to a prompt instead of an
-            ' error log entry.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' Writing to a closed port throws, so in serial mode a closed port leads to a prompt
+            ' instead of an error log entry.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
