@@ -37,6 +37,11 @@ Partial Public Class FrmEX8610
                 Exit Sub
             End If
 
+            If IsNumeric(TxtDay.Text) = False Then
+                MsgBox("日期设定值必须为数字", vbOKOnly, "警告")
+                Exit Sub
+            End If
+
             If Val(TxtMonth.Text) < 1 Or Val(TxtMonth.Text) > 12 Then
                 MsgBox("月份设定值超出1～12", vbOKOnly, "警告")
                 Exit Sub
@@ -124,9 +129,9 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, bytesCmd)  '设置时钟
             End Select
         Catch ex As Exception
-            ' Whenever the serial port is closed, any exception is shown as a prompt to open it,
-            ' whatever mode is selected. Errors are logged only while the port is open.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, any exception is shown as a prompt to open it.
+            ' Otherwise the error is logged.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "设置时钟 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -164,7 +169,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, bytesCmd)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取电能参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -254,7 +259,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, ModCmdString)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "设置电能参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -287,7 +292,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, ModCmdString)  '读取报警参数
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取报警参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -347,7 +352,7 @@ Partial Public Class FrmEX8610
             End Select
             Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取报警参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -383,7 +388,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, ModCmdString)  '读取费率时段
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取费率时段 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -420,7 +425,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, ModCmdString)  '读取费率参数
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取费率参数 报错:" & ex.Message & "时间:" & Now.ToString)
