@@ -2,7 +2,7 @@ Partial Public Class FrmHBDMSD60
     Inherits System.Windows.Forms.Form
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        If LocalData.SerialPort1.IsOpen = False Then
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()                        '后面这个是打开串口的代码，串口号可在系统属性中查看
         End If
 
@@ -33,10 +33,10 @@ Partial Public Class FrmHBDMSD60
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim TotalNum As Integer
         Dim k As Integer
-        ' Leaving the first tab requires TxtAddr in 0 to 247. Resetting SelectedIndex to 0 raises
+        ' Leaving the first tab requires TxtAddr in 1 to 247. Resetting SelectedIndex to 0 raises
         ' this event again, but index 0 skips the check.
         If TabControl1.SelectedIndex <> 0 Then
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
@@ -125,8 +125,9 @@ Partial Public Class FrmHBDMSD60
                     Dim HBDMSD60DeviceA As New HBDMSD60Driver
 
                     ' The channel number is SelectedIndex + 1, so the first combo entry is channel
-                    ' 1. The meter is ModAddr(LoopModNum), the index the timer rotation last left,
-                    ' not the combo choice.
+                    ' 1. The meter is ModAddr at the index selected in CmbDtAddr; LoopModNum is set
+                    ' to it, as the timer's manual branch does, so the replies are stored for it.
+                    LoopModNum = CmbDtAddr.SelectedIndex
                     LblDCS.Text = "电参数信息：" & CStr(LocalData.ModAddr(LoopModNum)).Trim & "号地址" & CStr(CmbReadDatals.SelectedIndex + 1).Trim & "路"
                     SerialOrder = HBDMSD60DeviceA.ReadData(LocalData.ModAddr(LoopModNum), CmbReadDatals.SelectedIndex + 1)
                     LocalData.AddArr(SerialOrder, True)
@@ -190,8 +191,9 @@ Partial Public Class FrmHBDMSD60
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            ' A closed port only shows a message; any other error is logged with the module name.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' A closed port in serial mode only shows a message; any other error is logged with the
+            ' module name.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
