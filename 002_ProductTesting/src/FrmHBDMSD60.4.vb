@@ -93,16 +93,16 @@ Partial Public Class FrmHBDMSD60
                                 TCP.Send(CLng(SelectedID), bData)
                         End Select
                         Delay((mWaitValue + 1000))
-                        ' The index moves on only after all three requests succeed. An exception
-                        ' caught below skips this line, so the same address is polled again on the
-                        ' next tick.
+                        ' The index moves on after all three requests. When one fails, the Catch
+                        ' below moves it on instead, so the next tick polls the next address.
                         LoopModNum += 1
                         If LoopModNum > UBound(ModAddr) Then LoopModNum = 0
 
                 End Select
             Else
                 ' Manual mode polls the selected address on every tick. With no selection the
-                ' index is -1, and ModAddr(-1) throws into the empty Catch, so nothing is sent.
+                ' index is -1, and ModAddr(-1) throws into the Catch, which shows the error, so
+                ' nothing is sent.
                 LoopModNum = CmbDtAddr.SelectedIndex
                 LblDCS.Text = "电参数信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址"
 
@@ -170,7 +170,10 @@ Partial Public Class FrmHBDMSD60
                 End Select
             End If
         Catch ee As Exception
-
+            TL2.Text = "通讯状态: " & ee.Message
+            If CheckXunHuan.Checked Then
+                LoopModNum += 1
+            End If
         End Try
     End Sub
 
