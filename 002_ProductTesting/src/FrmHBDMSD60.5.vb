@@ -307,7 +307,7 @@ Partial Public Class FrmHBDMSD60
         Catch ex As Exception
             ' A closed serial port is reported to the user without logging. Any other exception is
             ' logged with its message and the current time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -338,7 +338,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -385,7 +385,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
