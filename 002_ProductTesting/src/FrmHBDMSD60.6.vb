@@ -48,10 +48,9 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            ' Errors are logged only while the serial port is open. If it is closed, every
-            ' failure, including a UDP, TCP or input error, shows the open-port prompt and nothing
-            ' is recorded.
-            If Not SerialPort1.IsOpen Then
+            ' In serial mode, errors are logged only while the serial port is open. If it is
+            ' closed, every failure shows the open-port prompt and nothing is recorded.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -80,7 +79,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -122,7 +121,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -185,7 +184,7 @@ Partial Public Class FrmHBDMSD60
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -214,7 +213,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -254,7 +253,7 @@ Partial Public Class FrmHBDMSD60
                         Delay(mWaitValue + 200)
                 End Select
             Catch ex As Exception
-                If Not SerialPort1.IsOpen Then
+                If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                     MessageBox.Show("请先打开串口")
                     Exit Sub
                 End If
@@ -295,7 +294,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -331,7 +330,7 @@ Partial Public Class FrmHBDMSD60
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
