@@ -81,10 +81,12 @@ Public Class FrmHis
                         Dim cells As Aspose.Cells.Cells = sheet.Cells
                         For i As Integer = 0 To myt.Columns.Count - 1
                             cells(0, i).PutValue(myt.Columns(i).ColumnName.ToString())
-                            cells(0, i).GetStyle().ForegroundColor = Color.Yellow
-                            cells(0, i).GetStyle().Pattern = Aspose.Cells.BackgroundType.Solid
-                            cells(0, i).GetStyle().Font.Size = 10
-                            cells(0, i).GetStyle().Font.Color = Color.Blue
+                            Dim st As Aspose.Cells.Style = cells(0, i).GetStyle()
+                            st.ForegroundColor = Color.Yellow
+                            st.Pattern = Aspose.Cells.BackgroundType.Solid
+                            st.Font.Size = 10
+                            st.Font.Color = Color.Blue
+                            cells(0, i).SetStyle(st)
 
                         Next
                         For num As Integer = 0 To myt.Rows.Count - 1

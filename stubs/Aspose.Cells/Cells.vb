@@ -108,6 +108,22 @@ Namespace Global.Aspose.Cells
         Public Function GetStyle() As Style
             Return New Style
         End Function
+
+        ''' <summary>Keeps the style on the cell: its solid fill, font size and font colour.</summary>
+        Public Sub SetStyle(ByVal st As Style)
+            Dim book As HSSFWorkbook = CType(XlsCell.Sheet.Workbook, HSSFWorkbook)
+            Dim palette As HSSFPalette = book.GetCustomPalette()
+            Dim xs As ICellStyle = book.CreateCellStyle()
+            If st.Pattern = BackgroundType.Solid Then
+                xs.FillForegroundColor = palette.FindSimilarColor(st.ForegroundColor.R, st.ForegroundColor.G, st.ForegroundColor.B).Indexed
+                xs.FillPattern = FillPattern.SolidForeground
+            End If
+            Dim f As IFont = book.CreateFont()
+            If st.Font.Size > 0 Then f.FontHeightInPoints = st.Font.Size
+            f.Color = palette.FindSimilarColor(st.Font.Color.R, st.Font.Color.G, st.Font.Color.B).Indexed
+            xs.SetFont(f)
+            XlsCell.CellStyle = xs
+        End Sub
     End Class
 
     Public Class Style
