@@ -6,8 +6,11 @@ Partial Public Class FrmLCDGDTSD209
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private mStopAnalyze As Boolean
 
+    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        mStopAnalyze = True
+        If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
 
     ''' <summary>
@@ -223,12 +226,14 @@ Partial Public Class FrmLCDGDTSD209
     End Sub
 
     ''' <summary>
-    ''' Runs for the life of the process. After each signal it drains the whole queue under the
+    ''' Runs until the form closes. After each signal it drains the whole queue under the
     ''' lock, then parses outside it, so producers are not blocked while DataDeal runs.
     ''' </summary>
     Private Sub AnylizeData()
         Do
             ManualReset.WaitOne()
+            ManualReset.Reset()
+            If mStopAnalyze Then Exit Do
             Dim proArr As Byte()
             Dim proArrList As New ArrayList
             SyncLock RealDataQueue.SyncRoot
@@ -247,7 +252,6 @@ Partial Public Class FrmLCDGDTSD209
 
                 Next
             End If
-            ManualReset.Reset()
         Loop
 
     End Sub
