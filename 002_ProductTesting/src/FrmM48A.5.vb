@@ -70,9 +70,9 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            ' This runs for every comm mode. When the serial port is closed, the error is shown as
-            ' an open-port prompt and is not recorded.
-            If LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
+            ' In serial mode with the port closed, the error is shown as an open-port prompt and is
+            ' not recorded.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then MessageBox.Show("请先打开串口") : Exit Sub
             LocalData.RecordError(LocalData.EquipData.ModName.Trim & "设置基本电参数 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
@@ -82,7 +82,7 @@ Partial Public Class FrmM48A
     ''' <summary>
     ''' Decodes one reply and updates the controls for its command type. A Nothing result means
     ''' decoding failed and only sets "通讯失败". Any exception thrown while updating controls is
-    ''' swallowed, so later steps in that branch are skipped.
+    ''' recorded, and later steps in that branch are skipped.
     ''' </summary>
     Private Sub DataDeal48(data() As Byte)
         Try
@@ -474,6 +474,7 @@ Partial Public Class FrmM48A
                 Lblinf.Text = "通讯失败"
             End If
         Catch ex As Exception
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "处理返回数据 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #End Region
