@@ -40,9 +40,9 @@ Partial Public Class FrmM48A
                     TCP.Send(SelectedID, bytSend)
             End Select
         Catch ex As Exception
-            ' When the serial port is closed, any exception from this handler is reported as a
-            ' closed port and is not logged, even in UDP or TCP mode.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' When the serial link is selected and its port is closed, the exception is reported
+            ' as a closed port and is not logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -79,7 +79,7 @@ Partial Public Class FrmM48A
                 End Select
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -143,7 +143,7 @@ Partial Public Class FrmM48A
                     TCP.Send(SelectedID, bytSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -338,7 +338,7 @@ Partial Public Class FrmM48A
                 End Select
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -382,7 +382,7 @@ Partial Public Class FrmM48A
                     TCP.Send(SelectedID, bytSend)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -411,7 +411,7 @@ Partial Public Class FrmM48A
                 End Select
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -442,7 +442,7 @@ Partial Public Class FrmM48A
                 End Select
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
