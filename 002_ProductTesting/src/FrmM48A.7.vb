@@ -58,9 +58,9 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            ' A closed serial port is reported to the user whichever transport was chosen; any
-            ' other failure only goes to the error log.
-            If SerialPort1.IsOpen = False Then
+            ' A closed serial port is reported to the user when the serial transport was chosen;
+            ' any other failure only goes to the error log.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取出线电流变比 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -103,7 +103,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取出线电流对应的电压 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -183,7 +183,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "设置出线电流变比 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -262,7 +262,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "设置出线电压 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -307,7 +307,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取继电器输出状态 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -350,7 +350,7 @@ Partial Public Class FrmM48A
             End If
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "控制继电器输出 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -392,7 +392,7 @@ Partial Public Class FrmM48A
             End If
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "控制继电器输出 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -454,7 +454,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "进行电能清零 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -518,7 +518,7 @@ Partial Public Class FrmM48A
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 RecordError(EquipData.ModName.Trim & "读取设备时钟 报错:" & ex.Message & "时间:" & Now.ToString)
