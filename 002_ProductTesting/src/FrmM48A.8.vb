@@ -67,9 +67,9 @@ Partial Public Class FrmM48A
                 End If
             ElseIf Val(TxtMonth.Text) = 2 Then
                 ' And binds tighter than Or here, so this reads (year Mod 100 <> 0 And year Mod 4
-                ' = 0) Or year Mod 400 = 0. The two-digit year gets "20" in front, so "24" becomes
+                ' = 0) Or year Mod 400 = 0. The two-digit year is added to 2000, so "24" becomes
                 ' 2024 and allows February 29, while "23" becomes 2023 and stops at 28.
-                If (Val("20" & TxtYear.Text) Mod 100) <> 0 And Val("20" & TxtYear.Text) Mod 4 = 0 Or Val("20" & TxtYear.Text) Mod 400 = 0 Then
+                If ((2000 + Val(TxtYear.Text.Trim)) Mod 100) <> 0 And (2000 + Val(TxtYear.Text.Trim)) Mod 4 = 0 Or (2000 + Val(TxtYear.Text.Trim)) Mod 400 = 0 Then
                     If Val(TxtDay.Text) < 1 Or Val(TxtDay.Text) > 29 Then
                         MsgBox("设备时钟日超出范围(1-29)", MsgBoxStyle.Information, "警告")
                         Exit Sub
@@ -134,10 +134,10 @@ Partial Public Class FrmM48A
                     LocalData.Delay(mWaitValue + 1000)   '一般设置参数等待时间
             End Select
         Catch ex As Exception
-            ' Any exception while the serial port is closed shows only the open-port message and
-            ' is not logged, whatever the comm mode is. Errors with the port open go to the error
+            ' Any exception in serial mode while the serial port is closed shows only the
+            ' open-port message and is not logged. Other errors go to the error
             ' log.
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -201,7 +201,7 @@ Partial Public Class FrmM48A
                     '******以上是代码，禁止修改*******
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -237,7 +237,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -273,7 +273,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -309,7 +309,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -345,7 +345,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
@@ -407,7 +407,7 @@ Partial Public Class FrmM48A
                     TCP.Send(SelectedID, bytes)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
 
                 Exit Sub
