@@ -117,7 +117,7 @@ Partial Public Class FrmTest
             End If
 
         Catch ex As Exception
-            Throw New Exception(ex.Message)
+            LocalData.RecordError("保存数据 报错:" + ex.Message + "时间:" + Now.ToString)
         End Try
     End Sub
 
@@ -132,6 +132,19 @@ Partial Public Class FrmTest
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' The range is inclusive: StopAddr itself is probed, and the search ends on the next
+            ' tick, after the wait for its reply, when the controls are re-enabled.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
 
             LblSearchAddr.Text = SearchAddr   '显示搜索的地址
 
@@ -157,11 +170,10 @@ Partial Public Class FrmTest
             End Select
 
             LocalData.AddArr(cmd, True)
+            ' The pause box is in seconds. "1.5" becomes 1500 ms.
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
-
-                    ' The pause box is in seconds. "1.5" becomes 1500 ms.
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
 
                     ' Both buffers are cleared before each probe, so bytes left from an earlier
                     ' address are not in the buffer when this one answers.
@@ -180,38 +192,24 @@ Partial Public Class FrmTest
             End Select
 
             If LocalData.EquipData.ModName = "LCDGDTSD208" Then
-                ' This sleep runs on the UI thread, so the form freezes for the whole wait on
-                ' every tick. mWaitValue changes only in the serial branch, so UDP and TCP reuse
-                ' the last serial value, or 0 before any. A pause of "0.5" gives 1500 ms per
-                ' address, or 2300 ms for LCDGDTSD208.
-                System.Threading.Thread.Sleep(mWaitValue + 1800)
+                ' The wait sets the timer interval, so the next address is probed after it
+                ' without blocking the UI thread. The pause is read in every mode. A pause of
+                ' "0.5" gives 1500 ms per address, or 2300 ms for LCDGDTSD208.
+                TimSearchData.Interval = mWaitValue + 1800
             Else
-                System.Threading.Thread.Sleep(mWaitValue + 1000)
+                TimSearchData.Interval = mWaitValue + 1000
             End If
 
-            ' The range is inclusive: StopAddr itself is probed before the search ends and the
-            ' controls are re-enabled.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-                Exit Sub
-            End If
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            ' An exception with the port open is swallowed and the timer keeps running. SearchAddr
-            ' was not advanced, so the next tick probes the same address again. With the port
-            ' closed this serial-port message shows even in UDP or TCP mode.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' An exception stops the search. The port message shows only in serial mode with
+            ' the port closed; other errors are logged with the model name and time.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim + "搜索地址 报错:" + ex.Message + "时间:" + Now.ToString)
 
             End If
         End Try
@@ -220,8 +218,8 @@ Partial Public Class FrmTest
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
 
-        ' The serial port is opened even when UDP or TCP is selected.
-        If LocalData.SerialPort1.IsOpen = False Then
+        ' The serial port is opened only when serial mode is selected.
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()
         End If
 
@@ -593,8 +591,9 @@ Partial Public Class FrmTest
 
 
         Catch ex As Exception
-            ' When the port is open, the error is logged with the model name and time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' Unless the serial link is chosen and its port closed, the error is logged with the
+            ' model name and time.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
