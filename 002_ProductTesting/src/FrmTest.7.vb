@@ -262,7 +262,7 @@ Partial Public Class FrmTest
                         Dim Txt As TextBox = DirectCast(Me.Panel4.Controls("TxtDN" & i.ToString.Trim), TextBox)
                         Txt.Text = Del(i)
                     Next
-                ElseIf Me.TabControl1.TabIndex = 0 Then
+                ElseIf Me.TabControl1.SelectedIndex = 1 Then
                     Dim Obj(1) As Object
                     Obj(0) = Me.LvDN
                     Obj(1) = Dr06.ValueHsh
