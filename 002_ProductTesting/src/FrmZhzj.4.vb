@@ -165,6 +165,7 @@ Partial Public Class FrmZhzj
             ' takes. DataDeal then runs outside the lock, so new frames can be queued during
             ' parsing.
             SyncLock RealDataQueue.SyncRoot
+                ManualReset.Reset()
                 If RealDataQueue.Count > 0 Then
                     Do While RealDataQueue.Count > 0
                         pFrame = DirectCast(RealDataQueue.Dequeue, Byte())
@@ -181,7 +182,6 @@ Partial Public Class FrmZhzj
                 Next
             End If
 
-            ManualReset.Reset()
         End While
     End Sub
 
