@@ -129,12 +129,12 @@ Partial Public Class FrmZhzj
                     Exit Sub
                 End If
             ElseIf (Val(TxtMonth.Text) = 2) Then
-                ' The year box holds two digits and is read as 20xx before the leap test. VB's And
-                ' binds tighter than Or, so this is (not a century And divisible by 4) Or
-                ' divisible by 400. For example, "24" gives 2024 (2024 Mod 100 = 24, 2024 Mod 4 =
-                ' 0), so the limit is 29 days, and "00" gives 2000 (2000 Mod 400 = 0), which is
-                ' also leap.
-                If (((Val("20" & TxtYear.Text) Mod 100) <> 0) And ((Val("20" & TxtYear.Text)) Mod 4 = 0) Or ((Val("20" & TxtYear.Text)) Mod 400 = 0)) Then
+                ' The year is added to 2000 before the leap test, so a two-digit year reads as 20xx
+                ' and a four-digit year keeps its leap status. VB's And binds tighter than Or, so this
+                ' is (not a century And divisible by 4) Or divisible by 400. For example, "24" gives
+                ' 2024 (2024 Mod 100 = 24, 2024 Mod 4 = 0), so the limit is 29 days, and "0" gives
+                ' 2000 (2000 Mod 400 = 0), which is also leap.
+                If ((((2000 + Val(TxtYear.Text)) Mod 100) <> 0) And ((2000 + Val(TxtYear.Text)) Mod 4 = 0) Or ((2000 + Val(TxtYear.Text)) Mod 400 = 0)) Then
                     If (Val(TxtDay.Text) < 1 Or Val(TxtDay.Text) > 29) Then
                         MsgBox("设备时钟日超出范围(1-29)", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "警告")
                         Exit Sub
