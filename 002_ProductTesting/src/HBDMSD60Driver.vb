@@ -657,13 +657,12 @@ Public Class HBDMSD60Driver
                             mv.FXElecValueHsh = Hsh_ElecF
                         Else
                             ' Any other command name, including empty, lands here. This covers a
-                            ' reverse-energy reply parsed without its name set. Unlike the
-                            ' normal-parameter branch, Data(6) goes to ParityIndex rather than
-                            ' BtlIndex.
+                            ' reverse-energy reply parsed without its name set. As in the
+                            ' normal-parameter branch, Data(6) goes to BtlIndex.
                             mv.DataType = CommandType.SearchData
                             LocalData.CommandName = ""
                             mv.Addr = lb_factor * Data(3) * 256 + Data(4)
-                            mv.ParityIndex = Data(6)
+                            mv.BtlIndex = Data(6)
                             mv.Ubb = lb_factor * Data(7) * 256 ^ 3 + lb_factor * Data(8) * 256 ^ 2 + lb_factor * Data(9) * 256 + Data(10)
                             For i = 0 To 5
                                 mv.Ibb(i) = lb_factor * Data(11 + 4 * i) * 256 ^ 3 + lb_factor * Data(12 + 4 * i) * 256 ^ 2 + lb_factor * Data(13 + 4 * i) * 256 + lb_factor * Data(14 + 4 * i)
