@@ -98,21 +98,21 @@ Public Class IPCacu
                             RaiseEvent PublicIPEvent(mStrbox)
                         End If
                     Case "172"
-                        If BIP.IPVal >= PRIVATEIPBMIN And BIP.IPVal <= PRIVATEIPBMAX Then
+                        If BIP.IP2 >= 16 And BIP.IP2 <= 31 Then
                             RaiseEvent PrivateIPEvent(mStrbox)
                         Else
                             IsPubIPUsable = False
                             RaiseEvent PublicIPEvent(mStrbox)
                         End If
                     Case "192"
-                        If BIP.IPVal >= PRIVATEIPCMIN And BIP.IPVal <= PRIVATEIPCMAX Then
+                        If BIP.IP2 = 168 Then
                             RaiseEvent PrivateIPEvent(mStrbox)
                         Else
                             IsPubIPUsable = False
                             RaiseEvent PublicIPEvent(mStrbox)
                         End If
                     Case "169"
-                        If BIP.IPVal >= PRIVATEIPAUTOMIN And BIP.IPVal <= PRIVATEIPAUTOMAX Then
+                        If BIP.IP2 = 254 Then
                             RaiseEvent PrivateIPEvent(mStrbox)
                         Else
                             IsPubIPUsable = False
@@ -120,6 +120,7 @@ Public Class IPCacu
                         End If
                     Case "127"
                         RaiseEvent PrivateIPEvent(mStrbox)
+                    Case ""
                     Case Else
                         IsPubIPUsable = False
                         RaiseEvent PublicIPEvent(mStrbox)
