@@ -723,8 +723,8 @@ Public Class IXTETOR9018
         Setpara(2) = "&H" & Microsoft.VisualBasic.Left(DataHex, 2)
         Setpara(3) = "&H" & Microsoft.VisualBasic.Right(DataHex, 2)
         Setpara(4) = &H0
-        Setpara(5) = &H1
-        Setpara(6) = &H2
+        Setpara(5) = &H2
+        Setpara(6) = &H4
         Setpara(7) = CrcHexData(0)
         Setpara(8) = CrcHexData(1)
         Setpara(9) = CrcHexData(2)
