@@ -42,6 +42,10 @@ Public Class IXTETOR9033D
         ReadYaoXinIn = 29
     End Enum
 
+    ' The mode of the last AOO mode reply. It is Shared, as DcsMaxV is global, because each reply
+    ' is decoded by a new object.
+    Private Shared LastAOOModeIndex As Integer
+
     ''' <summary>
     ''' 单台搜索
     ''' </summary>
@@ -889,6 +893,7 @@ Public Class IXTETOR9033D
                                     mv.DataType = CommandType.ReadAOOMode
                                     Dim value = K * Data(3) * 256 + Data(4)
                                     mv.AOOModeIndex = value
+                                    LastAOOModeIndex = value
                                     ' DcsMaxV is the full-scale divisor that SetAOOValue uses and
                                     ' that decoding a ReadAOOSetValue reply uses, so an AOO mode
                                     ' reply must be decoded before either. A mode not listed here
@@ -927,6 +932,7 @@ Public Class IXTETOR9033D
                                 CommandName = ""
                             Case 2
                                 mv.DataType = CommandType.ReadAOOSetValue
+                                mv.AOOModeIndex = LastAOOModeIndex
                                 ' Raw pairs become percentages, so raw 5000 gives 50.00. Each is
                                 ' then scaled by DcsMaxV according to the mode, reversing
                                 ' SetAOOValue.
@@ -1025,13 +1031,13 @@ Public Class IXTETOR9033D
                                     mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                                     Dim value As New Dictionary(Of String, String)
                                     Dim value1 As Double = K * Data(3) * 256 + K * Data(4)
-                                    value1 = K * value1 * mv.Ibb * mv.I0 / 10000
+                                    value1 = K * value1 * Ibb * I0 / 10000
                                     Dim strValue1 As String = Format(value1, "0.000") & "," & "A" & "," & mv.GatherTime
                                     value1 = K * Data(5) * 256 + K * Data(6)
-                                    value1 = K * value1 * mv.Ibb * mv.I0 / 10000
+                                    value1 = K * value1 * Ibb * I0 / 10000
                                     Dim strValue2 As String = Format(value1, "0.000") & "," & "A" & "," & mv.GatherTime
                                     value1 = K * Data(7) * 256 + K * Data(8)
-                                    value1 = K * value1 * mv.Ibb * mv.I0 / 10000
+                                    value1 = K * value1 * Ibb * I0 / 10000
                                     Dim strValue3 As String = Format(value1, "0.000") & "," & "A" & "," & mv.GatherTime
                                     value.Add("电流最大值", strValue1)
                                     value.Add("电流最小值", strValue2)
@@ -1456,9 +1462,9 @@ Public Class IXTETOR9033D
                         Dim s1 As String = Right("00" & Hex(Data(2)), 2) & Right("00" & Hex(Data(3)), 2)
                         Select Case s1
                             Case "001C"
-                                mv.DataType = CommandType.YaoTiaoInitValue
-                            Case "0019"
                                 mv.DataType = CommandType.YaoTiaoValue
+                            Case "0019"
+                                mv.DataType = CommandType.YaoTiaoInitValue
                             Case "0004"
                                 mv.DataType = CommandType.SetModeBasicPara
                             Case "000C", "00" & Hex(14), "00" & Hex(16), "00" & Hex(18), "00" & Hex(12), "000E"
