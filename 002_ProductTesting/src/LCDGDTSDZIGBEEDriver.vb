@@ -1421,35 +1421,35 @@ Public Class LCDGDTSDZIGBEEDriver
                                 res6 = BMData4(ResDouble * Data(3), ResDouble * Data(4), ResDouble * Data(5), ResDouble * Data(6))
                                 Str = Format(ResDouble * res6 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功1电能", Str)
 
                                 Dim res7 As Double = 0
                                 res7 = BMData4(ResDouble * Data(7), ResDouble * Data(8), ResDouble * Data(9), ResDouble * Data(10))
                                 Str = Format(ResDouble * res7 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功1费率1电能", Str)
 
                                 Dim res8 As Double = 0
                                 res8 = BMData4(ResDouble * Data(11), ResDouble * Data(12), ResDouble * Data(13), ResDouble * Data(14))
                                 Str = Format(ResDouble * res8 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功1费率2电能", Str)
 
                                 Dim res9 As Double = 0
                                 res9 = BMData4(ResDouble * Data(15), ResDouble * Data(16), ResDouble * Data(17), ResDouble * Data(18))
                                 Str = Format(ResDouble * res9 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功1费率3电能", Str)
 
                                 Dim res10 As Double = 0
                                 res10 = BMData4(ResDouble * Data(19), ResDouble * Data(20), ResDouble * Data(21), ResDouble * Data(22))
                                 Str = Format(ResDouble * res10 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功1费率4电能", Str)
                             Case "组合无功2电能"
                                 CommandName = ""
@@ -1459,35 +1459,35 @@ Public Class LCDGDTSDZIGBEEDriver
                                 res6 = BMData4(ResDouble * Data(3), ResDouble * Data(4), ResDouble * Data(5), ResDouble * Data(6))
                                 Str = Format(ResDouble * res6 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功2电能", Str)
 
                                 Dim res7 As Double = 0
                                 res7 = BMData4(ResDouble * Data(7), ResDouble * Data(8), ResDouble * Data(9), ResDouble * Data(10))
                                 Str = Format(ResDouble * res7 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功2费率1电能", Str)
 
                                 Dim res8 As Double = 0
                                 res8 = BMData4(ResDouble * Data(11), ResDouble * Data(12), ResDouble * Data(13), ResDouble * Data(14))
                                 Str = Format(ResDouble * res8 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功2费率2电能", Str)
 
                                 Dim res9 As Double = 0
                                 res9 = BMData4(ResDouble * Data(15), ResDouble * Data(16), ResDouble * Data(17), ResDouble * Data(18))
                                 Str = Format(ResDouble * res9 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功2费率3电能", Str)
 
                                 Dim res10 As Double = 0
                                 res10 = BMData4(ResDouble * Data(19), ResDouble * Data(20), ResDouble * Data(21), ResDouble * Data(22))
                                 Str = Format(ResDouble * res10 / 100, "#0.00")
                                 dta.Add(Str)
-                                Str = Str & ",kWh," & Mv.GatherTime
+                                Str = Str & ",kvarh," & Mv.GatherTime
                                 hsh.Add("组合无功2费率4电能", Str)
 
                         End Select
@@ -1640,9 +1640,9 @@ Public Class LCDGDTSDZIGBEEDriver
             Str = "00"
         End If
         If mv.Yxkzsn Then
-            Str = Str & "0"
-        Else
             Str = Str & "1"
+        Else
+            Str = Str & "0"
         End If
         Str = Str & "00"
         For i = 0 To 2
