@@ -1116,7 +1116,7 @@ Module LocalData
         Dim HW As Byte()
         ReDim HW(UBound(Arr) - LL)
         For j = LL To UBound(Arr)
-            HW(j - LL) = Arr(j + 1)
+            HW(j - LL) = Arr(j)
         Next
         Return HW
     End Function
@@ -1199,8 +1199,8 @@ Module LocalData
             ' Splitting must give 4 or 6 parts. Only the first four are checked, and each must be
             ' below 256.
             If ipField.Length = 4 OrElse ipField.Length = 6 Then
-                If Integer.Parse(ipField(0)) < 256 AndAlso (Integer.Parse(ipField(1)) < 256 _
-                And Integer.Parse(ipField(2)) < 256 And Integer.Parse(ipField(3)) < 256) Then
+                If IpPart(ipField(0)) < 256 AndAlso (IpPart(ipField(1)) < 256 _
+                And IpPart(ipField(2)) < 256 And IpPart(ipField(3)) < 256) Then
                     Return True
                 Else
                     Return False
@@ -1211,6 +1211,12 @@ Module LocalData
         Else
             Return False
         End If
+    End Function
+
+    Private Function IpPart(ByVal s As String) As Integer
+        Dim v As Integer
+        If Integer.TryParse(s, v) Then Return v
+        Return 256
     End Function
 
 End Module
