@@ -850,18 +850,18 @@ Public Class MIVOTIX_4ADriver
                         Mv.DataType = CommandType.SearchData
                         Mv.Addr = Data(4)
                         Mv.ModType = "MIVOTIX-DMSD40"
-                        Mv.Ubb = K * Data(15) + Data(16)
-                        Mv.Ibb1 = K * Data(17) + Data(18)
-                        Mv.I01 = K * Data(37) + Data(38)
+                        Mv.Ubb = K * Data(15) * 256 + Data(16)
+                        Mv.Ibb1 = K * Data(17) * 256 + Data(18)
+                        Mv.I01 = K * Data(37) * 256 + Data(38)
 
-                        Mv.Ibb2 = K * Data(19) + Data(20)
-                        Mv.I02 = K * Data(39) + Data(40)
+                        Mv.Ibb2 = K * Data(19) * 256 + Data(20)
+                        Mv.I02 = K * Data(39) * 256 + Data(40)
 
-                        Mv.Ibb3 = K * Data(21) + Data(22)
-                        Mv.I03 = K * Data(41) + Data(42)
+                        Mv.Ibb3 = K * Data(21) * 256 + Data(22)
+                        Mv.I03 = K * Data(41) * 256 + Data(42)
 
-                        Mv.Ibb4 = K * Data(23) + Data(24)
-                        Mv.I04 = K * Data(43) + Data(44)
+                        Mv.Ibb4 = K * Data(23) * 256 + Data(24)
+                        Mv.I04 = K * Data(43) * 256 + Data(44)
                         Mv.U0 = K * Data(35) * 256 + Data(36)
                         ' Btl and ModSetting are copied from P_BTL and ComSettings, not from the
                         ' reply.
@@ -908,7 +908,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(3), K * Data(4), K * Data(5), K * Data(6)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("A相组合有功总电能", TempStr)
 
                         TemDouble = K * Data(7) * 16777216 + K * Data(8) * 65536 + K * Data(9) * 256 + K * Data(10)
@@ -938,7 +938,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(23), K * Data(24), K * Data(25), K * Data(26)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("B相组合有功总电能", TempStr)
 
                         TemDouble = K * Data(27) * 16777216 + K * Data(28) * 65536 + K * Data(29) * 256 + K * Data(30)
@@ -968,7 +968,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(43), K * Data(44), K * Data(45), K * Data(46)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("C相组合有功总电能", TempStr)
 
                         TemDouble = K * Data(47) * 16777216 + K * Data(48) * 65536 + K * Data(49) * 256 + K * Data(50)
@@ -1278,7 +1278,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(5), K * Data(6), K * Data(7), K * Data(8)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("第1路组合有功总电能", TempStr)
 
                         TemDouble = K * Data(9) * 16777216 + K * Data(10) * 65536 + K * Data(11) * 256 + K * Data(12)
@@ -1308,7 +1308,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(25), K * Data(26), K * Data(27), K * Data(28)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("第2路组合有功总电能", TempStr)
 
                         TemDouble = K * Data(29) * 16777216 + K * Data(30) * 65536 + K * Data(31) * 256 + K * Data(32)
@@ -1338,7 +1338,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(45), K * Data(46), K * Data(47), K * Data(48)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("第3路组合有功总电能", TempStr)
 
                         TemDouble = K * Data(49) * 16777216 + K * Data(50) * 65536 + K * Data(51) * 256 + K * Data(52)
@@ -1368,7 +1368,7 @@ Public Class MIVOTIX_4ADriver
                         TemDouble = Format(BMData4(K * Data(65), K * Data(66), K * Data(67), K * Data(68)), "0.0000")
                         TempStr = Format(K * TemDouble / 100, "#0.00")
                         TemArr.Add(TempStr)
-                        TempStr &= ",kvarh," & Mv.GatherTime
+                        TempStr &= ",kWh," & Mv.GatherTime
                         Result.Add("第4路组合有功总电能", TempStr)
 
                         TemDouble = K * Data(69) * 16777216 + K * Data(70) * 65536 + K * Data(71) * 256 + K * Data(72)
