@@ -127,7 +127,7 @@ Public Class MIVOTIX_DDSY115Driver
         cmd(3) = &H1A
         cmd(4) = 0
         cmd(5) = 2
-        cmd(6) = 6
+        cmd(6) = 4
         ' Yffsydl must hold eight hex digits, most significant pair first, and each pair becomes
         ' one byte.
         cmd(7) = "&H" & Mid(mv.Yffsydl, 1, 2)
