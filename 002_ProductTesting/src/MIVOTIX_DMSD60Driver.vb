@@ -325,7 +325,7 @@ Public Class MIVOTIX_DMSD60Driver
         ' or 16.
         Dim TempBuffer(8) As Byte
         TempBuffer(0) = Addr
-        TempBuffer(1) = &HA
+        TempBuffer(1) = &H10
         TempBuffer(2) = &H0
         TempBuffer(3) = &H4
         TempBuffer(4) = &H0
@@ -996,19 +996,19 @@ Public Class MIVOTIX_DMSD60Driver
                     Mv.DataType = CommandType.SearchData
                     Mv.ModType = "MIVOTIX-DMSD60"
                     Mv.Addr = Data(4)
-                    Mv.Ubb = TempDou * Data(15) + Data(16)
-                    Mv.Ibb1 = TempDou * Data(17) + Data(18)
-                    Mv.I01 = TempDou * Data(37) + Data(38)
-                    Mv.Ibb2 = TempDou * Data(19) + Data(20)
-                    Mv.I02 = TempDou * Data(39) + Data(40)
-                    Mv.Ibb3 = TempDou * Data(21) + Data(22)
-                    Mv.I03 = TempDou * Data(41) + Data(42)
-                    Mv.Ibb4 = TempDou * Data(23) + Data(24)
-                    Mv.I04 = TempDou * Data(43) + Data(44)
-                    Mv.Ibb5 = TempDou * Data(25) + Data(26)
-                    Mv.I05 = TempDou * Data(45) + Data(46)
-                    Mv.Ibb6 = TempDou * Data(27) + Data(28)
-                    Mv.I06 = TempDou * Data(47) + Data(48)
+                    Mv.Ubb = TempDou * Data(15) * 256 + Data(16)
+                    Mv.Ibb1 = TempDou * Data(17) * 256 + Data(18)
+                    Mv.I01 = TempDou * Data(37) * 256 + Data(38)
+                    Mv.Ibb2 = TempDou * Data(19) * 256 + Data(20)
+                    Mv.I02 = TempDou * Data(39) * 256 + Data(40)
+                    Mv.Ibb3 = TempDou * Data(21) * 256 + Data(22)
+                    Mv.I03 = TempDou * Data(41) * 256 + Data(42)
+                    Mv.Ibb4 = TempDou * Data(23) * 256 + Data(24)
+                    Mv.I04 = TempDou * Data(43) * 256 + Data(44)
+                    Mv.Ibb5 = TempDou * Data(25) * 256 + Data(26)
+                    Mv.I05 = TempDou * Data(45) * 256 + Data(46)
+                    Mv.Ibb6 = TempDou * Data(27) * 256 + Data(28)
+                    Mv.I06 = TempDou * Data(47) * 256 + Data(48)
                     Mv.U0 = TempDou * Data(35) * 256 + Data(36)
                     ' Btl and ModSetting are copied from LocalData, not from the frame.
                     Mv.Btl = LocalData.P_BTL

@@ -3,8 +3,8 @@ meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one re
 
   0000      address (low byte)          0001 x3  clock, BCD bytes yy mm dd hh mi ss
   0004 x2   baud code (2..6 = 1200..19200, on the 4A 1..5), data bits, parity<<4 | stop bits
-            (parity 1/2/4 = n/e/o): the line the meter is on; a write there (FC10, FC 0x0A, the
-            4A's FC06) moves it once acknowledged
+            (parity 1/2/4 = n/e/o): the line the meter is on; a write there (FC10, the 4A's
+            FC06) moves it once acknowledged
   0006 x7   voltage ratio, current ratios 1..6     000D  energy clear (channel+1, 1 = all)
   0010 x7   voltage range, current ranges 1..6     0098  display flags (low byte)
   0000 x23 (x21 on the 4A) the search: all of the above at once
@@ -15,7 +15,7 @@ meters, as MIVOTIX_DMSD60Driver and MIVOTIX_4ADriver read and write them (one re
             the clock's 26-12-15: the yy mm they fall in, then five energies a channel
   4000 x2   power-loss count, alarm bits;   5000+30n x30 per-phase energies;
   6000+16n x16 single-phase data (4A)
-Writes: FC06/FC10 store and echo; FC 0x0A (SetBTL06, one register at 0004) stores and echoes.
+Writes: FC06/FC10 store and echo.
 """
 import sys, os
 sys.path.insert(0, os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
@@ -72,7 +72,7 @@ class DMSD(ModbusDevice):
         self.holding[5] = self.holding[5] & 0xFF0F | parity << 4
         reply = super().function(fc, frame)
         reg = frame[2] << 8 | frame[3] if len(frame) >= 4 else -1
-        if fc in (6, 0x10, 0x0A) and reg == 4:
+        if fc in (6, 0x10) and reg == 4:
             self.baud = self.BAUDS.get(self.holding[4], self.baud)
             self.parity = self.PARITIES.get(self.holding[5] >> 4 & 0x0F, self.parity)
         if fc == 6 and reg == 0x000D:
@@ -83,12 +83,6 @@ class DMSD(ModbusDevice):
         if fc in (6, 0x10) and reg == 0:
             self.address = self.holding[0] & 0xFF or self.address
         return reply
-
-    def custom(self, fc, frame):
-        if fc == 0x0A and len(frame) >= 9:
-            self.holding[frame[2] << 8 | frame[3]] = frame[7] << 8 | frame[8]
-            return bytes([self.address]) + frame[1:6]
-        return super().custom(fc, frame)
 
 
 class DMSD4A(DMSD):
