@@ -1361,7 +1361,7 @@ Public Class Modbus48
         Dim iLen1 As Integer = 6
         Dim str As String = ""
         Dim str1 As String = ""
-        Dim ResultData As Byte() = New [Byte](1) {}
+        Dim ResultData As Byte() = New [Byte](Math.Max(ibit, 2) - 1) {}
         Dim Len1 As Long = 0
         Len1 = UBound(Data) + 1
 
