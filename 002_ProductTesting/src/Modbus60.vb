@@ -989,12 +989,12 @@ Public Class Modbus60
                         ' SearchData, unlike the 11-byte clock reply.
                         If CommandName = "读时钟" Then '读
                             CommandName = ""
-                            Mv.Year = Right("00" & Hex(Data(165)), 2)
-                            Mv.Month = Right("00" & Hex(Data(166)), 2)
-                            Mv.Day = Right("00" & Hex(Data(167)), 2)
-                            Mv.Hour = Right("00" & Hex(Data(168)), 2)
-                            Mv.Minute = Right("00" & Hex(Data(169)), 2)
-                            Mv.Second = Right("00" & Hex(Data(170)), 2)
+                            Mv.Year = Right("00" & Hex(Data(175)), 2)
+                            Mv.Month = Right("00" & Hex(Data(176)), 2)
+                            Mv.Day = Right("00" & Hex(Data(177)), 2)
+                            Mv.Hour = Right("00" & Hex(Data(178)), 2)
+                            Mv.Minute = Right("00" & Hex(Data(179)), 2)
+                            Mv.Second = Right("00" & Hex(Data(180)), 2)
                         End If
                     ' This case covers 60 registers. Voltage, current and apparent power are
                     ' unsigned 16-bit hundredths, e.g. &H5A &H3C = 23100 gives "231.000". Active
@@ -1477,7 +1477,7 @@ Public Class Modbus60
         Dim Headlen As Integer = 6
         Dim returnStr As String = ""
         Dim returnint As String = ""
-        Dim rtnByt(1) As Byte
+        Dim rtnByt(Math.Max(n, 2) - 1) As Byte
         Dim totalLen As Long
         totalLen = UBound(Data) + 1
         If totalLen < Headlen Then
