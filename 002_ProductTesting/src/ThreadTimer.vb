@@ -1,5 +1,6 @@
 Public MustInherit Class ThreadTimer
     Private IsRunOver As Boolean = True
+    Private ReadOnly RunLock As New Object
     Private TimerHandle As Threading.Timer
     Private IsTimerCanceled As Boolean
     Public IsTimerRun As Boolean
@@ -8,6 +9,8 @@ Public MustInherit Class ThreadTimer
 
     Public Sub StartTimer(ByVal PreTime As Int32, ByVal InterVal As Int32)
         IsTimerCanceled = False
+        Dim OldHandle As Threading.Timer = TimerHandle
+        If OldHandle IsNot Nothing Then OldHandle.Dispose()
         Dim ThreadTimerHandler As New Threading.TimerCallback(AddressOf TimerTask)
         TimerHandle = New Threading.Timer(ThreadTimerHandler, TimerHandle, PreTime, InterVal)
         IsTimerRun = True
@@ -19,9 +22,18 @@ Public MustInherit Class ThreadTimer
         IsTimerCanceled = True
         IsRunOver = True
 
-        TimerHandle.Dispose()
+        Dim CurrentHandle As Threading.Timer = TimerHandle
+        If CurrentHandle IsNot Nothing Then CurrentHandle.Dispose()
         Return
     End Sub
+
+    Private Function TryClaimRun() As Boolean
+        SyncLock RunLock
+            If Not IsRunOver Then Return False
+            IsRunOver = False
+            Return True
+        End SyncLock
+    End Function
 
     Public Sub TimerTask(ByVal State As Object)
         Try
@@ -29,8 +41,7 @@ Public MustInherit Class ThreadTimer
                 IsRunOver = True
                 TimerHandle.Dispose()
                 TimerHandle = Nothing
-            ElseIf IsRunOver Then
-                IsRunOver = False
+            ElseIf TryClaimRun() Then
                 Call TickAction()
                 IsRunOver = True
             Else
