@@ -31,7 +31,11 @@ Public Class WorkLogic
         Con.Open()
         Cmd = Con.CreateCommand
         Cmd.CommandText = oledb
-        Return Cmd.ExecuteScalar
+        Try
+            Return Cmd.ExecuteScalar
+        Finally
+            Con.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -209,11 +213,11 @@ Public Class WorkLogic
         Dim Errcode As OleDb.OleDbParameter
         Try
             If mytable.Columns.Count > 0 Then
+                Errcode = Cmd.Parameters.Add("interror", OleDbType.Integer)
+                Errcode.Direction = ParameterDirection.ReturnValue
                 For X = 0 To mytable.Columns.Count - 1
                     Cmd.Parameters.Add("@" + mytable.Columns(X).ColumnName, mytable.Rows(0)(X))
                 Next
-                Errcode = Cmd.Parameters.Add("interror", OleDbType.Integer)
-                Errcode.Direction = ParameterDirection.ReturnValue
                 Cmd.ExecuteNonQuery()
                 If Not Errcode.Value = 0 Then Return False
                 Return True
