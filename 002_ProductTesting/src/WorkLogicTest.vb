@@ -109,9 +109,13 @@ Public Class WorkLogicTest
         Dim Con As New OleDb.OleDbConnection(LocalData.ConstrTest)
         Dim Cmd As OleDb.OleDbCommand
         Con.Open()
-        Cmd = Con.CreateCommand
-        Cmd.CommandText = oledb
-        Return Cmd.ExecuteScalar
+        Try
+            Cmd = Con.CreateCommand
+            Cmd.CommandText = oledb
+            Return Cmd.ExecuteScalar
+        Finally
+            Con.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -285,13 +289,13 @@ Public Class WorkLogicTest
         Dim Errcode As OleDb.OleDbParameter
         Try
             If mytable.Columns.Count > 0 Then
+                Errcode = Cmd.Parameters.Add("interror", OleDbType.Integer)
+                Errcode.Direction = ParameterDirection.ReturnValue
                 For X = 0 To mytable.Columns.Count - 1
                     ' Only the first row supplies values, so mytable needs a row. OLE DB binds by
                     ' position, so the column order must match the procedure's parameters.
                     Cmd.Parameters.Add("@" + mytable.Columns(X).ColumnName, mytable.Rows(0)(X))
                 Next
-                Errcode = Cmd.Parameters.Add("interror", OleDbType.Integer)
-                Errcode.Direction = ParameterDirection.ReturnValue
                 Cmd.ExecuteNonQuery()
                 ' Any nonzero return value means failure.
                 If Not Errcode.Value = 0 Then Return False
