@@ -52,7 +52,7 @@ Partial Public Class FrmTest
 
         Catch ex As Exception
             '没有打开串口
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -216,7 +216,7 @@ Partial Public Class FrmTest
 
         Catch ex As Exception
             '没有打开串口
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -288,7 +288,7 @@ Partial Public Class FrmTest
 
         Catch ex As Exception
             '没有打开串口
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
