@@ -18,8 +18,8 @@ Public Class FrmConnect
         For i = 0 To arrPortNames.Count - 1
             CmbPort.Items.Add(arrPortNames(i))
         Next
-        ' Needs at least one serial port; with none, index 0 is out of range.
-        CmbPort.SelectedIndex = 0
+        ' Index 0 needs at least one serial port in the list.
+        If CmbPort.Items.Count > 0 Then CmbPort.SelectedIndex = 0
         '波特率
         CmbBtl.Items.Add("600")
         CmbBtl.Items.Add("1200")
@@ -461,7 +461,13 @@ Public Class FrmConnect
                 ' found.
                 CmbBtl.Text = BaundRate
                 CmbGS.Text = pre
-                LocalData.SerialPortHandle.Open()
+                Try
+                    LocalData.SerialPortHandle.Open()
+                Catch ex As Exception
+                    LabGb.Text = "读地址失败"
+                    CmdReadAddr.Enabled = True
+                    Exit Sub
+                End Try
                 LocalData.SerialPortHandle.DiscardInBuffer()
                 LocalData.SerialPortHandle.DiscardOutBuffer()
 
@@ -485,9 +491,8 @@ Public Class FrmConnect
                         End If
                     Next
                     If frmstart = -1 Then
-                        ' Finding no frame start ends the parity loop, so the remaining parities
-                        ' at this baud rate are not tried.
-                        Exit For
+                        ' With no frame start found, the next setting is tried.
+                        Continue For
                     Else
                         ' A full reply is 18 bytes from the first 0x68: 68, six address bytes, 68,
                         ' control, length, six data bytes, checksum, 16. Any extra trailing byte
