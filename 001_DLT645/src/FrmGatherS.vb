@@ -543,7 +543,7 @@ Public Class FrmGatherS
             ' only through an exported XML file.
             ClearRealOrder()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
         End Try
 
     End Sub
@@ -975,7 +975,7 @@ Public Class FrmGatherS
                 Logic_RealOrder.Delete(TmpTable)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -1048,8 +1048,11 @@ Public Class FrmGatherS
 
 
             End If
-            AddRealDataTable(Tmparr)
+            If Not AddRealDataTable(Tmparr) Then
+                MsgBox("实时数据添加失败", MsgBoxStyle.OkOnly, "系统提示")
+            End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
@@ -1071,6 +1074,10 @@ Public Class FrmGatherS
             If Tempstr.Length > 0 Then
                 For i As Integer = 0 To Tempstr.Length - 1
                     BoolHs = False
+                    DI0 = ""
+                    DI1 = ""
+                    DI2 = ""
+                    DI3 = ""
                     Dim TmpRows() As System.Data.DataRow = RealDataTable.Select("命令序号='" & Tempstr(i).Trim & "' and 数据块标识编码='无'")
                     If TmpRows.Length = 0 Then
                         Dim TmpRows1() As System.Data.DataRow = BasicOrderTable.Select("命令序号='" & Tempstr(i).Trim & "'")
@@ -1242,7 +1249,9 @@ Public Class FrmGatherS
                 Logic_RealOrder.Delete(RealOrderTable)
             End If
         Catch ex As Exception
-
+            If Not RealDataTable Is Nothing Then RealDataTable.RejectChanges()
+            If Not RealOrderTable Is Nothing Then RealOrderTable.RejectChanges()
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
@@ -1446,6 +1455,7 @@ Public Class FrmGatherS
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
@@ -1489,7 +1499,7 @@ Public Class FrmGatherS
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
@@ -1562,7 +1572,7 @@ Public Class FrmGatherS
             IsReadNext = True
             Timer1.Enabled = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     Private Function SetOrderTableCF(ByVal OrderID As String) As Boolean
@@ -1645,7 +1655,7 @@ Public Class FrmGatherS
             End If
             Logic_RealData.Edit(RealDataTable)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
     ''' <summary>
