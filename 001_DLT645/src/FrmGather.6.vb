@@ -275,6 +275,7 @@ Partial Public Class FrmGather
             RealDataTable.Rows(SelectRowIndex)("设置数据") = StrData
             GrpDataIn.Visible = False
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
  
@@ -347,6 +348,7 @@ Partial Public Class FrmGather
             ProgressBar1.Maximum = RealOrderTable.Rows.Count
             Timer2.Enabled = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
  
@@ -489,7 +491,9 @@ Partial Public Class FrmGather
                 Logic_RealOrder.Delete(RealOrderTable)
             End If
         Catch ex As Exception
- 
+            If Not RealDataTable Is Nothing Then RealDataTable.RejectChanges()
+            If Not RealOrderTable Is Nothing Then RealOrderTable.RejectChanges()
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "系统提示")
         End Try
     End Sub
  
