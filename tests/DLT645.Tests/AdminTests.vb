@@ -39,5 +39,12 @@ Public Class AdminTests
         LocalData.UserID = User("ID").ToString
         Assert.True(LocalData.PowerChk("用户权限设置"))
         Assert.False(LocalData.PowerChk("用户管理"))
+        f = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmUserFunction)
+        f.CmbUser.Text = "test1"
+        f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "用户权限设置").Checked = False
+        f.BtnOK.PerformClick()
+        Assert.Equal(0, Rows(f.DataGridView1).Count(Function(r) r("用户名") = "test1"))
+        f.Close()
+        Assert.False(LocalData.PowerChk("用户权限设置"))
     End Sub
 End Class
