@@ -126,7 +126,12 @@ Public Class FrmSetKey
         DLU = ModDriver.SetPassWord(CmbAddr.Text, CmdStr, Key_Old, Key_New)
 
         ' Reopens the port if this or another form closed it.
-        If Not SerialPortHandle.IsOpen Then SerialPortHandle.Open()
+        Try
+            If Not SerialPortHandle.IsOpen Then SerialPortHandle.Open()
+        Catch ex As Exception
+            SetKeyWord = False
+            Exit Function
+        End Try
         ' Clears stale bytes so that only this command's reply is counted against the expected
         ' length.
         SerialPortHandle.DiscardInBuffer()
