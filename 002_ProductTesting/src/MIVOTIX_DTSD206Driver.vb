@@ -1225,27 +1225,27 @@ Public Class MIVOTIX_DTSD206Driver
                             RegNum = BMData4(Ratio * Data(3), Ratio * Data(4), Ratio * Data(5), Ratio * Data(6))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功1电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(7), Ratio * Data(8), Ratio * Data(9), Ratio * Data(10))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功1费率1电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(11), Ratio * Data(12), Ratio * Data(13), Ratio * Data(14))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功1费率2电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(15), Ratio * Data(16), Ratio * Data(17), Ratio * Data(18))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功1费率3电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(19), Ratio * Data(20), Ratio * Data(21), Ratio * Data(22))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功1费率4电能", KeyValue)
                         ElseIf Status1 = "组合无功2电能" Then
                             CommandName = ""
@@ -1254,27 +1254,27 @@ Public Class MIVOTIX_DTSD206Driver
                             RegNum = BMData4(Ratio * Data(3), Ratio * Data(4), Ratio * Data(5), Ratio * Data(6))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功2电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(7), Ratio * Data(8), Ratio * Data(9), Ratio * Data(10))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功2费率1电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(11), Ratio * Data(12), Ratio * Data(13), Ratio * Data(14))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功2费率2电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(15), Ratio * Data(16), Ratio * Data(17), Ratio * Data(18))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功2费率3电能", KeyValue)
                             RegNum = BMData4(Ratio * Data(19), Ratio * Data(20), Ratio * Data(21), Ratio * Data(22))
                             Qstr = Format(Ratio * RegNum / 100, "#0.00")
                             SDNArr.Add(Qstr)
-                            KeyValue = Qstr & ",kWh," & M.GatherTime
+                            KeyValue = Qstr & ",kvarh," & M.GatherTime
                             Hsh.Add("组合无功2费率4电能", KeyValue)
                         End If
                         M.DNArr = SDNArr
