@@ -1,9 +1,11 @@
 Partial Public Class FrmTest
     Inherits System.Windows.Forms.Form
 
+    Private mStopAnalyze As Boolean
+
     Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-
-
+        mStopAnalyze = True
+        If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
 
     Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
