@@ -394,9 +394,9 @@ Partial Public Class FrmTest
                     End Select
             End Select
         Catch ex As Exception
-            ' Any failure while the serial port is closed shows this prompt instead of being
-            ' logged, even when UDP or TCP is selected.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' Any failure while the serial link is chosen and its port closed shows this prompt
+            ' instead of being logged; other failures, also on UDP or TCP, are logged.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -435,7 +435,7 @@ Partial Public Class FrmTest
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
