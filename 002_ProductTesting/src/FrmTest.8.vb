@@ -32,11 +32,13 @@ Partial Public Class FrmTest
                                     LocalData.SerialPort1.Parity = System.IO.Ports.Parity.Odd
                             End Select
                             LocalData.SerialPort1.DataBits = Mid(LocalData.ComSettings, 3, 1)
-                            Select Case Mid(LocalData.ComSettings, 5, 1)
+                            Select Case Mid(LocalData.ComSettings, 5)
                                 Case 1
                                     LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.One
                                 Case 2
                                     LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.Two
+                                Case 1.5
+                                    LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.OnePointFive
                             End Select
                         Catch ex As Exception
                             MessageBox.Show("串口已经被占用,请重新选择串口!")
@@ -167,12 +169,15 @@ Partial Public Class FrmTest
     End Sub
 
     ''' <summary>
-    ''' Empties the queue after each signal; each reply is decoded on the form's thread.
+    ''' Empties the queue after each signal; each reply is decoded on the form's thread. Runs
+    ''' until the form closes.
     ''' </summary>
     Private Sub AnylizeData()
         Dim TaskList As ArrayList
         While (True)
             ManualReset.WaitOne()
+            ManualReset.Reset()
+            If mStopAnalyze Then Exit While
             TaskList = New ArrayList
             SyncLock RealDataQueue.SyncRoot
                 While RealDataQueue.Count > 0
@@ -185,7 +190,6 @@ Partial Public Class FrmTest
                 Catch ex As Exception
                 End Try
             Next
-            ManualReset.Reset()
         End While
     End Sub
 
@@ -223,7 +227,7 @@ Partial Public Class FrmTest
                     TCP.Send(SelectedID, Cmd)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1 Is Nothing OrElse LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso (LocalData.SerialPort1 Is Nothing OrElse LocalData.SerialPort1.IsOpen = False) Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
