@@ -1,8 +1,11 @@
 Partial Public Class FrmLCDGDTSDZIGBEE
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private mStopAnalyze As Boolean
 
+    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        mStopAnalyze = True
+        If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
     Private Sub FrmLCDGDTSD206_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Gathering is stopped before the listener so no new requests are sent while the port
@@ -182,8 +185,11 @@ Partial Public Class FrmLCDGDTSDZIGBEE
         Dim ReadData() As Byte
         Do
             ' Blocks until the producer sets the event; each wake-up drains every queued frame,
-            ' not just one.
+            ' not just one. The event is cleared before the queue is read, so a frame queued
+            ' while the batch is handled sets it again. The loop ends when the form closes.
             ManualReset.WaitOne()
+            ManualReset.Reset()
+            If mStopAnalyze Then Exit Do
             Dim TmpData As New ArrayList
             ' Frames are copied out under the queue lock and handled after it is released, so code
             ' enqueueing frames is not held up while DataDeal runs.
@@ -202,10 +208,6 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                     DataDeal("", ReadData)                          '数据处理
                 Next
             End If
-
-            ' The event is cleared only after the batch is handled, so the next pass waits for
-            ' another signal.
-            ManualReset.Reset()
         Loop
     End Sub
 
