@@ -343,7 +343,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                         Txt.Text = DL(i)
                     Next
                 Else
-                    If Me.TabControl1.TabIndex = 0 Then
+                    If Me.TabControl1.SelectedIndex = 1 Then
                         '调用TV1ChangeText 函数修改TextBox的内容
                         Dim Args() As Object = {Me.LvDN, ModuleValue.ValueHsh}
                         Me.Invoke(Me.mChangeText, Args)
