@@ -37,7 +37,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                                     SerialPort1.Parity = IO.Ports.Parity.Odd
                             End Select
                             SerialPort1.DataBits = CInt(Mid(ComSettings, 3, 1))
-                            m_option = Mid(ComSettings, 5, 1)
+                            m_option = Mid(ComSettings, 5)
                             Select Case m_option
                                 Case 1
                                     SerialPort1.StopBits = IO.Ports.StopBits.One
@@ -222,6 +222,19 @@ Partial Public Class FrmLCDGDTSDZIGBEE
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False '停止搜索
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = CStr(SearchAddr)
             Dim Sendcmd1 As Byte()
             Select Case EquipData.ModName.Trim()
@@ -230,11 +243,10 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                     Sendcmd1 = driverTmp.SearchSingleCmd(SearchAddr)
             End Select
             AddArr(Sendcmd1, True)
+            ' TxtPause is in seconds, e.g. 0.5 gives 500 ms.
+            mWaitValue = Val(TxtPause.Text.Trim()) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
-                    ' TxtPause is in seconds, e.g. 0.5 gives 500 ms; it is refreshed only in
-                    ' serial mode, so UDP and TCP reuse the last value.
-                    mWaitValue = Val(TxtPause.Text.Trim()) * 1000
                     ' Old bytes are discarded first so a late reply from the previous address is
                     ' not read as this one's.
                     SerialPort1.DiscardInBuffer()
@@ -246,31 +258,20 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                 Case "TCP"
                     TCP.Send(CLng(SelectedID), Sendcmd1)
             End Select
-            ' This sleep runs on the UI thread, so the form does not respond for the pause plus
-            ' 1000 ms, or 1800 ms for LCDGDTSD208.
+            ' The wait sets the timer interval, so the next address is probed after the pause plus
+            ' 1000 ms, or 1800 ms for LCDGDTSD208, without blocking the UI thread.
             If EquipData.ModName = "LCDGDTSD208" Then
-                System.Threading.Thread.Sleep(CInt(mWaitValue + 1800))
+                TimSearchData.Interval = CInt(mWaitValue + 1800)
             Else
-                System.Threading.Thread.Sleep(CInt(mWaitValue + 1000))
+                TimSearchData.Interval = CInt(mWaitValue + 1000)
             End If
-            ' StopAddr itself is probed before the search ends.
-            If SearchAddr < StopAddr Then
-                SearchAddr += 1
-            Else
-                TimSearchData.Enabled = False '停止搜索
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-
-            End If
+            SearchAddr += 1
         Catch ex As Exception
-            ' If the send fails before SearchAddr is advanced, the next tick probes the same
-            ' address again.
-            If SerialPort1.IsOpen = False Then
+            ' A failed send stops the search and is logged; in serial mode with the port closed
+            ' the user is also told to open it.
+            BtnStopSearch_Click(sender, e)
+            RecordError(EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -279,14 +280,19 @@ Partial Public Class FrmLCDGDTSDZIGBEE
     End Sub
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        If SerialPort1.IsOpen = False Then
-            SerialPort1.Open()
-        End If
         ' Start must not exceed stop and the range must lie within 0 to 254; Val turns non-numeric
         ' text into 0.
         If Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text) Or Val(TxtStartAddr.Text) < 0 Or Val(TxtStopAddr.Text) > 254 Then
             MessageBox.Show("搜索的地址范围不对")
             Exit Sub
+        End If
+        If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
+            Try
+                SerialPort1.Open()
+            Catch ex As Exception
+                MessageBox.Show("串口已经被占用,请重新选择串口!")
+                Exit Sub
+            End Try
         End If
         LVAddr.Items.Clear()
         TimSearchData.Enabled = True
@@ -314,7 +320,6 @@ Partial Public Class FrmLCDGDTSDZIGBEE
         ' The arrays are filled only on the first switch away from tab 0; later edits to the boxes
         ' or the search list are not picked up.
         If IsFirstSelectTab Then
-            IsFirstSelectTab = False
             If RadioButton1.Checked Then
                 ' Single mode holds exactly one device, taken from the text boxes.
                 ReDim ModAddr(0), ModU0(0), ModI0(0), Modubb(0), ModIbb(0)
@@ -345,6 +350,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                     CmbDtAddr.SelectedIndex = 0
                 End If
             End If
+            IsFirstSelectTab = False
         End If
     End Sub
 
@@ -432,7 +438,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -708,7 +714,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
                     TL2.Text = "通讯状态: 正在" & StateStr & "..."
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
