@@ -39,6 +39,7 @@ Partial Public Class FrmM48A
         While True
             '得到数据
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim ListData As New ArrayList
             ' Drains the whole queue under the same SyncRoot lock that DataReceiveEvent enqueues
             ' under, then decodes outside the lock so the receive side is not held up while frames
@@ -63,7 +64,6 @@ Partial Public Class FrmM48A
             End If
             '此处为队列操作
 
-            ManualReset.Reset()
         End While
     End Sub
 
@@ -587,7 +587,7 @@ Partial Public Class FrmM48A
                                     Delay(mWaitValue + 530)
                                 End If
                             Else
-                                Exit Sub
+                                Exit For
                             End If
                         Next
                     Next
@@ -600,6 +600,10 @@ Partial Public Class FrmM48A
                             Lblinf.Text = "通讯状态:获取地址失败，请检查串口"
                         End If
                     End If
+                    BtnZNJC.Enabled = True
+                    BtnStopZNJC.Enabled = False
+                    RadioButton1.Enabled = True
+                    RadioButton2.Enabled = True
                 ' UDP and TCP send the search command once to the selected connection, with no
                 ' line-setting detection.
                 Case "UDP"
@@ -670,8 +674,8 @@ Partial Public Class FrmM48A
                             ' changes on an open port.
                             LocalData.SerialPort1.Open() '打开串口
                             LocalData.SerialPort1.BaudRate = LocalData.P_BTL
-                            ' ComSettings is read by character positions 1, 3 and 5, so it must
-                            ' hold one character per field, as in "e,8,1".
+                            ' ComSettings is read by character positions 1 and 3 and from position
+                            ' 5 on, so parity and data bits must be one character each, as in "e,8,1".
                             Dim TempStr0 As String = Mid(LocalData.ComSettings, 1, 1)
                             Select Case TempStr0
                                 Case "n"
@@ -682,12 +686,12 @@ Partial Public Class FrmM48A
                                     LocalData.SerialPort1.Parity = System.IO.Ports.Parity.Odd
                             End Select
                             LocalData.SerialPort1.DataBits = Mid(LocalData.ComSettings, 3, 1)
-                            Select Case Mid(LocalData.ComSettings, 5, 1)
-                                Case 1
+                            Select Case Mid(LocalData.ComSettings, 5).Trim
+                                Case "1"
                                     LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.One
-                                Case 2
+                                Case "2"
                                     LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.Two
-                                Case 1.5
+                                Case "1.5"
                                     LocalData.SerialPort1.StopBits = System.IO.Ports.StopBits.OnePointFive
                             End Select
                         Catch ex As Exception
@@ -835,18 +839,18 @@ Partial Public Class FrmM48A
     Private Sub TimerSave_Tick(sender As System.Object, e As System.EventArgs) Handles TimerSave.Tick
         Try
             Dim state As Boolean = False
-            If ChkSave.Checked = True Then
+            If ChkSave.Checked = True And Val(TxtSaveSpan.Text) <> 0 Then
                 '小时
                 If RbtnHour.Checked = True And RbtnMinute.Checked = False Then
                     ' Hour mode saves when the hour divides by the span at minute 0, so a span of
                     ' 2 gives 00:00, 02:00 and so on. Minute mode with a span of 15 gives minutes
                     ' 0, 15, 30 and 45. A save happens on every tick that falls in a matching
                     ' minute.
-                    If ((Now.Hour Mod TxtSaveSpan.Text) = 0 And Now.Minute = 0) Then
+                    If ((Now.Hour Mod Val(TxtSaveSpan.Text)) = 0 And Now.Minute = 0) Then
                         state = True
                     End If
                 Else
-                    If (Now.Minute Mod TxtSaveSpan.Text) = 0 Then
+                    If (Now.Minute Mod Val(TxtSaveSpan.Text)) = 0 Then
                         state = True
                     End If
                 End If
@@ -871,6 +875,19 @@ Partial Public Class FrmM48A
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' The search ends on the tick after StopAddr was probed, so StopAddr's reply has the
+            ' same wait as every other address.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCPDM48A"
@@ -878,11 +895,10 @@ Partial Public Class FrmM48A
                     Dim Cmd As Byte() = ModbusFunc.SearchSingleCmd(SearchAddr)
                     AddArr(Cmd, True)
 
+                    ' The pause is read on every tick in every mode, so a change applies mid-scan.
+                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
                     Select Case CmbCommModel.Text
                         Case "串口"
-                            ' The pause is re-read on every tick, so a change applies mid-scan.
-                            ' UDP and TCP use whatever value was last set here.
-                            mWaitValue = Val(TxtPause.Text.Trim) * 1000
                             LocalData.SerialPort1.DiscardInBuffer()
                             LocalData.SerialPort1.DiscardOutBuffer()
                             LocalData.SerialPort1.Write(Cmd, 0, Cmd.Length)
@@ -892,35 +908,23 @@ Partial Public Class FrmM48A
                         Case "TCP"
                             TCP.Send(SelectedID, Cmd)
                     End Select
-                    ' Sleeping on the UI thread gives the device time to reply before the next
-                    ' address. WinForms timer ticks cannot overlap, because they run on this same
-                    ' thread.
-                    System.Threading.Thread.Sleep(mWaitValue + 1300)
-                    If SearchAddr < StopAddr Then
-                        SearchAddr = SearchAddr + 1
-                    Else
-                        TimSearchData.Enabled = False
-                        TxtStartAddr.Enabled = True
-                        TxtStopAddr.Enabled = True
-                        BtnStartSearch.Enabled = True
-                        BtnStopSearch.Enabled = False
-                        RadioButton1.Enabled = True
-                        RadioButton2.Enabled = True
-                        MessageBox.Show("搜索完毕")
-                        Exit Sub
-                    End If
+                    ' The wait sets the timer interval, so the device has time to reply before the
+                    ' next address without blocking the UI thread. WinForms timer ticks cannot
+                    ' overlap, because they run on this same thread.
+                    TimSearchData.Interval = mWaitValue + 1300
+                    SearchAddr = SearchAddr + 1
             End Select
         Catch ex As Exception
-            ' Errors are only reported when the port is closed. Otherwise they are dropped and the
-            ' scan continues on the next tick.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' Any error ends the scan. Errors are only reported in serial mode with the port closed.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             End If
         End Try
     End Sub
 
     Private Sub BtnStartSearch_Click(sender As System.Object, e As System.EventArgs) Handles BtnStartSearch.Click
-        If LocalData.SerialPort1.IsOpen = False Then
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
             LocalData.SerialPort1.Open()
         End If
 
