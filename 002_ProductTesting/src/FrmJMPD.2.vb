@@ -163,6 +163,7 @@ Partial Public Class FrmJMPD
             ' Blocks until DataReceiveEvent signals that at least one frame has been queued, so
             ' the loop does not spin while the port is idle.
             ManualReset.WaitOne() '阻止当前线程，直到当前 WaitHandle 收到信号为止。
+            ManualReset.Reset()
 
             ListData = New ArrayList
             ' Takes the same lock as DataReceiveEvent and only copies the queue into a local list,
@@ -182,9 +183,6 @@ Partial Public Class FrmJMPD
                 Next
             End If
 
-            ' Clears the signal after the drained frames are handled, so the next pass waits for
-            ' the next Set.
-            ManualReset.Reset()
         End While
     End Sub
 
