@@ -33,9 +33,9 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            ' Any failure while the serial port is closed shows this prompt and is not logged,
-            ' whichever link is selected.
-            If Not SerialPort1.IsOpen Then
+            ' In serial mode, any failure while the serial port is closed shows this prompt and is
+            ' not logged.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -100,7 +100,7 @@ Partial Public Class Frm48
             End Select
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -163,7 +163,7 @@ Partial Public Class Frm48
             End Select
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -202,7 +202,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -239,7 +239,7 @@ Partial Public Class Frm48
                 End Select
             End If
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -276,7 +276,7 @@ Partial Public Class Frm48
                 End Select
             End If
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -323,7 +323,7 @@ Partial Public Class Frm48
                     End Select
             End Select
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -381,7 +381,7 @@ Partial Public Class Frm48
             End Select
 
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
