@@ -156,7 +156,7 @@ Partial Public Class Frm48
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -178,7 +178,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadColdData1(Val(CmbDtAddr.Text), CDbl(TxtCount.Text.Trim())), "正在读取冻结数据...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -196,7 +196,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadColdData2(Val(CmbDtAddr.Text), CmbYear.Text, CmbMonth.Text, CmbDay.Text, CmbHour.Text), "正在读取冻结数据...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -213,7 +213,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadState(Val(CmbDtAddr.Text)), "正在状态及相序数据...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -231,7 +231,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadState_ZT(Val(CmbDtAddr.Text)), "正在读取开关模块通讯状态...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -249,7 +249,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadInU0(Val(CmbDtAddr.Text)), "正在读进线电压量程电流量程...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -267,7 +267,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadInUbb(Val(CmbDtAddr.Text)), "正在读取基本配置参数...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -295,7 +295,7 @@ Partial Public Class Frm48
                     SendCmd(dl.SetInU0(Val(CmbDtAddr.Text), ModuleValue), "正在设置基本参数项...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -323,7 +323,7 @@ Partial Public Class Frm48
                     SendCmd(dl.SetInUbb(Val(CmbDtAddr.Text), ModuleValue), "正在设置基本参数项...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -341,7 +341,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadMC(Val(CmbDtAddr.Text)), "正在读取脉冲参数...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -360,7 +360,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.SetMC(Val(CmbDtAddr.Text), ModuleValue), "正在设置脉冲参数...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -378,7 +378,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.ReadZero(Val(CmbDtAddr.Text)), "正在读取零点屏蔽值...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -402,7 +402,7 @@ Partial Public Class Frm48
                     SendCmd(mdb.SetZero(Val(CmbDtAddr.Text), ModuleValue), "正在设置零点屏蔽值...")
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
