@@ -37,9 +37,9 @@ Partial Public Class FrmM48A
                     LocalData.Delay(mWaitValue + 1000)                                          '延时
             End Select
         Catch ex As Exception
-            ' A closed serial port is reported to the user; any other failure is logged with the
-            ' model name and time.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode a closed port is reported to the user; any other failure is logged with
+            ' the model name and time.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 LocalData.RecordError(LocalData.EquipData.ModName.Trim + "手动读取参数 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -372,7 +372,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 LocalData.RecordError(LocalData.EquipData.ModName.Trim + "读出线参数" + CmbParaType.Text.Trim + " 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -406,7 +406,7 @@ Partial Public Class FrmM48A
                     End Select
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             Else
                 LocalData.RecordError(LocalData.EquipData.ModName.Trim + "读取基本配置参数" + " 报错:" & ex.Message & "时间:" & Now.ToString)
