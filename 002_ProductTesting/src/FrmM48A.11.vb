@@ -132,7 +132,7 @@ Partial Public Class FrmM48A
     End Sub
 
     Private Sub SendError(ByVal What As String, ByVal ex As Exception)
-        If Not LocalData.SerialPort1.IsOpen Then
+        If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
             MessageBox.Show("请先打开串口")
             Exit Sub
         End If
