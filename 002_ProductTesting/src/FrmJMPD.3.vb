@@ -309,8 +309,8 @@ Partial Public Class FrmJMPD
                 MessageBox.Show("搜索完毕")
             End If
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
-                BtnStopSearch_Click(sender, e)
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
             End If
         End Try
@@ -368,7 +368,7 @@ Partial Public Class FrmJMPD
             LblDCS.Text = "开关量信息：" & CStr(ModAddr(LoopModNum)).Trim & "号地址"
             SendData(ReadCmd(ModAddr(LoopModNum)), "通讯状态: 正在采集开关量...")
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -488,7 +488,7 @@ Partial Public Class FrmJMPD
             End Select
             SendData(b_array, "通讯状态: 正在读取基本参数...")
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -523,7 +523,7 @@ Partial Public Class FrmJMPD
             End Select
             SendData(b_array, "通讯状态: 正在设置基本参数...")
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -565,7 +565,7 @@ Partial Public Class FrmJMPD
             LocalData.CommandName = "读继电器状态"
             SendData(New LCPU48().ReadSwitchState(Val(CmbDtAddr.Text)), "通讯状态: 正在读取继电器状态...")
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -578,7 +578,7 @@ Partial Public Class FrmJMPD
             ' 点击合闸图片则分闸，点击分闸图片则合闸
             SendData(New LCPU48().SetSwitchState(Val(CmbDtAddr.Text), 0, sender Is POutOff0), "通讯状态: 正在设置继电器状态...")
         Catch ex As Exception
-            If Not SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
