@@ -861,7 +861,7 @@ Partial Class FrmM48A
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(83, 12)
         Me.Label28.TabIndex = 87
-        Me.Label28.Text = "B相无功电能："
+        Me.Label28.Text = "C相无功电能："
         '
         'Label21
         '
