@@ -22,7 +22,7 @@ Partial Public Class Frm84
     End Sub
 
     Private Sub SendError(ByVal What As String, ByVal ex As Exception)
-        If Not LocalData.SerialPort1.IsOpen Then
+        If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
             MessageBox.Show("请先打开串口")
             Exit Sub
         End If
