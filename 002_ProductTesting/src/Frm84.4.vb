@@ -12,7 +12,7 @@ Partial Public Class Frm84
             BtnZNJC.Enabled = False
             RadioButton1.Enabled = False
             RadioButton2.Enabled = False
-            If Not LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Open()
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Open()
 
             Dim btlStrs() As String
 
@@ -440,6 +440,19 @@ Partial Public Class Frm84
     Private Sub TimSearchData_Tick(sender As Object, e As EventArgs) Handles TimSearchData.Tick
         Dim Cmd() As Byte
         Try
+            ' StopAddr is included. A range of 1 to 3 queries 1, 2 and 3 on three ticks and ends
+            ' the search on the fourth, after the wait for the reply of 3.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Select Case LocalData.EquipData.ModName.Trim
 
@@ -451,9 +464,9 @@ Partial Public Class Frm84
                     Cmd = md.SearchSingleCmd(SearchAddr)
             End Select
             LocalData.AddArr(Cmd, True)
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
 
                     LocalData.SerialPort1.DiscardInBuffer()
                     LocalData.SerialPort1.DiscardOutBuffer()
@@ -466,31 +479,19 @@ Partial Public Class Frm84
                     TCP.Send(SelectedID, Cmd)
             End Select
 
-            ' Thread.Sleep runs on the UI thread, so the form does not respond for the whole wait
-            ' after each address.
-            Thread.Sleep(mWaitValue + 1300)
-            ' StopAddr is included. A range of 1 to 3 queries 1, 2 and 3 on three ticks and then
-            ' ends the search.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-                Exit Sub
-            End If
+            ' The wait sets the timer interval, so the next address is probed after it without
+            ' blocking the UI thread. The pause is read in every mode.
+            TimSearchData.Interval = mWaitValue + 1300
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' A failed send ends the search, so the prompt is shown once and not on every tick.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
 
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
             End If
 
         End Try
@@ -498,7 +499,7 @@ Partial Public Class Frm84
     End Sub
 
     Private Sub BtnStartSearch_Click(sender As Object, e As EventArgs) Handles BtnStartSearch.Click
-        If Not LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Open()
+        If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then LocalData.SerialPort1.Open()
         ' Accepted ranges need start ≤ stop, start ≥ 0 and stop ≤ 247.
         If Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text) Or Val(TxtStartAddr.Text) < 0 Or Val(TxtStopAddr.Text) > 247 Then
             MessageBox.Show("搜索的地址范围不对")
@@ -525,7 +526,7 @@ Partial Public Class Frm84
         ' Leaving the first tab rebuilds the LocalData address arrays that the other tabs read.
         ' Gathering is stopped first so it does not run while the arrays are being replaced.
         If Not TabControl1.SelectedIndex = 0 Then
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
