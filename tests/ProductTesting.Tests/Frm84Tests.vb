@@ -479,6 +479,10 @@ Public Class Frm84Tests
                    C(Of RadioButton)(f, "RadioButton3").Checked = True
                    Assert.True(WaitFor(Function() C(Of TextBox)(f, "TxtYear").Text <> ""))
                    C(Of RadioButton)(f, "RadioButton4").Checked = True
+                   Dim month = C(Of TextBox)(f, "TxtMonth").Text
+                   C(Of TextBox)(f, "TxtMonth").Text = "0"
+                   Assert.Equal({"设备时钟月超出范围(1-12)"}, Dialogs(Sub() Click(f, "BtnSetTime208")))
+                   C(Of TextBox)(f, "TxtMonth").Text = month
                    C(Of TextBox)(f, "TxtHour").Text = "08"
                    Click(f, "BtnSetTime208")
                    Expect(f, "设置时钟成功")
