@@ -263,6 +263,7 @@ Partial Public Class Frm84
         While True
             '得到数据
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim ListData As New ArrayList
             SyncLock RealDataQueue.SyncRoot
                 While RealDataQueue.Count > 0
@@ -276,7 +277,6 @@ Partial Public Class Frm84
                 Catch ex As Exception
                 End Try
             Next
-            ManualReset.Reset()
         End While
     End Sub
 
