@@ -38,9 +38,9 @@ Partial Public Class Frm9011D
             End Select
 
         Catch ex As Exception
-            ' An exception with a closed port is reported to the user instead of being logged;
-            ' otherwise the error is logged with the current time.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode, an exception with a closed port is reported to the user instead of
+            ' being logged; otherwise the error is logged with the current time.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
             Else
                 LocalData.RecordError(LocalData.EquipData.ModName.Trim & "读取越限报警" & " 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -83,7 +83,7 @@ Partial Public Class Frm9011D
                         LocalData.Delay(mWaitValue + 200)
                 End Select
             Catch ex As Exception
-                If Not LocalData.SerialPort1.IsOpen Then
+                If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                     MessageBox.Show("请先打开串口")
                     ' A closed port ends the whole loop; other errors are logged and the next
                     ' address is still read.
