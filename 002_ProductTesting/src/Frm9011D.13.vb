@@ -322,9 +322,11 @@ Partial Public Class Frm9011D
                 MessageBox.Show("搜索完毕")
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
-                BtnStopSearch_Click(sender, e)
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
+            Else
+                MessageBox.Show(ex.Message)
             End If
         End Try
     End Sub
@@ -343,7 +345,7 @@ Partial Public Class Frm9011D
     '进入测试页: 建立地址及量程数组
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
@@ -400,7 +402,7 @@ Partial Public Class Frm9011D
             SendCmd(cmd, "正在读取变比")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -447,7 +449,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -507,7 +509,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -522,7 +524,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #End Region
@@ -603,7 +605,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -675,7 +677,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -742,7 +744,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -798,7 +800,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -812,7 +814,7 @@ Partial Public Class Frm9011D
             SendCmd(New IXTETOR9011D().ReadSwitchLimit(Val(CmbDtAddr.Text)), "正在读取报警上下限值")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -834,7 +836,7 @@ Partial Public Class Frm9011D
             SendCmd(cls.SetSwitchLowerLimit(Val(CmbDtAddr.Text), mv), "正在设置报警下限值")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -857,7 +859,7 @@ Partial Public Class Frm9011D
             SendCmd(cls.SetSwitchLowerLimit(Val(CmbDtAddr.Text), mv), "正在设置报警下限值")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -870,7 +872,7 @@ Partial Public Class Frm9011D
             SendCmd(cls.ReadJDQWarn(Val(CmbDtAddr.Text), False), "正在读取继电器报警下限")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -890,7 +892,7 @@ Partial Public Class Frm9011D
             SendCmd(cls.SetJDQWarn(Val(CmbDtAddr.Text), False, mv), "正在设置继电器报警下限")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #End Region
@@ -911,7 +913,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -926,7 +928,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -955,7 +957,7 @@ Partial Public Class Frm9011D
                 LocalData.Delay(mWaitValue + 1000)
             Next
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -979,7 +981,7 @@ Partial Public Class Frm9011D
             LocalData.Delay(mWaitValue + 1000)
             Button3_Click(sender, e)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #End Region
@@ -1001,7 +1003,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -1026,7 +1028,7 @@ Partial Public Class Frm9011D
             LocalData.Delay(mWaitValue + 1000)
             BtnReadYT_Click(sender, e)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -1066,7 +1068,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -1104,7 +1106,7 @@ Partial Public Class Frm9011D
             End Select
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 
@@ -1120,7 +1122,7 @@ Partial Public Class Frm9011D
             SendCmd(New IXTETOR9133ADP().SetElec(Val(CmbDtAddr.Text), mv), "正在设置电能")
             LocalData.Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口")
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then MessageBox.Show("请先打开串口") Else LocalData.RecordError(LocalData.EquipData.ModName.Trim & " 报错:" & ex.Message & "时间:" & Now.ToString)
         End Try
     End Sub
 #End Region
