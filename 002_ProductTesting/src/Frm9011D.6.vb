@@ -350,7 +350,7 @@ Partial Public Class Frm9011D
             End If
 
         Catch ex As Exception
-
+            Me.Lblinf.Text = "通讯失败"
         End Try
 
     End Function
