@@ -27,9 +27,12 @@ Partial Public Class Frm9015
                             '如果大于表头个数
                             If mItem.SubItems.Count > 2 Then '大于2行
                                 For k = 0 To arr.Length - 1
-                                    ' Overwriting needs the row to already have a column for every
-                                    ' part of the value.
-                                    mItem.SubItems(k + 2).Text = arr(k)
+                                    ' A part with no column yet gets a new one.
+                                    If k + 2 < mItem.SubItems.Count Then
+                                        mItem.SubItems(k + 2).Text = arr(k)
+                                    Else
+                                        mItem.SubItems.Add(arr(k))
+                                    End If
                                 Next
                             Else '小于2行
                                 For k = 0 To arr.Length - 1
@@ -139,9 +142,9 @@ Partial Public Class Frm9015
             Me.RadioButton1.Enabled = False
             Me.RadioButton2.Enabled = False
             '====================打开串口=========================================
-            If SerialPort1.IsOpen = False Then
-                ' DiscardInBuffer and DiscardOutBuffer throw on a closed port, so the port is
-                ' opened first.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
+                ' DiscardInBuffer and DiscardOutBuffer throw on a closed port, so in serial mode the
+                ' port is opened first.
                 SerialPort1.Open()
             End If
             IsFindMod = False
@@ -368,6 +371,11 @@ Partial Public Class Frm9015
                 End Select
             End If
         Catch ex As Exception
+            Me.Lblinf.Text = "通讯状态: " & ex.Message
+            Me.BtnStopZNJC.Enabled = False
+            Me.BtnZNJC.Enabled = True
+            Me.RadioButton1.Enabled = True
+            Me.RadioButton2.Enabled = True
         End Try
     End Sub
 
