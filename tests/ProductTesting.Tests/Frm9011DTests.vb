@@ -249,6 +249,32 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
+    Public Sub AnalogSetValuesOf9033DInAPowerModeReadBackAsSet()
+        Using dev As New F("IXTETOR9033D@1")
+            Dim frm = Open("IXTETOR9033D")
+            Try
+                Reveal(F.Ctl(Of Panel)(frm, "Pdcs"))
+                Dim aoo = F.Ctl(Of ComboBox)(frm, "CmbAOO")
+                aoo.SelectedIndex = 7
+                Click(frm, "BtnSetYT")
+                Assert.True(F.WaitFor(Function() aoo.SelectedIndex = 7))
+                Dim amax = F.Ctl(Of TextBox)(frm, "TxtAMAX")
+                Dim amin = F.Ctl(Of TextBox)(frm, "TxtAMIN")
+                amax.Text = "3"
+                amin.Text = "1"
+                Click(frm, "BtnSetMode")
+                F.WaitFor(Function() False, 1500) ' the user's pause: the set sends and does not wait
+                Click(frm, "BtnReadMODE")
+                Assert.True(F.WaitFor(Function() amax.Text <> "" AndAlso amin.Text <> ""))
+                Assert.Equal(3.0, Val(amax.Text), 3)
+                Assert.Equal(1.0, Val(amin.Text), 3)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RangeSearchThenRatiosOfAllFound9133DP()
         Using dev As New F("IXTETOR9133DP@1", "IXTETOR9133DP@2")
             Dim frm = Open("IXTETOR9133DP")
