@@ -764,9 +764,9 @@ Partial Public Class Frm9033
             ' plus one second.
             Delay(mWaitValue + 1000)
         Catch ex As Exception
-            ' A closed port shows a prompt and is not logged; any other failure is logged with the
-            ' module, label name and time.
-            If Not SerialPort1.IsOpen Then
+            ' A closed port in serial mode shows a prompt and is not logged; any other failure is
+            ' logged with the module, label name and time.
+            If CmbCommModel.Text = "串口" AndAlso Not SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
