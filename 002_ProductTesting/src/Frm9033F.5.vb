@@ -99,9 +99,9 @@ Partial Public Class Frm9033F
                 End Select
             End If
         Catch ex As Exception
-            ' A closed port shows a prompt and is not logged. Every other failure, including UDP
-            ' or TCP errors, is written to the error log.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' A closed port in serial mode shows a prompt and is not logged. Every other failure,
+            ' including UDP or TCP errors, is written to the error log.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -189,7 +189,7 @@ Partial Public Class Frm9033F
                 LocalData.Delay(mWaitValue + 1000)
             End If
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -256,7 +256,7 @@ Partial Public Class Frm9033F
                     End If
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -331,7 +331,7 @@ Partial Public Class Frm9033F
                         End If
                 End Select
             Catch ex As Exception
-                If LocalData.SerialPort1.IsOpen = False Then
+                If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                     MessageBox.Show("请先打开串口")
                     Exit Sub
                 End If
