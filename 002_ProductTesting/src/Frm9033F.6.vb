@@ -516,7 +516,7 @@ Partial Public Class Frm9033F
             End If
             SendCmd(buf, bufHex, "正在清除电量")
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -543,7 +543,7 @@ Partial Public Class Frm9033F
                 SendCmd(cls.ReadElec(Val(CmbDtAddr.Text)), "正在读取电能")
             End If
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -570,7 +570,7 @@ Partial Public Class Frm9033F
                 End If
             End If
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -606,7 +606,7 @@ Partial Public Class Frm9033F
                 End If
             End If
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -632,7 +632,7 @@ Partial Public Class Frm9033F
                 SendCmd(cls.SetBB(Val(CmbDtAddr.Text), mv), "正在设置变比")
             End If
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -671,7 +671,7 @@ Partial Public Class Frm9033F
                 SendCmd(cls.SetAlarm(Val(CmbDtAddr.Text), mv), "正在设置报警")
             End If
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -693,7 +693,7 @@ Partial Public Class Frm9033F
             LocalData.CommandName = "设置无功功率算法"
             SendCmd(cls.SetWGCompute(Val(CmbDtAddr.Text), mv), "正在设置无功功率算法")
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -708,7 +708,7 @@ Partial Public Class Frm9033F
             LocalData.CommandName = "无功算法"
             SendCmd(cls.ReadWGCompute(Val(CmbDtAddr.Text)), "正在读取无功功率算法")
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -736,7 +736,7 @@ Partial Public Class Frm9033F
             End If
             Button7_Click(sender, e)
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
