@@ -67,10 +67,10 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            ' When the serial port is closed, the exception is put down to that, even for UDP or
-            ' TCP. The user is prompted and nothing is logged. Any other failure is logged with
-            ' the model name, the operation and the current time.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode with the port closed, the exception is put down to that: the user is
+            ' prompted and nothing is logged. Any other failure is logged with the model name, the
+            ' operation and the current time.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -107,7 +107,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -216,7 +216,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -264,7 +264,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -307,7 +307,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -358,7 +358,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -408,7 +408,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
