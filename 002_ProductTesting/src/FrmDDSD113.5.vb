@@ -95,10 +95,10 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            ' SerialPort.Write on a closed port throws, so that case is shown to the user and is
-            ' not written to the error log. All other failures are logged with the model name and
+            ' SerialPort.Write on a closed port throws, so in serial mode that case is shown to the
+            ' user and is not written to the error log. All other failures are logged with the model name and
             ' the time.
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -140,7 +140,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -180,7 +180,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -220,7 +220,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -260,7 +260,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -295,7 +295,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -330,7 +330,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -365,7 +365,7 @@ Partial Public Class FrmDDSD113
                     Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
