@@ -252,7 +252,7 @@ Partial Public Class FrmDDSD113
                     Dim Data() As Byte = I.SetElec(Val(CmbDtAddr.Text), mValue, LoopI)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
@@ -299,7 +299,7 @@ Partial Public Class FrmDDSD113
                     TCP.Send(CType(SelectedID, Long), Data)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Function
             End If
