@@ -101,36 +101,9 @@ Partial Public Class FrmDDSD113
     Private Sub TimSearchData_Tick(sender As System.Object, e As System.EventArgs) Handles TimSearchData.Tick
         Dim SendBuf As Byte() = Nothing
         Try
-            LblSearchAddr.Text = SearchAddr
-            Select Case LocalData.EquipData.ModName.Trim
-                Case "DDSD11380"
-                    Dim DS = New DDSD11380
-                    SendBuf = DS.SearchSingle(SearchAddr)
-            End Select
-            LocalData.AddArr(SendBuf, True)
-            Select Case CmbCommModel.Text
-                Case "串口"
-                    ' Frame length in bytes: an 8-byte frame has UBound 7, so 8.
-                    mSendLength = UBound(SendBuf) + 1
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(SendBuf, 0, SendBuf.Length)
-                    Lblinf.Text = "通讯状态: 正在搜索设备..."
-                Case "UDP"
-                    UDP.Send(Val(SelectedID), SendBuf)
-                Case "TCP"
-                    TCP.Send(SelectedID, SendBuf)
-            End Select
-            ' Blocks the UI thread for the pause in seconds plus 200 ms so the meter can answer
-            ' before the next address is tried; a pause of 1 gives 1200 ms. mWaitValue is set only
-            ' in the serial branch, so UDP and TCP reuse the last value set.
-            Threading.Thread.Sleep(mWaitValue + 200)
-            ' StopAddr is inclusive: a range of 5 to 7 sends to 5, 6 and 7, and the tick that sent
-            ' 7 ends the search.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
                 TimSearchData.Enabled = False
                 TxtStartAddr.Enabled = True
                 TxtStopAddr.Enabled = True
@@ -141,19 +114,58 @@ Partial Public Class FrmDDSD113
                 MessageBox.Show("搜索完毕")
                 Exit Sub
             End If
+            LblSearchAddr.Text = SearchAddr
+            Select Case LocalData.EquipData.ModName.Trim
+                Case "DDSD11380"
+                    Dim DS = New DDSD11380
+                    SendBuf = DS.SearchSingle(SearchAddr)
+            End Select
+            LocalData.AddArr(SendBuf, True)
+            ' The pause box is in seconds and is read in every mode.
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            Select Case CmbCommModel.Text
+                Case "串口"
+                    ' Frame length in bytes: an 8-byte frame has UBound 7, so 8.
+                    mSendLength = UBound(SendBuf) + 1
+                    LocalData.SerialPort1.DiscardInBuffer()
+                    LocalData.SerialPort1.DiscardOutBuffer()
+                    LocalData.SerialPort1.Write(SendBuf, 0, SendBuf.Length)
+                    Lblinf.Text = "通讯状态: 正在搜索设备..."
+                Case "UDP"
+                    UDP.Send(Val(SelectedID), SendBuf)
+                Case "TCP"
+                    TCP.Send(SelectedID, SendBuf)
+            End Select
+            ' The pause in seconds plus 200 ms sets the timer interval, so the meter can answer
+            ' before the next address is tried without blocking the UI thread; a pause of 1 gives
+            ' 1200 ms.
+            TimSearchData.Interval = mWaitValue + 200
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            ' A failure skips the increment, so the next tick resends the same address. The error
-            ' is reported only when the serial port is closed; otherwise it is dropped and the
-            ' timer keeps running.
-            If LocalData.SerialPort1.IsOpen = False Then
+            ' In serial mode a closed port stops the search. Other errors are logged and the
+            ' search moves on to the next address, or ends after StopAddr.
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
+                BtnStopSearch_Click(sender, e)
                 MessageBox.Show("请先打开串口")
                 Exit Sub
+            End If
+            LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
+            If SearchAddr < StopAddr Then
+                SearchAddr = SearchAddr + 1
+            Else
+                BtnStopSearch_Click(sender, e)
             End If
         End Try
     End Sub
     Private Sub BtnStartSearch_Click(sender As System.Object, e As System.EventArgs) Handles BtnStartSearch.Click
-        If LocalData.SerialPort1.IsOpen = False Then
-            LocalData.SerialPort1.Open()
+        ' The serial port is opened only in serial mode. If Open fails, the search does not start.
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
+            Try
+                LocalData.SerialPort1.Open()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
         End If
         ' The port is opened before the range check. Reversed ranges and addresses outside 0 to
         ' 247 are rejected.
@@ -178,7 +190,7 @@ Partial Public Class FrmDDSD113
     Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
             ' Resetting to tab 0 raises this event again with index 0, which does nothing.
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
@@ -291,7 +303,7 @@ Partial Public Class FrmDDSD113
                     LocalData.Delay(mWaitValue + 1000)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
