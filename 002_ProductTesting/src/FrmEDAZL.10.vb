@@ -469,7 +469,7 @@ Partial Public Class FrmEDAZL
                     TCP.Send(SelectedID, cmd)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -557,7 +557,7 @@ Partial Public Class FrmEDAZL
             LoopModNum = CmbDtAddr.SelectedIndex
             ReadOnce()
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -648,8 +648,13 @@ Partial Public Class FrmEDAZL
 
 #Region "搜索"
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        If LocalData.SerialPort1.IsOpen = False Then
-            LocalData.SerialPort1.Open()
+        If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
+            Try
+                LocalData.SerialPort1.Open()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
         End If
         If (Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text)) Or (Val(TxtStartAddr.Text) < 0) Or (Val(TxtStopAddr.Text) > 247) Then
             MessageBox.Show("搜索的地址范围不对")
@@ -670,18 +675,24 @@ Partial Public Class FrmEDAZL
 
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                BtnStopSearch_Click(sender, e)
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             SendCmd(SearchCmd(SearchAddr), "搜索设备")
             Lblinf.Text = "通讯状态: 正在搜索设备..."
-            System.Threading.Thread.Sleep(mWaitValue + 1300)
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                BtnStopSearch_Click(sender, e)
-                MessageBox.Show("搜索完毕")
-            End If
+            ' SendCmd reads the pause only in serial mode, so it is read here for every mode. The
+            ' wait sets the timer interval, so the next address is probed after it without
+            ' blocking the UI thread. A pause of "0.5" gives 1800 ms per address.
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            TimSearchData.Interval = mWaitValue + 1300
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
             End If
         End Try
@@ -708,7 +719,7 @@ Partial Public Class FrmEDAZL
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
-            If (Val(TxtAddr.Text) < 0) Or (Val(TxtAddr.Text) > 247) Then
+            If (Val(TxtAddr.Text) < 1) Or (Val(TxtAddr.Text) > 247) Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
