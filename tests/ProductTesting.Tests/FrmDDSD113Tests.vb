@@ -69,7 +69,14 @@ Public Class FrmDDSD113Tests
                 sec.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime0"), "Click")
                 Assert.True(F.WaitFor(Function() sec.Text = "45"))
-            Finally
+                ' The single-field write lands in the seconds register, as the full clock reads it.
+                Dim year = F.Ctl(Of TextBox)(frm, "TxtYear")
+                sec.Text = ""
+                year.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime208"), "Click")
+                Assert.True(F.WaitFor(Function() sec.Text = "45"))
+                Assert.Equal(Now.ToString("yy"), year.Text)
+                            Finally
                 frm.Close()
             End Try
         End Using
