@@ -181,6 +181,7 @@ Partial Public Class FrmDMSD
     Private Sub AnylizeData()
         While True
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim datList As New ArrayList
             SyncLock RealDataQueue.SyncRoot
                 While RealDataQueue.Count > 0
@@ -190,7 +191,6 @@ Partial Public Class FrmDMSD
             For Each Data() As Byte In datList
                 DataDeal("", Data)
             Next
-            ManualReset.Reset()
         End While
     End Sub
 
@@ -487,7 +487,7 @@ Partial Public Class FrmDMSD
                     TCP.Send(SelectedID, cmd)
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -850,10 +850,18 @@ Partial Public Class FrmDMSD
     End Sub
 
     ''' <summary>
-    ''' Range search: one search command per tick to SearchAddr, stepping up to StopAddr.
+    ''' Range search: one search command per tick to SearchAddr, stepping up to StopAddr. The
+    ''' next tick comes after the pause plus 1300 ms; an error ends the search.
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                BtnStopSearch_Click(sender, e)
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCDGDMSD60", "MIVOTIX4A"
@@ -871,18 +879,15 @@ Partial Public Class FrmDMSD
                         Case "TCP"
                             TCP.Send(SelectedID, Cmd)
                     End Select
-                    System.Threading.Thread.Sleep(mWaitValue + 1300)
-                    If SearchAddr < StopAddr Then
-                        SearchAddr = SearchAddr + 1
-                    Else
-                        BtnStopSearch_Click(sender, e)
-                        MessageBox.Show("搜索完毕")
-                        Exit Sub
-                    End If
+                    TimSearchData.Interval = mWaitValue + 1300
+                    SearchAddr = SearchAddr + 1
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
+            Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索地址 报错:" & ex.Message & "时间:" & Now.ToString)
             End If
         End Try
     End Sub
