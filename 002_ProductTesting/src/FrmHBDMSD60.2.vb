@@ -209,6 +209,9 @@ Partial Public Class FrmHBDMSD60
     Private Sub AnylizeData()
         While True
             ManualReset.WaitOne()
+            ' Reset before the queue is drained, so a frame queued while the batch is decoded
+            ' sets the event again and is taken on the next pass.
+            ManualReset.Reset()
             Dim buffer As Byte()
             Dim datList As New ArrayList
             SyncLock RealDataQueue.SyncRoot
@@ -225,8 +228,6 @@ Partial Public Class FrmHBDMSD60
                     DataDeal("", Data)
                 Next
             End If
-            ' Reset comes after the batch is decoded; the wait then lasts until the next Set.
-            ManualReset.Reset()
         End While
     End Sub
     ''' <summary>
