@@ -403,10 +403,18 @@ Partial Public Class FrmHBDMSD60
     End Sub
 
     ''' <summary>
-    ''' Range search: one search command per tick to SearchAddr, stepping up to StopAddr.
+    ''' Range search: one search command per tick to SearchAddr, stepping up to StopAddr. The
+    ''' next tick comes after the pause plus 1300 ms; an error ends the search.
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                BtnStopSearch_Click(sender, e)
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Select Case LocalData.EquipData.ModName.Trim
                 Case "HBDMSD60"
@@ -425,18 +433,15 @@ Partial Public Class FrmHBDMSD60
                         Case "TCP"
                             TCP.Send(SelectedID, Cmd)
                     End Select
-                    System.Threading.Thread.Sleep(mWaitValue + 1300)
-                    If SearchAddr < StopAddr Then
-                        SearchAddr = SearchAddr + 1
-                    Else
-                        BtnStopSearch_Click(sender, e)
-                        MessageBox.Show("搜索完毕")
-                        Exit Sub
-                    End If
+                    TimSearchData.Interval = mWaitValue + 1300
+                    SearchAddr = SearchAddr + 1
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
+            Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索地址 报错:" & ex.Message & "时间:" & Now.ToString)
             End If
         End Try
     End Sub
