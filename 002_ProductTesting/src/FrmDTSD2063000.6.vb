@@ -440,7 +440,7 @@ Partial Public Class FrmDTSD2063000
                     TL2.Text = "通讯状态: 正在" & StateStr & "..."
             End Select
         Catch ex As Exception
-            If LocalData.SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
