@@ -132,6 +132,9 @@ Public Class FrmHBDMSD60Tests
                 Assert.True(WaitFor(Function() Rows("select * from HBDMSD60Real").Rows.Count = 2, 20000))
                 Assert.True(WaitFor(Function() CInt(Field(f, "LoopModNum")) = 1, 20000)) ' stopped before the second meter
                 Press(f.BtnStopGather)
+                f.CmbDtAddr.SelectedIndex = 0
+                Press(f.BtnManual) ' reads the meter picked in the combo, not the next in rotation
+                Assert.Equal("电参数信息：1号地址1路", f.LblDCS.Text)
                 Press(f.BtnReadBTL208)
                 Assert.True(WaitFor(Function() f.TL2.Text = "读取常规参数成功"))
                 f.TxtStopAddr.Text = "1" ' the list now holds one meter
