@@ -263,10 +263,10 @@ Partial Public Class FrmEX8
 
     Private Sub SendCmd(ByVal cmd() As Byte, ByVal StateStr As String)
         LocalData.AddArr(cmd, True)
+        mWaitValue = Val(TxtPause.Text.Trim) * 1000
         Select Case CmbCommModel.Text
             Case "串口"
                 mSendLength = UBound(cmd) + 1
-                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                 LocalData.SerialPort1.DiscardInBuffer()
                 LocalData.SerialPort1.DiscardOutBuffer()
                 LocalData.SerialPort1.Write(cmd, 0, cmd.Length)
@@ -408,19 +408,25 @@ Partial Public Class FrmEX8
 
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
-            LblSearchAddr.Text = SearchAddr
-            SendCmd(NewDrive().SearchSingleCmd(SearchAddr), "正在搜索设备")
-            Thread.Sleep(mWaitValue + 200)
-            If (SearchAddr < StopAddr) Then
-                SearchAddr += 1
-            Else
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
                 BtnStopSearch_Click(sender, e)
                 MessageBox.Show("搜索完毕")
+                Exit Sub
             End If
+            LblSearchAddr.Text = SearchAddr
+            SendCmd(NewDrive().SearchSingleCmd(SearchAddr), "正在搜索设备")
+            TimSearchData.Interval = mWaitValue + 200
+            SearchAddr += 1
         Catch ex As Exception
-            If LocalData.SerialPort1 Is Nothing OrElse Not LocalData.SerialPort1.IsOpen Then
-                BtnStopSearch_Click(sender, e)
+            ' Any error ends the search. A closed serial port is reported as such; other errors
+            ' are logged.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso (LocalData.SerialPort1 Is Nothing OrElse Not LocalData.SerialPort1.IsOpen) Then
                 MessageBox.Show("请先打开串口")
+            Else
+                LocalData.RecordError(LocalData.EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
             End If
         End Try
     End Sub
@@ -441,7 +447,7 @@ Partial Public Class FrmEX8
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
-            If (Val(TxtAddr.Text) < 0) Or (Val(TxtAddr.Text) > 247) Then
+            If (Val(TxtAddr.Text) < 1) Or (Val(TxtAddr.Text) > 247) Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
