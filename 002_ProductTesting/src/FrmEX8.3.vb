@@ -49,9 +49,9 @@ Partial Public Class FrmEX8
         '控制某一个控件线程安全访问
         Control.CheckForIllegalCrossThreadCalls = False
         '-----------------------------------------------------------
-        TabControl1.TabIndex = 0
-        TabControl2.TabIndex = 0
-        TabControl3.TabIndex = 0
+        TabControl1.SelectedIndex = 0
+        TabControl2.SelectedIndex = 0
+        TabControl3.SelectedIndex = 0
 
         Dim STR As String = LocalData.EquipData.ModProtrolstr.Trim
         Dim DT As System.Data.DataTable
@@ -470,7 +470,7 @@ Partial Public Class FrmEX8
             TabControl3.TabPages.Add(TabPage6)
             TabControl3.TabPages.Add(TabPage7)
             TabControl3.TabPages.Add(TabPage8)
-            TabControl3.TabIndex = 0
+            TabControl3.SelectedIndex = 0
             LblXL.Visible = True
             TxtXLCL.Visible = True
             Gtime208.Visible = True
@@ -479,7 +479,7 @@ Partial Public Class FrmEX8
             TabControl3.TabPages.Add(TabPage5)
             TabControl3.TabPages.Add(TabPage13)
             TabControl3.TabPages.Add(TabPage7)
-            TabControl3.TabIndex = 0
+            TabControl3.SelectedIndex = 0
             LblXL.Visible = False
             TxtXLCL.Visible = False
             Gtime208.Visible = False
