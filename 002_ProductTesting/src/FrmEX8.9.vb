@@ -51,14 +51,16 @@ Partial Public Class FrmEX8
                 MsgBox("秒设定值必须为数字", MsgBoxStyle.OkOnly, "警告")
                 Exit Sub
             End If
+            If Not IsNumeric(TxtDay.Text) Then
+                MsgBox("日期设定值必须为数字", MsgBoxStyle.OkOnly, "警告")
+                Exit Sub
+            End If
 
             If Val(TxtMonth.Text) < 1 Or Val(TxtMonth.Text) > 12 Then
                 MsgBox("月份设定值超出1～12", MsgBoxStyle.OkOnly, "警告")
                 Exit Sub
             Else
                 If Val(TxtMonth.Text) = 1 Or Val(TxtMonth.Text) = 3 Or Val(TxtMonth.Text) = 5 Or Val(TxtMonth.Text) = 7 Or Val(TxtMonth.Text) = 8 Or Val(TxtMonth.Text) = 10 Or Val(TxtMonth.Text) = 12 Then
-                    ' The day is never checked with IsNumeric. Text that is not a number gives Val
-                    ' 0, which these range checks reject.
                     If Val(TxtDay.Text) < 1 Or Val(TxtDay.Text) > 31 Then
                         MsgBox("日期设定值超出1～31", MsgBoxStyle.OkOnly, "警告")
                         Exit Sub
@@ -141,9 +143,9 @@ Partial Public Class FrmEX8
             End Select
 
         Catch ex As Exception
-            ' Any error raised while the serial port is closed is reported as "open the serial
-            ' port first", even when UDP or TCP is selected.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode, any error raised while the serial port is closed is reported as "open
+            ' the serial port first".
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -197,7 +199,7 @@ Partial Public Class FrmEX8
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -296,7 +298,7 @@ Partial Public Class FrmEX8
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
@@ -336,7 +338,7 @@ Partial Public Class FrmEX8
             End Select
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             Else
