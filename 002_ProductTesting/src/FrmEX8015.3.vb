@@ -30,9 +30,9 @@ Partial Public Class FrmEX8015
         ' directly; only the ListView updates go through Invoke.
         CheckForIllegalCrossThreadCalls = False
         CheckForIllegalCrossThreadCalls = False
-        TabControl1.TabIndex = 0
-        TabControl2.TabIndex = 0
-        TabControl3.TabIndex = 0
+        TabControl1.SelectedIndex = 0
+        TabControl2.SelectedIndex = 0
+        TabControl3.SelectedIndex = 0
         Dim StrLs() As String
         StrLs = LocalData.EquipData.ModProtrolstr.Trim.Split(",")
         If StrLs.Length > 0 Then
@@ -197,9 +197,9 @@ Partial Public Class FrmEX8015
                     TCP.Send(SelectedID, BuffInit)
             End Select
         Catch ex As Exception
-            ' Any failure while the serial port is closed is reported as a closed port, including
-            ' in UDP or TCP mode.
-            If Not LocalData.SerialPort1.IsOpen Then
+            ' In serial mode, any failure while the serial port is closed is reported as a closed
+            ' port.
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
             Else
                 Call LocalData.RecordError(LocalData.EquipData.ModName.Trim & "清除" & strName.Trim() & " 报错:" & ex.Message & "时间:" & Now.ToString)
@@ -296,7 +296,7 @@ Partial Public Class FrmEX8015
                     SetDnBuff = EDAZL2B.SetElec(Val(CmbDtAddr.Text), EDAZL2BNode, index)
             End Select
         Catch ex As Exception
-            If Not LocalData.SerialPort1.IsOpen Then
+            If CmbCommModel.Text = "串口" AndAlso Not LocalData.SerialPort1.IsOpen Then
                 MessageBox.Show("请先打开串口")
             Else
                 Call LocalData.RecordError(LocalData.EquipData.ModName.Trim & "设置" & strName.Trim() & " 报错:" & ex.Message & "时间:" & Now.ToString)
