@@ -41,11 +41,24 @@ Partial Public Class FrmEX8017
     End Sub
 
     ''' <summary>
-    ''' Each tick probes one address and blocks the UI thread for the wait. The address only
-    ''' advances after a successful send, so after an error the next tick retries the same address.
+    ''' Each tick probes one address and sets the wait as the timer interval. The address only
+    ''' advances after a successful send; an error ends the search.
     ''' </summary>
     Private Sub TimSearchData_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' StopAddr itself is probed; the search ends on the next tick, after the wait for its
+            ' reply.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Dim ss() As Byte
             Select Case EquipData.ModName.Trim
@@ -57,10 +70,10 @@ Partial Public Class FrmEX8017
                     ss = cEX8018.SearchSingleCmd(CInt(SearchAddr))
             End Select
             AddArr(ss, True)
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
                     '串口模式
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
                     ' Both buffers are cleared before writing so the next reply read belongs to
                     ' this request.
                     SerialPort1.DiscardInBuffer()
@@ -74,32 +87,25 @@ Partial Public Class FrmEX8017
                     '="TCP模式"
                     TCP.Send(SelectedID, ss)
             End Select
-            ' For example, a pause of 0.5 s gives a 700 ms sleep.
-            Thread.Sleep(mWaitValue + 200)
-            ' StopAddr itself is probed before the search ends.
-            If SearchAddr < StopAddr Then
-                SearchAddr += 1
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-            End If
+            ' For example, a pause of 0.5 s gives 700 ms until the next tick.
+            TimSearchData.Interval = mWaitValue + 200
+            SearchAddr += 1
         Catch ex As Exception
-            ' Errors while the port is open are swallowed and the timer keeps running.
-            If SerialPort1.IsOpen = False Then
+            ' Any error ends the search. A closed serial port is reported as such; other errors
+            ' are logged and shown.
+            BtnStopSearch_Click(sender, e)
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
+                Exit Sub
             End If
+            RecordError(EquipData.ModName.Trim & "搜索设备 报错:" & ex.Message & "时间:" & Now.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Private Sub BtnStartSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartSearch.Click
-        ' The port is opened whatever the chosen channel, and before the range is checked.
-        If SerialPort1.IsOpen = False Then SerialPort1.Open()
+        ' In serial mode the port is opened before the range is checked.
+        If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then SerialPort1.Open()
         ' Accepts 0 to 247 with start not above stop. Non-numeric text reads as 0 through Val.
         If Val(TxtStartAddr.Text) > Val(TxtStopAddr.Text) Or Val(TxtStartAddr.Text) < 0 Or Val(TxtStopAddr.Text) > 247 Then
             MessageBox.Show("搜索的地址范围不对")
@@ -125,7 +131,7 @@ Partial Public Class FrmEX8017
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex = 0 Then Exit Sub
-        If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+        If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
             MessageBox.Show("请正确填写设备地址，地址应该为1-247")
             TabControl1.SelectedIndex = 0
             Exit Sub
@@ -233,8 +239,9 @@ Partial Public Class FrmEX8017
                     TCP.Send(SelectedID, ss)
             End Select
         Catch ex As Exception
-            ' With the port closed, only a prompt is shown; other errors are logged with the time.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, only a prompt is shown; other errors are logged
+            ' with the time.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
