@@ -79,8 +79,9 @@ Partial Public Class FrmEX833I4G
             ' With a pause of 1 s this waits 2000 ms.
             Delay(mWaitValue + 1000)
         Catch ex As Exception
-            ' When the port is closed, the error becomes a prompt to open it and is not logged.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode with the port closed, the error becomes a prompt to open it and is not
+            ' logged.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
