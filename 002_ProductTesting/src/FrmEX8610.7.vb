@@ -41,9 +41,9 @@ Partial Public Class FrmEX8610
 
         Catch ex As Exception
 
-            ' Any exception while the port is closed only shows the prompt and is not logged. This
-            ' also happens when UDP or TCP is in use.
-            If SerialPort1.IsOpen = False Then
+            ' In serial mode, any exception while the port is closed only shows the prompt and is
+            ' not logged.
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -75,7 +75,7 @@ Partial Public Class FrmEX8610
 
         Catch ex As Exception
 
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -139,7 +139,7 @@ Partial Public Class FrmEX8610
             End If
             Button3_Click(sender, e)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -170,7 +170,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, mSendBytes)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -200,7 +200,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, mSendBytes)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -285,7 +285,7 @@ Partial Public Class FrmEX8610
             Next start
 
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -316,7 +316,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, mSendBytes)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -399,7 +399,7 @@ Partial Public Class FrmEX8610
             End Select
             Delay(mWaitValue + 1000)
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
@@ -430,7 +430,7 @@ Partial Public Class FrmEX8610
                     TCP.Send(SelectedID, mSendBytes)
             End Select
         Catch ex As Exception
-            If SerialPort1.IsOpen = False Then
+            If CmbCommModel.Text = "串口" AndAlso SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
                 Exit Sub
             End If
