@@ -187,4 +187,25 @@ Public Class FrmEX8Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub APhaseVoltageLimitWhoseScaledValueRoundsUpIsSent()
+        Dim mv As New EX8SwitchOut2Driver.ModuleValue
+        For i As Integer = 0 To 8
+            mv.WarnStart(i) = "0"
+            mv.WarnKG2(i) = "0"
+            mv.WarnKG3(i) = "0"
+            mv.WarnPara(i) = "0"
+            mv.WarnSX(i) = "0"
+            mv.WarnData(i) = "0"
+        Next
+        mv.WarnTime = "300"
+        mv.U0 = 220
+        mv.WarnPara(0) = "1"
+        mv.WarnData(0) = "5.63"
+        Dim frame As Byte() = New EX8SwitchOut2Driver().SetWarnSet(1, mv)
+        Assert.Equal(CByte(1), frame(19))
+        Assert.Equal(CByte(0), frame(20))
+    End Sub
+
+
 End Class
