@@ -207,4 +207,13 @@ Public Class FrmEX833I4GTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ASearchReplyFromAddress106IsDecoded()
+        Dim frame As Byte() = LocalData.AddCrc(New Byte() {&H6A, &H3, &HC, &HE0, &H81, 0, 250, 0, 50, &H6A, 0, 0, 1, 0, 1})
+        Dim mv As EX833_I_4G.ModuleValue = New EX833_I_4G().DealData(frame, 250, 5, 1, 1)
+        Assert.Equal(EX833_I_4G.CommandType.SingleSearch, mv.DataType)
+        Assert.Equal(106, mv.Addr)
+    End Sub
+
+
 End Class
