@@ -1130,12 +1130,12 @@ Public Class Modbus84
 
                     If LocalData.CommandName = "读时钟" Then  '读取时钟
                         LocalData.CommandName = ""
-                        CL.Year = Microsoft.VisualBasic.Right("00" & Hex(Data(165)), 2)
-                        CL.Month = Microsoft.VisualBasic.Right("00" & Hex(Data(166)), 2)
-                        CL.Day = Microsoft.VisualBasic.Right("00" & Hex(Data(167)), 2)
-                        CL.Hour = Microsoft.VisualBasic.Right("00" & Hex(Data(168)), 2)
-                        CL.Minute = Microsoft.VisualBasic.Right("00" & Hex(Data(169)), 2)
-                        CL.Second = Microsoft.VisualBasic.Right("00" & Hex(Data(170)), 2)
+                        CL.Year = Microsoft.VisualBasic.Right("00" & Hex(Data(175)), 2)
+                        CL.Month = Microsoft.VisualBasic.Right("00" & Hex(Data(176)), 2)
+                        CL.Day = Microsoft.VisualBasic.Right("00" & Hex(Data(177)), 2)
+                        CL.Hour = Microsoft.VisualBasic.Right("00" & Hex(Data(178)), 2)
+                        CL.Minute = Microsoft.VisualBasic.Right("00" & Hex(Data(179)), 2)
+                        CL.Second = Microsoft.VisualBasic.Right("00" & Hex(Data(180)), 2)
                     End If
                 End If
 
