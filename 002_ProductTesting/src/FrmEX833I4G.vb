@@ -464,6 +464,20 @@ Partial Public Class FrmEX833I4G
 
         Try
 
+            ' StopAddr itself is searched. The timer stops on the tick after that address, so
+            ' its reply has had the wait.
+            If SearchAddr > StopAddr Then
+                TimSearchData.Enabled = False
+                TxtStartAddr.Enabled = True
+                TxtStopAddr.Enabled = True
+                BtnStartSearch.Enabled = True
+                BtnStopSearch.Enabled = False
+                RadioButton1.Enabled = True
+                RadioButton2.Enabled = True
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
+
             Dim P_CMD() As Byte
             CommandName = "单台搜索"
             LblSearchAddr.Text = SearchAddr
@@ -479,11 +493,11 @@ Partial Public Class FrmEX833I4G
             End Select
 
             AddArr(P_CMD, True)
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
 
             Select Case CmbCommModel.Text
                 Case "串口"
                     mSendLength = UBound(P_CMD) + 1
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
 
 
                     SerialPort1.DiscardInBuffer()
@@ -498,23 +512,10 @@ Partial Public Class FrmEX833I4G
                     TCP.send(SelectedID, P_CMD)
 
             End Select
-            ' Blocks this tick for the reply window, so addresses are sent one at a time. For UDP
-            ' and TCP, mWaitValue keeps whatever value it last had.
-            Thread.Sleep(mWaitValue + 200)
-
-            ' StopAddr itself is searched. The timer stops only after that address.
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                TimSearchData.Enabled = False
-                TxtStartAddr.Enabled = True
-                TxtStopAddr.Enabled = True
-                BtnStartSearch.Enabled = True
-                BtnStopSearch.Enabled = False
-                RadioButton1.Enabled = True
-                RadioButton2.Enabled = True
-                MessageBox.Show("搜索完毕")
-            End If
+            ' The wait sets the timer interval, so the next address is probed after it
+            ' without blocking the UI thread. The pause is read in every mode.
+            TimSearchData.Interval = mWaitValue + 200
+            SearchAddr = SearchAddr + 1
 
         Catch ex As Exception
             If SerialPort1 Is Nothing OrElse SerialPort1.IsOpen = False Then
