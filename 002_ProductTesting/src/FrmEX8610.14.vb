@@ -371,16 +371,20 @@ Partial Public Class FrmEX8610
 
     Private Sub TimSearchData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimSearchData.Tick
         Try
+            ' The search ends on the tick after StopAddr was probed, so its reply has had the wait.
+            If SearchAddr > StopAddr Then
+                BtnStopSearch_Click(sender, e)
+                MessageBox.Show("搜索完毕")
+                Exit Sub
+            End If
             LblSearchAddr.Text = SearchAddr
             Dim EXC As New EX8610
             SendCmd(EXC.SearchSingleCmd(SearchAddr), "正在搜索设备...")
-            Thread.Sleep(mWaitValue + 200)
-            If SearchAddr < StopAddr Then
-                SearchAddr = SearchAddr + 1
-            Else
-                BtnStopSearch_Click(sender, e)
-                MessageBox.Show("搜索完毕")
-            End If
+            ' The wait sets the timer interval, so the next address is probed after it
+            ' without blocking the UI thread. The pause is read in every mode.
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            TimSearchData.Interval = mWaitValue + 200
+            SearchAddr = SearchAddr + 1
         Catch ex As Exception
             BtnStopSearch_Click(sender, e)
         End Try
