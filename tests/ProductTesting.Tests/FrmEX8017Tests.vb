@@ -213,4 +213,24 @@ Public Class FrmEX8017Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AddressRangeSearchListsEachDeviceAndWaitsByTheTimer()
+        Using dev As New F("EX8018@2", "EX8018@4")
+            Dim frm = Open("EX8018")
+            Try
+                C(Of RadioButton)(frm, "RadioButton2").Checked = True
+                C(Of TextBox)(frm, "TxtStartAddr").Text = "2"
+                C(Of TextBox)(frm, "TxtStopAddr").Text = "4"
+                Click(frm, "BtnStartSearch")
+                Dim lv = C(Of ListView)(frm, "LVAddr")
+                Assert.True(F.WaitFor(Function() F.Messages.Contains("搜索完毕") AndAlso lv.Items.Count = 2, 20000))
+                Assert.Equal({"2", "4"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+                ' the pause of 0.2 s plus 200 ms sets the time to the next probe
+                Assert.Equal(400, C(Of System.Windows.Forms.Timer)(frm, "TimSearchData").Interval)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
