@@ -1,5 +1,0 @@
-Partial Public Class FrmM48A
-  Inherits System.Windows.Forms.Form
-
-
-End Class
