@@ -8,11 +8,11 @@ Partial Public Class FrmJMPD
 
     Public Event ReceiveD As ReceiveDEventHandler
 
-    Private Sub FrmTest_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmJMPD_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmJMPD_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Gathering is stopped before the service, so no request is sent while the port shuts
         ' down.
@@ -20,7 +20,7 @@ Partial Public Class FrmJMPD
         ButnStop_Click(sender, e)
     End Sub
 
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmJMPD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The worker thread updates controls through DataDeal, so cross-thread checking is
         ' switched off here.
         Control.CheckForIllegalCrossThreadCalls = False
