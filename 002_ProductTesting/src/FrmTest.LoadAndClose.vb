@@ -8,13 +8,13 @@ Partial Public Class FrmTest
         If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
 
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmTest_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Both stop handlers run before the form closes, so gathering and the service are halted
         ' first.
         Call BtnStopGather_Click(sender, e)
         Call ButnStop_Click(sender, e)
     End Sub
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LoopModNum = 0
 
