@@ -7,18 +7,18 @@ Imports System.Collections.Queue
 Partial Public Class Frm9015
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmTest_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Frm9015_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Both FormClosing and FormClosed run these, so the stop handlers must tolerate a second
         ' call.
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
     End Sub
-    Private Sub FrmLCDGDTSD206_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm9015_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
     End Sub
 
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm9015_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Any exception ends loading at that step without notice, skipping every later step,
