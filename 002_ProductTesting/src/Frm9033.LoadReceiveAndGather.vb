@@ -4,7 +4,7 @@ Imports System.Threading
 Partial Public Class Frm9033
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm9033_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             LoopModNum = 0 '轮询时轮询设备数量
             ReDim LocalData.ModAddr(0)
