@@ -6,19 +6,19 @@ Imports System.Data.OleDb
 Partial Public Class Frm9033F
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Frm9033F_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
     ''' <summary>
     ''' Closing runs the same two stop handlers as the buttons, gathering first and then the serve
     ''' link, with the closing event's own arguments.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm9033F_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
     End Sub
 
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm9033F_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Strinfo As String
         Dim Arrinfo() As String
         Dim Strsql As String
