@@ -5,17 +5,17 @@ Partial Public Class FrmDDSD113
 
     Public Event ReceiveD As ReceiveDEventHandler '把接收到的数据传给窗体
 
-    Private Sub FrmTest_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmDDSD113_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
 
-    Private Sub FrmLCDGDTSD206_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmDDSD113_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Call BtnStopGather_Click(sender, e)
         Call ButnStop_Click(sender, e)
     End Sub
 
-    Private Sub FrmLCDGDTSD206_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDDSD113_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         LoopModNum = 0
         ' Only index 0 exists in these arrays, and LoopModNum indexes them. The address list
