@@ -17,7 +17,7 @@ Partial Public Class FrmDTSD2063000
     ''' </summary>
     Public Event ReceiveD As ReceiveDEventHandler
 #End Region
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmDTSD2063000_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
 
     End Sub
@@ -26,7 +26,7 @@ Partial Public Class FrmDTSD2063000
     ''' buttons: data gathering is stopped first, then communication. No Cancel is set, so the close
     ''' always goes ahead.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_3000_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmDTSD2063000_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form, not a button, arrives as sender, and FormClosingEventArgs arrives as e. A stop
         ' handler that casts sender to Button or needs click-specific arguments would fail here.
         BtnStopGather_Click(sender, e)

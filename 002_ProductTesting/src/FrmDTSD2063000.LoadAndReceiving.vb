@@ -12,7 +12,7 @@ Partial Public Class FrmDTSD2063000
 
 #Region "属性和方法"
 
-    Private Sub FrmLCDGDTSD206_3000_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDTSD2063000_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The per-meter arrays all start with one slot, so LoopModNum 0 and CmbDtAddr index 0
         ' refer to the same meter: address 1, voltage range 250, current 5, both ratios 1.
