@@ -5,20 +5,20 @@ Imports System.Threading
 Partial Public Class FrmHBDMSD60
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmHBDMSD60_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
     ''' <summary>
     ''' Stops gathering and the serial service before the form goes away.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmHBDMSD60_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'stopALL
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
     End Sub
 
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmHBDMSD60_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sqlstr As String
         Dim dt As DataTable
         Dim Str() As String
