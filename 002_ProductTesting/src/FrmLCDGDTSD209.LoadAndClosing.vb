@@ -8,7 +8,7 @@ Partial Public Class FrmLCDGDTSD209
 
     Private mStopAnalyze As Boolean
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmLCDGDTSD209_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         mStopAnalyze = True
         If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
