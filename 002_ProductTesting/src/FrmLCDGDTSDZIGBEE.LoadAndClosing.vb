@@ -3,11 +3,11 @@ Partial Public Class FrmLCDGDTSDZIGBEE
 
     Private mStopAnalyze As Boolean
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmLCDGDTSDZIGBEE_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         mStopAnalyze = True
         If ManualReset IsNot Nothing Then ManualReset.Set()
     End Sub
-    Private Sub FrmLCDGDTSD206_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmLCDGDTSDZIGBEE_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Gathering is stopped before the listener so no new requests are sent while the port
         ' closes.
         Call BtnStopGather_Click(sender, e)
