@@ -11,20 +11,20 @@ Partial Public Class FrmEX2
 
 #Region "窗体加载"
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmEX2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
     ''' <summary>
     ''' Gathering is stopped before the port so no data arrives after the port closes.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmEX2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '窗体关闭前,停止接收数据
         BtnStopGather_Click(sender, e)
         '停止端口
         ButnStop_Click(sender, e)
     End Sub
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmEX2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoopModNum = 0
         ' Each module array gets one entry, index 0, holding the default module's settings.
         ReDim LocalData.ModAddr(0)
