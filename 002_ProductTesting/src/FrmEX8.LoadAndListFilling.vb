@@ -6,7 +6,7 @@ Partial Public Class FrmEX8
 
     '定义一个 “消息事件” 处理器
     '关闭窗体，释放内存
-    Private Sub FrmTest_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmEX8_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 #Region "窗体初始化"
 
@@ -14,7 +14,7 @@ Partial Public Class FrmEX8
     ''' Runs both stop handlers before the form goes, so gathering and the serve loop are not left
     ''' running. The closing args are passed on as their EventArgs.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmEX8_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
 
@@ -23,7 +23,7 @@ Partial Public Class FrmEX8
     ''' 窗体初始化
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub FrmLCDGDTSD206_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmEX8_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         'LocalData.CurLoop,目前没有检测的模块，检测模块的配置数据
         LoopModNum = 0
