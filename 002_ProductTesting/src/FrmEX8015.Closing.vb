@@ -10,7 +10,7 @@ Partial Public Class FrmEX8015
 
 
 
-    Private Sub FrmTest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmEX8015_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
@@ -19,7 +19,7 @@ Partial Public Class FrmEX8015
     ''' Runs in FormClosing rather than the empty FormClosed handler, so both stop routines run
     ''' while the form and its controls are still open.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmEX8015_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The click handlers get the form as sender and FormClosingEventArgs as e. They must not
         ' depend on sender being their button or on click data.
         BtnStopGather_Click(sender, e)

@@ -10,7 +10,7 @@ Partial Public Class FrmEX8015
     ''' both ratios 1). Decoding and energy scaling index these arrays by LoopModNum, so the slot
     ''' must exist before any reply arrives.
     ''' </summary>
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmEX8015_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoopModNum = 0
         ReDim LocalData.ModAddr(0)
         ReDim LocalData.ModU0(0)
