@@ -3,14 +3,14 @@ Imports System.Threading
 Partial Public Class FrmEX8017
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmTest_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmEX8017_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
-    Private Sub FrmLCDGDTSD206_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmEX8017_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         BtnStopGather_Click(sender, e)
         ButnStop_Click(sender, e)
 
     End Sub
-    Private Sub FrmLCDGDTSD206_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmEX8017_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoopModNum = 0
         ' Each array gets one element; index 0 holds the defaults for a single module at address
         ' 1.
