@@ -9,7 +9,7 @@ Partial Public Class FrmEX8610
 
 #Region "状态关闭"
 
-    Private Sub FrmTest_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmEX8610_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
