@@ -1,4 +1,0 @@
-Partial Class FrmGather
-    Inherits System.Windows.Forms.Form
-
-End Class
