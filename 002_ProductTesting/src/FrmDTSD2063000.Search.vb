@@ -101,9 +101,9 @@ Partial Public Class FrmDTSD2063000
                 Exit Sub
             Case Else
         End Select
-        ' Leaving tab 0 needs an address from 0 to 247. Anything else sends the user back to tab
+        ' Leaving tab 0 needs an address from 1 to 247. Anything else sends the user back to tab
         ' 0.
-        If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+        If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
             MessageBox.Show("请正确填写设备地址，地址应该为1-247")
             TabControl1.SelectedIndex = 0
             Exit Sub
