@@ -560,7 +560,7 @@ Partial Public Class FrmEX833I4G
         Dim P1 As Integer
 
         If TabControl1.SelectedIndex <> 0 Then
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
