@@ -310,7 +310,7 @@ Partial Public Class FrmLCDGDTSDZIGBEE
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ' Tab 0 needs no device address, so it is always allowed.
         If TabControl1.SelectedIndex = 0 Then Return
-        If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 254 Then
+        If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 254 Then
             MessageBox.Show("请正确填写设备地址，地址应该为1-254")
             TabControl1.SelectedIndex = 0
             Return
