@@ -954,8 +954,8 @@ Partial Public Class FrmM48A
     Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex <> 0 Then
 
-            ' The check accepts 0 to 247. Out of range sends the user back to the first tab.
-            If (Val(TxtAddr.Text) < 0) Or (Val(TxtAddr.Text) > 247) Then
+            ' The check accepts 1 to 247. Out of range sends the user back to the first tab.
+            If (Val(TxtAddr.Text) < 1) Or (Val(TxtAddr.Text) > 247) Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
