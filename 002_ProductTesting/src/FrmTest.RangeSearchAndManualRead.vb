@@ -257,8 +257,8 @@ Partial Public Class FrmTest
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         If TabControl1.SelectedIndex <> 0 Then
-            ' Val gives 0 for non-numeric text, which passes this range check.
-            If Val(TxtAddr.Text) < 0 Or Val(TxtAddr.Text) > 247 Then
+            ' Val gives 0 for non-numeric text, which fails this range check.
+            If Val(TxtAddr.Text) < 1 Or Val(TxtAddr.Text) > 247 Then
                 MessageBox.Show("请正确填写设备地址，地址应该为1-247")
                 TabControl1.SelectedIndex = 0
                 Exit Sub
