@@ -31,19 +31,7 @@ Partial Public Class Frm9011D
                     Exit Function
                 End If
                 Dim sendbytes() As Byte = mEDAZL2B.SetElec(Val(CmbDtAddr.Text), sendValue, TmpID)
-                LocalData.AddArr(sendbytes, True)
-                Select Case CmbCommModel.Text
-                    Case "串口"
-                        mSendLength = UBound(sendbytes) + 1
-                        mWaitValue = Val(TxtPause.Text.Trim()) * 1000
-                        LocalData.SerialPort1.DiscardInBuffer()
-                        LocalData.SerialPort1.DiscardOutBuffer()
-                        LocalData.SerialPort1.Write(sendbytes, 0, sendbytes.Length)
-                    Case "UDP"
-                        UDP.Send(Val(SelectedID), sendbytes)
-                    Case "TCP"
-                        TCP.Send(SelectedID, sendbytes)
-                End Select
+                SendCmd(sendbytes, "正在设置电量")
             End If
         Catch ex As Exception
             ' In serial mode, while the serial port is closed, any failure is reported as a closed
