@@ -453,12 +453,12 @@ Partial Public Class FrmEDAZL
     Private Sub SendCmd(ByVal cmd() As Byte, ByVal StateStr As String)
         Try
             LocalData.AddArr(cmd, True)
+            mWaitValue = Val(TxtPause.Text.Trim) * 1000
             Select Case CmbCommModel.Text
                 Case "串口"
                     mSendLength = UBound(cmd) + 1
                     m114crc1 = cmd(UBound(cmd) - 1)
                     m114crc2 = cmd(UBound(cmd))
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
                     LocalData.SerialPort1.DiscardInBuffer()
                     LocalData.SerialPort1.DiscardOutBuffer()
                     LocalData.SerialPort1.Write(cmd, 0, cmd.Length)
@@ -685,10 +685,9 @@ Partial Public Class FrmEDAZL
             LblSearchAddr.Text = SearchAddr
             SendCmd(SearchCmd(SearchAddr), "搜索设备")
             Lblinf.Text = "通讯状态: 正在搜索设备..."
-            ' SendCmd reads the pause only in serial mode, so it is read here for every mode. The
-            ' wait sets the timer interval, so the next address is probed after it without
-            ' blocking the UI thread. A pause of "0.5" gives 1800 ms per address.
-            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            ' SendCmd reads the pause in every mode. The wait sets the timer interval, so the next
+            ' address is probed after it without blocking the UI thread. A pause of "0.5" gives
+            ' 1800 ms per address.
             TimSearchData.Interval = mWaitValue + 1300
             SearchAddr = SearchAddr + 1
         Catch ex As Exception

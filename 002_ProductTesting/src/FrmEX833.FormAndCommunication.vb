@@ -249,10 +249,10 @@ Partial Public Class FrmEX833
     ''' </summary>
     Private Sub SendCmd(ByVal Cmd() As Byte, ByVal Info As String)
         LocalData.AddArr(Cmd, True)
+        mWaitValue = Val(TxtPause.Text.Trim) * 1000
         Select Case CmbCommModel.Text
             Case "串口"
                 mSendLength = UBound(Cmd) + 1
-                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                 LocalData.SerialPort1.DiscardInBuffer()
                 LocalData.SerialPort1.DiscardOutBuffer()
                 LocalData.SerialPort1.Write(Cmd, 0, Cmd.Length)

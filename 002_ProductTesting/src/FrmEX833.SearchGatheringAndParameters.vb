@@ -148,8 +148,7 @@ Partial Public Class FrmEX833
             LblSearchAddr.Text = SearchAddr
             SendCmd(SearchCmd(SearchAddr), "正在搜索设备...")
             ' The wait sets the timer interval, so the next address is probed after it
-            ' without blocking the UI thread. The pause is read in every mode.
-            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            ' without blocking the UI thread. SendCmd reads the pause in every mode.
             TimSearchData.Interval = mWaitValue + 200
             SearchAddr = SearchAddr + 1
         Catch ex As Exception

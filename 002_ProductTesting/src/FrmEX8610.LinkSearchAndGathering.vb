@@ -80,10 +80,10 @@ Partial Public Class FrmEX8610
     ''' </summary>
     Private Sub SendCmd(ByVal Cmd() As Byte, ByVal Info As String)
         LocalData.AddArr(Cmd, True)
+        mWaitValue = Val(TxtPause.Text.Trim) * 1000
         Select Case CmbCommModel.Text
             Case "串口"
                 mSendLength = UBound(Cmd) + 1
-                mWaitValue = Val(TxtPause.Text.Trim) * 1000
                 LocalData.SerialPort1.DiscardInBuffer()
                 LocalData.SerialPort1.DiscardOutBuffer()
                 LocalData.SerialPort1.Write(Cmd, 0, Cmd.Length)
@@ -381,8 +381,7 @@ Partial Public Class FrmEX8610
             Dim EXC As New EX8610
             SendCmd(EXC.SearchSingleCmd(SearchAddr), "正在搜索设备...")
             ' The wait sets the timer interval, so the next address is probed after it
-            ' without blocking the UI thread. The pause is read in every mode.
-            mWaitValue = Val(TxtPause.Text.Trim) * 1000
+            ' without blocking the UI thread. SendCmd reads the pause in every mode.
             TimSearchData.Interval = mWaitValue + 200
             SearchAddr = SearchAddr + 1
         Catch ex As Exception
