@@ -31,15 +31,6 @@ Public Class IPCacu
     Private Const PRIVATEIPAMIN As Integer = 10
     Private Const PRIVATEIPAMAX As Long = 4294967050
 
-    Private Const PRIVATEIPBMIN As Integer = 4268
-    Private Const PRIVATEIPBMAX As Long = 4294909868
-
-    Private Const PRIVATEIPCMIN As Integer = 43200
-    Private Const PRIVATEIPCMAX As Long = 4294944960
-
-    Private Const PRIVATEIPAUTOMIN As Integer = 65193
-    Private Const PRIVATEIPAUTOMAX As Long = 4294966953
-
     Protected Overrides Sub TickAction()
         GetLocalIP()
     End Sub
