@@ -537,6 +537,9 @@ Public Class FrmConnect
         Dim addrstr As String
 
         OpenPort()
+        If LocalData.SerialPortHandle.IsOpen = False Then
+            Return
+        End If
 
         BtnOK.Enabled = False
 

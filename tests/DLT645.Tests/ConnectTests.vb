@@ -54,4 +54,19 @@ Public Class ConnectTests
         f.BtnDelete.PerformClick()
         f.Close()
     End Sub
+
+    ''' <summary>连接测试 while the port can't be opened: only the 被占用 message, no crash, and the button stays usable.</summary>
+    <Fact>
+    Public Sub ConnectionTestWithThePortUnavailable()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
+        Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:1")
+        Try
+            Dim Said = Answering(Sub() f.BtnOK.PerformClick())
+            Assert.Equal({"串口" & f.CmbPort.Text.Trim & "被占用"}, Said)
+            Assert.True(f.BtnOK.Enabled)
+        Finally
+            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & MeterLine.Port)
+        End Try
+        f.Close()
+    End Sub
 End Class
