@@ -108,8 +108,8 @@ ErrorHand:
 
                 If rowsData.Count > 0 Then
                     ' The value is scaled to an integer by its decimal places: "12.34" with 小数位数 2
-                    ' gives 1234.
-                    d = Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数")))
+                    ' gives 1234; further decimals are rounded off.
+                    d = Math.Round(Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数"))), MidpointRounding.AwayFromZero)
 
                     ' Left-padding with the zeros and keeping the right 数据长度*2 characters fixes
                     ' the width: 1234 with length 4 gives "00001234". Digits beyond that width are
@@ -170,9 +170,9 @@ ErrorHand:
                     For i = 0 To Val(rowsOrder(0).Item("数据长度")) * 2 - 1
                         odata = odata + "0"
                     Next
-                    If rowsData.Length > 0 AndAlso Not IsDBNull(rowsData(0).Item("设置数据")) Then
+                    If rowsData.Length > 0 AndAlso Not IsDBNull(rowsData(0).Item("设置数据")) AndAlso Val(rowsData(0).Item("设置数据")) >= 0 Then
 
-                        d = Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数")))
+                        d = Math.Round(Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数"))), MidpointRounding.AwayFromZero)
 
                         odata = Microsoft.VisualBasic.Right(odata + d.ToString, Val(rowsOrder(0).Item("数据长度")) * 2)
                     Else

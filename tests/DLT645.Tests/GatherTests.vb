@@ -52,4 +52,34 @@ Public Class GatherTests
         Assert.Equal({"最大需量周期", "30"}, {Sheet(1)("B"), Sheet(1)("D")})
         f.Close()
     End Sub
+
+    ''' <summary>电压上限值 (XXX.X) given 220.56 is written rounded to 220.6; 电压下限值 given -1 is not written.</summary>
+    <Fact>
+    Public Sub ValueRoundedToItsDecimalsAndNegativeNotWritten()
+        Connect()
+        Dim f As FrmGather = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGather)
+        For Each Item As String In {"40052", "40053"}
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Find(Item, True)(0)
+            f.BtnAdd.PerformClick()
+        Next
+        EditCell(f, "04000E03")
+        f.TxtDataIn1.Text = "220.56"
+        f.CmdSet.PerformClick()
+        EditCell(f, "04000E04")
+        f.TxtDataIn1.Text = "-1"
+        f.CmdSet.PerformClick()
+        Run(f, Sub()
+                   f.BtnSetData.PerformClick()
+                   Dim Key As FrmPutKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmPutKey
+                   Key.TxtPassWord.Text = "02000000"
+                   Key.TxtUserCode.Text = "00000000"
+                   Key.BtnOK.PerformClick()
+               End Sub)
+        Assert.Equal("设置成功!", Row(f, "04000E03")("操作结果"))
+        Assert.Equal("无配置参数,设置失败", Row(f, "04000E04")("操作结果"))
+        Run(f, Sub() f.BtnReadData.PerformClick())
+        Assert.Equal("220.6", Row(f, "04000E03")("数据值"))
+        Assert.Equal("176", Row(f, "04000E04")("数据值"))
+        f.Close()
+    End Sub
 End Class
