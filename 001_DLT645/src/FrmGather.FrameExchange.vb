@@ -106,7 +106,7 @@ ErrorHand:
 
                 Next
 
-                If rowsData.Count > 0 Then
+                If rowsData.Count > 0 AndAlso Val(rowsData(0).Item("设置数据")) >= 0 Then
                     ' The value is scaled to an integer by its decimal places: "12.34" with 小数位数 2
                     ' gives 1234; further decimals are rounded off.
                     d = Math.Round(Val(rowsData(0).Item("设置数据")) * (10 ^ Val(rowsOrder(0).Item("小数位数"))), MidpointRounding.AwayFromZero)
