@@ -266,15 +266,19 @@ Partial Public Class FrmEX8017
                     CmbDtAddr.SelectedIndex = LoopModNum
                     Dim s() As Byte
                     Dim m17 As Object
-                    ' Both model names use the same driver. Any other name leaves m17 as Nothing,
-                    ' and the late-bound call below throws and is swallowed.
+                    ' Any name not listed leaves m17 as Nothing, and the late-bound call below
+                    ' throws and is swallowed.
                     Select Case EquipData.ModName.Trim
                         Case "LCDGDTSD206"
                             m17 = New MIVOTIX_DMSD60Driver
                         Case "LCDGDTSD106"
                             m17 = New MIVOTIX_DMSD60Driver
+                        Case "EX8017"
+                            m17 = New EX8017
+                        Case "EX8018"
+                            m17 = New EX8018
                     End Select
-                    s = m17.ReadData(ModAddr(LoopModNum))
+                    s = m17.ReadData(ModAddr(LoopModNum), CmbReadLS.SelectedIndex)
                     AddArr(s, True)
                     Select Case CmbCommModel.Text
                         Case "串口"
@@ -293,7 +297,7 @@ Partial Public Class FrmEX8017
                     ' The stop flag is checked only between the two requests, so the second
                     ' request for this module is still sent.
                     If IsStopGather = True Then TimReadData.Enabled = False
-                    s = m17.ReadElec(ModAddr(LoopModNum))
+                    s = m17.ReadElec(ModAddr(LoopModNum), CmbReadLS.SelectedIndex)
                     AddArr(s, True)
                     Select Case CmbCommModel.Text
                         Case "串口"
@@ -321,8 +325,12 @@ Partial Public Class FrmEX8017
                             m17 = New MIVOTIX_DMSD60Driver
                         Case "LCDGDTSD106"
                             m17 = New MIVOTIX_DMSD60Driver
+                        Case "EX8017"
+                            m17 = New EX8017
+                        Case "EX8018"
+                            m17 = New EX8018
                     End Select
-                    Dim s() As Byte = m17.ReadData(ModAddr(LoopModNum))
+                    Dim s() As Byte = m17.ReadData(ModAddr(LoopModNum), CmbReadLS.SelectedIndex)
                     AddArr(s, True)
                     Select Case CmbCommModel.Text
                         Case "串口"
@@ -341,7 +349,7 @@ Partial Public Class FrmEX8017
                     ' waits 1000 ms.
                     Delay(mWaitValue + 200)
 
-                    s = m17.ReadElec(ModAddr(LoopModNum))
+                    s = m17.ReadElec(ModAddr(LoopModNum), CmbReadLS.SelectedIndex)
                     AddArr(s, True)
                     Select Case CmbCommModel.Text
                         Case "串口"
