@@ -142,6 +142,7 @@ Public Class FrmEX2Tests
                 Click(frm, "BtnReadJDQ")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量数据成功"))
                 Assert.False(C(Of CheckBox)(frm, "ChkYX").Checked)
+                Assert.True(C(Of CheckBox)(frm, "ChkDP").Checked)
                 Click(frm, "BtnReadSX")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读电量限值成功"))
                 C(Of TextBox)(frm, "TxtWarnx50").Text = "190"
