@@ -491,7 +491,11 @@ Public Class EX25463
         B_8 = "0" & B_8
         data(1) = Val("&H" & BCDToHex(Left(B_8, 4)) & BCDToHex(Right(B_8, 4)) & "&")
         data(2) = Format(Val(Mv.CFTime), 0)
-        data(3) = Format(Val(Mv.FWTime), 0)
+        ' The reset delay goes out only when reset is enabled; 0 tells the module it is off, as the
+        ' ReadJDQ decoder reads it back.
+        If Mv.FWEnabled Then
+            data(3) = Format(Val(Mv.FWTime), 0)
+        End If
         ' MCTime is in milliseconds and is sent in tenths of a second, so 500 ms becomes 5. The
         ' decoder multiplies back by 100. One byte caps it at 25500 ms.
         data(4) = Format(10 * Val(Mv.MCTime * 0.001), 0)

@@ -141,8 +141,8 @@ Partial Public Class FrmEX2
                 Exit Sub
             End If
             If ChkFW.Checked = True Then
-                ' The reset delay is range-checked only when reset is enabled. Otherwise its text
-                ' goes into FWTime unchecked.
+                ' The reset delay is range-checked only when reset is enabled. Otherwise the driver
+                ' sends 0 in its place.
                 If Val(TxtFWYS.Text.Trim) < 1 Or Val(TxtFWYS.Text.Trim) > 255 Then
                     MsgBox("复位延时设定值超出1～255范围", vbInformation, "系统提示")
                     Exit Sub

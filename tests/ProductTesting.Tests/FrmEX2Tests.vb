@@ -137,12 +137,14 @@ Public Class FrmEX2Tests
                 Assert.Equal("10", C(Of TextBox)(frm, "TxtCFYS").Text)
                 Assert.Equal("500", C(Of TextBox)(frm, "TxtMC").Text)
                 C(Of CheckBox)(frm, "ChkYX").Checked = False
+                C(Of CheckBox)(frm, "ChkFW").Checked = False
                 Click(frm, "BtnSetJDQ")
                 Assert.True(F.WaitFor(Function() Status(frm) = "设置继电器输出状态成功"))
                 Click(frm, "BtnReadJDQ")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读开关量数据成功"))
                 Assert.False(C(Of CheckBox)(frm, "ChkYX").Checked)
                 Assert.True(C(Of CheckBox)(frm, "ChkDP").Checked)
+                Assert.False(C(Of CheckBox)(frm, "ChkFW").Checked)
                 Click(frm, "BtnReadSX")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读电量限值成功"))
                 C(Of TextBox)(frm, "TxtWarnx50").Text = "190"
