@@ -208,11 +208,13 @@ Partial Public Class FrmEX8015
     End Function
     ''' <summary>
     ''' Drains the whole queue under the lock, then decodes outside it so receivers are not blocked
-    ''' during UI work. Frames queued after the drain stay queued until the next Set.
+    ''' during UI work. The event is cleared before the drain, so a frame queued meanwhile sets it
+    ''' again and is taken on the next pass.
     ''' </summary>
     Private Sub AnylizeData()
         While True
             ManualReset.WaitOne()
+            ManualReset.Reset()
             Dim ReciveArray As Byte()
             Dim RcvArrayList As New ArrayList
             SyncLock RealDataQueue.SyncRoot
@@ -228,7 +230,6 @@ Partial Public Class FrmEX8015
                     DataDeal("", data)
                 Next
             End If
-            ManualReset.Reset()
         End While
     End Sub
     Private Function InitControl()

@@ -232,6 +232,31 @@ Public Class FrmEX8015Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AReplyQueuedWhileTheLastIsDecodedIsDecodedToo()
+        Using dev As New F("EX8016@1")
+            Dim frm = Open("EX8016")
+            Try
+                Click(frm, "ButnStop")
+                C(Of ComboBox)(frm, "CmbCommModel").SelectedItem = "TCP"
+                Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+                Dim receive = GetType(FrmEX8015).GetMethod("DataReceiveEvent", flags)
+                Dim queue = CType(GetType(FrmEX8015).GetField("RealDataQueue", flags).GetValue(frm), Queue)
+                ' the first reply is taken and its decoding waits on this thread, which is not pumping yet
+                receive.Invoke(frm, New Object() {0L, New Byte() {1, 3, 0}})
+                Dim sw = Stopwatch.StartNew()
+                Do While queue.Count > 0 AndAlso sw.ElapsedMilliseconds < 5000
+                    Threading.Thread.Sleep(20)
+                Loop
+                Assert.Equal(0, queue.Count)
+                receive.Invoke(frm, New Object() {0L, New Byte() {1, 3, 0}})
+                Assert.True(F.WaitFor(Function() queue.Count = 0, 3000))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("TCP")>
     <InlineData("UDP")>
