@@ -7,14 +7,14 @@ Public Class FrmSetPort208
         Flow = "RTS"
     End Sub
     Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged
-        Select Case sender.ToString()
-            Case "None"
+        Select Case CType(sender, RadioButton).Text
+            Case "Non"
                 Flow = "None"
-            Case "Xon / Xoff"
+            Case "Xon/Xoff"
                 Flow = "Xon / Xoff" '软件流管理
-            Case "RTS"
+            Case "RTX"
                 Flow = "RTS"
-            Case "Xon / RTS"
+            Case "Xon/RTX"
                 ' Keep this string identical to the case in InstallSerialPort, leading space
                 ' included, or no handshake is set.
                 Flow = " Xon / RTS"
