@@ -9,6 +9,7 @@ Partial Public Class FrmTest
             ' and 10 read and the others return at once. An AcqInterval of 0 raises
             ' DivideByZeroException, which the Catch below swallows, so nothing is read.
             If count Mod AcqInterval = 0 Then
+                If CheckXunHuan.Checked AndAlso LoopModNum > UBound(LocalData.ModAddr) Then LoopModNum = 0
                 Me.LblDCS.Text = "电参数信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
                 Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
                 If CheckXunHuan.Checked Then
