@@ -1337,7 +1337,7 @@ Public Class EX8610
                         Mv.Seconds = Format(Data(8), "00")
                     Case 6
                         Mv.DataType = CommandType.ReadRelay
-                        Array.Copy(Data, 3, Mv.Relevancy, 0, 9)
+                        Array.Copy(Data, 3, Mv.Relevancy, 0, 10)
                     Case 8
                         If LocalData.CommandName = "读取基本配置参数" Then
                             Mv.DataType = CommandType.ReadPara

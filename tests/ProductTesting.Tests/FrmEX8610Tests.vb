@@ -139,6 +139,15 @@ Public Class FrmEX8610Tests
     End Sub
 
     <Fact>
+    Public Sub ARelayReadIsWrittenBackWhole()
+        Dim frame As Byte() = LocalData.AddCrc(New Byte() {1, 3, 10, 0, 3, 0, 0, 0, 5, 0, 3, 0, 2})
+        Dim mv As EX8610.ModuleValue = New EX8610().DealData(frame, 250, 5, 1, 1, False, False)
+        Assert.Equal(EX8610.CommandType.ReadRelay, mv.DataType)
+        Dim cmd As Byte() = New EX8610().SetRelay(1, "002A", mv)
+        Assert.Equal(frame.Skip(3).Take(10), cmd.Skip(7).Take(10))
+    End Sub
+
+    <Fact>
     Public Sub ConfigurationDirectDisplayAndAnalogAreReadAndSet()
         Using dev As New F("EX8610@1")
             Dim frm As FrmEX8610 = Open()
