@@ -67,6 +67,13 @@ Public Class FrmEX833I4GTests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
                 Assert.Equal(0, cmb.SelectedIndex)
+                cmb.SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnSetType"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "设置工作模式成功"))
+                cmb.SelectedIndex = 0
+                F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
+                Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
+                Assert.Equal(1, cmb.SelectedIndex)
             Finally
                 frm.Close()
             End Try
