@@ -98,7 +98,7 @@ Public Class LCPU48
         str = Right("0000" & Hex(crcVal), 4)
         Dim crcH As Byte = Val("&H" & str.Substring(0, 2))
         Dim crcL As Byte = Val("&H" & str.Substring(2, 2))
-        ReDim Preserve Cmd(9 + 168 - 1)
+        ReDim Preserve Cmd(9 + 2 - 1)
         Cmd(9) = crcL
         Cmd(10) = crcH
         Return Cmd
