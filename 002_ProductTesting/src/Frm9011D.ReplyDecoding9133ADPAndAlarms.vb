@@ -272,8 +272,8 @@ Partial Public Class Frm9011D
             LVWarn.BeginUpdate()
             LVWarn.Items.Clear()
             ' ArrIsOutLimitCheck needs at least 22 entries. Upper limits are 0 to 10 and lower
-            ' limits are 11 to 21. The phase order inside each group is exactly as labelled here,
-            ' so labels must be moved only together with the module's index order.
+            ' limits are 11 to 21, each group in the bit order of the relay flags read backwards
+            ' (frequency first, A-phase voltage last).
             For i = 0 To 21
                 Litems = New ListViewItem("")
                 LVWarn.Items.Add(Litems)
@@ -289,11 +289,11 @@ Partial Public Class Frm9011D
                     Case 4
                         Litems.SubItems.Add("总有功功率越上限检测")
                     Case 5
-                        Litems.SubItems.Add("电流Ia越上限检测")
+                        Litems.SubItems.Add("电流Ic越上限检测")
                     Case 6
                         Litems.SubItems.Add("电流Ib越上限检测")
                     Case 7
-                        Litems.SubItems.Add("电流Ic越上限检测")
+                        Litems.SubItems.Add("电流Ia越上限检测")
                     Case 8
                         Litems.SubItems.Add("电压Uc越上限检测")
                     Case 9

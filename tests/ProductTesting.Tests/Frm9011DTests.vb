@@ -149,6 +149,25 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
+    Public Sub CurrentAlarmsOf9033DAreListedOnTheirPhase()
+        Using dev As New F("IXTETOR9033D@1")
+            Dim frm = Open("IXTETOR9033D")
+            Try
+                ' Bit 7 of the upper-limit word: the A-phase current, as in the relay flags' order.
+                Dim Arr() As Byte = LocalData.AddCrc(New Byte() {1, 6, 0, &H64, 0, &H80})
+                LocalData.SerialPort1.Write(Arr, 0, Arr.Length)
+                F.WaitFor(Function() False, 500)
+                Click(frm, "BtnReadWarn")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVWarn")
+                Assert.True(F.WaitFor(Function() lv.Items.Count = 46 AndAlso lv.Items(7).SubItems(2).Text = "报警"))
+                Assert.Equal("电流Ia越上限检测", lv.Items(7).SubItems(1).Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OverLimitAlarmsAreListed()
         Using dev As New F("IXTETOR9133A@1")
             Dim frm = Open("IXTETOR9133A")
