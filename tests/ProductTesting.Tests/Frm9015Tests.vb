@@ -50,6 +50,25 @@ Public Class Frm9015Tests
     End Sub
 
     <Fact>
+    Public Sub CyclingGatherSendsTheSecondAsciiRequestOnce()
+        Using dev As New F("IXTETOR9015@1")
+            Dim frm = Open("IXTETOR9015")
+            Try
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Ctl(Of CheckBox)(frm, "CheckXunHuan").Checked = True
+                Dim log = ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1
+                log.Text = ""
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
+                Assert.True(F.WaitFor(Function() log.Text.Contains("TX:#01U"), 15000))
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStopGather"), "Click")
+                Assert.Single(Split(log.Text, "TX:#01U").Skip(1))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ParameterReadFillsTheSettings()
         Using dev As New F("IXTETOR9015@1")
             Dim frm = Open("IXTETOR9015")
