@@ -764,7 +764,7 @@ Partial Public Class FrmDTSD2063000
                 Names = New String() {"正向无功总电能", "反向无功总电能"}
                 Unit = "kvarh"
             Case "单相有功电能"
-                Names = New String() {"A相正向有功电能", "B相正向有功电能", "C相正向有功电能", "A相反向有功电能", "B相反向有功电能", "C相反向有功电能"}
+                Names = New String() {"A相正向有功电能", "A相反向有功电能", "B相正向有功电能", "B相反向有功电能", "C相正向有功电能", "C相反向有功电能"}
             Case "组合无功电能"
                 Names = New String() {"A相组合无功1电能", "A相组合无功2电能", "B相组合无功1电能", "B相组合无功2电能", "C相组合无功1电能", "C相组合无功2电能"}
                 Unit = "kvarh"

@@ -1518,28 +1518,28 @@ Public Class MIVOTIX_DTSD206_3000Driver
                                 tmpArr.Add(tmpValue) '加入数组用于期待数组设置相应的数组元素
 
                                 tmpValue = tmpValue & ",kWh," & tmpMv.GatherTime  '加入ValueHsh用于测试
-                                tmpHsh.Add("B相正向有功电能", tmpValue)
+                                tmpHsh.Add("A相反向有功电能", tmpValue)
 
                                 tmpValue5 = LocalData.BMData4(CByte(tmpDB * Data(11)), CByte(tmpDB * Data(12)), CByte(tmpDB * Data(13)), CByte(tmpDB * Data(14)))
                                 tmpValue = Format(tmpDB * tmpValue5 / 100, "#0.00")
                                 tmpArr.Add(tmpValue) '加入数组用于期待数组设置相应的数组元素
 
                                 tmpValue = tmpValue & ",kWh," & tmpMv.GatherTime  '加入ValueHsh用于测试
-                                tmpHsh.Add("C相正向有功电能", tmpValue)
+                                tmpHsh.Add("B相正向有功电能", tmpValue)
 
                                 tmpValue5 = LocalData.BMData4(CByte(tmpDB * Data(15)), CByte(tmpDB * Data(16)), CByte(tmpDB * Data(17)), CByte(tmpDB * Data(18)))
                                 tmpValue = Format(tmpDB * tmpValue5 / 100, "#0.00")
                                 tmpArr.Add(tmpValue) '加入数组用于期待数组设置相应的数组元素
 
                                 tmpValue = tmpValue & ",kWh," & tmpMv.GatherTime  '加入ValueHsh用于测试
-                                tmpHsh.Add("A相反向有功电能", tmpValue)
+                                tmpHsh.Add("B相反向有功电能", tmpValue)
 
                                 tmpValue5 = LocalData.BMData4(CByte(tmpDB * Data(19)), CByte(tmpDB * Data(20)), CByte(tmpDB * Data(21)), CByte(tmpDB * Data(22)))
                                 tmpValue = Format(tmpDB * tmpValue5 / 100, "#0.00")
                                 tmpArr.Add(tmpValue) '加入数组用于期待数组设置相应的数组元素
 
                                 tmpValue = tmpValue & ",kWh," & tmpMv.GatherTime  '加入ValueHsh用于测试
-                                tmpHsh.Add("B相反向有功电能", tmpValue)
+                                tmpHsh.Add("C相正向有功电能", tmpValue)
 
                                 tmpValue5 = LocalData.BMData4(CByte(tmpDB * Data(23)), CByte(tmpDB * Data(24)), CByte(tmpDB * Data(25)), CByte(tmpDB * Data(26)))
                                 tmpValue = Format(tmpDB * tmpValue5 / 100, "#0.00")

@@ -368,25 +368,25 @@ Partial Public Class MIVOTIX_DTSD209Driver
                             Str01 = Format((P * X) / 100, "#0.00")
                             DNArr.Add(Str01)
                             Str01 &= ",kWh," & MV.GatherTime
-                            HashT.Add("B相正向有功电能", Str01)
+                            HashT.Add("A相反向有功电能", Str01)
 
                             X = BMData4(P * Data(11), P * Data(12), P * Data(13), P * Data(14))
                             Str01 = Format((P * X) / 100, "#0.00")
                             DNArr.Add(Str01)
                             Str01 &= ",kWh," & MV.GatherTime
-                            HashT.Add("C相正向有功电能", Str01)
+                            HashT.Add("B相正向有功电能", Str01)
 
                             X = BMData4(P * Data(15), P * Data(16), P * Data(17), P * Data(18))
                             Str01 = Format((P * X) / 100, "#0.00")
                             DNArr.Add(Str01)
                             Str01 &= ",kWh," & MV.GatherTime
-                            HashT.Add("A相反向有功电能", Str01)
+                            HashT.Add("B相反向有功电能", Str01)
 
                             X = BMData4(P * Data(19), P * Data(20), P * Data(21), P * Data(22))
                             Str01 = Format((P * X) / 100, "#0.00")
                             DNArr.Add(Str01)
                             Str01 &= ",kWh," & MV.GatherTime
-                            HashT.Add("B相反向有功电能", Str01)
+                            HashT.Add("C相正向有功电能", Str01)
 
                             X = BMData4(P * Data(23), P * Data(24), P * Data(25), P * Data(26))
                             Str01 = Format((P * X) / 100, "#0.00")
@@ -939,9 +939,8 @@ Partial Public Class MIVOTIX_DTSD209Driver
                         HashT.Add("反向无功总电能", Str01)
 
 
-                        ' Per-phase active energy alternates forward and reverse per phase here (A
-                        ' forward, A reverse, B forward, and so on). The 29-byte layout lists all
-                        ' forward values first.
+                        ' Per-phase active energy alternates forward and reverse per phase (A
+                        ' forward, A reverse, B forward, and so on), as in the 29-byte reply.
                         X = BMData4(P * Data(127), P * Data(128), P * Data(129), P * Data(130))
                         Str01 = Format(P * X / 100, "#0.00")
                         Str01 &= ",kWh," & MV.GatherTime

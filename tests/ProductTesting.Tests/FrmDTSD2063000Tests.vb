@@ -192,6 +192,23 @@ Public Class FrmDTSD2063000Tests
     End Sub
 
     <Fact>
+    Public Sub PerPhaseActiveEnergyNamedAsInTheRawBlock()
+        Run(Sub(f)
+                Press(f.BtnReadDNSJ)
+                Assert.True(WaitFor(Function() Value(f.LV2, "A相反向有功电能") IsNot Nothing))
+                f.TxtPWD.Text = "sdlc9033"
+                Press(f.BtnSetPWD)
+                f.CmbDNType.SelectedIndex = 7 ' 单相有功电能
+                Press(f.BtnReadDN)
+                Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
+                For Each i In {0, 1, 2, 3, 4, 5}
+                    Dim Lbl = f.Panel4.Controls("LblDN" & i), Txt = f.Panel4.Controls("TxtDN" & i)
+                    Assert.Equal(Value(f.LV2, Lbl.Text.TrimEnd(":"c)), Txt.Text)
+                Next
+            End Sub, "LCDGDTSD206_3000@1")
+    End Sub
+
+    <Fact>
     Public Sub TariffPeriodsReadAndWritten()
         Run(Sub(f)
                 f.TxtFLNum.Text = "3"

@@ -206,6 +206,23 @@ Public Class FrmLCDGDTSD209Tests
     End Sub
 
     <Fact>
+    Public Sub PerPhaseActiveEnergyNamedAsInTheRawBlock()
+        Run("LCDGDTSD209", Sub(f)
+                               Press(f.BtnReadDNSJ)
+                               Assert.True(WaitFor(Function() Value(f.LV2, "A相反向有功电能") IsNot Nothing))
+                               f.TxtPWD.Text = "PASSWORD_PLACEHOLDER"
+                               Press(f.BtnSetPWD)
+                               f.CmbDNType.SelectedIndex = 7 ' 单相有功电能
+                               Press(f.BtnReadDN)
+                               Assert.True(WaitFor(Function() f.TL2.Text = "读电能成功"))
+                               For Each i In {0, 1, 2, 3, 4, 5}
+                                   Dim Lbl = f.Panel4.Controls("LblDN" & i), Txt = f.Panel4.Controls("TxtDN" & i)
+                                   Assert.Equal(Value(f.LV2, Lbl.Text.TrimEnd(":"c)), Txt.Text)
+                               Next
+                           End Sub, "LCDGDTSD209@1")
+    End Sub
+
+    <Fact>
     Public Sub StorageAndTariffPeriods6000()
         Run("LCDGDTSD6000", Sub(f)
                                 Press(f.CmdReadFL)

@@ -5,6 +5,7 @@ Modbus RTU register map as the driver reads it (raw values scaled by the driver)
   0002 x7   I0*10, address<<8 | bits, Ubb, Ibb, current directions, display flags, pulse const
   0009      power-loss count;   000C x14 energies;  0040 x25 live data (ratio of the ranges)
   006C x38, 00A0 x86 raw values;  00A0+10n, 00D2, 00DA, 00DE, 00EA energy base values
+  (00DE x12 per phase, 32 bits each: A forward, A reverse, B forward, ... C reverse active)
   0100 x100 / 0163 x103 harmonics;  0200 x34 events;  03A0+2i x2 tariff period i
   1000+n-1 x54 load records;  1500+n-1 x126 harmonic load records
   2000/2100/2200/2300/2400 + n-1 x101 the five freeze kinds; 2600+n-1 x7 event records
