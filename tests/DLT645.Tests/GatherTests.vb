@@ -22,6 +22,17 @@ Public Class GatherTests
                          End Sub)
     End Function
 
+    ''' <summary>设置 pressed and FrmPutKey answered with the level-2 password, as the user writes the rows.</summary>
+    Private Shared Function SetWithKey(ByVal f As FrmGather) As List(Of String)
+        Return Run(f, Sub()
+                          f.BtnSetData.PerformClick()
+                          Dim Key As FrmPutKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmPutKey
+                          Key.TxtPassWord.Text = "02000000"
+                          Key.TxtUserCode.Text = "00000000"
+                          Key.BtnOK.PerformClick()
+                      End Sub)
+    End Function
+
     ''' <summary>最大需量周期 set to 30 with the level-2 password: 设置成功!, and a read gives 30 back.</summary>
     <Fact>
     Public Sub ParameterWrittenThenReadBack()
@@ -34,14 +45,7 @@ Public Class GatherTests
         f.TxtDataIn1.Text = "30"
         f.CmdSet.PerformClick()
         Assert.Equal("30", Row(f, "04000103")("设置数据"))
-        Dim Said = Run(f, Sub()
-                              f.BtnSetData.PerformClick()
-                              Dim Key As FrmPutKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmPutKey
-                              Key.TxtPassWord.Text = "02000000"
-                              Key.TxtUserCode.Text = "00000000"
-                              Key.BtnOK.PerformClick()
-                          End Sub)
-        Assert.Equal({"设置完成"}, Said)
+        Assert.Equal({"设置完成"}, SetWithKey(f))
         Assert.Equal("设置成功!", Row(f, "04000103")("操作结果"))
         Assert.Equal({"检测完成"}, Run(f, Sub() f.BtnReadData.PerformClick()))
         Assert.Equal("30", Row(f, "04000103")("数据值"))
@@ -68,13 +72,7 @@ Public Class GatherTests
         EditCell(f, "04000E04")
         f.TxtDataIn1.Text = "-1"
         f.CmdSet.PerformClick()
-        Run(f, Sub()
-                   f.BtnSetData.PerformClick()
-                   Dim Key As FrmPutKey = DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmPutKey
-                   Key.TxtPassWord.Text = "02000000"
-                   Key.TxtUserCode.Text = "00000000"
-                   Key.BtnOK.PerformClick()
-               End Sub)
+        SetWithKey(f)
         Assert.Equal("设置成功!", Row(f, "04000E03")("操作结果"))
         Assert.Equal("无配置参数,设置失败", Row(f, "04000E04")("操作结果"))
         Run(f, Sub() f.BtnReadData.PerformClick())

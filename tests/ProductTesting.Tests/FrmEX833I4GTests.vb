@@ -60,20 +60,15 @@ Public Class FrmEX833I4GTests
             Try
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 Dim cmb = F.Ctl(Of ComboBox)(frm, "CmbWorkType")
-                cmb.SelectedIndex = 0
-                F.Fire(F.Ctl(Of Button)(frm, "BtnSetType"), "Click")
-                Assert.True(F.WaitFor(Function() Status(frm) = "设置工作模式成功"))
-                cmb.SelectedIndex = 1
-                F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
-                Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
-                Assert.Equal(0, cmb.SelectedIndex)
-                cmb.SelectedIndex = 1
-                F.Fire(F.Ctl(Of Button)(frm, "BtnSetType"), "Click")
-                Assert.True(F.WaitFor(Function() Status(frm) = "设置工作模式成功"))
-                cmb.SelectedIndex = 0
-                F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
-                Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
-                Assert.Equal(1, cmb.SelectedIndex)
+                For Each Mode In {0, 1}
+                    cmb.SelectedIndex = Mode
+                    F.Fire(F.Ctl(Of Button)(frm, "BtnSetType"), "Click")
+                    Assert.True(F.WaitFor(Function() Status(frm) = "设置工作模式成功"))
+                    cmb.SelectedIndex = 1 - Mode
+                    F.Fire(F.Ctl(Of Button)(frm, "BtnReadType"), "Click")
+                    Assert.True(F.WaitFor(Function() Status(frm) = "读取工作模式成功"))
+                    Assert.Equal(Mode, cmb.SelectedIndex)
+                Next
             Finally
                 frm.Close()
             End Try
