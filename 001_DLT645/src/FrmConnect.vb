@@ -585,8 +585,9 @@ Public Class FrmConnect
 
                     addrstr = ""
                     ' A read reply is 22 bytes: 68, six address bytes, 68, control, length, four
-                    ' identifier bytes, six data bytes, checksum, 16.
-                    If found - frmstart = 22 Then
+                    ' identifier bytes, six data bytes, checksum, 16. With no frame start found the
+                    ' row stays false.
+                    If frmstart <> -1 And found - frmstart = 22 Then
                         SC2 = 0
                         For i = frmstart To frmstart + 19
                             SC2 = SC2 + InBuf(i)

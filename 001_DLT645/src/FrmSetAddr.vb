@@ -366,8 +366,8 @@ Public Class FrmSetAddr
                 Next
                 ' The reply carries one data byte, 13 bytes in all, with the checksum at k+11.
                 ' Control 0x97 means the rate was accepted. Control 0xD7 means refused, and its
-                ' data byte is the error word.
-                If bytesread - k = 13 Then
+                ' data byte is the error word. With no frame start found it counts as failed.
+                If k <> -1 And bytesread - k = 13 Then
                     For j = k To k + 10
                         JYH = JYH + Bulkreceive(j)
                     Next

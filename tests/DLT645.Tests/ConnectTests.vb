@@ -69,4 +69,45 @@ Public Class ConnectTests
         End Try
         f.Close()
     End Sub
+
+    ''' <summary>连接测试 while the line answers 21 bytes of noise (no frame start): the meter is marked unreachable, no crash.</summary>
+    <Fact>
+    Public Sub ConnectionTestOverANoisyLine()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
+        Using New NoisyLine(21)
+            f.BtnOK.PerformClick()
+        End Using
+        Assert.False(Rows(f).Single(Function(r) r("模块地址") = MeterLine.Meter)("通讯是否成功"))
+        Assert.True(f.BtnOK.Enabled)
+        f.Close()
+    End Sub
+End Class
+
+''' <summary>A serial line that answers every write with so many zero bytes; the program's port opens onto it while it lasts.</summary>
+Friend Class NoisyLine
+    Implements IDisposable
+    Private ReadOnly Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+
+    Public Sub New(ByVal count As Integer)
+        Listener.Start()
+        Environment.SetEnvironmentVariable("SerialDeviceHost", Listener.LocalEndpoint.ToString)
+        Dim Serve As New Threading.Thread(Sub()
+                                              Try
+                                                  Using Link = Listener.AcceptTcpClient(), r As New IO.BinaryReader(Link.GetStream())
+                                                      Do
+                                                          Dim Kind As Byte = r.ReadByte()
+                                                          r.ReadBytes(Net.IPAddress.NetworkToHostOrder(r.ReadInt32()))
+                                                          If Kind = AscW("D") Then Link.GetStream().Write(New Byte(count - 1) {}, 0, count)
+                                                      Loop
+                                                  End Using
+                                              Catch ex As Exception
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+        Serve.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & MeterLine.Port)
+        Listener.Stop()
+    End Sub
 End Class

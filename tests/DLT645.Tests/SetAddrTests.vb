@@ -41,4 +41,16 @@ Public Class SetAddrTests
         Assert.Equal("2400", f.CmbBtl.Text)
         f.Close()
     End Sub
+
+    ''' <summary>设置波特率 while the line answers 12 bytes of noise (no frame start): 失败, no crash.</summary>
+    <Fact>
+    Public Sub BaudRateOverANoisyLineFails()
+        Dim f As FrmSetAddr = Open()
+        f.TxtAddr.Text = MeterLine.Meter
+        Using New NoisyLine(12)
+            f.SetBTL.PerformClick()
+        End Using
+        Assert.Equal("设置波特率失败", f.LblInf.Text)
+        f.Close()
+    End Sub
 End Class
