@@ -1623,6 +1623,8 @@ Public Class WatchDriver
                                         NumTmp1 = 1
                                         NumTmp = bytData(2)
                                     End If
+                                Else
+                                    NumTmp = bytData(2)
                                 End If
 
                                 ' The total demand is bytes 0 to 2, low byte first, with four
@@ -1690,6 +1692,8 @@ Public Class WatchDriver
                                                 NumTmp1 = 1
                                                 NumTmp = bytData(8 * Fenshu + 2)
                                             End If
+                                        Else
+                                            NumTmp = bytData(8 * Fenshu + 2)
                                         End If
 
                                         ' Record k starts at byte 8k, so the rate 1 demand is

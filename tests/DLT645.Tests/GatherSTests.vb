@@ -73,6 +73,18 @@ Public Class GatherSTests
         f.Close()
     End Sub
 
+    ''' <summary>(上1次)定时冻结正向有功最大需量 (no sign bit): the total and each rate's demand in full.</summary>
+    <Fact>
+    Public Sub ReadsFrozenMaximumDemand()
+        Connect()
+        Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
+        Pick(f, "50003")
+        Assert.Equal({"检测完成"}, ReadAll(f))
+        Assert.Equal("3.2016", Grid(f).First(Function(r) r("数据项名称") = "正向有功总最大需量")("数据值"))
+        Assert.Equal("3.2016", Grid(f).First(Function(r) r("数据项名称") = "正向有功费率1最大需量")("数据值"))
+        f.Close()
+    End Sub
+
     ''' <summary>导出方案 writes the plan, 导入方案 brings it back after 全部删, and it is read, twice.</summary>
     <Fact>
     Public Sub PlanExportedThenImportedAndRead()
