@@ -1519,6 +1519,8 @@ Public Class WatchDriver
                                             NumTmp1 = 1
                                             NumTmp = bytData(3 * Fenshu + 2)
                                         End If
+                                    Else
+                                        NumTmp = bytData(3 * Fenshu + 2)
                                     End If
 
                                     ' The value has four implied decimals: bytes 00 50 12 give
@@ -1576,6 +1578,8 @@ Public Class WatchDriver
                                             NumTmp1 = 1
                                             NumTmp = bytData(3 * Fenshu + 2)
                                         End If
+                                    Else
+                                        NumTmp = bytData(3 * Fenshu + 2)
                                     End If
 
                                     Tmp = Right("0" & Hex(NumTmp), 2) & Right("0" & Hex(bytData(3 * Fenshu + 1)), 2) & Right("0" & Hex(bytData(3 * Fenshu + 0)), 2)

@@ -85,6 +85,26 @@ Public Class GatherSTests
         f.Close()
     End Sub
 
+    ''' <summary>(上1次)定时冻结变量数据 with 冻结总有功功率 kept without sign bit: that power in full.</summary>
+    <Fact>
+    Public Sub ReadsFrozenPowerWithoutSignBit()
+        Dim Logic As New WorkLogic
+        Dim Order As DataTable = Logic.GetDataTable("select * from BasicOrder where 命令序号='50006'")
+        Order.Rows(0)("符号位") = False
+        Logic.Edit(Order)
+        Try
+            Connect()
+            Dim f As FrmGatherS = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmGatherS)
+            Pick(f, "50005")
+            Assert.Equal({"检测完成"}, ReadAll(f))
+            Assert.Equal("3.3012", Grid(f).First(Function(r) r("数据项名称") = "冻结总有功功率")("数据值"))
+            f.Close()
+        Finally
+            Order.Rows(0)("符号位") = True
+            Logic.Edit(Order)
+        End Try
+    End Sub
+
     ''' <summary>导出方案 writes the plan, 导入方案 brings it back after 全部删, and it is read, twice.</summary>
     <Fact>
     Public Sub PlanExportedThenImportedAndRead()
