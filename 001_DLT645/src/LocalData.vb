@@ -747,9 +747,9 @@ Module LocalData
         Dim sql As String = "select * from OperateLog where 1=0 "
         Dim dt As DataTable = Logic.GetDataTable(sql)
         Dim r As DataRow = dt.NewRow
-        ' The ID has one-second resolution, so two calls within the same second produce the same
-        ' ID.
-        r.Item("ID") = Now.ToString("yyyyMMddHHmmss")
+        ' The ID is the time to the millisecond, so two operations logged within one second keep
+        ' IDs of their own.
+        r.Item("ID") = Now.ToString("yyyyMMddHHmmssfff")
         r.Item("表号") = Addr
         r.Item("操作内容") = NR.Trim()
 

@@ -14,11 +14,15 @@ Public Class AdminTests
         f.TxtCode.Text = "12"
         Assert.Equal({"厂家代码必须为4位"}, Answering(Sub() f.BtnAdd.PerformClick()))
         f.TxtCode.Text = "1234"
+        Pump(Function() Now.Millisecond < 100, 2)   ' both adds below are logged within one second
         Assert.Equal({"添加厂家代码成功!"}, Answering(Sub() f.BtnAdd.PerformClick()))
         Assert.Equal(1, Rows(f.DataGridView1).Count(Function(r) r("厂家名称") = "测试电表厂" And r("厂家代码") = "1234"))
+        f.TxtName.Text = "测试电表厂2"
+        Assert.Equal({"添加厂家代码成功!"}, Answering(Sub() f.BtnAdd.PerformClick()))
         f.Close()
         Dim Log As FrmLog = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmLog)
         Assert.StartsWith("添加厂商代码,厂家：测试电表厂", Rows(Log.DataGridView1).First()("操作内容"))
+        Assert.Equal(2, Rows(Log.DataGridView1).Select(Function(r) r("ID")).Distinct().Count())
         Log.Close()
     End Sub
 

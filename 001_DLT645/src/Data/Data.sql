@@ -577,9 +577,9 @@ CREATE TABLE UserFunction (
   FunctionID VARCHAR(10)
 );
 
--- OperateLog: what LocalData.WriteLog records (ID is the second it was written).
+-- OperateLog: what LocalData.WriteLog records (ID is the millisecond it was written).
 CREATE TABLE OperateLog (
-  ID VARCHAR(14),
+  ID VARCHAR(17),
   表号 VARCHAR(20),
   操作内容 VARCHAR(200),
   操作人员 VARCHAR(20),
