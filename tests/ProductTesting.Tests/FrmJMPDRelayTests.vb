@@ -40,4 +40,21 @@ Public Class FrmJMPDRelayTests
                End Try
            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ParametersReadThenSet()
+        Ui(Sub()
+               Dim f = Open(Of FrmJMPD)("LCPU48")
+               Try
+                   Click(f, "BtnZNJC")
+                   Assert.Equal("设备搜索成功", C(Of Label)(f, "Lblinf").Text)
+                   Click(f, "BtnReadPara")
+                   Assert.True(WaitFor(Function() Status(f, "TL2") = "读基本参数配置成功"))
+                   Click(f, "BtnSetPara")
+                   Assert.True(WaitFor(Function() Status(f, "TL2") = "基本参数设置成功"))
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
 End Class
