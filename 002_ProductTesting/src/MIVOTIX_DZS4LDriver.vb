@@ -766,7 +766,7 @@ Public Class MIVOTIX_DZS4LDriver
                             ElseIf LocalData.CommandName = "读零点屏蔽值" Then
                                 LocalData.CommandName = ""
                                 output.DataType = CommandType.ReadLdpbz
-                                output.Ldpbz = bl * Data(3) + Data(4)
+                                output.Ldpbz = bl * Data(3) * 256 + Data(4)
                             End If
                         Case (9)         '读波特率命令
                             output.DataType = CommandType.ReadBtl
