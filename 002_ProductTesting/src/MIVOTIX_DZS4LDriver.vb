@@ -774,15 +774,15 @@ Public Class MIVOTIX_DZS4LDriver
                             ' the second register, Data(6), is the parity index.
                             Select Case Data(4)
 
-                                Case 8
+                                Case 4
                                     output.BtlIndex = 0
-                                Case 16
+                                Case 8
                                     output.BtlIndex = 1
-                                Case 32
+                                Case 16
                                     output.BtlIndex = 2
-                                Case 64
+                                Case 32
                                     output.BtlIndex = 3
-                                Case 128
+                                Case 64
                                     output.BtlIndex = 4
                                 Case Else
                                     ' An unknown code shows a modal message and leaves BtlIndex at
