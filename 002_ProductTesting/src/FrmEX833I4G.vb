@@ -165,7 +165,8 @@ Partial Public Class FrmEX833I4G
             End Select
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            BtnStopZNJC_Click(sender, e)
         End Try
 
     End Sub

@@ -53,6 +53,23 @@ Public Class FrmEX833I4GTests
         End Using
     End Sub
 
+    ''' <summary>单台设备智能搜索 while the port can't be opened: the error is shown and the search can be started again.</summary>
+    <Fact>
+    Public Sub SearchWithThePortUnavailable()
+        Using dev As New F("EX833I4G@1")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:1")
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.Equal(1, F.Messages.Count)
+                Assert.True(F.Ctl(Of Button)(frm, "BtnZNJC").Enabled)
+                Assert.False(F.Ctl(Of Button)(frm, "BtnStopZNJC").Enabled)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WorkModeIsSetThenReadBackForEx8013()
         Using dev As New F("EX8013@1")
