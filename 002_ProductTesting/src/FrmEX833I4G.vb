@@ -533,7 +533,12 @@ Partial Public Class FrmEX833I4G
         Select Case CmbCommModel.Text
             Case "串口"
                 If SerialPort1.IsOpen = False Then
-                    SerialPort1.Open()
+                    Try
+                        SerialPort1.Open()
+                    Catch ex As Exception
+                        MessageBox.Show("串口已经被占用,请重新选择串口!")
+                        Exit Sub
+                    End Try
                 End If
         End Select
         ' The valid range is 0 to 247, with start not above stop. Val turns non-numeric text into

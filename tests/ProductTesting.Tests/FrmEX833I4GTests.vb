@@ -53,7 +53,7 @@ Public Class FrmEX833I4GTests
         End Using
     End Sub
 
-    ''' <summary>单台设备智能搜索 while the port can't be opened: the error is shown and the search can be started again.</summary>
+    ''' <summary>单台 and 多台设备搜索 while the port can't be opened: the error is shown and the search can be started again.</summary>
     <Fact>
     Public Sub SearchWithThePortUnavailable()
         Using dev As New F("EX833I4G@1")
@@ -64,6 +64,10 @@ Public Class FrmEX833I4GTests
                 Assert.Equal(1, F.Messages.Count)
                 Assert.True(F.Ctl(Of Button)(frm, "BtnZNJC").Enabled)
                 Assert.False(F.Ctl(Of Button)(frm, "BtnStopZNJC").Enabled)
+                F.Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                F.Fire(F.Ctl(Of Button)(frm, "BtnStartSearch"), "Click")
+                Assert.Equal("串口已经被占用,请重新选择串口!", F.Messages.Last())
+                Assert.True(F.Ctl(Of Button)(frm, "BtnStartSearch").Enabled)
             Finally
                 frm.Close()
             End Try
