@@ -173,6 +173,7 @@ Public Class FrmEX833I4GTests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetPWD"), "Click")
                 F.Fire(F.Ctl(Of Button)(frm, "BtnClearDN"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "电量清零成功"))
+                Assert.Equal(New Byte() {1, &H10, 0, &HC, 0, 6, 12}, New EX8013Driver().ClearElec(1).Take(7))
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadIWarn"), "Click")
                 Assert.True(F.WaitFor(Function() Status(frm) = "读取电流越限报警成功"))
                 Assert.Equal(Drawing.Color.Red, F.Ctl(Of Panel)(frm, "P2").BackColor)
