@@ -34,7 +34,7 @@ Public Class EX8013Driver
         Public Sblx As String
         Public Addr As Integer
         Public U0 As Integer = 250
-        Public I0 As Integer = 5
+        Public I0 As Double = 5
         Public Ubb As Integer = 1
         Public Ibb As Integer = 1
         Public WorkTypeIndex As Integer
@@ -338,8 +338,7 @@ Public Class EX8013Driver
                                     mv.Sblx = "*******"
                             End Select
                             mv.U0 = (X * Data(5) * 256 + Data(6))
-                            ' I0 is an Integer, so the tenths are rounded to even. Raw 50 gives 5,
-                            ' and raw 25 gives 2.
+                            ' I0 comes in tenths: raw 50 gives 5, and raw 25 gives 2.5.
                             mv.I0 = (X * Data(7) * 256 + Data(8)) / 10
                             mv.Ubb = (X * Data(11) * 256 + Data(12))
                             mv.Ibb = (X * Data(13) * 256 + Data(14))

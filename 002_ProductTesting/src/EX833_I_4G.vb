@@ -26,7 +26,7 @@ Public Class EX833_I_4G
         Public Sblx As String '设备类型
         Public Addr As Integer '设备采集器地址
         Public U0 As Integer = 250
-        Public I0 As Integer = 5
+        Public I0 As Double = 5
         Public Ubb As Integer = 1
         Public Ibb As Integer = 1
         Public WorkTypeIndex As Integer '工作类型索引
@@ -320,8 +320,7 @@ Public Class EX833_I_4G
                             ' Data(11-12) and Ibb in Data(13-14). ReadLcBb and ReadPara read the
                             ' same registers from later start points.
                             mv.U0 = stdV * Data(5) * 256 + Data(6)
-                            ' I0 is an Integer, so the tenths are rounded to even on assignment:
-                            ' raw 25 gives 2.5 and stores 2, raw 15 stores 2 as well.
+                            ' I0 comes in tenths: raw 15 gives 1.5.
                             mv.I0 = (stdV * Data(7) * 256 + Data(8)) / 10
                             mv.Ubb = stdV * Data(11) * 256 + Data(12)
                             mv.Ibb = stdV * Data(13) * 256 + Data(14)

@@ -585,10 +585,10 @@ Partial Public Class FrmEX833I4G
                     ReDim LocalData.ModI0(0)
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
-                    ' CInt throws if any box holds non-numeric text, and this handler has no Try.
+                    ' CInt and CDbl throw if any box holds non-numeric text, and this handler has no Try.
                     LocalData.ModAddr(0) = CInt(TxtAddr.Text)
                     LocalData.ModU0(0) = CInt(TxtU0.Text)
-                    LocalData.ModI0(0) = CInt(TxtI0.Text)
+                    LocalData.ModI0(0) = CDbl(TxtI0.Text)
                     LocalData.Modubb(0) = CInt(TxtUbb.Text)
                     LocalData.ModIbb(0) = CInt(TxtIbb.Text)
                     CmbDtAddr.Items.Clear()

@@ -41,7 +41,7 @@ Module LocalData
     Public ModAddr() As Integer
 
     Public ModU0() As Integer
-    Public ModI0() As Integer
+    Public ModI0() As Double
     Public Modubb() As Integer
     Public ModIbb() As Integer
 

@@ -120,6 +120,29 @@ Public Class FrmEX833I4GTests
         End Using
     End Sub
 
+    ''' <summary>A rated current of 1.5 A, as a search reply gives it or as entered, scales the currents unrounded.</summary>
+    <Fact>
+    Public Sub ARatedCurrentOf15AIsKept()
+        Dim frame As Byte() = LocalData.AddCrc(New Byte() {1, &H3, &HC, &HE0, &H81, 0, 250, 0, 15, 1, 0, 0, 1, 0, 1})
+        Assert.Equal(1.5, New EX833_I_4G().DealData(frame, 250, 5, 1, 1).I0)
+        LocalData.CommandName = "单台搜索"
+        frame = LocalData.AddCrc(New Byte() {1, &H3, &HC, &HE0, &H13, 0, 250, 0, 15, 1, 0, 0, 1, 0, 1})
+        Assert.Equal(1.5, New EX8013Driver().DealData(frame, 250, 5, 1, 1).I0)
+        Using dev As New F("EX833I4G@1")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtI0").Text = "1.5"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
+                Assert.True(F.WaitFor(Function() Cell(lv, "A相电流") <> ""))
+                Assert.Equal("0.900", Cell(lv, "A相电流"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PollingMovesThroughEachFoundAddress()
         Using dev As New F("EX833I4G@2", "EX833I4G@3")
