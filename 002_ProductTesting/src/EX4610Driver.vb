@@ -304,14 +304,14 @@ Public Class EX4610Driver
     ''' </summary>
     ''' <param name="Addr">表地址</param>
     Public Function SetModelBasicPara(ByVal Addr As Integer, ByVal mv As ModuleValue) As Byte()
-        Dim Arr(12) As Byte
+        Dim Arr(10) As Byte
         Arr(0) = Addr
         Arr(1) = &H10
         Arr(2) = &H0
         Arr(3) = &H75
         Arr(4) = &H0
         Arr(5) = &H2
-        Arr(6) = &H6
+        Arr(6) = &H4
         Arr(7) = &H0
         Arr(8) = mv.McIndex 'BCD十进制
         ' pwd is sent as four hex digits in two bytes; for example, 4660 is "1234", which becomes
@@ -320,8 +320,6 @@ Public Class EX4610Driver
         Dim str As String = Strings.Right("0000" & Hex(mv.pwd), 4)
         Arr(9) = "&H" & Left(str, 2)
         Arr(10) = "&H" & Right(str, 2)
-        Arr(11) = 0
-        Arr(12) = 0
         SetModelBasicPara = AddCrc(Arr)
     End Function
 

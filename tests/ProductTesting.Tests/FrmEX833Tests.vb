@@ -126,6 +126,7 @@ Public Class FrmEX833Tests
                 F.Ctl(Of TextBox)(frm, "TxtMcPwd").Text = "4321"
                 F.Fire(F.Ctl(Of Button)(frm, "BtnSetMC"), "Click")
                 Assert.True(F.WaitFor(Function() tl2.Text = "设置脉冲输出选择成功"))
+                Assert.Contains("TX:01 10 00 75 00 02 04 00 00 10 E1 ", ProductTesting.My.MyProject.Forms.FrmMsg.RichTextBox1.Text)
                 F.Ctl(Of TextBox)(frm, "TxtMcPwd").Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadMC"), "Click")
                 Assert.True(F.WaitFor(Function() tl2.Text = "读取脉冲输出选择成功"))
