@@ -4,6 +4,10 @@
 ''' byte count and the data.
 ''' </summary>
 Public Class EX4610Driver
+    ' The units and power directions of the last 读取单位 reply. It is Shared, because each reply
+    ' is decoded by a new object.
+    Private Shared DWValue As New ModuleValue
+
     ''' <summary>
     ''' 单台搜索
     ''' </summary>
@@ -525,59 +529,59 @@ Public Class EX4610Driver
                                 value = num * Data(3) * 256 + Data(4)
                                 ' Precedence gives (raw / 10000) × 10 ^ USign; for example, 22000
                                 ' with USign = 2 gives 220.00 V.
-                                value = value / 10000 * 10 ^ mv.USign
+                                value = value / 10000 * 10 ^ DWValue.USign
                                 str = Format(value, "#0.00")
                                 str = str & ",V," & mv.GatherTime
                                 ValueHsh.Add("A相电压", str)
 
                                 '-- UB --
                                 value = num * Data(5) * 256 + Data(6)
-                                value = value / 10000 * 10 ^ mv.USign
+                                value = value / 10000 * 10 ^ DWValue.USign
                                 str = Format(value, "#0.00")
                                 str = str & ",V," & mv.GatherTime
                                 ValueHsh.Add("B相电压", str)
 
                                 '-- UC --
                                 value = num * Data(7) * 256 + Data(8)
-                                value = value / 10000 * 10 ^ mv.USign
+                                value = value / 10000 * 10 ^ DWValue.USign
                                 str = Format(value, "#0.00")
                                 str = str & ",V," & mv.GatherTime
                                 ValueHsh.Add("C相电压", str)
 
                                 '-- IA --
                                 value = num * Data(9) * 256 + Data(10)
-                                value = value / 10000 * 10 ^ mv.Isign
+                                value = value / 10000 * 10 ^ DWValue.Isign
                                 str = Format(value, "#0.000")
                                 str = str & ",A," & mv.GatherTime
                                 ValueHsh.Add("A相电流", str)
 
                                 '-- IB --
                                 value = num * Data(11) * 256 + Data(12)
-                                value = value / 10000 * 10 ^ mv.Isign
+                                value = value / 10000 * 10 ^ DWValue.Isign
                                 str = Format(value, "#0.000")
                                 str = str & ",A," & mv.GatherTime
                                 ValueHsh.Add("B相电流", str)
 
                                 '-- IC --
                                 value = num * Data(13) * 256 + Data(14)
-                                value = value / 10000 * 10 ^ mv.Isign
+                                value = value / 10000 * 10 ^ DWValue.Isign
                                 str = Format(value, "#0.000")
                                 str = str & ",A," & mv.GatherTime
                                 ValueHsh.Add("C相电流", str)
 
                                 '-- PA --
                                 value = num * Data(15) * 256 + Data(16)
-                                value = value / 10000 * (10 ^ mv.Psign) / 1000
+                                value = value / 10000 * (10 ^ DWValue.Psign) / 1000
                                 ' A direction flag of 1 makes the value negative.
-                                If mv.Pfh = 1 Then
+                                If DWValue.Pfh = 1 Then
                                     value = -1 * value
                                 End If
                                 str = Format(value, "#0.000") & ",kW," & Now.ToString("yyyy-MM-dd HH:mm:ss")
                                 ValueHsh.Add("有功功率", str)
                                 '-- QA --
                                 value = num * Data(17) * 256 + Data(18)
-                                value = value / 10000 * (10 ^ mv.Psign) / 1000
-                                If mv.Qfh = 1 Then
+                                value = value / 10000 * (10 ^ DWValue.Psign) / 1000
+                                If DWValue.Qfh = 1 Then
                                     value = -1 * value
                                 End If
                                 str = Format(value, "#0.000") & ",kvar," & Now.ToString("yyyy-MM-dd HH:mm:ss")
@@ -820,6 +824,7 @@ Public Class EX4610Driver
                                 mv.Qbfh = Mid(str, 3, 1)
                                 mv.Qcfh = Mid(str, 2, 1)
                                 mv.Qfh = Mid(str, 1, 1)
+                                DWValue = mv
                             End If
                             CommandName = ""
                     End Select

@@ -150,6 +150,17 @@ Public Class FrmEX833Tests
     End Sub
 
     <Fact>
+    Public Sub Ex4610RealReadingsTakeTheUnitsAndDirectionsReadBefore()
+        LocalData.CommandName = "读取单位"
+        Call New EX4610Driver().DealData(LocalData.AddCrc(New Byte() {1, 3, 4, 2, 0, 3, &H8}), 250, 5, 1, 1)
+        LocalData.CommandName = "读取实际基本电参数"
+        Dim frame As Byte() = LocalData.AddCrc(New Byte() {1, 3, 20, &H55, &HF0, &H55, &HF0, &H55, &HF0, &H75, &H30, &H75, &H30, &H75, &H30, &H4D, &H58, &H19, &H64, &H25, &H1C, &H13, &H88})
+        Dim mv As EX4610Driver.ModuleValue = New EX4610Driver().DealData(frame, 250, 5, 1, 1)
+        Assert.StartsWith("220.00,V,", mv.ValueHsh("A相电压"))
+        Assert.StartsWith("-1.980,kW,", mv.ValueHsh("有功功率"))
+    End Sub
+
+    <Fact>
     Public Sub EnergyIsReadAndClearedOnlyBehindThePassword()
         Using dev As New F("EX833II@1")
             Dim frm As FrmEX833 = Open("EX833II")
