@@ -1444,7 +1444,9 @@ Public Class EX8610
                         Mv.U0 = J * Data(5) * 256 + Data(6)
                         Mv.I0 = (J * Data(7) * 256 + Data(8)) / 10
                         Str1 = ""
-                        Str1 = Right("00" & Hex(Data(5)), 2) & Right("00" & Hex(Data(6)), 2)
+                        ' The version is the low byte of register 8 in hundredths, as ReadPara
+                        ' reads it: 100 gives "0100", so V01.00.
+                        Str1 = Format(Data(20), "0000")
                         If Str1 = "0100" Then
                             Mv.Version = "V01.00"
                         Else

@@ -41,6 +41,7 @@ Public Class FrmEX8610Tests
                 Assert.True(F.WaitFor(Function() F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "9", 30000))
                 Assert.Equal("电力监控仪表", F.Ctl(Of Label)(frm, "LblModType").Text)
                 Assert.Equal("电力监控仪表", F.Ctl(Of Label)(frm, "LblSbLx").Text)
+                Assert.Equal("V01.00", F.Ctl(Of Label)(frm, "LblVersion").Text)
                 F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
                 Press(frm, "BtnManual")
                 Dim lv = F.Ctl(Of ListView)(frm, "LVDCS")
