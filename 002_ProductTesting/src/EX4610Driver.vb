@@ -739,42 +739,42 @@ Public Class EX4610Driver
                             '-- PAB --
                             value = BMData4(Data(27), Data(28), Data(29), Data(30))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kW" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kW," & mv.GatherTime
                             ValueHsh.Add("总有功功率", str)
                             '-- PA --
                             value = BMData4(Data(31), Data(32), Data(33), Data(34))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kW" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kW," & mv.GatherTime
                             ValueHsh.Add("A相有功功率", str)
                             '-- PB --
                             value = BMData4(Data(35), Data(36), Data(37), Data(38))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kW" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kW," & mv.GatherTime
                             ValueHsh.Add("B相有功功率", str)
                             '-- PC --
                             value = BMData4(Data(39), Data(40), Data(41), Data(42))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kW" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kW," & mv.GatherTime
                             ValueHsh.Add("C相有功功率", str)
                             '-- QAB --
                             value = BMData4(Data(43), Data(44), Data(45), Data(46))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kvar" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kvar," & mv.GatherTime
                             ValueHsh.Add("总无功功率", str)
                             '-- QA --
                             value = BMData4(Data(47), Data(48), Data(49), Data(50))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kvar" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kvar," & mv.GatherTime
                             ValueHsh.Add("A相无功功率", str)
                             '-- QB --
                             value = BMData4(Data(51), Data(52), Data(53), Data(54))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kvar" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kvar," & mv.GatherTime
                             ValueHsh.Add("B相无功功率", str)
                             '-- QC --
                             value = BMData4(Data(55), Data(56), Data(57), Data(58))
                             value = value / 1000
-                            str = Format(value, "#0.000") & "kvar" & mv.GatherTime
+                            str = Format(value, "#0.000") & ",kvar," & mv.GatherTime
                             ValueHsh.Add("C相无功功率", str)
                             '-- COSAB --
                             value = BMData(num * Data(59), Data(60))

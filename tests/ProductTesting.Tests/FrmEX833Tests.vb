@@ -104,6 +104,11 @@ Public Class FrmEX833Tests
                 F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
                 Assert.True(F.WaitFor(Function() Time(F.Ctl(Of ListView)(frm, "LVDCS"), "频率") <> ""))
                 Assert.StartsWith(Now.ToString("yyyy-MM-dd HH"), Time(F.Ctl(Of ListView)(frm, "LVDCS"), "频率"))
+                ' 标准值: the powers are shown with their unit and time in their own columns
+                F.Ctl(Of ComboBox)(frm, "CmbGatherType").SelectedIndex = 2
+                F.Fire(F.Ctl(Of Button)(frm, "BtnManual"), "Click")
+                Assert.True(F.WaitFor(Function() Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "总有功功率") <> ""))
+                Assert.Equal("1.980", Cell(F.Ctl(Of ListView)(frm, "LVDCS"), "总有功功率"))
                 F.Ctl(Of ComboBox)(frm, "CmbGatherType").SelectedIndex = 1   ' LC格式
                 F.Fire(F.Ctl(Of Button)(frm, "BtnStartGather"), "Click")
                 Dim dn = F.Ctl(Of ListView)(frm, "LvDN")
