@@ -273,9 +273,12 @@ Public Class UDPServer
     Private Sub SendCallBack(ByVal ASynResult As IAsyncResult)
         Dim Socket As Socket
         Dim SendLen As Integer
-        Socket = CType(ASynResult.AsyncState, Socket)
-        SendLen = Socket.EndSendTo(ASynResult)
+        Try
+            Socket = CType(ASynResult.AsyncState, Socket)
+            SendLen = Socket.EndSendTo(ASynResult)
+        Catch ex As Exception
 
+        End Try
     End Sub
 #End Region
 
