@@ -453,8 +453,8 @@ Partial Public Class Frm48
 
 
   ''' <summary>
-  ''' Clears stored energy, but only after a password prompt. A frame is built only for the
-  ''' LCDGDTSD208 model.
+  ''' Clears stored energy, but only after a password prompt. A frame is built for the
+  ''' LCDGDTSD208 and MODBUS48 models.
   ''' </summary>
   Private Sub BtnClearDN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
@@ -471,6 +471,9 @@ Partial Public Class Frm48
         Dim LL_MIVOTIX_DTSD208Driver As New MIVOTIX_DTSD208Driver
         Dim LL_ModValue208 As New MIVOTIX_DTSD208Driver.ModuleValue
         data = LL_MIVOTIX_DTSD208Driver.ClearDN(Val(CmbDtAddr.Text))
+      ElseIf LocalData.EquipData.ModName.Trim = "MODBUS48" Then
+        Dim LL_Modbus48 As New Modbus48
+        data = LL_Modbus48.ClearElec(Val(CmbDtAddr.Text))
       End If
       LocalData.AddArr(data, True)
       Select Case CmbCommModel.Text

@@ -14,11 +14,14 @@ Partial Public Class FrmM48A
             End If
             Dim bytSend() As Byte
             Dim mModName As String = LocalData.EquipData.ModName.Trim
-            ' Only this module name builds a clear frame here.
+            ' Only these module names build a clear frame here.
             If mModName = "LCDGDTSD208" Then
                 Dim dt As New MIVOTIX_DTSD208Driver()
                 Dim Dtmv As New MIVOTIX_DTSD208Driver.ModuleValue
                 bytSend = dt.ClearDN(Val(CmbDtAddr.Text))
+            ElseIf mModName = "LCPDM48A" Then
+                Dim m48 As New Modbus48
+                bytSend = m48.ClearElec(Val(CmbDtAddr.Text))
             End If
             LocalData.AddArr(bytSend, True)
             Select Case CmbCommModel.Text

@@ -326,6 +326,24 @@ Public Class Frm48Tests
     End Sub
 
     <Fact>
+    Public Sub ClearDNEntryClearsTheEnergyWithItsPassword()
+        Using dev As New F("MODBUS48@1")
+            Dim frm As Frm48 = Open()
+            Try
+                ToPage(frm, 2)
+                F.Answer = "clear_password"
+                GetType(Frm48).GetMethod("BtnClearDN_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
+                Assert.True(F.WaitFor(Function() Status(frm) = "电能清零成功"))
+                ToPage(frm, 1)
+                Click(frm, "BtnManual")
+                Assert.True(F.WaitFor(Function() Value(C(Of ListView)(frm, "LvDN"), "进线电能") = "0.0000"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClockIsSetAndReadBack()
         Using dev As New F("MODBUS48@1")
             Dim frm As Frm48 = Open()

@@ -265,6 +265,24 @@ Public Class FrmM48ATests
     End Sub
 
     <Fact>
+    Public Sub ClearDNEntryClearsTheEnergy()
+        Ui(Sub()
+               Dim f = Form()
+               Try
+                   Dim answer = New Action(Of Form)(
+                       Sub(box)
+                           box.Controls.OfType(Of TextBox).Single().Text = "your_password"
+                           box.AcceptButton.PerformClick()
+                       End Sub)
+                   Dialogs(Sub() f.GetType().GetMethod("BtnClearDN_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty}), answer)
+                   Expect(f, "电能清零成功")
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FrozenDataRelayAndFrameLog()
         Ui(Sub()
                Dim f = Form()
