@@ -387,13 +387,19 @@ Partial Public Class Frm84
                 Exit Sub
             End If
             Dim tmp() As Byte
-            ' Only LCDGDTSD208 builds a frame. For any other model tmp stays Nothing, and the send
-            ' below throws into the Catch.
+            ' LCDGDTSD208 and the models of this form build a frame. For any other model tmp stays
+            ' Nothing, and the send below throws into the Catch.
             Select Case LocalData.EquipData.ModName.Trim
                 Case "LCDGDTSD208"
                     Dim ObjFunc As New MIVOTIX_DTSD208Driver
                     Dim ObjValue As New MIVOTIX_DTSD208Driver.ModuleValue
                     tmp = ObjFunc.ClearDN(Val(CmbDtAddr.Text))
+                Case "MODBUS84"
+                    Dim ObjFunc As New Modbus84
+                    tmp = ObjFunc.ClearElec(Val(CmbDtAddr.Text))
+                Case "MODBUS60", "MODBUS30"
+                    Dim ObjFunc As New Modbus60
+                    tmp = ObjFunc.ClearElec(Val(CmbDtAddr.Text))
             End Select
             LocalData.AddArr(tmp, True)
             Select Case CmbCommModel.Text

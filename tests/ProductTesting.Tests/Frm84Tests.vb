@@ -472,6 +472,27 @@ Public Class Frm84Tests
     End Sub
 
     <Fact>
+    Public Sub ClearDNEntryClearsTheModbus60Energy()
+        Ui(Sub()
+               Dim f = Form("MODBUS60", 2)
+               Try
+                   Dim answer = New Action(Of Form)(
+                       Sub(box)
+                           box.Controls.OfType(Of TextBox).Single().Text = "your_password"
+                           box.AcceptButton.PerformClick()
+                       End Sub)
+                   Dialogs(Sub() f.GetType().GetMethod("BtnClearDN_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty}), answer)
+                   Expect(f, "电能清零成功")
+                   Click(f, "BtnManual")
+                   Expect(f, "读电参数成功")
+                   Assert.Equal("0.0000", C(Of ListView)(f, "LvDN").Items(0).SubItems(2).Text)
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ClockSetFromThePcIsReadBack()
         Ui(Sub()
                Dim f = Form("MODBUS84", 1)
