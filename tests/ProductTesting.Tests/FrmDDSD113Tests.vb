@@ -69,6 +69,15 @@ Public Class FrmDDSD113Tests
                 sec.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime0"), "Click")
                 Assert.True(F.WaitFor(Function() sec.Text = "45"))
+                ' The day setter sends its own field as well.
+                For Each s In {New String() {"TxtDay", "BtnSet6", "BtnReadTime4", "15"}}
+                    Dim box = F.Ctl(Of TextBox)(frm, s(0))
+                    box.Text = s(3)
+                    F.Fire(F.Ctl(Of Button)(frm, s(1)), "Click")
+                    box.Text = ""
+                    F.Fire(F.Ctl(Of Button)(frm, s(2)), "Click")
+                    Assert.True(F.WaitFor(Function() box.Text = s(3)))
+                Next
                 ' The single-field write lands in the seconds register, as the full clock reads it.
                 Dim year = F.Ctl(Of TextBox)(frm, "TxtYear")
                 sec.Text = ""
