@@ -69,8 +69,8 @@ Public Class FrmDDSD113Tests
                 sec.Text = ""
                 F.Fire(F.Ctl(Of Button)(frm, "BtnReadTime0"), "Click")
                 Assert.True(F.WaitFor(Function() sec.Text = "45"))
-                ' The day setter sends its own field as well.
-                For Each s In {New String() {"TxtDay", "BtnSet6", "BtnReadTime4", "15"}}
+                ' The hour and day setters send their own fields as well.
+                For Each s In {New String() {"TxtHour", "BtnSet4", "BtnReadTime2", "13"}, New String() {"TxtDay", "BtnSet6", "BtnReadTime4", "15"}}
                     Dim box = F.Ctl(Of TextBox)(frm, s(0))
                     box.Text = s(3)
                     F.Fire(F.Ctl(Of Button)(frm, s(1)), "Click")
