@@ -287,6 +287,9 @@ Public Class Frm9011DTests
                 Assert.True(F.WaitFor(Function() amax.Text <> "" AndAlso amin.Text <> ""))
                 Assert.Equal(3.0, Val(amax.Text), 3)
                 Assert.Equal(1.0, Val(amin.Text), 3)
+                ' The mode read back names the power unit beside the full scale.
+                Click(frm, "BtnReadYT")
+                Assert.True(F.WaitFor(Function() F.Ctl(Of Label)(frm, "LblDCSdw").Text = "kW"))
             Finally
                 frm.Close()
             End Try
