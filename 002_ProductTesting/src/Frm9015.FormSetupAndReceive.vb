@@ -21,7 +21,7 @@ Partial Public Class Frm9015
     Private Sub Frm9015_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
-        ' Any exception ends loading at that step without notice, skipping every later step,
+        ' Any exception ends loading at that step and is shown, skipping every later step,
         ' including opening the port.
         Try
             LoopModNum = 0 '轮询时轮询设备数量
@@ -118,6 +118,7 @@ Partial Public Class Frm9015
             mShowMsgStrASC = New ShowMsgStrASC(AddressOf ShowMsgASC)
             mChangeText = New ChangeText(AddressOf CloseOpenCom) '新建Change对象
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

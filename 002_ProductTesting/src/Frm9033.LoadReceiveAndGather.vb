@@ -87,6 +87,7 @@ Partial Public Class Frm9033
             LocalData.ComSettings = "n,8,1"
             ButnStartServe_Click(sender, e) '打开端口
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -45,6 +45,21 @@ Public Class Frm9011DTests
     End Sub
 
     <Fact>
+    Public Sub LoadThatStopsOnASettingSaysSo()
+        Using dev As New F("IXTETOR9011D@1")
+            F.OpenProduct("IXTETOR9011D")
+            LocalData.EquipData.ModbtlIndex = 5 ' one past the five baud rates of the row
+            Dim frm As New Frm9011D
+            frm.Show()
+            Try
+                Assert.NotEmpty(F.Messages)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ManualReadShowsValuesAndEnergy()
         Using dev As New F("IXTETOR9011D@1")
             Dim frm = Open("IXTETOR9011D")

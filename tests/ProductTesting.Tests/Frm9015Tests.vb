@@ -30,6 +30,21 @@ Public Class Frm9015Tests
     End Sub
 
     <Fact>
+    Public Sub LoadThatStopsOnASettingSaysSo()
+        Using dev As New F("IXTETOR9015@1")
+            F.OpenProduct("IXTETOR9015")
+            LocalData.EquipData.ModbtlIndex = 5 ' one past the five baud rates of the row
+            Dim frm As New Frm9015
+            frm.Show()
+            Try
+                Assert.NotEmpty(F.Messages)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RangeThenManualReadShowAndStoreTheChannels()
         Using dev As New F("IXTETOR9015@1")
             Dim frm = Open("IXTETOR9015")

@@ -30,6 +30,21 @@ Public Class Frm9033Tests
     End Sub
 
     <Fact>
+    Public Sub LoadThatStopsOnASettingSaysSo()
+        Using dev As New F("IXTETOR9033A@1")
+            F.OpenProduct("IXTETOR9033A")
+            LocalData.EquipData.ModbtlIndex = 5 ' one past the five baud rates of the row
+            Dim frm As New Frm9033
+            frm.Show()
+            Try
+                Assert.NotEmpty(F.Messages)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ManualReadIsScaledByTheRangeAndStored()
         Using dev As New F("IXTETOR9033A@1")
             Dim frm = Open()
