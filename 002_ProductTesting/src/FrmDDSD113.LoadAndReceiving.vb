@@ -250,20 +250,7 @@ Partial Public Class FrmDDSD113
 
 
                     Dim Data() As Byte = I.SetElec(Val(CmbDtAddr.Text), mValue, LoopI)
-                    LocalData.AddArr(Data, True)
-                    Select Case CmbCommModel.Text
-                        Case "串口"
-                            mSendLength = UBound(Data) + 1
-                            mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                            LocalData.SerialPort1.DiscardInBuffer()
-                            LocalData.SerialPort1.DiscardOutBuffer()
-                            LocalData.SerialPort1.Write(Data, 0, Data.Length)
-                            Me.TL2.Text = "通讯状态: 正在设置电量..."
-                        Case "UDP"
-                            UDP.Send(Val(SelectedID), Data)
-                        Case "TCP"
-                            TCP.Send(CType(SelectedID, Long), Data)
-                    End Select
+                    SendCmd(Data, "正在设置电量")
             End Select
         Catch ex As Exception
             If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then

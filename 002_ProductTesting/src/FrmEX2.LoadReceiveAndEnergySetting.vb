@@ -296,20 +296,7 @@ Partial Public Class FrmEX2
 
                     Send = EDAZL2BDriver1.SetElec(Val(CmbDtAddr.Text), Value, Index)
             End Select
-            LocalData.AddArr(Send, True)
-            Select Case CmbCommModel.Text
-                Case "串口"
-                    mSendLength = UBound(Send) + 1
-                    mWaitValue = Val(TxtPause.Text.Trim) * 1000
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(Send, 0, Send.Length)
-                    TL2.Text = "通讯状态: 正在设置电量..."
-                Case "UDP"
-                    UDP.Send(Val(SelectedID), Send)
-                Case "TCP"
-                    TCP.Send(SelectedID, Send)
-            End Select
+            SendCmd(Send, "正在设置电量")
         Catch ex As Exception
             If CmbCommModel.Text = "串口" AndAlso LocalData.SerialPort1.IsOpen = False Then
                 MessageBox.Show("请先打开串口")
