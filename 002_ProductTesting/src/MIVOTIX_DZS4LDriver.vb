@@ -584,12 +584,12 @@ Public Class MIVOTIX_DZS4LDriver
                     ' 3000 gives "V3.0". Data(5..18) are then read as 14 characters, so the reply
                     ' must hold at least 19 bytes or indexing throws.
                     tmp = "V" & Microsoft.VisualBasic.Format(((bl * Data(3) * 256 + Data(4)) / 1000), "#0.0")
-                    output.ModType = tmp
+                    output.Version = tmp
                     tmp = ""
                     For i = 5 To 18
                         tmp = tmp & Chr(Data(i))
                     Next
-                    output.Version = tmp
+                    output.ModType = tmp
                 Case &H3            '读数据
                     ' For function 3 the reply kind is chosen by total length: address, function
                     ' and byte count, then the data, then two CRC bytes. 85 = 3 + 80 + 2 (40
