@@ -718,12 +718,12 @@ Public Class MIVOTIX_DZS4LDriver
                             tmp = tmp & ",kWh," & output.GatherTime
                             hsh.Add("第5路正向有功电能", tmp)
 
-                            ' From this value on, the scale is 1/10000 with four decimals, unlike
-                            ' the five values before it.
-                            tmp = Microsoft.VisualBasic.Format(((bl * (bl * Data(27) * 16777216 + bl * Data(28) * 65536 + bl * Data(29) * 256 + bl * Data(30))) / 10000), "0.0000")
+                            tmp = Microsoft.VisualBasic.Format(((bl * (bl * Data(27) * 16777216 + bl * Data(28) * 65536 + bl * Data(29) * 256 + bl * Data(30))) / 1000), "0.000")
                             tmp = tmp & ",kWh," & output.GatherTime
                             hsh.Add("第6路正向有功电能", tmp)
 
+                            ' From this value on, the scale is 1/10000 with four decimals, unlike
+                            ' the forward energies before it.
                             tmp = Microsoft.VisualBasic.Format(((bl * (bl * Data(31) * 16777216 + bl * Data(32) * 65536 + bl * Data(33) * 256 + bl * Data(34))) / 10000), "0.0000")
                             tmp = tmp & ",kWh," & output.GatherTime
                             hsh.Add("总反向有功电能", tmp)
