@@ -7,6 +7,9 @@ Public Class EX4610Driver
     ' The units and power directions of the last 读取单位 reply. It is Shared, because each reply
     ' is decoded by a new object.
     Private Shared DWValue As New ModuleValue
+    ' Whether the last search or 读取参数 reply turned the voltage and current ratios on, kept
+    ' Shared for the same reason.
+    Private Shared IsBBValue As Boolean
 
     ''' <summary>
     ''' 单台搜索
@@ -380,6 +383,7 @@ Public Class EX4610Driver
                                 Else
                                     mv.IsBB = True
                                 End If
+                                IsBBValue = mv.IsBB
                             ElseIf CommandName = "读取实际电能" Or CommandName = "读取清零前电能存储" Or CommandName = "读取标准电能" Then
                                 If CommandName = "读取实际电能" Then
                                     mv.DataType = CommandType.ReadRealElec
@@ -424,7 +428,7 @@ Public Class EX4610Driver
                                 Dim value As Double = 0
                                 Dim str As String = ""
                                 Dim beishu As Double = 1
-                                If mv.IsBB = True Then
+                                If IsBBValue = True Then
                                     beishu = beishu * Ubb * Ibb
                                 End If
                                 '----正向有功总电能------
@@ -505,6 +509,7 @@ Public Class EX4610Driver
                                 Else
                                     mv.IsBB = False
                                 End If
+                                IsBBValue = mv.IsBB
                                 mv.XxTime = Data(12)
                                 mv.ScreenLockTime = num * Data(13) * 256 + Data(14)
                                 If CInt(Data(16)) = 1 Then
@@ -608,7 +613,7 @@ Public Class EX4610Driver
                                 Dim str As String = ""
                                 '-- UA --
                                 Dim beishu As Double = U0 / 10000
-                                If mv.IsBB = True Then
+                                If IsBBValue = True Then
                                     beishu = beishu * Ubb
                                 End If
                                 value = num * Data(3) * 256 + Data(4)
@@ -630,7 +635,7 @@ Public Class EX4610Driver
 
                                 '-- IA --
                                 beishu = I0 / 10000
-                                If mv.IsBB = True Then
+                                If IsBBValue = True Then
                                     beishu = beishu * Ibb
                                 End If
                                 value = num * Data(9) * 256 + Data(10)
@@ -656,7 +661,7 @@ Public Class EX4610Driver
                                 ' count. With U0 = 250 and I0 = 5, a BM result of 10000 gives 3.75
                                 ' kW.
                                 beishu = I0 * U0 / 10000 / 1000 * 3
-                                If mv.IsBB = True Then
+                                If IsBBValue = True Then
                                     beishu = beishu * Ubb * Ibb
                                 End If
                                 value = value * beishu
