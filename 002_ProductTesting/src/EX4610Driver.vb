@@ -373,7 +373,7 @@ Public Class EX4610Driver
                                 ' Data starts at index 3, after the byte count. Data(10) is the
                                 ' low byte of register 3.
                                 mv.Addr = Data(10)
-                                Dim Bbh As String = "V" & Strings.Left(Strings.Right("00" & Data(4), 2), 1) & "." & Strings.Right(Strings.Right("00" & Data(4), 2), 1)
+                                mv.Bbh = "V" & Strings.Left(Strings.Right("00" & Data(4), 2), 1) & "." & Strings.Right(Strings.Right("00" & Data(4), 2), 1)
                                 mv.U0 = num * Data(5) * 256 + Data(6)
                                 mv.I0 = num * Data(7) * 256 + Data(8)
                                 mv.Ubb = num * Data(13) * 256 + Data(14)

@@ -168,7 +168,7 @@ Public Class FrmEX833Tests
     <Fact>
     Public Sub Ex4610LcReadingsTakeTheRatiosTheSearchTurnedOn()
         LocalData.CommandName = "单台搜索"
-        Call New EX4610Driver().DealData(LocalData.AddCrc(New Byte() {1, 3, 16, 0, &H12, 0, 250, 0, 5, 0, 1, 3, 0, 0, 10, 0, 1, 0, 0}), 250, 5, 1, 1)
+        Assert.Equal("V1.8", New EX4610Driver().DealData(LocalData.AddCrc(New Byte() {1, 3, 16, 0, &H12, 0, 250, 0, 5, 0, 1, 3, 0, 0, 10, 0, 1, 0, 0}), 250, 5, 1, 1).Bbh)
         LocalData.CommandName = "读取LC格式基本电参数"
         Dim frame As Byte() = LocalData.AddCrc(New Byte() {1, 3, 20, &H27, &H10, &H27, &H10, &H27, &H10, &H27, &H10, &H27, &H10, &H27, &H10, 0, 0, 0, 0, 0, 0, &H13, &H88})
         Assert.StartsWith("2500.00,V,", New EX4610Driver().DealData(frame, 250, 5, 10, 1).ValueHsh("A相电压"))
