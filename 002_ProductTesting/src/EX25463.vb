@@ -1,4 +1,7 @@
 Public Class EX25463
+    ' Whether the last 读参数 or ReadIsZX reply set the current into the energy scale. It is
+    ' Shared, because each reply is decoded by a new object.
+    Private Shared IsDLZXValue As Boolean
 
     ''' <summary>
     ''' No member is 0, so a DataType left at its default means DealData recognised nothing.
@@ -829,6 +832,7 @@ Public Class EX25463
                             Else
                                 mv.IsDLZX = False
                             End If
+                            IsDLZXValue = mv.IsDLZX
                         Case 4, 6
                             ' The time, 645-address and switch-state reads all return six data
                             ' bytes, so LocalData.CommandName is what separates them; the
@@ -998,6 +1002,7 @@ Public Class EX25463
                             Else
                                 mv.IsDLZX = False
                             End If
+                            IsDLZXValue = mv.IsDLZX
                         Case 30
                             mv.DataType = CommandType.ReadWarnData
                             If mv.IsYfh Then
@@ -1101,7 +1106,7 @@ Public Class EX25463
                             ' kWh.
                             dn = zx * Data(3) * 16777216 + zx * Data(4) * 65536
                             dn = dn + zx * Data(5) * 256 + zx * Data(6)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000
@@ -1114,7 +1119,7 @@ Public Class EX25463
 
                             dn = zx * Data(7) * 16777216 + zx * Data(8) * 65536
                             dn = dn + zx * Data(9) * 256 + zx * Data(10)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000
@@ -1125,7 +1130,7 @@ Public Class EX25463
 
                             dn = zx * Data(11) * 16777216 + zx * Data(12) * 65536
                             dn = dn + zx * Data(13) * 256 + zx * Data(14)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000
@@ -1136,7 +1141,7 @@ Public Class EX25463
 
                             dn = zx * Data(15) * 16777216 + zx * Data(16) * 65536
                             dn = dn + zx * Data(17) * 256 + zx * Data(18)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000
@@ -1147,7 +1152,7 @@ Public Class EX25463
 
                             dn = zx * Data(19) * 16777216 + zx * Data(20) * 65536
                             dn = dn + zx * Data(21) * 256 + zx * Data(22)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000
@@ -1158,7 +1163,7 @@ Public Class EX25463
 
                             dn = zx * Data(23) * 16777216 + zx * Data(24) * 65536
                             dn = dn + zx * Data(25) * 256 + zx * Data(26)
-                            If mv.IsDLZX Then
+                            If IsDLZXValue Then
                                 dn = zx * dn * U0 * Ubb * I0 * Ibb / 10800000
                             Else
                                 dn = zx * dn * U0 * Ubb / 10800000

@@ -191,6 +191,15 @@ Public Class FrmEX2Tests
     End Sub
 
     <Fact>
+    Public Sub EnergyTakesTheCurrentScaleWhenTheParametersTurnItOn()
+        Dim ex As New EX25463
+        ex.DealData(LocalData.AddCrc(New Byte() {1, 3, 16, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1}), 250, 5, 1, 1)
+        Dim elec As Byte() = LocalData.AddCrc(New Byte() {1, 3, 24, 0, 0, &HA8, &HC0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0})
+        Assert.StartsWith("5.000,kWh,", ex.DealData(elec, 250, 5, 1, 1).ValueHsh("正向有功总电能"))
+        ex.DealData(LocalData.AddCrc(New Byte() {1, 3, 16, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0}), 250, 5, 1, 1)
+    End Sub
+
+    <Fact>
     Public Sub NetworkModuleIsReadOverTheTcpServer()
         Dim port As Integer = F.FreePort()
         Using dev As New F("EX25463@1", "--tcp", "127.0.0.1:" & port)
