@@ -39,7 +39,7 @@ Partial Public Class FrmHBDMSD60
         Me.Text = LocalData.EquipData.ModRealName.Trim & "产品测试  V1.0"
         Me.Top = FrmDetails.Top + 80
         SkinEngine1.SkinFile = Application.StartupPath.Trim & "\MSN.ssk"
-        ' Lets the background decoder and the receive path write to controls directly.
+        ' Lets the decoder thread read CmbCommModel directly; its writes to controls go through Invoke.
         Control.CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
         TabControl1.TabIndex = 0
@@ -283,7 +283,7 @@ Partial Public Class FrmHBDMSD60
             If CmbCommModel.Text <> "串口" Then Invoke(mShowMsgStr, 0, data)
             Select Case LocalData.EquipData.ModName.Trim
                 Case "HBDMSD60"
-                    DataDealHBDMSD60(data)
+                    Me.Invoke(New Action(Of Byte())(AddressOf DataDealHBDMSD60), data)
             End Select
         Catch ex As Exception
         End Try

@@ -108,8 +108,11 @@ Public Class FrmHBDMSD60Tests
         Run(Sub(f)
                 f.TabControl1.SelectedIndex = 1
                 f.CmbReadDatals.SelectedIndex = 1
+                Dim writer As Threading.Thread = Nothing ' the thread the decoder writes the form on
+                AddHandler f.TL2.TextChanged, Sub() If f.TL2.Text = "读电参数成功" Then writer = Threading.Thread.CurrentThread
                 Press(f.BtnManual)
-                Assert.True(WaitFor(Function() Value(f.LvDN, "反向总无功电能") IsNot Nothing))
+                Assert.True(WaitFor(Function() Value(f.LvDN, "反向总无功电能") IsNot Nothing AndAlso writer IsNot Nothing))
+                Assert.Same(Threading.Thread.CurrentThread, writer)
                 Assert.Equal("5.02", Value(f.LVDCS, "A相电流"))
                 Dim t = Rows("select * from HBDMSD60Real where 地址='1' and 路数='2'")
                 Assert.Equal("5.02", t.Rows(0)("A相电流").ToString)
