@@ -143,152 +143,154 @@ Partial Public Class FrmTest
     End Sub
 
     Private Sub TimReadData_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimReadData.Tick
-        If IsStopGather Then
-            TimReadData.Enabled = False
-            Exit Sub
-        End If
-        If CheckXunHuan.Checked Then
-            ' The wrap runs before ModAddr is indexed, so the index stays within 0 to UBound. For
-            ' example, with three addresses, index 3 becomes 0.
-            If LoopModNum > UBound(LocalData.ModAddr) Then
-                LoopModNum = 0
-            End If
-            Me.CmbDtAddr.SelectedIndex = LoopModNum
-            Me.LblDCS.Text = "电参数信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
-            Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
-            Dim mData() As Byte = Nothing
-            Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206", "LCDGDTSD207"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD106"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD208"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-            End Select
-            ' If ModName matches none of the three cases, mData is still Nothing here. This
-            ' handler has no Try, so any exception from this point on leaves the Tick event
-            ' unhandled.
-            LocalData.AddArr(mData, True)
-            Select Case Me.CmbCommModel.Text
-                Case "串口"
-                    mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(mData, 0, mData.Length)
-                    Me.TL2.Text = "通讯状态: 正在采集电参数..."
-                Case "UDP"
-
-                    UDP.Send(Val(SelectedID), mData)
-                Case "TCP"
-
-                    TCP.Send(SelectedID, mData)
-            End Select
-            ' The wait is the serial pause plus a fixed margin for the reply. With a pause of 1 s,
-            ' this is 1800 ms, and the energy wait below is 2500 ms.
-            LocalData.Delay(mWaitValue + 800)
-
-            ' The stop flag is checked again between the two requests. Disabling the timer
-            ' prevents later ticks, but this tick still sends the energy request.
+        Try
             If IsStopGather Then
                 TimReadData.Enabled = False
+                Exit Sub
             End If
+            If CheckXunHuan.Checked Then
+                ' The wrap runs before ModAddr is indexed, so the index stays within 0 to UBound. For
+                ' example, with three addresses, index 3 becomes 0.
+                If LoopModNum > UBound(LocalData.ModAddr) Then
+                    LoopModNum = 0
+                End If
+                Me.CmbDtAddr.SelectedIndex = LoopModNum
+                Me.LblDCS.Text = "电参数信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
+                Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
+                Dim mData() As Byte = Nothing
+                Select Case LocalData.EquipData.ModName.Trim()
+                    Case "LCDGDTSD206", "LCDGDTSD207"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD106"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD208"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                End Select
+                ' If ModName matches none of the three cases, mData is still Nothing here. Any
+                ' exception from this point on, as a closed port's, ends the tick in the Catch.
+                LocalData.AddArr(mData, True)
+                Select Case Me.CmbCommModel.Text
+                    Case "串口"
+                        mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
+                        LocalData.SerialPort1.DiscardInBuffer()
+                        LocalData.SerialPort1.DiscardOutBuffer()
+                        LocalData.SerialPort1.Write(mData, 0, mData.Length)
+                        Me.TL2.Text = "通讯状态: 正在采集电参数..."
+                    Case "UDP"
 
-            Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206", "LCDGDTSD207"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD106"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD208"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-            End Select
+                        UDP.Send(Val(SelectedID), mData)
+                    Case "TCP"
 
-            LocalData.AddArr(mData, True)
-            Select Case Me.CmbCommModel.Text
-                Case "串口"
-                    mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(mData, 0, mData.Length)
-                    Me.TL2.Text = "通讯状态: 正在采集电能..."
-                Case "UDP"
+                        TCP.Send(SelectedID, mData)
+                End Select
+                ' The wait is the serial pause plus a fixed margin for the reply. With a pause of 1 s,
+                ' this is 1800 ms, and the energy wait below is 2500 ms.
+                LocalData.Delay(mWaitValue + 800)
 
-                    UDP.Send(Val(SelectedID), mData)
-                Case "TCP"
+                ' The stop flag is checked again between the two requests. Disabling the timer
+                ' prevents later ticks, but this tick still sends the energy request.
+                If IsStopGather Then
+                    TimReadData.Enabled = False
+                End If
 
-                    TCP.Send(SelectedID, mData)
-            End Select
-            LocalData.Delay(mWaitValue + 1500)
-            LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
-        Else
-            ' In single mode, the combo box chooses the module. A SelectedIndex of -1 makes
-            ' ModAddr(-1) throw.
-            LoopModNum = Me.CmbDtAddr.SelectedIndex
-            Me.LblDCS.Text = "电参数信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
-            Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
-            Dim mData() As Byte = Nothing
-            Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206", "LCDGDTSD207"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD106"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD208"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
-                    mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
-            End Select
-            LocalData.AddArr(mData, True)
-            Select Case Me.CmbCommModel.Text
-                Case "串口"
-                    mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(mData, 0, mData.Length)
-                    Me.TL2.Text = "通讯状态: 正在采集电参数..."
-                Case "UDP"
+                Select Case LocalData.EquipData.ModName.Trim()
+                    Case "LCDGDTSD206", "LCDGDTSD207"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD106"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD208"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                End Select
 
-                    UDP.Send(Val(SelectedID), mData)
-                Case "TCP"
+                LocalData.AddArr(mData, True)
+                Select Case Me.CmbCommModel.Text
+                    Case "串口"
+                        mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
+                        LocalData.SerialPort1.DiscardInBuffer()
+                        LocalData.SerialPort1.DiscardOutBuffer()
+                        LocalData.SerialPort1.Write(mData, 0, mData.Length)
+                        Me.TL2.Text = "通讯状态: 正在采集电能..."
+                    Case "UDP"
 
-                    TCP.Send(SelectedID, mData)
-            End Select
-            LocalData.Delay(mWaitValue + 800)
+                        UDP.Send(Val(SelectedID), mData)
+                    Case "TCP"
 
-            Select Case LocalData.EquipData.ModName.Trim()
-                Case "LCDGDTSD206", "LCDGDTSD207"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD106"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-                Case "LCDGDTSD208"
-                    Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
-                    mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
-            End Select
-            LocalData.AddArr(mData, True)
-            Select Case Me.CmbCommModel.Text
-                Case "串口"
-                    mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
-                    LocalData.SerialPort1.DiscardInBuffer()
-                    LocalData.SerialPort1.DiscardOutBuffer()
-                    LocalData.SerialPort1.Write(mData, 0, mData.Length)
-                    Me.TL2.Text = "通讯状态: 正在采集电能..."
-                Case "UDP"
+                        TCP.Send(SelectedID, mData)
+                End Select
+                LocalData.Delay(mWaitValue + 1500)
+                LoopModNum = (LoopModNum + 1) Mod (UBound(LocalData.ModAddr) + 1)
+            Else
+                ' In single mode, the combo box chooses the module. A SelectedIndex of -1 makes
+                ' ModAddr(-1) throw.
+                LoopModNum = Me.CmbDtAddr.SelectedIndex
+                Me.LblDCS.Text = "电参数信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
+                Me.LblDN.Text = "电能信息：" & Trim(LocalData.ModAddr(LoopModNum)) & "号地址"
+                Dim mData() As Byte = Nothing
+                Select Case LocalData.EquipData.ModName.Trim()
+                    Case "LCDGDTSD206", "LCDGDTSD207"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD106"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD208"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
+                        mData = MIVOTIXDrive.ReadData(LocalData.ModAddr(LoopModNum))
+                End Select
+                LocalData.AddArr(mData, True)
+                Select Case Me.CmbCommModel.Text
+                    Case "串口"
+                        mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
+                        LocalData.SerialPort1.DiscardInBuffer()
+                        LocalData.SerialPort1.DiscardOutBuffer()
+                        LocalData.SerialPort1.Write(mData, 0, mData.Length)
+                        Me.TL2.Text = "通讯状态: 正在采集电参数..."
+                    Case "UDP"
 
-                    UDP.Send(Val(SelectedID), mData)
-                Case "TCP"
+                        UDP.Send(Val(SelectedID), mData)
+                    Case "TCP"
 
-                    TCP.Send(SelectedID, mData)
-            End Select
-            LocalData.Delay(mWaitValue + 1000)
+                        TCP.Send(SelectedID, mData)
+                End Select
+                LocalData.Delay(mWaitValue + 800)
 
-        End If
+                Select Case LocalData.EquipData.ModName.Trim()
+                    Case "LCDGDTSD206", "LCDGDTSD207"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD206Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD106"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD106Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                    Case "LCDGDTSD208"
+                        Dim MIVOTIXDrive As New MIVOTIX_DTSD208Driver()
+                        mData = MIVOTIXDrive.ReadElec(LocalData.ModAddr(LoopModNum))
+                End Select
+                LocalData.AddArr(mData, True)
+                Select Case Me.CmbCommModel.Text
+                    Case "串口"
+                        mWaitValue = Val(Me.TxtPause.Text.Trim) * 1000 '串口待机时间 
+                        LocalData.SerialPort1.DiscardInBuffer()
+                        LocalData.SerialPort1.DiscardOutBuffer()
+                        LocalData.SerialPort1.Write(mData, 0, mData.Length)
+                        Me.TL2.Text = "通讯状态: 正在采集电能..."
+                    Case "UDP"
+
+                        UDP.Send(Val(SelectedID), mData)
+                    Case "TCP"
+
+                        TCP.Send(SelectedID, mData)
+                End Select
+                LocalData.Delay(mWaitValue + 1000)
+
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
     ''' <summary>
     ''' 启动采集

@@ -123,6 +123,24 @@ Public Class FrmTestTests
                            End Sub, "LCDGDTSD207@4", "LCDGDTSD207@5")
     End Sub
 
+    ''' <summary>开始采集 after the port could not be opened at load: the gathering tick ends without crashing.</summary>
+    <Fact>
+    Public Sub GatheringWithThePortUnavailable()
+        Using New Devices("LCDGDTSD206@1")
+            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:1")
+            Ui(Sub()
+                   Dim f = Open(Of FrmTest)("LCDGDTSD206")
+                   Try
+                       Assert.Contains("串口已经被占用,请重新选择串口!", Messages)
+                       Press(f.BtnStartGather)
+                       Invoke(f, "TimReadData_Tick")
+                   Finally
+                       f.Close()
+                   End Try
+               End Sub)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub StorageCopiesTheReadingsIntoHistory()
         Run("LCDGDTSD206", Sub(f)
