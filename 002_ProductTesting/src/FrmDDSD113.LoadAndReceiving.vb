@@ -38,8 +38,8 @@ Partial Public Class FrmDDSD113
         '换肤
         Me.SkinEngine1.SkinFile = Application.StartupPath.Trim + "\MSN.ssk"
 
-        ' Turning this off stops controls from throwing when AnylizeData's background thread
-        ' reaches them without Invoke.
+        ' AnylizeData hands DataDeal to the form's thread with Invoke, so its writes to the controls
+        ' don't rest on this; it stays off as in the program's other forms.
         Control.CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
         Me.TabControl1.TabIndex = 0
