@@ -280,7 +280,7 @@ Public Class TCPServer
     Private Sub ReceiveCallBack(ByVal ASynResult As IAsyncResult)
         Dim ID As Long = 0
         Dim remoteCLClient As String = ""
-        Dim iip As Integer = 0
+        Dim iip As Integer = -1
         Dim ip As String = ""
         Dim Port As Integer = 0
         Dim strMsg As String = ""
@@ -311,10 +311,12 @@ Public Class TCPServer
                                 Exit For
                             End If
                         Next
-                        CType(GPRSList(iip), GPRSTCPClient).ClientSocket.Shutdown(SocketShutdown.Both)
-                        CType(GPRSList(iip), GPRSTCPClient).ClientSocket.Close()
-                        RaiseEvent GPRSOffLine(ID, ip, Port)
-                        GPRSList.RemoveAt(iip)
+                        worksocket.Shutdown(SocketShutdown.Both)
+                        worksocket.Close()
+                        If iip >= 0 Then
+                            RaiseEvent GPRSOffLine(ID, ip, Port)
+                            GPRSList.RemoveAt(iip)
+                        End If
                     End SyncLock
 
 
