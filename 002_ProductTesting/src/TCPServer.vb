@@ -324,6 +324,18 @@ Public Class TCPServer
 
             Catch ex As Exception
                 iReceiveNum = 0
+                ' A reset link has no remote end left to look up, so its client is found by its socket,
+                ' closed, reported offline and taken off the list as a disconnect is.
+                SyncLock GPRSList.SyncRoot
+                    For Each info As GPRSTCPClient In GPRSList
+                        If info.ClientSocket Is worksocket Then
+                            worksocket.Close()
+                            RaiseEvent GPRSOffLine(info.ClientID, info.ClientIP, info.ClientPort)
+                            GPRSList.Remove(info)
+                            Exit For
+                        End If
+                    Next
+                End SyncLock
             End Try
             '-------开始接收
             If iReceiveNum > 0 Then

@@ -36,4 +36,20 @@ Public Class TCPServerTests
             srv.StopTimer()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ResetLinkGoesOffline()
+        Dim port As Integer = DeviceFixture.FreePort()
+        Dim srv As New TCPServer(False, "127.0.0.1", port)
+        Assert.True(srv.StartServe())
+        Try
+            Dim link As TcpClient = Register(port, "13800000001")
+            link.Client.LingerState = New LingerOption(True, 0)
+            link.Client.Close()
+            Assert.True(DeviceFixture.WaitFor(Function() srv.GPRSList.Count = 0))
+        Finally
+            srv.StopServe()
+            srv.StopTimer()
+        End Try
+    End Sub
 End Class
