@@ -1974,9 +1974,11 @@ Public Class IXTETOR9033F
                     ElseIf LocalData.CommandName = "读视在" Then
                         LocalData.CommandName = ""
                         mv.DataType = CommandType.ReadData
+                        mv.GatherTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                         newvalue = value * Data(3) * &H100 + Data(4)
                         strA = Format(newvalue, "0.000") & ",VA" & "," & mv.GatherTime
                         ValueHsh.Add("视在功率", strA)
+                        mv.ValueHsh = ValueHsh
 
                     Else
 

@@ -284,4 +284,12 @@ Public Class Frm9033FTests
         End Using
     End Sub
 
+    ''' <summary>An LW reply of one register while the apparent power read is pending is handed back with its time.</summary>
+    <Fact>
+    Public Sub ApparentPowerReplyInLwIsHandedBack()
+        LocalData.CommandName = "读视在"
+        Dim mv = New IXTETOR9033F().DealData(New Byte() {&H6C, &H63, 1, &H11, &H30, &H42, &HD}, 250, 5, 1, 1)
+        Assert.StartsWith("4400.000,VA," & Now.Year, mv.ValueHsh("视在功率"))
+    End Sub
+
 End Class
