@@ -585,6 +585,8 @@ Public Class IXTETOR9033F
 
         If TDtemp = 1 Then
             TDstr = "0001"
+        ElseIf TDtemp = 2 Then
+            TDstr = "0002"
         Else
             TDstr = "0000"
 

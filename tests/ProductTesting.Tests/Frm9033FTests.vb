@@ -292,4 +292,14 @@ Public Class Frm9033FTests
         Assert.StartsWith("4400.000,VA," & Now.Year, mv.ValueHsh("视在功率"))
     End Sub
 
+    ''' <summary>Closing the switch on pulse index 1 sends the value the ASCII frame sends, in the LW hex frame too.</summary>
+    <Fact>
+    Public Sub SwitchOnIndex1IsTheSameInHexAndAscii()
+        Dim mv As New IXTETOR9033F.ModuleValue
+        mv.TDindex = 1
+        mv.KGOut = 1
+        Assert.Equal("#01K0002" & vbCr, New IXTETOR9033F().SetKGasc(1, mv))
+        Assert.Equal(2, New IXTETOR9033F().SetKGHex(1, mv)(9))
+    End Sub
+
 End Class
