@@ -30,9 +30,10 @@ Partial Public Class FrmEX8017
                 End If
             End If
         Catch ex As Exception
-            ' A non-numeric span makes CDbl throw here, and the error is raised again carrying
-            ' only its message.
-            Throw New Exception(ex.Message)
+            ' A non-numeric span makes CDbl throw here: saving stops (ChkSave cleared) and the
+            ' error is shown.
+            ChkSave.Checked = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

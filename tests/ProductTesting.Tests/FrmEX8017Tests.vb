@@ -233,4 +233,22 @@ Public Class FrmEX8017Tests
         End Using
     End Sub
 
+    ''' <summary>Auto-save with a span that is not a number: the tick says so and saving stops, instead of throwing.</summary>
+    <Fact>
+    Public Sub SaveTickWithASpanThatIsNotANumber()
+        Using dev As New F("EX8017@1")
+            Dim frm = Open("EX8017")
+            Try
+                C(Of CheckBox)(frm, "ChkSave").Checked = True
+                C(Of TextBox)(frm, "TxtSaveSpan").Text = "5x"
+                F.Messages.Clear()
+                F.Fire(C(Of Timer)(frm, "TimerSave"), "Tick")
+                Assert.Single(F.Messages)
+                Assert.False(C(Of CheckBox)(frm, "ChkSave").Checked)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
