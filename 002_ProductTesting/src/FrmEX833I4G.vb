@@ -448,7 +448,9 @@ Partial Public Class FrmEX833I4G
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message)
+            ' A span that is not a number stops the saving (ChkSave cleared) and the error is shown.
+            ChkSave.Checked = False
+            MessageBox.Show(ex.Message)
         End Try
 
 

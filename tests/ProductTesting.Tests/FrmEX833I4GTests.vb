@@ -263,4 +263,22 @@ Public Class FrmEX833I4GTests
     End Sub
 
 
+    ''' <summary>Auto-save with a span that is not a number: the tick says so and saving stops, instead of throwing.</summary>
+    <Fact>
+    Public Sub SaveTickWithASpanThatIsNotANumber()
+        Using dev As New F("EX833I4G@1")
+            Dim frm As FrmEX833I4G = Open("EX833I4G")
+            Try
+                F.Ctl(Of CheckBox)(frm, "ChkSave").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtSaveSpan").Text = "5x"
+                F.Messages.Clear()
+                F.Fire(F.Ctl(Of Timer)(frm, "TimerSave"), "Tick")
+                Assert.Single(F.Messages)
+                Assert.False(F.Ctl(Of CheckBox)(frm, "ChkSave").Checked)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
