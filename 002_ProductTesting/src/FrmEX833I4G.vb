@@ -587,12 +587,20 @@ Partial Public Class FrmEX833I4G
                     ReDim LocalData.ModI0(0)
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
-                    ' CInt and CDbl throw if any box holds non-numeric text, and this handler has no Try.
-                    LocalData.ModAddr(0) = CInt(TxtAddr.Text)
-                    LocalData.ModU0(0) = CInt(TxtU0.Text)
-                    LocalData.ModI0(0) = CDbl(TxtI0.Text)
-                    LocalData.Modubb(0) = CInt(TxtUbb.Text)
-                    LocalData.ModIbb(0) = CInt(TxtIbb.Text)
+                    ' CInt and CDbl throw if any box holds non-numeric text: the error is shown, the
+                    ' first tab stays and the arrays are built on the next change.
+                    Try
+                        LocalData.ModAddr(0) = CInt(TxtAddr.Text)
+                        LocalData.ModU0(0) = CInt(TxtU0.Text)
+                        LocalData.ModI0(0) = CDbl(TxtI0.Text)
+                        LocalData.Modubb(0) = CInt(TxtUbb.Text)
+                        LocalData.ModIbb(0) = CInt(TxtIbb.Text)
+                    Catch ex As Exception
+                        IsFirstSelectTab = True
+                        MessageBox.Show(ex.Message)
+                        TabControl1.SelectedIndex = 0
+                        Exit Sub
+                    End Try
                     CmbDtAddr.Items.Clear()
                     CmbDtAddr.Items.Add((LocalData.ModAddr(0)))
                     CmbDtAddr.SelectedIndex = 0
