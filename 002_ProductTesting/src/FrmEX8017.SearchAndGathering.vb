@@ -149,11 +149,20 @@ Partial Public Class FrmEX8017
                 ReDim ModI0(0)
                 ReDim Modubb(0)
                 ReDim ModIbb(0)
-                ModAddr(0) = TxtAddr.Text     '地址
-                ModU0(0) = TxtU0.Text       '额定电压U0,
-                ModI0(0) = TxtI01.Text       '额定电流I0,
-                Modubb(0) = TxtUbb.Text      '额定线电压Ubb,
-                ModIbb(0) = TxtIbb1.Text      '额定线电流Ibb，
+                ' A box that is not a number shows the error and keeps the first tab; the arrays
+                ' are built on the next switch.
+                Try
+                    ModAddr(0) = TxtAddr.Text     '地址
+                    ModU0(0) = TxtU0.Text       '额定电压U0,
+                    ModI0(0) = TxtI01.Text       '额定电流I0,
+                    Modubb(0) = TxtUbb.Text      '额定线电压Ubb,
+                    ModIbb(0) = TxtIbb1.Text      '额定线电流Ibb，
+                Catch ex As Exception
+                    IsFirstSelectTab = True
+                    MessageBox.Show(ex.Message)
+                    TabControl1.SelectedIndex = 0
+                    Exit Sub
+                End Try
                 CmbDtAddr.Items.Clear()
                 CmbDtAddr.Items.Add(ModAddr(0))
                 CmbDtAddr.SelectedIndex = 0

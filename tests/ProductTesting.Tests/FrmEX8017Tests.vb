@@ -251,4 +251,24 @@ Public Class FrmEX8017Tests
         End Using
     End Sub
 
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Using dev As New F("EX8017@1")
+            Dim frm = Open("EX8017")
+            Try
+                C(Of TextBox)(frm, "TxtU0").Text = ""
+                F.Messages.Clear()
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Single(F.Messages)
+                Assert.Equal(0, C(Of TabControl)(frm, "TabControl1").SelectedIndex)
+                C(Of TextBox)(frm, "TxtU0").Text = "100"
+                C(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Equal(100, LocalData.ModU0(0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
