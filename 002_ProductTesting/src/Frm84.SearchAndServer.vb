@@ -429,7 +429,9 @@ Partial Public Class Frm84
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message)
+            ' A span that is not a number stops the saving (ChkSave cleared) and the error is shown.
+            ChkSave.Checked = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -535,13 +537,19 @@ Partial Public Class Frm84
             IsFirstSelectTab = False
             If RadioButton1.Checked Then '单个设备招测时
                 ' In single-device mode each array has one element taken from the text boxes. CInt
-                ' throws if a box is not numeric.
+                ' throws if a box is not numeric: the error is shown and the first tab kept.
                 ReDim LocalData.ModAddr(0), LocalData.ModU0(0), LocalData.ModI0(0), LocalData.Modubb(0), LocalData.ModIbb(0)
-                LocalData.ModAddr(0) = CInt(TxtAddr.Text)
-                LocalData.ModU0(0) = CInt(TxtU0.Text)
-                LocalData.ModI0(0) = CInt(TxtI0.Text)
-                LocalData.Modubb(0) = CInt(TxtUbb.Text)
-                LocalData.ModIbb(0) = CInt(TxtIbb.Text)
+                Try
+                    LocalData.ModAddr(0) = CInt(TxtAddr.Text)
+                    LocalData.ModU0(0) = CInt(TxtU0.Text)
+                    LocalData.ModI0(0) = CInt(TxtI0.Text)
+                    LocalData.Modubb(0) = CInt(TxtUbb.Text)
+                    LocalData.ModIbb(0) = CInt(TxtIbb.Text)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                    TabControl1.SelectedIndex = 0
+                    Exit Sub
+                End Try
                 CmbDtAddr.Items.Clear()
                 CmbDtAddr.Items.Add(LocalData.ModAddr(0))
                 CmbDtAddr.SelectedIndex = 0

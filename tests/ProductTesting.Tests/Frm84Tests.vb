@@ -590,5 +590,41 @@ Public Class Frm84Tests
                End Try
            End Sub)
     End Sub
+
+    ''' <summary>Auto-save with a span that is not a number: the tick says so and saving stops, instead of throwing.</summary>
+    <Fact>
+    Public Sub SaveTickWithASpanThatIsNotANumber()
+        Ui(Sub()
+               Dim f = Open(Of Frm84)("MODBUS84")
+               Try
+                   C(Of CheckBox)(f, "ChkSave").Checked = True
+                   C(Of TextBox)(f, "TxtSaveSpan").Text = "5x"
+                   Assert.Single(Dialogs(Sub() DeviceFixture.Fire(DeviceFixture.Ctl(Of Timer)(f, "TimerSave"), "Tick")))
+                   Assert.False(C(Of CheckBox)(f, "ChkSave").Checked)
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Ui(Sub()
+               Dim f = Open(Of Frm84)("MODBUS84")
+               Try
+                   C(Of TextBox)(f, "TxtAddr").Text = "1"
+                   C(Of TextBox)(f, "TxtU0").Text = ""
+                   Assert.Single(Dialogs(Sub() C(Of TabControl)(f, "TabControl1").SelectedIndex = 1))
+                   Assert.Equal(0, C(Of TabControl)(f, "TabControl1").SelectedIndex)
+                   C(Of TextBox)(f, "TxtU0").Text = "100"
+                   C(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                   Assert.Equal(100, LocalData.ModU0(0))
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
 End Class
 
