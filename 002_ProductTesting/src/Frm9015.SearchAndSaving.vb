@@ -97,7 +97,9 @@ Partial Public Class Frm9015
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message)
+            ' A span that is not a number stops the saving (ChkSave cleared) and the error is shown.
+            ChkSave.Checked = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -343,7 +345,16 @@ Partial Public Class Frm9015
                 IsFirstSelectTab = False
                 If RadioButton1.Checked = True Then
                     ReDim LocalData.ModAddr(0)
-                    LocalData.ModAddr(0) = TxtAddr.Text
+                    ' An address that is not a number shows the error and keeps the first tab; the
+                    ' arrays are built on the next switch.
+                    Try
+                        LocalData.ModAddr(0) = TxtAddr.Text
+                    Catch ex As Exception
+                        IsFirstSelectTab = True
+                        MessageBox.Show(ex.Message)
+                        TabControl1.SelectedIndex = 0
+                        Exit Sub
+                    End Try
                     ' U0 is kept only for modules other than IXTETOR9017 and IXTETOR9015.
                     If LocalData.EquipData.ModName <> "IXTETOR9017" And LocalData.EquipData.ModName <> "IXTETOR9015" Then
                         ReDim LocalData.ModU0(0)
