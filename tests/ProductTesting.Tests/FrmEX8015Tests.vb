@@ -292,4 +292,42 @@ Public Class FrmEX8015Tests
         End Using
     End Sub
 
+    ''' <summary>Auto-save with a span that is not a number: the tick says so and saving stops, instead of throwing.</summary>
+    <Fact>
+    Public Sub SaveTickWithASpanThatIsNotANumber()
+        Using dev As New F("EX8015@1")
+            Dim frm = Open("EX8015")
+            Try
+                F.Ctl(Of CheckBox)(frm, "ChkSave").Checked = True
+                F.Ctl(Of TextBox)(frm, "TxtSaveSpan").Text = "5x"
+                F.Messages.Clear()
+                F.Fire(F.Ctl(Of Timer)(frm, "TimerSave"), "Tick")
+                Assert.Single(F.Messages)
+                Assert.False(F.Ctl(Of CheckBox)(frm, "ChkSave").Checked)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Using dev As New F("EX8015@1")
+            Dim frm = Open("EX8015")
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = ""
+                F.Messages.Clear()
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Single(F.Messages)
+                Assert.Equal(0, F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex)
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = "100"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Equal(100, LocalData.ModU0(0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
