@@ -210,7 +210,9 @@ Partial Public Class FrmLCDGDTSDZIGBEE
 
             End If
         Catch ex As Exception
-            Throw New System.Exception(ex.Message)
+            ' A span that is not a number stops the saving (ChkSave cleared) and the error is shown.
+            ChkSave.Checked = False
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -323,11 +325,19 @@ Partial Public Class FrmLCDGDTSDZIGBEE
             If RadioButton1.Checked Then
                 ' Single mode holds exactly one device, taken from the text boxes.
                 ReDim ModAddr(0), ModU0(0), ModI0(0), Modubb(0), ModIbb(0)
-                ModAddr(0) = CInt(TxtAddr.Text)
-                ModU0(0) = CInt(TxtU0.Text)
-                ModI0(0) = CInt(TxtI0.Text)
-                Modubb(0) = CInt(TxtUbb.Text)
-                ModIbb(0) = CInt(TxtIbb.Text)
+                ' A box that is not a number shows the error and keeps the first tab; the arrays
+                ' are built on the next switch.
+                Try
+                    ModAddr(0) = CInt(TxtAddr.Text)
+                    ModU0(0) = CInt(TxtU0.Text)
+                    ModI0(0) = CInt(TxtI0.Text)
+                    Modubb(0) = CInt(TxtUbb.Text)
+                    ModIbb(0) = CInt(TxtIbb.Text)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                    TabControl1.SelectedIndex = 0
+                    Return
+                End Try
                 CmbDtAddr.Items.Clear()
                 CmbDtAddr.Items.Add(ModAddr(0))
                 CmbDtAddr.SelectedIndex = 0

@@ -211,4 +211,33 @@ Public Class FrmLCDGDTSDZIGBEETests
                 log.Hide()
             End Sub, "LCDGDTSDZIGBEE@1")
     End Sub
+
+    ''' <summary>Auto-save with a span that is not a number: the tick says so and saving stops, instead of throwing.</summary>
+    <Fact>
+    Public Sub SaveTickWithASpanThatIsNotANumber()
+        Run(Sub(f)
+                f.ChkSave.Checked = True
+                f.TxtSaveSpan.Text = "5x"
+                Messages.Clear()
+                DeviceFixture.Fire(f.TimerSave, "Tick")
+                Assert.Single(Messages)
+                Assert.False(f.ChkSave.Checked)
+            End Sub, "LCDGDTSDZIGBEE@1")
+    End Sub
+
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Run(Sub(f)
+                f.TxtU0.Text = ""
+                Messages.Clear()
+                f.TabControl1.SelectedIndex = 1
+                Assert.Single(Messages)
+                Assert.Equal(0, f.TabControl1.SelectedIndex)
+                f.TxtU0.Text = "100"
+                f.TabControl1.SelectedIndex = 1
+                Assert.Equal(100, LocalData.ModU0(0))
+            End Sub, "LCDGDTSDZIGBEE@1")
+    End Sub
+
 End Class
