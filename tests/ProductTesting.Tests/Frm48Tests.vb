@@ -467,4 +467,24 @@ Public Class Frm48Tests
         End Using
     End Sub
 
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Using dev As New F("MODBUS48@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = ""
+                F.Messages.Clear()
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Single(F.Messages)
+                Assert.Equal(0, F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex)
+                F.Ctl(Of TextBox)(frm, "TxtU0").Text = "100"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Equal(100, LocalData.ModU0(0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
