@@ -122,11 +122,20 @@ Partial Public Class FrmDTSD2063000
                 ReDim ModI0(0)
                 ReDim Modubb(0)
                 ReDim ModIbb(0)
-                ModAddr(0) = TxtAddr.Text
-                ModU0(0) = TxtU0.Text
-                ModI0(0) = TxtI0.Text
-                Modubb(0) = TxtUbb.Text
-                ModIbb(0) = TxtIbb.Text
+                ' A box that is not a number shows the error and keeps the first tab; the arrays
+                ' are built on the next switch.
+                Try
+                    ModAddr(0) = TxtAddr.Text
+                    ModU0(0) = TxtU0.Text
+                    ModI0(0) = TxtI0.Text
+                    Modubb(0) = TxtUbb.Text
+                    ModIbb(0) = TxtIbb.Text
+                Catch ex As Exception
+                    IsFirstSelectTab = True
+                    MessageBox.Show(ex.Message)
+                    TabControl1.SelectedIndex = 0
+                    Exit Sub
+                End Try
                 CmbDtAddr.Items.Clear()
                 CmbDtAddr.Items.Add(ModAddr(0))
                 CmbDtAddr.SelectedIndex = 0
