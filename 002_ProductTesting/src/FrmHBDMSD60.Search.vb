@@ -54,11 +54,20 @@ Partial Public Class FrmHBDMSD60
                     ReDim LocalData.ModI0(0)
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
-                    LocalData.ModAddr(0) = TxtAddr.Text
-                    LocalData.ModU0(0) = TxtU0.Text
-                    LocalData.ModI0(0) = TxtI01.Text
-                    LocalData.Modubb(0) = TxtUbb.Text
-                    LocalData.ModIbb(0) = TxtIbb1.Text
+                    ' A box that is not a number shows the error and keeps the first tab; the arrays
+                    ' are built on the next switch.
+                    Try
+                        LocalData.ModAddr(0) = TxtAddr.Text
+                        LocalData.ModU0(0) = TxtU0.Text
+                        LocalData.ModI0(0) = TxtI01.Text
+                        LocalData.Modubb(0) = TxtUbb.Text
+                        LocalData.ModIbb(0) = TxtIbb1.Text
+                    Catch ex As Exception
+                        IsFirstSelectTab = True
+                        MessageBox.Show(ex.Message)
+                        TabControl1.SelectedIndex = 0
+                        Exit Sub
+                    End Try
                     CmbDtAddr.Items.Clear()
                     CmbDtAddr.Items.Add(LocalData.ModAddr(0))
                     CmbDtAddr.SelectedIndex = 0
