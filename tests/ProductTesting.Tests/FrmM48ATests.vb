@@ -307,4 +307,24 @@ Public Class FrmM48ATests
                End Try
            End Sub)
     End Sub
+
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Ui(Sub()
+               Dim f = Open(Of FrmM48A)("LCPDM48A")
+               Try
+                   C(Of TextBox)(f, "TxtAddr").Text = "1"
+                   C(Of TextBox)(f, "TxtU0").Text = ""
+                   Assert.Single(Dialogs(Sub() C(Of TabControl)(f, "TabControl1").SelectedIndex = 1))
+                   Assert.Equal(0, C(Of TabControl)(f, "TabControl1").SelectedIndex)
+                   C(Of TextBox)(f, "TxtU0").Text = "100"
+                   C(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                   Assert.Equal(100, LocalData.ModU0(0))
+               Finally
+                   f.Close()
+               End Try
+           End Sub)
+    End Sub
+
 End Class
