@@ -279,12 +279,21 @@ Partial Public Class FrmTest
 
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
-                    LocalData.ModAddr(0) = TxtAddr.Text
-                    LocalData.ModU0(0) = TxtU0.Text
-                    LocalData.ModI0(0) = TxtI0.Text
+                    ' A box that is not a number shows the error and keeps the first tab; the arrays
+                    ' are built on the next switch.
+                    Try
+                        LocalData.ModAddr(0) = TxtAddr.Text
+                        LocalData.ModU0(0) = TxtU0.Text
+                        LocalData.ModI0(0) = TxtI0.Text
 
-                    LocalData.Modubb(0) = TxtUbb.Text
-                    LocalData.ModIbb(0) = TxtIbb.Text
+                        LocalData.Modubb(0) = TxtUbb.Text
+                        LocalData.ModIbb(0) = TxtIbb.Text
+                    Catch ex As Exception
+                        IsFirstSelectTab = True
+                        MessageBox.Show(ex.Message)
+                        TabControl1.SelectedIndex = 0
+                        Exit Sub
+                    End Try
 
                     CmbDtAddr.Items.Clear()
                     ' The combo items follow the same order as ModAddr, so CmbDtAddr.SelectedIndex

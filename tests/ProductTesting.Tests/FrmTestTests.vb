@@ -272,4 +272,20 @@ Public Class FrmTestTests
                                log.Hide()
                            End Sub, "LCDGDTSD206@1")
     End Sub
+
+    ''' <summary>Entering the test tabs in single mode with a box that is not a number: told, kept on the first tab, and the arrays are built once the box is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Run("LCDGDTSD206", Sub(f)
+                f.TxtU0.Text = ""
+                Messages.Clear()
+                f.TabControl1.SelectedIndex = 1
+                Assert.Single(Messages)
+                Assert.Equal(0, f.TabControl1.SelectedIndex)
+                f.TxtU0.Text = "100"
+                f.TabControl1.SelectedIndex = 1
+                Assert.Equal(100, LocalData.ModU0(0))
+            End Sub, "LCDGDTSD206@1")
+    End Sub
+
 End Class
