@@ -173,11 +173,20 @@ Partial Public Class Frm9033
                     ReDim LocalData.ModI0(0)
                     ReDim LocalData.Modubb(0)
                     ReDim LocalData.ModIbb(0)
-                    LocalData.ModAddr(0) = TxtAddr.Text
-                    LocalData.ModU0(0) = Val(TxtU0.Text)
-                    LocalData.ModI0(0) = Val(TxtI0.Text)
-                    LocalData.Modubb(0) = Val(TxtUbb.Text)
-                    LocalData.ModIbb(0) = Val(TxtIbb.Text)
+                    ' An address that is not a number shows the error and keeps the first tab; the
+                    ' arrays are built on the next switch.
+                    Try
+                        LocalData.ModAddr(0) = TxtAddr.Text
+                        LocalData.ModU0(0) = Val(TxtU0.Text)
+                        LocalData.ModI0(0) = Val(TxtI0.Text)
+                        LocalData.Modubb(0) = Val(TxtUbb.Text)
+                        LocalData.ModIbb(0) = Val(TxtIbb.Text)
+                    Catch ex As Exception
+                        IsFirstSelectTab = True
+                        MessageBox.Show(ex.Message)
+                        TabControl1.SelectedIndex = 0
+                        Exit Sub
+                    End Try
                     CmbDtAddr.Items.Clear()
                     CmbDtAddr.Items.Add(LocalData.ModAddr(0))
                     CmbDtAddr.SelectedIndex = 0

@@ -207,4 +207,24 @@ Public Class Frm9033Tests
         End Using
     End Sub
 
+    ''' <summary>Entering the test tabs in single mode with an address that is not a number: told, kept on the first tab, and the address is taken once it is right.</summary>
+    <Fact>
+    Public Sub TabChangeWithABoxThatIsNotANumber()
+        Using dev As New F("IXTETOR9033A@1")
+            Dim frm = Open()
+            Try
+                F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "1x"
+                F.Messages.Clear()
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Single(F.Messages)
+                Assert.Equal(0, F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex)
+                F.Ctl(Of TextBox)(frm, "TxtAddr").Text = "1"
+                F.Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Assert.Equal(1, LocalData.ModAddr(0))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
