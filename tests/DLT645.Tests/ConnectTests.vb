@@ -70,6 +70,21 @@ Public Class ConnectTests
         f.Close()
     End Sub
 
+    ''' <summary>搜索 while the port can't be opened: 读地址失败, no crash, and the button is usable again.</summary>
+    <Fact>
+    Public Sub SearchWithThePortUnavailable()
+        Dim f As FrmConnect = Shown(DLT645规约电能表抄表模拟软件.My.MyProject.Forms.FrmConnect)
+        Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:1")
+        Try
+            f.CmdReadAddr.PerformClick()
+            Assert.Equal("读地址失败", f.LabGb.Text)
+            Assert.True(f.CmdReadAddr.Enabled)
+        Finally
+            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:" & MeterLine.Port)
+        End Try
+        f.Close()
+    End Sub
+
     ''' <summary>连接测试 while the line answers 21 bytes of noise (no frame start): the meter is marked unreachable, no crash.</summary>
     <Fact>
     Public Sub ConnectionTestOverANoisyLine()

@@ -29,6 +29,22 @@ Public Class Frm9015Tests
         End Using
     End Sub
 
+    ''' <summary>单台设备智能搜索 while the port can't be opened: the error is shown and the search can be started again.</summary>
+    <Fact>
+    Public Sub SearchWithThePortUnavailable()
+        Using dev As New F("IXTETOR9015@1")
+            Dim frm = Open("IXTETOR9015")
+            Environment.SetEnvironmentVariable("SerialDeviceHost", "127.0.0.1:1")
+            Try
+                F.Fire(F.Ctl(Of Button)(frm, "BtnZNJC"), "Click")
+                Assert.StartsWith("通讯状态: ", F.Ctl(Of Label)(frm, "Lblinf").Text)
+                Assert.True(F.Ctl(Of Button)(frm, "BtnZNJC").Enabled)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub LoadThatStopsOnASettingSaysSo()
         Using dev As New F("IXTETOR9015@1")
